@@ -1,0 +1,246 @@
+Imports Microsoft.Office.Interop.Excel
+Imports ExcelExport
+Imports Validation
+Namespace EXCEL必备工具箱
+Public Class HighlightForm
+
+    Private _firstLoad As Boolean = True
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Me.Close()
+    End Sub
+
+    Private Sub HighlightForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim savedColor As Integer
+        Try
+            Me.Icon = AddinGlobals.GetFormIcon(Me)
+            ' Val gives 0 for non-numeric text, so the current colour stays unless a positive
+            ' value was saved.
+            savedColor = CInt(Val(AddinGlobals.ReadSetting("背景色")))
+            If savedColor > 0 Then
+                AddinGlobals.DockWidth = savedColor
+            End If
+            NoticeLabel.BackColor = ColorTranslator.FromOle(AddinGlobals.DockWidth)
+            If AddinGlobals.IsSaved Then
+                textStatus.Text = "正在刷新条件规则"
+            End If
+            _firstLoad = False
+        Catch ex As Exception
+            AddinGlobals.MyErr()
+        End Try
+
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        AddinGlobals.ShowHelp(Me)
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Dim SHX As Worksheet
+        Try
+            ' IsSaved is the on switch; UnderLineEvent removes the rule whenever it is False.
+            AddinGlobals.IsSaved = True
+            textStatus.Text = "正在刷新条件规则"
+            Me.Close()
+            If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
+            SHX = AddinGlobals.ExcelApp.ActiveSheet
+            ' ActiveCell is only used when the selection is a Range, not a shape or chart.
+            If TypeName(AddinGlobals.ExcelApp.Selection) = "Range" Then
+                UnderLineEvent(SHX, AddinGlobals.ExcelApp.ActiveCell)
+            End If
+        Catch ex As Exception
+            AddinGlobals.MyErr()
+        End Try
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Dim myStr As String
+        Try
+            AddinGlobals.IsSaved = False
+            textStatus.Text = "待机状态"
+            Me.Close()
+            ' This prefix marks the highlight rule and must match FormulaStr in UnderLineEvent;
+            ' only the first match is deleted.
+            myStr = "=AND(A1<>A2,NOT(ISBLANK(A1)))"
+            If AddinGlobals.ExcelApp.Workbooks.Count > 0 Then
+                Dim SH As Worksheet = AddinGlobals.ExcelApp.ActiveSheet
+                For Each fc As FormatCondition In SH.Cells.FormatConditions
+                    If fc.Formula1.StartsWith(myStr) Then
+                        fc.Delete() '删除异常高亮
+                        Exit For
+                    End If
+                Next
+            End If
+        Catch ex As Exception
+            AddinGlobals.MyErr()
+        End Try
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        Dim myApp As Microsoft.Office.Interop.Excel.Application
+        Dim myicolor As Integer
+
+        Try
+            myApp = AddinGlobals.ExcelApp
+
+            If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then AddinGlobals.ExcelApp.Workbooks.Add()
+            If CType(AddinGlobals.ExcelApp.ActiveSheet, Worksheet).ProtectContents Then
+                MsgBox("请取消工作表保护", MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
+            Dim acrg As Object = AddinGlobals.ExcelApp.Selection
+            Dim Bjys As Integer
+            Dim crg As Range = myApp.ActiveCell
+            ' The active cell serves as a scratch cell for the dialog, so its fill is saved here
+            ' and restored afterwards.
+            Bjys = CInt(crg.Interior.Color)
+            If IsNumeric(crg.Interior.ColorIndex) Then
+                crg.Interior.ColorIndex = XlColorIndex.xlColorIndexNone
+            End If
+            ' The form is hidden while Excel's modal dialog is open.
+            Me.Hide()
+            myApp.Dialogs(XlBuiltInDialog.xlDialogPatterns).Show() ' 单元格格式-图案
+            Me.Show()
+            myicolor = CInt(crg.Interior.ColorIndex)
+            ' -4142 is xlColorIndexNone and -4105 is xlColorIndexAutomatic; the fill was cleared
+            ' first, so either one means no colour was picked.
+            If Not (myicolor = -4142 Or myicolor = -4105) Then
+                AddinGlobals.DockWidth = CInt(crg.Interior.Color)
+                AddinGlobals.SaveSetting("背景色", CStr(AddinGlobals.DockWidth))
+                NoticeLabel.BackColor = ColorTranslator.FromOle(CInt(crg.Interior.Color))
+            End If
+            crg.Interior.Color = Bjys
+            acrg.Select()
+            myApp = Nothing
+        Catch ex As Exception
+            AddinGlobals.MyErr()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Removes the first rule with the highlight prefix and ignores any error.
+    ''' </summary>
+    Public Shared Sub RemoveGL(ByRef SH As Worksheet)
+        Dim fc As FormatCondition
+        Try
+            Dim myStr As String = "=AND(A1<>A2,NOT(ISBLANK(A1)))"
+            For Each fc In SH.Cells.FormatConditions
+                If fc.Formula1.StartsWith(myStr) Then
+                    fc.Delete()
+                    Exit For
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Shared Sub UnderLineEvent(ByRef SH As Worksheet, ByRef Target As Range)
+        Dim cellValue As Object
+        Dim firstCell As Range
+        Dim quote As String
+        Dim targetRng As Range
+        Dim fc As FormatCondition
+        Dim sb As String
+        Try
+            Dim FormulaStr As String = "=AND(A1<>A2,NOT(ISBLANK(A1)))"
+            Dim valueText As String
+            If Not AddinGlobals.ExcelApp.ScreenUpdating Then
+                RemoveGL(SH)
+                Exit Sub
+            End If
+
+            If Not AddinGlobals.IsSaved Then
+                RemoveGL(SH)
+                Exit Sub
+            End If
+
+            If Target.Areas.Count > 1 Then
+                RemoveGL(SH)
+                Exit Sub
+            End If
+
+            ' A multi-cell target is kept only when it is exactly one merged area.
+            If Target.Cells.Count > 1 Then
+                firstCell = Target.Cells(1)
+                If firstCell.MergeCells = False Then
+                    RemoveGL(SH)
+                    Exit Sub
+                End If
+                If firstCell.MergeArea.Address <> Target.Address Then
+                    RemoveGL(SH)
+                    Exit Sub
+                End If
+            End If
+
+            cellValue = Target.Cells(1).Value
+            If cellValue Is Nothing OrElse ExcelHelper.IsBlankValue(cellValue) Then
+                RemoveGL(SH)
+                Exit Sub
+            End If
+
+            If TypeName(cellValue) = "String" AndAlso cellValue = "" Then
+                RemoveGL(SH)
+                Exit Sub
+            End If
+
+            valueText = ""
+            quote = ""
+            ' Strings are quoted, so "abc" gives =AND(A1<>A2,NOT(ISBLANK(A1)))*(A1="abc"), while
+            ' the number 12 gives ...*(A1=12).
+            If TypeName(cellValue) = "String" Then
+                quote = """"
+            End If
+            ' Dates are compared by their serial number from Value2, since the formula cannot
+            ' match a date's display text.
+            If IsDate(cellValue) Then
+                cellValue = Target.Cells(1).Value2
+            End If
+            valueText = CStr(cellValue)
+            ' Relative A1 on a sheet-wide range makes each cell test itself; the product is
+            ' nonzero only when both parts are TRUE.
+            sb = FormulaStr & "*(A1=" & quote & valueText & quote & ")"
+
+            targetRng = SH.Cells
+            fc = Nothing
+            Try
+                ' Errors while scanning are ignored, and a new rule is added instead.
+                For Each cond As FormatCondition In targetRng.FormatConditions
+                    If cond.Formula1.StartsWith(FormulaStr) Then
+                        fc = cond
+                        Exit For
+                    End If
+                Next
+            Catch ex As Exception
+            End Try
+
+            If fc Is Nothing Then
+                fc = targetRng.FormatConditions.Add(Type:=XlFormatConditionType.xlExpression, Formula1:=sb)
+            Else
+                fc.ModifyEx(Type:=XlFormatConditionType.xlExpression, Formula1:=sb)
+            End If
+
+            If AddinGlobals.IsDocked AndAlso Not fc.Formula1.Contains("*(A1=") Then
+                fc.ModifyEx(Type:=XlFormatConditionType.xlExpression, Formula1:=sb)
+            End If
+
+            With fc
+                .Interior.Color = AddinGlobals.DockWidth
+                ' First priority puts this rule above existing rules, and StopIfTrue False still
+                ' lets lower rules apply.
+                .SetFirstPriority()
+                .StopIfTrue = False
+            End With
+
+            targetRng = Nothing
+
+        Catch ex As Exception
+            AddinGlobals.MyErr()
+        End Try
+    End Sub
+
+End Class
+End Namespace

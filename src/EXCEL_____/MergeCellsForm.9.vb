@@ -1,0 +1,12 @@
+Namespace EXCEL必备工具箱
+    Partial Public Class MergeCellsForm
+        Inherits Form
+
+        Private Sub OnFormLoad(a As Object, b As EventArgs)
+            ' Only a True result enables the control; otherwise its state stays unchanged on load.
+            If StringOperationsHelper.Bind(_components2, False, False, StringOperationsHelper.Instance01) Then
+                ControlEnabler.Bind(GetCGOptHBKZ(Me), True, ControlEnabler.EnabledFlag)
+            End If
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,164 @@
+Imports Microsoft.Office.Interop.Excel
+
+Namespace EXCEL必备工具箱
+    Partial Public Class MergeForm
+        Inherits System.Windows.Forms.Form
+
+        Private Sub MergeSelectedWorkbooks()
+
+            Dim theSht As Worksheet
+            Dim wb As Workbook
+            Dim theBookName As String
+            Dim DyN As Integer
+            Dim j As Integer
+            Dim xlApp As Microsoft.Office.Interop.Excel.Application
+            Dim n As Integer
+            Dim I As Integer
+            Dim te As Boolean
+
+            Dim ec As Workbook = Nothing
+            Dim sht As Worksheet = Nothing
+            Dim xxx As Worksheet = Nothing
+            Dim tt12 As New 进度
+
+            Dim gy As Worksheet
+            Dim Ecc As Exception
+
+            Try
+                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot1)
+                ' Both arrays are cleared so that only the dialog's selection is used. Later loops
+                ' read them from index 1 to UBound.
+                ExcelExport.AddinGlobals.SheetNames = Nothing
+                ExcelExport.AddinGlobals.TargetSheets = Nothing
+                ' With no workbook open there is no active sheet to check or merge into.
+                If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
+                    ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add()
+                End If
+                theSht = CType(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, Worksheet)
+                Validation.ExcelHelper.CheckSheet(theSht, True)
+
+                Dim state As New OptionSelectionState
+                StaticHolder672.Bind(state.cWJJ, ObjectComparer.GetValue(CwjjCheckBox, ObjectComparer.DocumentGlyph), StaticHolder672.Instance17)
+                StaticHolder672.Bind(state.Czml, ObjectComparer.GetValue(CzmlCheckBox, ObjectComparer.DocumentGlyph), StaticHolder672.Instance17)
+                state.Option1_Checked = False
+                state.Option2_Checked = True
+                SharedHolder067.ShowDialog(state, SharedHolder067.Instance01)
+                ' No selection ends the run before anything is opened.
+                If state.SelectedCount = 0 Then
+                    StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                    Exit Sub
+                End If
+
+                ' An active sheet with at most 65536 rows marks an old-format workbook, so the
+                ' selected files are checked against the large-format restriction only in that
+                ' case.
+                If GetRangeCount(CType(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, Worksheet).Rows) <= 65536 Then
+                    te = False
+                    DyN = UBound(ExcelExport.AddinGlobals.SheetNames, 1)
+                    For j = 1 To DyN
+                        ' When a five-character slice of any selected path matches either resource
+                        ' string, the merge stops before any workbook is opened or any sheet is
+                        ' copied.
+                        If SharedHolder13.Invoke(StringSlicer.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, StringSlicer.Target), SharedHolder13.Instance08) = ResourceStrings.StringTable.GetString(54920) Or SharedHolder13.Invoke(StringSlicer.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, StringSlicer.Target), SharedHolder13.Instance08) = ResourceStrings.StringTable.GetString(54934) Then
+                            te = True
+                            Exit For
+                        End If
+                    Next
+                    If te Then
+                        MsgBox(ResourceStrings.StringTable.GetString(245184), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                        Exit Sub
+                    End If
+                End If
+
+                ' A workbook with protected structure cannot accept new sheets.
+                If ExcelExport.AddinGlobals.ExcelApp.ActiveWorkbook.ProtectStructure Then
+                    MsgBox(ResourceStrings.StringTable.GetString(661024), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                    Exit Sub
+                End If
+
+                wb = ExcelExport.AddinGlobals.ExcelApp.ActiveWorkbook
+                xlApp = ExcelExport.AddinGlobals.ExcelApp
+                ' Alerts are off so that closing sources unsaved and copying sheets raise no
+                ' prompts. They are restored after the loop.
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = False
+                ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
+                Global.FormHelper.Bind(tt12, Global.FormHelper.RefreshShortcut)
+
+                n = UBound(ExcelExport.AddinGlobals.TargetSheets, 1)
+                For I = 1 To n
+                    TextSetter.Bind(tt12.TitleLabel, ExcelExport.AddinGlobals.TargetSheets(I), TextSetter.CopyButton)
+                    SharedHolder096.Handle(SharedHolder096.Instance02)
+
+                    ' SheetNames holds full paths and TargetSheets holds sheet names in step with
+                    ' it. Entries that point at the active workbook itself are skipped.
+                    If ExcelExport.AddinGlobals.SheetNames(I) <> wb.FullName Then
+                        ' Only one source workbook is open at a time. Consecutive entries from the
+                        ' same path reuse it, and a new path closes it unsaved first, so grouping
+                        ' entries by file avoids reopening.
+                        If ec Is Nothing Then
+                            ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(I))
+                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.TargetSheets(I)), Worksheet)
+                        ElseIf ExcelExport.AddinGlobals.SheetNames(I) = ec.FullName Then
+                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.TargetSheets(I)), Worksheet)
+                        Else
+                            ec.Close(False)
+                            ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(I))
+                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.TargetSheets(I)), Worksheet)
+                        End If
+
+                        theBookName = CleanFormulaText(ec.Name)
+
+                        ' Source sheets whose used range and first cell both match the resource
+                        ' values are not copied.
+                        If Not (sht.UsedRange.Address(ReferenceStyle:=XlReferenceStyle.xlA1) = CStr(GetResourceText(49302)) And CStr(CallByName(sht.Cells(1, 1), CStr(GetResourceText(21678)), CallType.Get)) = CStr(GetResourceText(92380))) Then
+                            If ObjectComparer.GetValue(GetOptionFive(Me), ObjectComparer.VideoGlyph) Then
+                                ' Excel activates the new copy, so ActiveSheet below refers to it.
+                                sht.Copy(After:=wb.Sheets(wb.Sheets.Count))
+                                If ExcelExport.AddinGlobals.RetryCount < 12 Then
+                                    gy = CType(wb.ActiveSheet, Worksheet)
+                                    CopyFormulas(sht, gy)
+                                End If
+                            End If
+
+                            If ObjectComparer.GetValue(Option6, ObjectComparer.VideoGlyph) Then
+                                sht.Copy(Before:=wb.Sheets(1))
+                                If ExcelExport.AddinGlobals.RetryCount < 12 Then
+                                    gy = CType(wb.ActiveSheet, Worksheet)
+                                    CopyFormulas(sht, gy)
+                                End If
+                            End If
+
+                            ' This picks up the sheet that was just copied, whichever position
+                            ' option placed it.
+                            xxx = CType(wb.ActiveSheet, Worksheet)
+                            CopySheetAndRename(sht, xxx, theBookName)
+                        End If
+                    End If
+                Next
+
+                Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                Global.FormHelper.Bind(tt12, Global.FormHelper.HelpShortcut)
+                ' The last source opened in the loop is still open here.
+                If ec IsNot Nothing Then
+                    ec.Close(False)
+                End If
+                ec = Nothing
+                ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                xlApp = Nothing
+
+            Catch Ecc
+                ExcelExport.AddinGlobals.ReportError()
+                If ec IsNot Nothing Then
+                    ec.Close(False)
+                End If
+                Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                If tt12 IsNot Nothing Then
+                    Global.FormHelper.Bind(tt12, Global.FormHelper.HelpShortcut)
+                End If
+            End Try
+
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,441 @@
+Namespace EXCEL必备工具箱
+Partial Class PageSetupForm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' One field shared by every caller. Nothing here creates or clears it, so it reads as Nothing
+    ''' until assigned.
+    ''' </summary>
+    Friend Shared _defaultInstance As PageSetupForm
+
+    ''' <summary>
+    ''' Throws InvalidCastException if sender is not a Control. The menu opens at x = 0 relative to
+    ''' sender. The y value comes from a member of sender looked up by a name held in the string
+    ''' table, so any control wired here must expose that member.
+    ''' </summary>
+    Private Sub ShowPopupMenuAtControl(sender As Object, e As EventArgs)
+        SharedHolder055.Invoke(GetMyContextMenu(Me), CType(sender, Control), New Point(0, StaticHolder130.Invoke(StaticHolder592.Invoke(sender, Nothing, ResourceStrings.StringTable.GetString(50926), New Object() {}, Nothing, Nothing, Nothing, StaticHolder592.Instance01), StaticHolder130.Handler)), SharedHolder055.Instance01)
+    End Sub
+
+    Private Sub ResetSecondText(sender As Object, e As EventArgs)
+        TextSetter.Bind(GetYMmiddle(Me), ResourceStrings.StringTable.GetString(273684), TextSetter.PasteButton)
+    End Sub
+
+    Private Sub SetYmMiddleDefault(sender As Object, e As EventArgs)
+        TextSetter.Bind(YMmiddle, ResourceStrings.StringTable.GetString(273706), TextSetter.PasteButton)
+    End Sub
+
+    Private Sub SetYmMiddleAlternate(sender As Object, e As EventArgs)
+        TextSetter.Bind(YMmiddle, CStr(WrapIndex(273750)), TextSetter.PasteButton)
+    End Sub
+
+    Private Sub ResetYjMiddle(sender As Object, e As EventArgs)
+        TextSetter.Bind(YJmiddle, CStr(WrapIndex(273684)), TextSetter.PasteButton)
+    End Sub
+
+    Private Sub SetYjMiddleDefault(sender As Object, e As EventArgs)
+        TextSetter.Bind(YJmiddle, ResourceStrings.StringTable.GetString(273706), TextSetter.PasteButton)
+    End Sub
+
+    Private Sub SetYjMiddleAlternate(sender As Object, e As EventArgs)
+        TextSetter.Bind(YJmiddle, ResourceStrings.StringTable.GetString(273816), TextSetter.PasteButton)
+    End Sub
+
+    Private Sub ShowSecondTextHint(sender As Object, e As EventArgs)
+        TextSetter.Bind(GetYJmiddle(Me), ResourceStrings.StringTable.GetString(273880), TextSetter.PasteButton)
+    End Sub
+
+    ''' <summary>
+    ''' The text is set before the message box is shown, so the new text is already in place when
+    ''' the message appears.
+    ''' </summary>
+    Private Sub RunReplaceWithPrompt(sender As Object, e As EventArgs)
+        TextSetter.Bind(GetYJmiddle(Me), ResourceStrings.StringTable.GetString(273982), TextSetter.PasteButton)
+        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274028), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub ApplyYjReplace(sender As Object, e As EventArgs)
+        TextSetter.Bind(YJmiddle, CStr(WrapIndex(274204)), TextSetter.PasteButton)
+        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274238), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub ApplyYjPrompt(sender As Object, e As EventArgs)
+        TextSetter.Bind(YJmiddle, CStr(WrapIndex(274566)), TextSetter.PasteButton)
+        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274606), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub ShowLinkHelp(sender As Object, e As LinkLabelLinkClickedEventArgs)
+        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(23754), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the preview frame onto GroupBox5's surface, using PictureBox1's rectangle adjusted by
+    ''' 2 and 2. Any exception is logged and passed to the global error report instead of
+    ''' propagating out of the event.
+    ''' </summary>
+    Private Sub PaintPreviewBorder(sender As Object, e As EventArgs)
+        Try
+            Dim previewGraphics As Graphics = StaticHolder18.Invoke(GroupBox5, StaticHolder18.Slot1)
+            Dim bounds As Rectangle = StaticHolder2.Invoke(PictureBox1, StaticHolder2.Slot6)
+            StaticHolder60.Invoke(bounds, 2, 2, StaticHolder60.Slot2)
+            ' A new pen is made on every call, so nothing is kept between paints.
+            Dim borderPen As New Pen(ColorFactory2.Invoke(Me, ColorFactory2.Handler))
+            RectangleDrawer.Invoke(previewGraphics, borderPen, bounds, RectangleDrawer.Instance01)
+            StaticHolder35.ApplyAction(previewGraphics, StaticHolder35.Slot17)
+            PathFigureCloser.Invoke(borderPen, PathFigureCloser.LinkText)
+        Catch ex As Exception
+            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            ExcelExport.AddinGlobals.ReportError()
+            SharedHolder096.Handle(SharedHolder096.Instance01)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Draws the same frame as PaintPreviewBorder, but takes its colour from ResourceColorGetter
+    ''' and creates no pen. On failure it calls ExecuteInitialize instead of the global error
+    ''' report.
+    ''' </summary>
+    Private Sub PaintPreviewOnClick(sender As Object, e As MouseEventArgs)
+        Try
+            Dim previewGraphics As Graphics = StaticHolder18.Invoke(GroupBox5, StaticHolder18.Slot1)
+            Dim bounds As Rectangle = StaticHolder2.Invoke(PictureBox1, StaticHolder2.Slot6)
+            StaticHolder60.Invoke(bounds, 2, 2, StaticHolder60.Slot2)
+            RectangleDrawer.Invoke(previewGraphics, ResourceColorGetter.Invoke(ResourceColorGetter.DefaultRetryPolicy), bounds, RectangleDrawer.Instance01)
+            StaticHolder35.ApplyAction(previewGraphics, StaticHolder35.Slot17)
+        Catch ex As Exception
+            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            ExecuteInitialize()
+            SharedHolder096.Handle(SharedHolder096.Instance01)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Sets CzmlCheckBox from comparing ScaleOptionThree with ObjectComparer.VideoGlyph, but only
+    ''' while _isLoaded is False.
+    ''' </summary>
+    Private Sub ShowRequiredMessage(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(CzmlCheckBox, ObjectComparer.Invoke(ScaleOptionThree, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Picks an image file for the header and remembers its folder under setting 17186 for the next
+    ''' browse.
+    ''' </summary>
+    Private Sub BrowseForFile(sender As Object, e As EventArgs)
+        Dim dialog As OpenFileDialog
+        Try
+            dialog = New OpenFileDialog()
+            ' The remembered folder is handed to the dialog only when the check on the next line
+            ' passes. Otherwise the dialog opens at its own default.
+            Dim lastPath As String = CStr(ReadSetting(ResourceStrings.StringTable.GetString(17186)))
+            If SharedHolder80.HasFormat(SharedHolder39.GetResource(GetDefaultValue(), SharedHolder39.Instance01), lastPath, SharedHolder80.Instance05) Then
+                SharedHolder087.ShowMessage(dialog, lastPath, SharedHolder087.Instance05)
+            End If
+            SharedHolder087.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275014), SharedHolder087.Instance06)
+            SharedHolder087.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275128), SharedHolder087.Instance07)
+            ' Slot1 applied here is matched by Slot2 on both the cancel path and the OK path. Any
+            ' new exit added between them must apply Slot2 too.
+            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot1)
+            ' Any result other than OK returns without touching the text, the check box or the
+            ' saved folder.
+            If SharedHolder067.ShowDialog(dialog, SharedHolder067.Instance02) <> DialogResult.OK Then
+                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                Return
+            End If
+            ' Reached only after OK, so the text and the check box change only when a file was
+            ' actually chosen.
+            TextSetter.Bind(GetBlankSheetText(Me), ControlAccessor.Invoke(dialog, ControlAccessor.EsEsCode), TextSetter.PasteButton)
+            StaticHolder672.Bind(BjtpCheckBox, True, StaticHolder672.Instance17)
+            ' Written only on the OK path, from BjtpTextBox, so a cancelled browse keeps the
+            ' previous folder.
+            WriteSetting(WrapIndex(17186), SharedHolder14.GetMessageText(SharedHolder13.Invoke(BjtpTextBox, SharedHolder13.Instance05), SharedHolder14.Instance06))
+            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+        Catch ex As Exception
+            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            ExcelExport.AddinGlobals.ReportError()
+            SharedHolder096.Handle(SharedHolder096.Instance01)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The Enable* handlers share one rule: they set their control only while _isLoaded is False.
+    ''' Events raised after that leave the control as it is.
+    ''' </summary>
+    Private Sub EnableIfAllowed(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(GetBlankSheetCheck(Me), True, StaticHolder672.Instance17)
+        End If
+    End Sub
+
+    Private Sub HandleFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    End Sub
+
+    Private Sub EnableOnLoad(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(GetZoomLabelZ(Me), True, StaticHolder672.Instance17)
+        End If
+    End Sub
+
+    Private Sub EnableSecondaryControl(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(PrintArea, True, StaticHolder672.Instance17)
+        End If
+    End Sub
+
+    Private Sub EnableMainControl(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(GetClearHeaderRight(Me), True, StaticHolder672.Instance17)
+        End If
+    End Sub
+
+    Private Sub EnableClearCheck(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(AutoScaleCheckBox, True, StaticHolder672.Instance17)
+        End If
+    End Sub
+
+    Private Sub EnableImageScaleCheck(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(ImageScaleCheckBox, True, StaticHolder672.Instance17)
+        End If
+    End Sub
+
+    Private Sub EnableReplaceCheck(sender As Object, e As EventArgs)
+        If Not _isLoaded Then
+            StaticHolder672.Bind(YMYJreplaceCheck, True, StaticHolder672.Instance17)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs once, before the first instance or shared member is used. ResetState must run before
+    ''' the embedded assembly loader is initialised.
+    ''' </summary>
+    Shared Sub New()
+        ResetState()
+        ApplicationCore.EmbeddedAssemblyLoader.EnsureInitialized()
+    End Sub
+
+    ''' <summary>
+    ''' Only tests the shared field and never creates an instance.
+    ''' </summary>
+    Friend Shared Function IsDefaultInstanceNull() As Boolean
+        Return _defaultInstance Is Nothing
+    End Function
+
+    ''' <summary>
+    ''' May return Nothing. Callers must check IsDefaultInstanceNull first or handle Nothing
+    ''' themselves.
+    ''' </summary>
+    Friend Shared Function GetDefaultInstance() As PageSetupForm
+        Return _defaultInstance
+    End Function
+
+    ''' <summary>
+    ''' These setters assign a control field on a form passed in as Object. CType throws
+    ''' InvalidCastException when target is not a PageSetupForm or when value is of another control
+    ''' type. Nothing is accepted and clears the field. For fields declared WithEvents, assigning
+    ''' moves the Handles-bound handlers from the old control to the new one.
+    ''' </summary>
+    Friend Shared Sub AssignSecondTextBox(target As Object, value As Object)
+        CType(target, PageSetupForm).Text2 = CType(value, TextBox)
+    End Sub
+
+    Friend Shared Sub AssignNumericUpDown(target As Object, value As Object)
+        CType(target, PageSetupForm).NumericUpDown1 = CType(value, NumericUpDown)
+    End Sub
+
+    Friend Shared Sub AssignMhCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).MH = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignOnlyVisibleCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).chkOnlyVisible = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignFirstOption(target As Object, value As Object)
+        CType(target, PageSetupForm).Option1 = CType(value, RadioButton)
+    End Sub
+
+    Friend Shared Sub AssignThirdOption(target As Object, value As Object)
+        CType(target, PageSetupForm).Option3 = CType(value, RadioButton)
+    End Sub
+
+    Friend Shared Sub AssignExecuteButton(target As Object, value As Object)
+        CType(target, PageSetupForm).Command1 = CType(value, Button)
+    End Sub
+
+    Friend Shared Sub AssignOptionTwo(target As Object, value As Object)
+        CType(target, PageSetupForm).ImageAlignRadioTwo = CType(value, RadioButton)
+    End Sub
+
+    Friend Shared Sub AssignCloseButton(target As Object, value As Object)
+        CType(target, PageSetupForm).ActionButton = CType(value, Button)
+    End Sub
+
+    Friend Shared Sub AssignOptionOne(target As Object, value As Object)
+        CType(target, PageSetupForm).ImageAlignRadioOne = CType(value, RadioButton)
+    End Sub
+
+    Friend Shared Sub AssignTargetTextBox(target As Object, value As Object)
+        CType(target, PageSetupForm).HeaderTextBox = CType(value, TextBox)
+    End Sub
+
+    Friend Shared Sub AssignClearCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).AutoScaleCheckBox = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignDisplayCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).PrintTitlesCheck = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignBrowseButton(target As Object, value As Object)
+        CType(target, PageSetupForm).Button1 = CType(value, Button)
+    End Sub
+
+    Friend Shared Sub AssignSpjCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).CenterVertical = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignClearGroup(target As Object, value As Object)
+        CType(target, PageSetupForm).GroupBox4 = CType(value, GroupBox)
+    End Sub
+
+    Friend Shared Sub AssignVymTextBox(target As Object, value As Object)
+        CType(target, PageSetupForm).FooterTextBox = CType(value, TextBox)
+    End Sub
+
+    Friend Shared Sub AssignVleftTextBox(target As Object, value As Object)
+        CType(target, PageSetupForm).vLEFT = CType(value, TextBox)
+    End Sub
+
+    Friend Shared Sub AssignCbotCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).cBOT = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignCsfblCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).cSFBL = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignSwgCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).SWG = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignTargetGroup(target As Object, value As Object)
+        CType(target, PageSetupForm).GroupBox2 = CType(value, GroupBox)
+    End Sub
+
+    Friend Shared Sub AssignZxRadio(target As Object, value As Object)
+        CType(target, PageSetupForm).ZX = CType(value, RadioButton)
+    End Sub
+
+    Friend Shared Sub AssignHxRadio(target As Object, value As Object)
+        CType(target, PageSetupForm).HX = CType(value, RadioButton)
+    End Sub
+
+    Friend Shared Sub AssignBorderCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).BorderCheckBox = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignPreviewGroup(target As Object, value As Object)
+        CType(target, PageSetupForm).GroupBox5 = CType(value, GroupBox)
+    End Sub
+
+    Friend Shared Sub AssignReplaceObjectTextBox(target As Object, value As Object)
+        CType(target, PageSetupForm).YMYJreplaceObject = CType(value, TextBox)
+    End Sub
+
+    Friend Shared Sub AssignReplaceSourceTextBox(target As Object, value As Object)
+        CType(target, PageSetupForm).YMYJreplaceSource = CType(value, TextBox)
+    End Sub
+
+    Friend Shared Sub AssignReplaceCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).YMYJreplaceCheck = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignClearYjCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).chkClearYJ = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignClearYmCheckBox(target As Object, value As Object)
+        CType(target, PageSetupForm).chkClearYM = CType(value, CheckBox)
+    End Sub
+
+    Friend Shared Sub AssignHelpLinkLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).LinkLabel1 = CType(value, LinkLabel)
+    End Sub
+
+    Friend Shared Sub AssignYjPromptLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).Label7 = CType(value, Label)
+    End Sub
+
+    Friend Shared Sub AssignYjHintLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).Label8 = CType(value, Label)
+    End Sub
+
+    Friend Shared Sub AssignYjNoteLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).Label9 = CType(value, Label)
+    End Sub
+
+    Friend Shared Sub AssignYmPromptLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).Label6 = CType(value, Label)
+    End Sub
+
+    Friend Shared Sub AssignYmHintLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).Label5 = CType(value, Label)
+    End Sub
+
+    Friend Shared Sub AssignYmNoteLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).Label4 = CType(value, Label)
+    End Sub
+
+    Friend Shared Sub AssignMenuItemTwo(target As Object, value As Object)
+        CType(target, PageSetupForm).ToolStripMenuItem2 = CType(value, ToolStripMenuItem)
+    End Sub
+
+    Friend Shared Sub AssignMenuItemThree(target As Object, value As Object)
+        CType(target, PageSetupForm).ToolStripMenuItem3 = CType(value, ToolStripMenuItem)
+    End Sub
+
+    Friend Shared Sub AssignMenuItemSix(target As Object, value As Object)
+        CType(target, PageSetupForm).ToolStripMenuItem6 = CType(value, ToolStripMenuItem)
+    End Sub
+
+    Friend Shared Sub AssignMenuItemSeven(target As Object, value As Object)
+        CType(target, PageSetupForm).ToolStripMenuItem7 = CType(value, ToolStripMenuItem)
+    End Sub
+
+    Friend Shared Sub AssignMenuSeparatorTwo(target As Object, value As Object)
+        CType(target, PageSetupForm).ToolStripSeparator2 = CType(value, ToolStripSeparator)
+    End Sub
+
+    Friend Shared Sub AssignWrapSampleMenuItem(target As Object, value As Object)
+        CType(target, PageSetupForm).带换行符的示例ToolStripMenuItem = CType(value, ToolStripMenuItem)
+    End Sub
+
+    Friend Shared Sub AssignReplaceGroup(target As Object, value As Object)
+        CType(target, PageSetupForm).GroupBox6 = CType(value, GroupBox)
+    End Sub
+
+    Friend Shared Sub AssignAboutLinkLabel(target As Object, value As Object)
+        CType(target, PageSetupForm).LinkLabel2 = CType(value, LinkLabel)
+    End Sub
+
+    Friend Shared Sub AssignGroupBox7(target As Object, value As Object)
+        CType(target, PageSetupForm).GroupBox7 = CType(value, GroupBox)
+    End Sub
+
+    ''' <summary>
+    ''' Returns the group box as Object, so callers cast it themselves. Throws InvalidCastException
+    ''' when target is not a PageSetupForm.
+    ''' </summary>
+    Friend Shared Function GetOptionsGroup(target As Object) As Object
+        Return CType(target, PageSetupForm).GroupBox1
+    End Function
+
+    Friend Shared Function GetClearGroup(target As Object) As Object
+        Return CType(target, PageSetupForm).GroupBox4
+    End Function
+End Class
+End Namespace

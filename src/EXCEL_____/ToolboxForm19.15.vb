@@ -1,0 +1,148 @@
+Imports Microsoft.Office.Interop
+
+Namespace EXCEL必备工具箱
+Partial Public Class ToolboxForm19
+    Inherits Form
+
+    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        ' Virtual key 17 is Ctrl, and a negative GetKeyState result means it is held down; in that
+        ' case a help window opens instead of the tool.
+        If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
+            Dim helpForm As New ToolboxForm2
+            ' CallByName reads the sender's property named by the resource string at run time, so
+            ' a sender without that property throws here, and nothing in this handler catches it.
+            helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
+            helpForm.Show()
+        Else
+            Dim GGG As New HeaderFooterForm
+            GGG.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
+            GetHeaderFooterOptionOne(GGG).Checked = FirstRadioButton.Checked
+            GetHeaderFooterOptionTwo(GGG).Checked = SheetScopeOption.Checked
+            GGG.FW3.Checked = WorkbookScopeOption.Checked
+            GGG.chk_PLnotClosing.Checked = GetNotClosingCheckBox(Me).Checked
+            ' The panel is hidden first and then passed to the sub-tool through Instance(Me),
+            ' after the scope and keep-open settings have been copied across.
+            Me.Hide()
+            GGG.Instance(Me)
+            Validation.ExcelHelper.RestoreFormState(GGG)
+        End If
+    End Sub
+
+    Private Sub OnExportClick(sender As Object, e As EventArgs)
+        Try
+            Dim GGG As New ExportForm
+            ' If no scope option is checked, none of these branches runs and the export form's own
+            ' default selection stays.
+            If FirstRadioButton.Checked Then
+                GGG.FW.SelectedIndex = 0
+            End If
+            If SheetScopeOption.Checked Then
+                GetGlxsOption(GGG).SelectedIndex = 1
+            End If
+            If WorkbookScopeOption.Checked Then
+                GGG.FW.SelectedIndex = 2
+            End If
+            GGG.Tag = CallByName(sender, CStr(GetResourceString(107170)), CallType.Get)
+            Me.Hide()
+            GGG.Instance(Me)
+            Validation.ExcelHelper.RestoreFormState(GGG)
+        Catch ex As Exception
+            ExcelExport.AddinGlobals.ShowError()
+        End Try
+    End Sub
+
+    Private Sub OnOptionsClick(sender As Object, e As EventArgs)
+        If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
+            Dim helpForm As New ToolboxForm2
+            helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
+            helpForm.Show()
+        Else
+            Try
+                Dim GGG As New OptionsForm
+                GGG.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
+                GetScdOptionOne(GGG).Checked = GetFormatOptionOne(Me).Checked
+                GGG.FW2.Checked = GetFormatOptionTwo(Me).Checked
+                GetScdOptionThree(GGG).Checked = WorkbookScopeOption.Checked
+                GGG.chk_PLnotClosing.Checked = GetNotClosingCheckBox(Me).Checked
+                Me.Hide()
+                GGG.Instance(Me)
+                Validation.ExcelHelper.RestoreFormState(GGG)
+            Catch ex As Exception
+                ExcelExport.AddinGlobals.ShowError()
+            End Try
+        End If
+    End Sub
+
+    Private Sub OnReplaceClick(sender As Object, e As EventArgs)
+        If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
+            Dim helpForm As New ToolboxForm2
+            helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
+            helpForm.Show()
+        Else
+            Try
+                Dim GGG As New ExcelToolboxForm20
+                GGG.Tag = CallByName(sender, CStr(GetResourceString(107170)), CallType.Get)
+                GetZfcOptionOne(GGG).Checked = GetFormatOptionOne(Me).Checked
+                GGG.FW2.Checked = SheetScopeOption.Checked
+                GGG.FW3.Checked = GetFormatOptionThree(Me).Checked
+                GGG.chk_PLnotClosing.Checked = GetNotClosingCheckBox(Me).Checked
+                Me.Hide()
+                GGG.Instance(Me)
+                Validation.ExcelHelper.RestoreFormState(GGG)
+            Catch ex As Exception
+                ReleaseResources()
+            End Try
+        End If
+    End Sub
+
+    '---------------------- 查找并替换 -- 替换中 -----------------------
+    Private Sub ReplaceInRange(ByRef sy As Excel.Range)
+        Try
+            ' Only the first character of the resource string is searched for, and xlPart matches
+            ' it anywhere inside a cell's text.
+            sy.Replace(Strings.Left(CStr(GetResourceString(79756)), 1), GetResourceString(7406), Excel.XlLookAt.xlPart)
+        Catch ex As Exception
+            ExcelExport.AddinGlobals.ShowError()
+        End Try
+    End Sub
+
+    Private Sub OnWarnClick(sender As Object, e As EventArgs)
+        ' The choice is saved only while _isInitialized is False; an unchecked box saves an empty
+        ' string.
+        If Not _isInitialized Then
+            ExcelExport.AddinGlobals.SaveSetting(CStr(GetResourceString(668610)), CStr(IIf(GetNotClosingCheckBox(Me).Checked, ResourceStrings.StringTable.GetString(10170), "")))
+        End If
+    End Sub
+
+    Private Sub OnTabMessageClick(sender As Object, e As EventArgs)
+        If Not _isInitialized Then
+            ' The tab index is stored as text, so "2" stands for the third tab.
+            ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(668638), CStr(TabControl1.SelectedIndex))
+        End If
+    End Sub
+
+    Private Sub OnTabsMouseDown(sender As Object, e As MouseEventArgs)
+        Try
+            Dim mousePoint = New Point(e.X, e.Y)
+            ' The mouse point is in TabControl coordinates, the same as GetTabRect; any error is
+            ' swallowed, so a failed click leaves the tab unchanged.
+            For n As Integer = 0 To TabControl1.TabCount() - 1
+                Dim TabRect = TabControl1.GetTabRect(n)
+                If TabRect.Contains(mousePoint) Then
+                    TabControl1.SelectedIndex = n
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnCloseClick(sender As Object, e As EventArgs)
+        Me.Close()
+    End Sub
+
+    Private Sub OnHelpClick(sender As Object, e As EventArgs)
+        ProcessItem(Me)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,18 @@
+Imports Validation
+
+Namespace Validation
+Partial Module ExcelHelper
+    Public Function IsOnline() As Boolean
+
+        ' Stays False unless the ping reply is Success; any exception is swallowed.
+        Dim result As Boolean = False
+        Try
+            If New System.Net.NetworkInformation.Ping().Send(ResourceStrings.StringTable.GetString(56498)).Status = System.Net.NetworkInformation.IPStatus.Success Then result = True
+
+        Catch ex As Exception
+        End Try
+        Return result
+    End Function
+
+End Module
+End Namespace
