@@ -6,8 +6,8 @@ Imports System.Security.Cryptography
 Namespace ExcelExport
 Partial Module AddinGlobals
     '全局变量
-    Public ExcelApp As Microsoft.Office.Interop.Excel.Application
-    Public RetryCount As Integer
+    Public ExcelApp As Microsoft.Office.Interop.Excel.Application = ExcelAddInHost.AddInHost.ThisAddIn.Application
+    Public RetryCount As Integer = CInt(Val(ExcelApp.Version))
     Public CommandIds As Dictionary(Of String, Integer)
     Public WithEvents MenuCTCX As CommandBarButton
     Public PaneWidth As Integer
