@@ -579,6 +579,12 @@ Namespace Microsoft.Office.Interop.Excel
             Height = h
         End Sub
 
+        Public ReadOnly Property ShapeRange As ShapeRange
+            Get
+                Return New ShapeRange({Me})
+            End Get
+        End Property
+
         Public Sub IncrementLeft(Increment As Single)
             Left += Increment
         End Sub
@@ -662,6 +668,15 @@ Namespace Microsoft.Office.Interop.Excel
             Return AddKind(17, "TextBox", Left, Top, Width, Height)
         End Function
 
+        Public ReadOnly Property Range(Index As Object) As ShapeRange
+            Get
+                If TypeOf Index Is Array AndAlso Not TypeOf Index Is String Then
+                    Return New ShapeRange(DirectCast(Index, Array).Cast(Of Object)().Select(Function(i) Item(i)))
+                End If
+                Return New ShapeRange({Item(Index)})
+            End Get
+        End Property
+
         Public Sub SelectAll()
             Dim l = List()
             If l.Count > 0 Then l(0).Select()
@@ -669,6 +684,36 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List().GetEnumerator()
+        End Function
+    End Class
+
+    Public Class ShapeRange
+        Implements IEnumerable
+        Private ReadOnly List As List(Of Shape)
+        Friend Sub New(items As IEnumerable(Of Shape))
+            List = items.ToList()
+        End Sub
+        Public ReadOnly Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+        End Property
+        Default Public ReadOnly Property Item(Index As Object) As Shape
+            Get
+                If TypeOf Index Is String Then Return List.First(Function(s) s.Name = CStr(Index))
+                Return List(CInt(Index) - 1)
+            End Get
+        End Property
+        Public Sub Delete()
+            For Each s In List
+                s.Delete()
+            Next
+        End Sub
+        Public Sub [Select](Optional Replace As Object = Nothing)
+            If List.Count > 0 Then List(0).Select()
+        End Sub
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return List.GetEnumerator()
         End Function
     End Class
 
