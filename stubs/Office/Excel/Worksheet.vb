@@ -665,7 +665,7 @@ Namespace Microsoft.Office.Interop.Excel
             Else
                 Dim hits As New List(Of Long)
                 For Each a In rng.Rects
-                    Dim b = If(rng.Count = 1, used, a.Intersect(used))
+                    Dim b = If(rng.Rects.Count = 1 AndAlso a.Rows = 1 AndAlso a.Cols = 1, used, a.Intersect(used))
                     If b Is Nothing Then Continue For
                     If type = XlCellType.xlCellTypeBlanks Then
                         For i = b.R1 To b.R2
