@@ -1,6 +1,26 @@
-' The host example (stand-in for Excel loading the add-in): placeholder until the start is written.
+' The host example (stand-in for Excel starting with the add-in): makes the stand-in Excel, opens the workbooks
+' named on the command line (or a blank one), starts the add-in as Excel and VSTO would, shows the window and
+' runs the add-in's shutdown when it closes.
+Imports Microsoft.Office.Tools
+
 Module Program
+    <STAThread>
     Sub Main(args As String())
-        Console.WriteLine("Host: the add-in assembly AddIn.dll is missing; nothing to start.")
+        System.Windows.Forms.Application.EnableVisualStyles()
+        Dim app As Object = Activator.CreateInstance(Type.GetType("Microsoft.Office.Interop.Excel.Application, OfficeStubs", True))
+        For Each path In args
+            app.Workbooks.Open(IO.Path.GetFullPath(path))
+        Next
+        If app.Workbooks.Count = 0 Then app.Workbooks.Add()
+        Try
+            AddInLoader.Start(app)
+        Catch ex As IO.FileNotFoundException
+            Console.Error.WriteLine("Host: " & ex.Message & " (looked for " & ex.FileName & "); Excel runs without the add-in.")
+        Catch ex As Exception
+            Console.Error.WriteLine("Host: the add-in failed to start: " & ex.ToString())
+        End Try
+        app.Visible = True
+        System.Windows.Forms.Application.Run()
+        AddInLoader.Shutdown()
     End Sub
 End Module

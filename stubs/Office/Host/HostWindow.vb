@@ -1,7 +1,366 @@
-' Stand-in for Excel's main window: shows the active sheet, its tabs and the add-in's ribbons.
+' Stand-in for Excel's main window: the add-in's command-bar buttons and ribbon tabs, the active sheet as a grid
+' (its selection is Excel's Selection) and the sheet tabs. A click on a ribbon control raises its event as Excel would.
+Imports Microsoft.Office.Tools
+Imports Microsoft.Office.Tools.Ribbon
+
 Namespace Microsoft.Office.Interop.Excel
     Friend NotInheritable Class HostWindow
+        Inherits Form
+        Private Shared current As HostWindow
+        Private ReadOnly app As Object
+        Private ReadOnly commandStrip As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
+        Private ReadOnly ribbonTabs As New TabControl With {.Dock = DockStyle.Top, .Height = 110}
+        Private ReadOnly grid As New DataGridView With {.Dock = DockStyle.Fill, .VirtualMode = True, .ReadOnly = True, .AllowUserToAddRows = False,
+            .AllowUserToResizeRows = False, .RowHeadersWidth = 56, .SelectionMode = DataGridViewSelectionMode.CellSelect}
+        Private ReadOnly sheetTabs As New ToolStrip With {.Dock = DockStyle.Bottom, .GripStyle = ToolStripGripStyle.Hidden}
+        Private ReadOnly paneArea As New Panel With {.Dock = DockStyle.Right, .Width = 0}
+        Private ReadOnly bound As New List(Of KeyValuePair(Of Control, RibbonControl))
+        Private ReadOnly timer As New Timer With {.Interval = 500}
+        Private shownRibbons As Integer = -1, commandKey As String, sheetKey As String, syncing As Boolean
+
+        ' Called when the stand-in Excel's Application.Visible becomes True.
         Friend Shared Sub ShowFor(app As Object)
+            If current Is Nothing OrElse current.IsDisposed Then current = New HostWindow(app)
+            current.Show()
+            current.Activate()
+        End Sub
+
+        Private Sub New(app As Object)
+            Me.app = app
+            Text = "Excel"
+            Size = New Size(1200, 800)
+            Controls.Add(grid)
+            Controls.Add(paneArea)
+            Controls.Add(sheetTabs)
+            Controls.Add(ribbonTabs)
+            Controls.Add(commandStrip)
+            AddHandler grid.CellValueNeeded, Sub(s, e) e.Value = CellText(e.RowIndex + 1, e.ColumnIndex + 1)
+            AddHandler grid.SelectionChanged, AddressOf GridSelectionChanged
+            AddHandler timer.Tick, Sub() RefreshAll()
+            AddHandler FormClosed, Sub()
+                                       timer.Stop()
+                                       Windows.Forms.Application.ExitThread()
+                                   End Sub
+            RefreshAll()
+            timer.Start()
+        End Sub
+
+        Private Function ActiveSheet() As Object
+            Try
+                If app.Workbooks.Count = 0 Then Return Nothing
+                Return app.ActiveSheet
+            Catch ex As Exception
+                Return Nothing
+            End Try
+        End Function
+
+        Private Function CellText(row As Integer, col As Integer) As String
+            Dim sheet = ActiveSheet()
+            If sheet Is Nothing Then Return ""
+            Try
+                Return CStr(sheet.Cells(row, col).Text)
+            Catch ex As Exception
+                Return ""
+            End Try
+        End Function
+
+        ' Redraws what the add-in or the sheet may have changed.
+        Friend Sub RefreshAll()
+            If AddInLoader.Ribbons.Count <> shownRibbons Then BuildRibbons()
+            SyncRibbonControls()
+            BuildCommandStrip()
+            BuildSheetTabs()
+            SyncTaskPanes()
+            Dim sheet = ActiveSheet()
+            Dim rows = 100, cols = 26
+            If sheet IsNot Nothing Then
+                Try
+                    Dim used = sheet.UsedRange
+                    rows = Math.Max(rows, CInt(used.Row) + CInt(used.Rows.Count) + 20)
+                    cols = Math.Max(cols, CInt(used.Column) + CInt(used.Columns.Count) + 5)
+                    Text = CStr(app.ActiveWorkbook.Name) & " - Excel"
+                Catch ex As Exception
+                End Try
+            End If
+            syncing = True
+            If grid.ColumnCount <> cols Then
+                grid.ColumnCount = cols
+                For c = 0 To cols - 1
+                    grid.Columns(c).HeaderText = ColumnName(c + 1)
+                    grid.Columns(c).SortMode = DataGridViewColumnSortMode.NotSortable
+                    grid.Columns(c).Width = 80
+                Next
+            End If
+            If grid.RowCount <> rows Then grid.RowCount = rows
+            For r = 0 To grid.RowCount - 1
+                If grid.Rows(r).HeaderCell.Value Is Nothing Then grid.Rows(r).HeaderCell.Value = CStr(r + 1)
+            Next
+            FollowSelection(sheet)
+            syncing = False
+            grid.Invalidate()
+        End Sub
+
+        Private Shared Function ColumnName(col As Integer) As String
+            Dim s = ""
+            Do While col > 0
+                s = ChrW(65 + (col - 1) Mod 26) & s
+                col = (col - 1) \ 26
+            Loop
+            Return s
+        End Function
+
+        ' The grid shows Excel's selection when the add-in has moved it.
+        Private Sub FollowSelection(sheet As Object)
+            If sheet Is Nothing Then Return
+            Try
+                Dim cell = app.ActiveCell
+                Dim r = CInt(cell.Row) - 1, c = CInt(cell.Column) - 1
+                If r < grid.RowCount AndAlso c < grid.ColumnCount AndAlso (grid.CurrentCell Is Nothing OrElse grid.CurrentCell.RowIndex <> r OrElse grid.CurrentCell.ColumnIndex <> c) Then
+                    grid.CurrentCell = grid(c, r)
+                End If
+            Catch ex As Exception
+            End Try
+        End Sub
+
+        ' A click in the grid selects those cells in the sheet, so Selection and ActiveCell follow.
+        Private Sub GridSelectionChanged(sender As Object, e As EventArgs)
+            If syncing OrElse grid.SelectedCells.Count = 0 Then Return
+            Dim sheet = ActiveSheet()
+            If sheet Is Nothing Then Return
+            Dim cells = grid.SelectedCells.Cast(Of DataGridViewCell)()
+            Dim r1 = cells.Min(Function(x) x.RowIndex) + 1, r2 = cells.Max(Function(x) x.RowIndex) + 1
+            Dim c1 = cells.Min(Function(x) x.ColumnIndex) + 1, c2 = cells.Max(Function(x) x.ColumnIndex) + 1
+            Try
+                sheet.Range(sheet.Cells(r1, c1), sheet.Cells(r2, c2)).Select()
+                If grid.CurrentCell IsNot Nothing Then sheet.Cells(grid.CurrentCell.RowIndex + 1, grid.CurrentCell.ColumnIndex + 1).Activate()
+            Catch ex As Exception
+            End Try
+        End Sub
+
+        Private Sub BuildSheetTabs()
+            Dim names As New List(Of String), active = ""
+            Try
+                If app.Workbooks.Count > 0 Then
+                    For Each ws In app.ActiveWorkbook.Worksheets
+                        names.Add(CStr(ws.Name))
+                    Next
+                    active = CStr(app.ActiveSheet.Name)
+                End If
+            Catch ex As Exception
+            End Try
+            Dim key = String.Join(vbTab, names) & vbLf & active
+            If key = sheetKey Then Return
+            sheetKey = key
+            sheetTabs.Items.Clear()
+            For Each n In names
+                Dim name = n
+                Dim b As New ToolStripButton(name) With {.Checked = (name = active)}
+                AddHandler b.Click, Sub() Run(Sub() app.ActiveWorkbook.Worksheets(name).Activate())
+                sheetTabs.Items.Add(b)
+            Next
+        End Sub
+
+        ' The buttons the add-in put on Excel's command bars.
+        Private Sub BuildCommandStrip()
+            Dim controls As New List(Of Microsoft.Office.Core.CommandBarControl)
+            Try
+                For Each bar As Microsoft.Office.Core.CommandBar In app.CommandBars
+                    For Each c As Microsoft.Office.Core.CommandBarControl In bar.Controls
+                        If c.Visible Then controls.Add(c)
+                    Next
+                Next
+            Catch ex As Exception
+            End Try
+            Dim key = String.Join(vbTab, controls.Select(Function(c) c.Caption & "|" & c.Enabled))
+            If key = commandKey Then Return
+            commandKey = key
+            commandStrip.Items.Clear()
+            For Each c In controls
+                commandStrip.Items.Add(CommandItem(c))
+            Next
+            commandStrip.Visible = controls.Count > 0
+        End Sub
+
+        Private Function CommandItem(c As Microsoft.Office.Core.CommandBarControl) As ToolStripItem
+            Dim popup = TryCast(c, Microsoft.Office.Core.CommandBarPopup)
+            If popup Is Nothing Then
+                Dim b As New ToolStripButton(c.Caption) With {.Enabled = c.Enabled, .ToolTipText = c.TooltipText}
+                AddHandler b.Click, Sub() Run(Sub() c.Execute())
+                Return b
+            End If
+            Dim d As New ToolStripDropDownButton(c.Caption) With {.Enabled = c.Enabled}
+            For Each inner As Microsoft.Office.Core.CommandBarControl In popup.Controls
+                If inner.Visible Then d.DropDownItems.Add(CommandMenuItem(inner))
+            Next
+            Return d
+        End Function
+
+        Private Function CommandMenuItem(c As Microsoft.Office.Core.CommandBarControl) As ToolStripMenuItem
+            Dim m As New ToolStripMenuItem(c.Caption) With {.Enabled = c.Enabled}
+            Dim popup = TryCast(c, Microsoft.Office.Core.CommandBarPopup)
+            If popup Is Nothing Then
+                AddHandler m.Click, Sub() Run(Sub() c.Execute())
+            Else
+                For Each inner As Microsoft.Office.Core.CommandBarControl In popup.Controls
+                    If inner.Visible Then m.DropDownItems.Add(CommandMenuItem(inner))
+                Next
+            End If
+            Return m
+        End Function
+
+        ' One tab page per ribbon tab, one box per group, one WinForms control per ribbon control.
+        Private Sub BuildRibbons()
+            shownRibbons = AddInLoader.Ribbons.Count
+            ribbonTabs.TabPages.Clear()
+            bound.Clear()
+            For Each r In AddInLoader.Ribbons
+                For Each t In r.Tabs
+                    Dim page As New TabPage(If(t.Label <> "", t.Label, t.Name))
+                    Dim groups As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False, .AutoScroll = True}
+                    For Each g In t.Groups
+                        Dim box As New GroupBox With {.Text = g.Label, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
+                        Dim items As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoSize = True, .FlowDirection = FlowDirection.TopDown, .MaximumSize = New Size(0, 72)}
+                        AddItems(items, g.Items)
+                        box.Controls.Add(items)
+                        groups.Controls.Add(box)
+                        Bind(box, g)
+                    Next
+                    page.Controls.Add(groups)
+                    ribbonTabs.TabPages.Add(page)
+                Next
+            Next
+            ribbonTabs.Visible = ribbonTabs.TabPages.Count > 0
+        End Sub
+
+        Private Sub AddItems(panel As FlowLayoutPanel, items As IEnumerable(Of RibbonControl))
+            For Each rc In items
+                Dim inner As IEnumerable(Of RibbonControl) = Nothing
+                If TypeOf rc Is RibbonBox Then inner = DirectCast(rc, RibbonBox).Items
+                If TypeOf rc Is RibbonButtonGroup Then inner = DirectCast(rc, RibbonButtonGroup).Items
+                If inner IsNot Nothing Then
+                    AddItems(panel, inner)
+                Else
+                    Dim c = MakeControl(rc)
+                    If c IsNot Nothing Then panel.Controls.Add(c) : Bind(c, rc)
+                End If
+            Next
+        End Sub
+
+        Private Function MakeControl(rc As RibbonControl) As Control
+            Dim ctrl = rc
+            Select Case True
+                Case TypeOf rc Is RibbonToggleButton, TypeOf rc Is RibbonCheckBox
+                    Dim cb As New CheckBox With {.AutoSize = True, .AutoCheck = False}
+                    If TypeOf rc Is RibbonToggleButton Then cb.Appearance = Appearance.Button
+                    AddHandler cb.Click, Sub() Run(Sub() ctrl.PerformClick())
+                    Return cb
+                Case TypeOf rc Is RibbonButton
+                    Dim b As New Button With {.AutoSize = True, .TextImageRelation = TextImageRelation.ImageBeforeText}
+                    If rc.Image IsNot Nothing AndAlso rc.ShowImage Then b.Image = New Bitmap(rc.Image, 16, 16)
+                    AddHandler b.Click, Sub() Run(Sub() ctrl.PerformClick())
+                    Return b
+                Case TypeOf rc Is RibbonSeparator
+                    Return New Label With {.Width = 2, .Height = 60, .BorderStyle = BorderStyle.Fixed3D}
+                Case TypeOf rc Is RibbonLabel
+                    Return New Label With {.AutoSize = True}
+                Case TypeOf rc Is RibbonEditBox
+                    Dim e As New TextBox With {.Width = 100}
+                    AddHandler e.Leave, Sub() Run(Sub() DirectCast(ctrl, RibbonEditBox).PerformTextChanged(e.Text))
+                    Return e
+                Case TypeOf rc Is RibbonComboBox, TypeOf rc Is RibbonDropDown
+                    Dim cbo As New ComboBox With {.Width = 110}
+                    Dim combo = TryCast(rc, RibbonComboBox), drop = TryCast(rc, RibbonDropDown)
+                    Dim list = If(combo IsNot Nothing, combo.Items, drop.Items)
+                    cbo.Items.AddRange(list.Select(Function(i) CObj(i.Label)).ToArray())
+                    If drop IsNot Nothing Then cbo.DropDownStyle = ComboBoxStyle.DropDownList
+                    AddHandler cbo.SelectionChangeCommitted, Sub() Run(Sub()
+                                                                         If drop IsNot Nothing Then drop.PerformSelect(drop.Items(cbo.SelectedIndex)) Else combo.PerformTextChanged(CStr(cbo.SelectedItem))
+                                                                     End Sub)
+                    Return cbo
+                Case TypeOf rc Is RibbonMenu, TypeOf rc Is RibbonGallery, TypeOf rc Is RibbonSplitButton
+                    Dim b As New Button With {.AutoSize = True}
+                    Dim menu As New ContextMenuStrip
+                    AddHandler b.Click, Sub()
+                                            FillMenu(menu.Items, ctrl)
+                                            menu.Show(b, 0, b.Height)
+                                        End Sub
+                    Return b
+            End Select
+            Return Nothing
+        End Function
+
+        ' A menu's items, a gallery's items and buttons, a split button's own click and items.
+        Private Sub FillMenu(target As ToolStripItemCollection, rc As RibbonControl)
+            target.Clear()
+            Dim gallery = TryCast(rc, RibbonGallery)
+            If gallery IsNot Nothing Then
+                For Each item In gallery.Items
+                    Dim it = item
+                    AddHandler target.Add(it.Label).Click, Sub() Run(Sub() gallery.PerformClick(it))
+                Next
+                For Each btn In gallery.Buttons
+                    Dim bt = btn
+                    AddHandler target.Add(bt.Label).Click, Sub() Run(Sub() gallery.PerformButtonClick(bt))
+                Next
+                Return
+            End If
+            Dim split = TryCast(rc, RibbonSplitButton)
+            If split IsNot Nothing Then AddHandler target.Add(split.Label).Click, Sub() Run(Sub() split.PerformClick())
+            Dim items = If(split IsNot Nothing, split.Items, DirectCast(rc, RibbonMenu).Items)
+            For Each child In items
+                Dim c = child
+                If Not c.Visible Then Continue For
+                If TypeOf c Is RibbonSeparator Then target.Add(New ToolStripSeparator()) : Continue For
+                Dim m As New ToolStripMenuItem(c.Label) With {.Enabled = c.Enabled}
+                If TypeOf c Is RibbonMenu OrElse TypeOf c Is RibbonSplitButton OrElse TypeOf c Is RibbonGallery Then
+                    FillMenu(m.DropDownItems, c)
+                Else
+                    AddHandler m.Click, Sub() Run(Sub() c.PerformClick())
+                End If
+                target.Add(m)
+            Next
+        End Sub
+
+        Private Sub Bind(c As Control, rc As RibbonControl)
+            bound.Add(New KeyValuePair(Of Control, RibbonControl)(c, rc))
+        End Sub
+
+        ' Labels, states and checks that the add-in changes show up at once.
+        Private Sub SyncRibbonControls()
+            For Each pair In bound
+                Dim c = pair.Key, rc = pair.Value
+                Dim label = If(rc.Label <> "" OrElse Not rc.ShowLabel, rc.Label, rc.Name)
+                If TypeOf c IsNot TextBox AndAlso TypeOf c IsNot ComboBox AndAlso c.Text <> label Then c.Text = label
+                c.Enabled = rc.Enabled
+                c.Visible = rc.Visible
+                Dim cb = TryCast(c, CheckBox)
+                If cb IsNot Nothing Then cb.Checked = If(TypeOf rc Is RibbonToggleButton, DirectCast(rc, RibbonToggleButton).Checked, DirectCast(rc, RibbonCheckBox).Checked)
+            Next
+        End Sub
+
+        ' Each visible task pane's control is docked beside the grid.
+        Private Sub SyncTaskPanes()
+            Dim visible = AddInLoader.TaskPanes.Where(Function(p) p.Visible AndAlso p.Control IsNot Nothing AndAlso Not p.Control.IsDisposed).ToList()
+            For Each c In paneArea.Controls.Cast(Of Control)().ToList()
+                If Not visible.Any(Function(p) p.Control Is c) Then paneArea.Controls.Remove(c)
+            Next
+            For Each p In visible
+                If p.Control.Parent IsNot paneArea Then
+                    p.Control.Dock = DockStyle.Fill
+                    paneArea.Controls.Add(p.Control)
+                End If
+            Next
+            paneArea.Width = If(visible.Count = 0, 0, Math.Max(200, visible.Max(Function(p) p.Width)))
+        End Sub
+
+        ' Runs one action of the user's, then redraws. Excel drops what an add-in's handler throws; it is logged here.
+        Private Sub Run(action As Action)
+            Try
+                action()
+            Catch ex As Exception
+                Console.Error.WriteLine("Host: " & ex.ToString())
+            End Try
+            If Not IsDisposed Then RefreshAll()
         End Sub
     End Class
 End Namespace
