@@ -39,7 +39,7 @@ Namespace Microsoft.Office.Interop.Excel
             AddHandler timer.Tick, Sub() RefreshAll()
             AddHandler FormClosed, Sub()
                                        timer.Stop()
-                                       Windows.Forms.Application.ExitThread()
+                                       Global.System.Windows.Forms.Application.ExitThread()
                                    End Sub
             RefreshAll()
             timer.Start()
