@@ -7,9 +7,13 @@ Module Program
     <STAThread>
     Sub Main(args As String())
         System.Windows.Forms.Application.EnableVisualStyles()
-        Dim app As Object = Activator.CreateInstance(Type.GetType("Microsoft.Office.Interop.Excel.Application, OfficeStubs", True))
+        Dim app As New Microsoft.Office.Interop.Excel.Application()
         For Each path In args
-            app.Workbooks.Open(IO.Path.GetFullPath(path))
+            Try
+                app.Workbooks.Open(IO.Path.GetFullPath(path))
+            Catch ex As Exception
+                Console.Error.WriteLine("Host: " & ex.Message)
+            End Try
         Next
         If app.Workbooks.Count = 0 Then app.Workbooks.Add()
         Try

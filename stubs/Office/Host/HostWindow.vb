@@ -9,7 +9,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private Shared current As HostWindow
         Private ReadOnly app As Object
         Private ReadOnly commandStrip As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
-        Private ReadOnly ribbonTabs As New TabControl With {.Dock = DockStyle.Top, .Height = 110}
+        Private ReadOnly ribbonTabs As New TabControl With {.Dock = DockStyle.Top, .Height = 130}
         Private ReadOnly grid As New DataGridView With {.Dock = DockStyle.Fill, .VirtualMode = True, .ReadOnly = True, .AllowUserToAddRows = False,
             .AllowUserToResizeRows = False, .RowHeadersWidth = 56, .SelectionMode = DataGridViewSelectionMode.CellSelect}
         Private ReadOnly sheetTabs As New ToolStrip With {.Dock = DockStyle.Bottom, .GripStyle = ToolStripGripStyle.Hidden}
@@ -39,7 +39,7 @@ Namespace Microsoft.Office.Interop.Excel
             AddHandler timer.Tick, Sub() RefreshAll()
             AddHandler FormClosed, Sub()
                                        timer.Stop()
-                                       Windows.Forms.Application.ExitThread()
+                                       Global.System.Windows.Forms.Application.ExitThread()
                                    End Sub
             RefreshAll()
             timer.Start()
