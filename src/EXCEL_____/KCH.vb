@@ -1,12 +1,11 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports ExcelExport
-Imports CutCopyHooks
 
 Namespace EXCEL必备工具箱
 ''' <summary>
 ''' Reading crosshair (防止看错行): while it is on, a see-through overlay (KCH_Form) marks the whole
-''' row and the whole column of the active cell. It follows the selection, and the mouse, scroll and
-''' window hooks (HookManager) and the add-in's sheet and window events call DrawJGD to redraw it.
+''' row and the whole column of the active cell. It follows the selection; the mouse, scroll and
+''' window hooks (CutCopyHooks.HookManager) and the add-in's sheet and window events call DrawJGD.
 ''' ThisAddIn keeps the on/off state (K_IsStart) in a setting across sessions.
 ''' </summary>
 Public Module KCH
@@ -26,14 +25,12 @@ Public Module KCH
     Public Sub KCHstart()
         K_IsStart = True
         K_App = AddinGlobals.ExcelApp
-        HookManager.InstallHooks()
         DrawJGD()
     End Sub
 
     Public Sub KCHend()
         K_IsStart = False
         K_App = Nothing
-        HookManager.UninstallHooks()
         UnShow()
         If K_Form IsNot Nothing Then
             K_Form.Dispose()
