@@ -548,8 +548,8 @@ Namespace OfficeDocumentTools
                     monthText = Left(monthText, 1)
                 End If
 
-                dayText = CStr(Day(dateValue))
-                dayNumber = Day(dateValue)
+                dayText = CStr(DateAndTime.Day(dateValue))
+                dayNumber = DateAndTime.Day(dateValue)
                 ' Days 10, 20, 30 and 31 have dedicated strings. Days 11 to 19 are the prefix plus
                 ' units, and 21 to 29 are tens, prefix and units. Example: day 25 uses characters
                 ' 3 and 6 of the lookup string around the prefix.
