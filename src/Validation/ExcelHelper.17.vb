@@ -321,6 +321,10 @@ Partial Module ExcelHelper
         Return IsErrorValue(value)
     End Function
 
+    Public Function WQ5hLIUD0O(ByVal value As Object) As Boolean
+        Return IsErrorValue(value)
+    End Function
+
     ''' <summary>
     ''' True for Nothing, DBNull and text that is empty after trimming.
     ''' </summary>
@@ -354,6 +358,19 @@ Partial Module ExcelHelper
         Return ReText(sLink, Link)
     End Function
 
+    ''' <summary>
+    ''' The hash of text's UTF-8 bytes with the named algorithm, as hexadecimal digits.
+    ''' </summary>
+    Public Function ComputeHash(ByVal text As String, ByVal hashName As String, Optional ByVal upperCase As Boolean = False) As String
+        Dim hex As New System.Text.StringBuilder
+        Using algorithm As System.Security.Cryptography.HashAlgorithm = System.Security.Cryptography.HashAlgorithm.Create(hashName)
+            For Each b As Byte In algorithm.ComputeHash(System.Text.Encoding.UTF8.GetBytes(text))
+                hex.Append(b.ToString(If(upperCase, "X2", "x2")))
+            Next
+        End Using
+        Return hex.ToString()
+    End Function
+
     Public Function ColumnToNumber(param As String) As Integer
         Return GetColumnNumber(param)
     End Function
@@ -376,6 +393,22 @@ Partial Module ExcelHelper
             Return ch
         End If
         Return LookupMessage((bytes(0) - 160) * 100 + (bytes(1) - 160))
+    End Function
+
+    Private Function Switch(ByVal ParamArray VarExpr() As Object) As Object
+        Return Interaction.Switch(VarExpr)
+    End Function
+
+    Private Sub WriteErr()
+        ExcelExport.AddinGlobals.ReportError()
+    End Sub
+
+    ''' <summary>
+    ''' One escaped character code matched by ExpandPlaceholders, such as \u4E2D, turned back into
+    ''' the character; the code is the match's last four hexadecimal digits.
+    ''' </summary>
+    Private Function EvaluatePlaceholder(ByVal m As System.Text.RegularExpressions.Match) As String
+        Return ChrW(CInt("&H" & Right(m.Value, 4)))
     End Function
 
     Private Function ZH_Han_TXT(ByVal filePath As String) As String
