@@ -472,11 +472,11 @@ Partial Module ExcelHelper
         End Try
     End Function
 
-    Public Function ShowMessage(a As Object, Optional b As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional e As Object = Nothing) As MsgBoxResult
+    Public Function ShowMessage(a As String, Optional b As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional e As Object = Nothing) As MsgBoxResult
         Return ShowMessageCloseForms(a, b, e)
     End Function
 
-    Public Function ShowTimedMessage(a As Object, Optional b As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional e As Object = Nothing) As MsgBoxResult
+    Public Function ShowTimedMessage(a As String, Optional b As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional e As Object = Nothing) As MsgBoxResult
         Return ShowMessageCloseForms(a, b, e)
     End Function
 
