@@ -5,11 +5,11 @@ Namespace ExcelAddInHost
 
         Inherits System.Object
 
-        Private Shared _thisAddIn As EXCEL必备工具箱.ThisAddIn
+        Private Shared _thisAddIn As Object
 
         Private Shared _factory As Microsoft.Office.Tools.Excel.ApplicationFactory
 
-        Private Shared _hostBinding As IHostBinding
+        Private Shared _hostBinding As RibbonUi.ExcelRibbonCollection
 
         Private Shared _instance As AddInHost
 
@@ -25,7 +25,7 @@ Namespace ExcelAddInHost
             ComponentLoader.Initialize()
         End Sub
 
-        Friend Shared Property ThisAddIn() As EXCEL必备工具箱.ThisAddIn
+        Friend Shared Property ThisAddIn() As Object
             Get
                 Return AddInHost._thisAddIn
             End Get
@@ -54,11 +54,11 @@ Namespace ExcelAddInHost
             End If
         End Sub
 
-        Friend Shared Function GetWorkbookHost() As IHostBinding
+        Friend Shared Function GetWorkbookHost() As RibbonUi.ExcelRibbonCollection
             If (AddInHost._hostBinding Is Nothing) Then
                 ' Built once, from whatever factory is stored at the first call. A factory set
                 ' afterwards never reaches the cached binding.
-                AddInHost._hostBinding = New IHostBinding(HostCallbacks.Resolve(AddInHost._factory, HostCallbacks.ResolveToken))
+                AddInHost._hostBinding = New RibbonUi.ExcelRibbonCollection(HostCallbacks.Resolve(AddInHost._factory, HostCallbacks.ResolveToken))
             End If
             Return AddInHost._hostBinding
         End Function

@@ -8,10 +8,10 @@ Namespace RibbonUi
         Inherits Microsoft.Office.Tools.Ribbon.RibbonCollectionBase
 
         <System.Diagnostics.DebuggerNonUserCodeAttribute()> _
-        Friend ReadOnly Property MainRibbon() As EXCEL必备工具箱.GNQ
+        Friend ReadOnly Property MainRibbon() As EXCEL必备工具箱.ExcelToolsRibbon
             Get
                 ' Returns the GNQ ribbon instance held by the base collection.
-                Return Me.GetRibbon(Of EXCEL必备工具箱.GNQ)()
+                Return Me.GetRibbon(Of EXCEL必备工具箱.ExcelToolsRibbon)()
             End Get
         End Property
 
