@@ -67,6 +67,22 @@ Namespace ExcelAddInHost
             AddInInitializer.Initialize()
         End Sub
 
+        Friend Shared Function GetAppWrapper() As RibbonUi.ExcelRibbonCollection
+            Return GetWorkbookHost()
+        End Function
+
+        Friend Shared ReadOnly Property Factory() As Microsoft.Office.Tools.Excel.ApplicationFactory
+            Get
+                Return GetApplicationFactory()
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Ribbons() As RibbonUi.ExcelRibbonCollection
+            Get
+                Return GetWorkbookHost()
+            End Get
+        End Property
+
         Friend Shared Function IsInstanceNull() As Boolean
             Return AddInHost._instance Is Nothing
         End Function
