@@ -34,7 +34,7 @@ Public Class ExcelToolsRibbon
             tmd.Tag = sender.Tag
             tmd.Show()
         Else
-            Dim tiao As New ZhwyDialog
+            Dim tiao As New ToolboxForm44
             tiao.Show()
         End If
 
