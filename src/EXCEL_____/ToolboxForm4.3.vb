@@ -6,7 +6,7 @@ Partial Public Class ToolboxForm4
 
     '关闭状态
 
-    Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         _isClosing = True
     End Sub
 
@@ -24,11 +24,11 @@ Partial Public Class ToolboxForm4
         StartupCheckBox.Enabled = Not 禁用操作
     End Sub
 
-    Private Sub TabControlDrawItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs)
+    Private Sub TabControlDrawItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs) Handles TabControl1.DrawItem
         AddinGlobals.DrawTabHeader(Me, TabControl1, e)
     End Sub
 
-    Private Sub OnLoadCheckSetting(sender As Object, e As EventArgs)
+    Private Sub OnLoadCheckSetting(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         If _cachedSetting = False Then
             ' Saves the current tab under the same key that InitializeFormState reads, so the next
             ' session reopens on this tab.
@@ -36,7 +36,7 @@ Partial Public Class ToolboxForm4
         End If
     End Sub
 
-    Private Sub InitializeFormState(sender As Object, e As EventArgs)
+    Private Sub InitializeFormState(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = AddinGlobals.GetFormIcon(Me)
         ' Val gives 0 for a stored value that is not numeric, so the first tab opens.
         TabControl1.SelectedIndex = CInt(Val(AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(142978))))
@@ -44,11 +44,11 @@ Partial Public Class ToolboxForm4
         _cachedSetting = False
     End Sub
 
-    Private Sub OnLinkClicked(sender As Object, e As EventArgs)
+    Private Sub OnLinkClicked(sender As Object, e As EventArgs) Handles Button3.Click
         Me.Close()
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, e As EventArgs)
+    Private Sub OnHelpRequested(sender As Object, e As EventArgs) Handles Button2.Click
         AddinGlobals.ShowHelp(Me)
     End Sub
 

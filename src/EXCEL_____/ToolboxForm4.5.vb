@@ -16,7 +16,7 @@ Partial Public Class ToolboxForm4
 
     End Function
 
-    Private Sub AddKeywordClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AddKeywordClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Try
             Dim SSS As String '用于保存需要输入的信息
             SSS = InputBox(GetIDMessage(143972), "", "", -1, -1)
@@ -32,7 +32,7 @@ Partial Public Class ToolboxForm4
         End Try
     End Sub
 
-    Private Sub ExportListToSheet(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportListToSheet(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim Ksjssj As Object
         Ksjssj = Nothing
         Try
@@ -64,7 +64,7 @@ Partial Public Class ToolboxForm4
 
     End Sub
 
-    Private Sub RunKeywordSearch(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunKeywordSearch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
 
         Try
 
@@ -79,7 +79,7 @@ Partial Public Class ToolboxForm4
     End Sub
 
 
-    Private Sub UpdateControlState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateControlState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radiofiles.CheckedChanged
         If wbThinkGeB.Checked Then
             Czml.Enabled = False
         Else
@@ -88,7 +88,7 @@ Partial Public Class ToolboxForm4
         End If
     End Sub
 
-    Private Sub CheckWorkbookState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckWorkbookState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SC_R2.CheckedChanged, SC_R3.CheckedChanged, SC_R4.CheckedChanged
         ' Hint texts are only set here, never cleared.
         If SC_R2.Checked OrElse SC_R3.Checked Then
             SC_TS.Text = GetIDMessage(109878)
