@@ -21,7 +21,7 @@ Partial Public Class ToolboxForm3
 #End Region
 
 	'加载
-	Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+	Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
 		Try
 			EventBinder2.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), EventBinder2.Slot)
 			' Protected-view documents are not in the Workbooks collection, so the active one is

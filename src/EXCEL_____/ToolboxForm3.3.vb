@@ -11,7 +11,7 @@ Namespace EXCEL必备工具箱
         Public WithEvents Option4 As System.Windows.Forms.RadioButton
         Friend WithEvents Panel1 As System.Windows.Forms.Panel
 
-        Private Sub RefreshDocumentProperties(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub RefreshDocumentProperties(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
             Dim files As List(Of String)
             Dim fileName As String
             Dim lastIndex As Integer
@@ -132,11 +132,11 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bExit.Click
             Me.Close()
         End Sub
 
-        Private Sub ApplySelectedItem(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ApplySelectedItem(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List1.SelectedIndexChanged
             ' Each handler does nothing while _isBusy is set.
             If _isBusy Then Return
             If DirectCast(GetList1(Me), ListBox).Items.Count < 1 Then Return
@@ -144,7 +144,7 @@ Namespace EXCEL必备工具箱
             GetToolTip1(Me).SetToolTip(DirectCast(GetList1(Me), Control), CStr(List1.Items(List1.SelectedIndex)))
         End Sub
 
-        Private Sub DisableOptionFrame(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub DisableOptionFrame(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option3.CheckedChanged
             If _isBusy Then Return
             ' This handler only ever disables the frame. EnableOptionFrame is the only handler
             ' shown that enables it again, and both act only when the sender's named property
@@ -154,14 +154,14 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub EnableOptionFrame(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub EnableOptionFrame(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option4.CheckedChanged
             If _isBusy Then Return
             If CBool(CallByName(sender, CStr(GetResourceString(10196)), CallType.Get)) Then
                 GetFrame1(Me).Enabled = True
             End If
         End Sub
 
-        Private Sub OnFifthOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnFifthOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option5.CheckedChanged
             If _isBusy Then Return
             ' Check1 and Panel1 stay enabled only while Option5 is not checked.
             If Option5.Checked Then
@@ -173,7 +173,7 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub CenterForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub CenterForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
             AddinGlobals.CenterWindow(Me)
         End Sub
 

@@ -21,7 +21,7 @@ Partial Public Class ToolboxForm3
     Public WithEvents Label5 As System.Windows.Forms.Label
     Public WithEvents Label9 As System.Windows.Forms.Label
 
-    Private Sub OnHelpLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OnHelpLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         MsgBox("十二月已安装", MsgBoxStyle.Information, "EXCEL必备工具箱")
     End Sub
 
@@ -29,7 +29,7 @@ Partial Public Class ToolboxForm3
     ''' Keeps cCOL usable only while cHBT is ticked. While _isBusy is set the current enabled state
     ''' is left untouched.
     ''' </summary>
-    Private Sub UpdateComboEnabled(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateComboEnabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cHBT.CheckedChanged
         If _isBusy Then Exit Sub
         If cHBT.Checked Then
             cCOL.Enabled = True
@@ -42,7 +42,7 @@ Partial Public Class ToolboxForm3
     ''' Makes cROW usable only when cLBT is ticked. If the window is busy at that point, cROW keeps
     ''' whatever enabled state it already had.
     ''' </summary>
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cLBT.CheckedChanged
         If _isBusy Then Exit Sub
         If cLBT.Checked Then
             cROW.Enabled = True
@@ -54,7 +54,7 @@ Partial Public Class ToolboxForm3
     ''' <summary>
     ''' Shows the same message and title as the help link.
     ''' </summary>
-    Private Sub OnSupportLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OnSupportLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         MsgBox("十二月已安装", MsgBoxStyle.Information, "EXCEL必备工具箱")
     End Sub
 End Class
