@@ -13,7 +13,7 @@ Partial Public Class About
     ''' Load handler. It applies the form style, sets labels by session state, restores the storage
     ''' option and fills ComboBox1 from the sectioned file.
     ''' </summary>
-    Private Sub LoadConfigurationFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadConfigurationFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ControlBinder.Bind(Me, ExcelExport.AddinGlobals.GetFormStyle(Me), ControlBinder.FormSetter)
             Dim settingText As String = ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(511914))
@@ -106,11 +106,11 @@ Partial Public Class About
         _isReady = False
     End Sub
 
-    Private Sub CloseForm(sender As Object, e As EventArgs)
+    Private Sub CloseForm(sender As Object, e As EventArgs) Handles Button1.Click, Button2.Click, Button5.Click
         Me.Close()
     End Sub
 
-    Private Sub ConfirmAndClose(sender As Object, e As EventArgs)
+    Private Sub ConfirmAndClose(sender As Object, e As EventArgs) Handles ZCHE.Click, SS_ZCHE.Click, GD_ZCHE.Click
         Try
             If ExcelExport.AddinGlobals.LastSheetName <> "" Then
                 ' The prompt appears only when LastSheetName is set, and No leaves without opening
@@ -126,18 +126,18 @@ Partial Public Class About
         End Try
     End Sub
 
-    Private Sub ShowHelpAndClose(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        Dim HelpForm As New AboutForm2
+    Private Sub ShowHelpAndClose(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
+        Dim HelpForm As New ToolboxForm2
         HelpForm.Show()
         Me.Close()
     End Sub
 
-    Private Sub OpenLinkLabel5Target(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub OpenLinkLabel5Target(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         Process.Start(LinkLabel5.Text)
     End Sub
 
-    Private Sub ShowAuthorDialog(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        Dim NewForm As New AboutForm3
+    Private Sub ShowAuthorDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        Dim NewForm As New ToolboxForm36
         Me.Close()
         Validation.ExcelHelper.RestoreFormState(NewForm)
     End Sub
@@ -147,7 +147,7 @@ Partial Public Class About
     ''' required file. Otherwise it falls back to RadioButton1, saves that option and tells the
     ''' user.
     ''' </summary>
-    Private Sub RunStartupChecks(sender As Object, e As EventArgs)
+    Private Sub RunStartupChecks(sender As Object, e As EventArgs) Handles RadioButton2.Click
         Dim settingText As String = ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(428388))
         Dim pathValid As Boolean = True
         Try
@@ -175,11 +175,11 @@ Partial Public Class About
         End Try
     End Sub
 
-    Private Sub ShowInfoMessage(sender As Object, e As EventArgs)
+    Private Sub ShowInfoMessage(sender As Object, e As EventArgs) Handles RadioButton1.Click
         SetRegistryValue(DecodeText(428408), ResourceStrings.StringTable.GetString(2462))
     End Sub
 
-    Private Sub OpenProjectPage(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub OpenProjectPage(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Try
             Process.Start(CStr(DecodeText(675974)))
         Catch ex As Exception
@@ -187,7 +187,7 @@ Partial Public Class About
         End Try
     End Sub
 
-    Private Sub OpenSupportPage(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub OpenSupportPage(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel6.LinkClicked
         Try
             Process.Start(CStr(DecodeText(82180)))
         Catch ex As Exception

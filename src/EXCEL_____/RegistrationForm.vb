@@ -4,20 +4,20 @@ Partial Class RegistrationForm
 
     Friend Shared _defaultInstance As RegistrationForm
 
-    Private Sub OnDrawTabItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs)
+    Private Sub OnDrawTabItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs) Handles TabControl1.DrawItem
         ' Tab header painting is delegated to the shared helper, which receives this form and
         ' TabControl1.
         ExcelExport.AddinGlobals.DrawTabHeader(Me, TabControl1, e)
     End Sub
 
-    Private Sub OnAboutClick(sender As Object, e As System.EventArgs)
+    Private Sub OnAboutClick(sender As Object, e As System.EventArgs) Handles Button2.Click
         FormHelper.Bind(Me, FormHelper.RedoShortcut)
     End Sub
 
     Private Sub OnLinkClickedNoop(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
     End Sub
 
-    Private Sub OnCheckClick(sender As Object, e As System.EventArgs)
+    Private Sub OnCheckClick(sender As Object, e As System.EventArgs) Handles Button4.Click
         ' This does the same thing as the register action on tab index 1, but without the
         ' _isInitialized guard or the error handling.
         VerifyRegistration()
@@ -39,7 +39,7 @@ Partial Class RegistrationForm
         RefreshUsbKey()
     End Sub
 
-    Private Sub OnRegisterClick(sender As Object, e As System.EventArgs)
+    Private Sub OnRegisterClick(sender As Object, e As System.EventArgs) Handles Button1.Click
         Try
             ' This shares the _isInitialized guard with OnDriveChanged. While it is True, clicking
             ' does nothing at all, whichever tab is active.
@@ -74,7 +74,7 @@ Partial Class RegistrationForm
         DisposeTarget(Me)
     End Sub
 
-    Private Sub OnLoadNoop(sender As Object, e As System.EventArgs)
+    Private Sub OnLoadNoop(sender As Object, e As System.EventArgs) Handles Me.Load
     End Sub
 
     Private Sub ShowLinkOneInfo(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

@@ -1,0 +1,37 @@
+' Members of the add-in globals under the names that About, ZCTIP and RegistrationForm call them
+' by, which the module lacks. Each forwards to the member it stands for.
+Namespace ExcelExport
+Partial Module AddinGlobals
+    ''' <summary>
+    ''' About's Load sets the form's font from this (ControlBinder.FormSetter).
+    ''' </summary>
+    Public Function GetFormStyle(ByVal F As Form) As Font
+        Return GetFormFont(F)
+    End Function
+
+    ''' <summary>
+    ''' ZCTIP's "start using" button: the free tier starts behind the add-in's own licence check
+    ''' (rca.dll), which decides; nothing here sets the licence state.
+    ''' </summary>
+    Public Sub StartUsing(ByVal F As Form)
+        RunStartupCheck(True)
+    End Sub
+
+    ''' <summary>
+    ''' Stand-in for the licence library's machine fingerprint (rca.dll is not here): the hex MD5
+    ''' of this computer's name, shown to the user to quote when registering. It unlocks nothing.
+    ''' </summary>
+    Public Function GetMachineCode(ByVal upper As Boolean) As String
+        Dim hash As Byte() = System.Security.Cryptography.MD5.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(Environment.MachineName))
+        Dim code As String = BitConverter.ToString(hash).Replace("-", "")
+        Return If(upper, code, code.ToLowerInvariant())
+    End Function
+
+    ''' <summary>
+    ''' The window's freeze-panes flag (the globals' repeat in ExcelToolkit spells it so).
+    ''' </summary>
+    Public Sub SetFreezePanes(ByVal a As Object, ByVal b As Boolean)
+        CType(a, Microsoft.Office.Interop.Excel.Window).FreezePanes = b
+    End Sub
+End Module
+End Namespace
