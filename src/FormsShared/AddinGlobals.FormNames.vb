@@ -33,5 +33,9 @@ Partial Module AddinGlobals
     Public Sub SetFreezePanes(ByVal a As Object, ByVal b As Boolean)
         CType(a, Microsoft.Office.Interop.Excel.Window).FreezePanes = b
     End Sub
+
+    Public Sub SetDisplayGridlines(ByVal a As Object, ByVal b As Boolean)
+        CType(a, Microsoft.Office.Interop.Excel.Window).DisplayGridlines = b
+    End Sub
 End Module
 End Namespace
