@@ -11,7 +11,7 @@ Public Class PicturePreviewForm
     ''' <summary>
     ''' Must be called before the form closes, because Closing writes to R1. Always returns Nothing.
     ''' </summary>
-    Public Function Instance(ByVal RB1 As HostContext) As Object
+    Friend Function Instance(ByVal RB1 As HostContext) As Object
         R1 = RB1
         Instance = Nothing
     End Function
