@@ -17,7 +17,7 @@ Partial Public Class ToolboxForm3
 #Region "全局变量"
 	  '公共部分
 	Private _boundHost As ExcelToolsRibbon
-	Private _isBusy As Boolean
+	Private _isBusy As Boolean = True
 #End Region
 
 	'加载

@@ -1,0 +1,2 @@
+' The tests drive the forms through their Friend controls and members.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
