@@ -3,7 +3,7 @@ Imports Microsoft.Office.Core
 Imports Microsoft.Office.Interop
 
 Namespace EXCEL必备工具箱
-Partial Public Class WDJF
+Partial Public Class DocumentSlimmerForm
     Inherits System.Windows.Forms.Form
 
     Private Sub 批量文档减肥()

@@ -1,0 +1,59 @@
+Namespace EXCEL必备工具箱
+    ' Join piece: the controls that the layout creates and no piece declares; the accessors and
+    ' helpers the other pieces call under names no piece holds, each standing for the plain member.
+    Partial Public Class ToolboxForm45
+
+        Private components As System.ComponentModel.IContainer
+        Friend WithEvents Button4 As System.Windows.Forms.Button
+        Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+        Friend WithEvents RQcom As System.Windows.Forms.ComboBox
+        Friend WithEvents ZYcom As System.Windows.Forms.ComboBox
+        Friend WithEvents SRcom As System.Windows.Forms.ComboBox
+        Friend WithEvents SRbt As System.Windows.Forms.ComboBox
+        Friend WithEvents ZYbt As System.Windows.Forms.ComboBox
+        Friend WithEvents RQbt As System.Windows.Forms.ComboBox
+        Friend WithEvents ZCpanel As System.Windows.Forms.Panel
+        Friend WithEvents ZCcom As System.Windows.Forms.ComboBox
+        Friend WithEvents ZCbt As System.Windows.Forms.ComboBox
+        Friend WithEvents ZCts As System.Windows.Forms.Label
+        Friend WithEvents ZClabel1 As System.Windows.Forms.Label
+        Friend WithEvents ZClabel3 As System.Windows.Forms.Label
+        Friend WithEvents ZClabel2 As System.Windows.Forms.Label
+        Friend WithEvents SZpanel As System.Windows.Forms.Panel
+        Friend WithEvents SZcom As System.Windows.Forms.ComboBox
+        Friend WithEvents SZbt As System.Windows.Forms.ComboBox
+        Friend WithEvents SZts As System.Windows.Forms.Label
+        Friend WithEvents SZlabel1 As System.Windows.Forms.Label
+        Friend WithEvents SZlabel3 As System.Windows.Forms.Label
+        Friend WithEvents SZlabel2 As System.Windows.Forms.Label
+        Friend WithEvents SRts As System.Windows.Forms.Label
+        Friend WithEvents Label17 As System.Windows.Forms.Label
+        Friend WithEvents Label18 As System.Windows.Forms.Label
+        Friend WithEvents ZYts As System.Windows.Forms.Label
+        Friend WithEvents Label7 As System.Windows.Forms.Label
+        Friend WithEvents Label19 As System.Windows.Forms.Label
+        Friend WithEvents RQts As System.Windows.Forms.Label
+        Friend WithEvents SRlabel1 As System.Windows.Forms.Label
+        Friend WithEvents JEtype As System.Windows.Forms.ComboBox
+        Friend WithEvents Label8 As System.Windows.Forms.Label
+        Friend WithEvents Label5 As System.Windows.Forms.Label
+        Friend WithEvents Label4 As System.Windows.Forms.Label
+        Friend WithEvents Label3 As System.Windows.Forms.Label
+        Friend WithEvents Label2 As System.Windows.Forms.Label
+        Friend WithEvents nBT As System.Windows.Forms.NumericUpDown
+        Friend WithEvents Label1 As System.Windows.Forms.Label
+        Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+        Friend WithEvents Label6 As System.Windows.Forms.Label
+        Friend WithEvents ComYH As System.Windows.Forms.ComboBox
+        Friend WithEvents Label9 As System.Windows.Forms.Label
+        Friend WithEvents Button1 As System.Windows.Forms.Button
+        Friend WithEvents Button3 As System.Windows.Forms.Button
+        Friend WithEvents Button5 As System.Windows.Forms.Button
+        Friend WithEvents Button6 As System.Windows.Forms.Button
+        Friend WithEvents Timer1 As System.Windows.Forms.Timer
+        Friend WithEvents Label10 As System.Windows.Forms.Label
+        Friend WithEvents Button2 As System.Windows.Forms.Button
+        Friend WithEvents Button7 As System.Windows.Forms.Button
+
+    End Class
+End Namespace
