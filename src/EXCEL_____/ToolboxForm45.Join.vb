@@ -55,5 +55,37 @@ Namespace EXCEL必备工具箱
         Friend WithEvents Button2 As System.Windows.Forms.Button
         Friend WithEvents Button7 As System.Windows.Forms.Button
 
+        ' Controls the code reads that no layout creates.
+        Friend WithEvents XStype As ComboBox
+        Friend WithEvents QTcom As ComboBox
+        Friend WithEvents QTbt As TextBox
+
+        ' The start row, the amount-type list and its input panel, under the names the code uses.
+        Friend ReadOnly Property StartNumber As NumericUpDown
+            Get
+                Return nBT
+            End Get
+        End Property
+        Friend ReadOnly Property ModeCombo As ComboBox
+            Get
+                Return JEtype
+            End Get
+        End Property
+        Friend ReadOnly Property InputPanel As Panel
+            Get
+                Return SZpanel
+            End Get
+        End Property
+        ' The field stored as the record's fourth part and read back into XStype.
+        Friend ReadOnly Property GradeCombo As ComboBox
+            Get
+                Return XStype
+            End Get
+        End Property
+
+        Private Sub WriteEntryFile(ByVal key As String, ByVal value As String)
+            ExcelExport.AddinGlobals.SaveSetting(key, value)
+        End Sub
+
     End Class
 End Namespace

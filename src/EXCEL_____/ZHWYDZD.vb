@@ -5,7 +5,7 @@ Imports Validation
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    Partial Public Class ZHWYDZD
+    Partial Public Class ToolboxForm44
         Inherits Form
 
         '数据归集
