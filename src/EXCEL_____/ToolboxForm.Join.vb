@@ -13,7 +13,7 @@ Namespace EXCEL必备工具箱
 
         ' The font of the new BOM sheet: Excel's standard font.
         Private Function GetDefaultValue() As String
-            Return ExcelExport.AddinGlobals.ExcelApp.StandardFont
+            Return CStr(CObj(ExcelExport.AddinGlobals.ExcelApp).StandardFont)
         End Function
 
         Private Function IsEmptyRange(ByVal value As Object) As Boolean
