@@ -1,0 +1,13 @@
+Namespace EXCEL必备工具箱
+    ' The text window that ToolboxForm25 fills through tbDuzhe and shows. The first commit holds no
+    ' such form; written from its caller, with only the member it uses.
+    Public Class SummaryForm
+        Inherits Form
+
+        Friend WithEvents tbDuzhe As New TextBox With {.Multiline = True, .Dock = DockStyle.Fill}
+
+        Public Sub New()
+            Controls.Add(tbDuzhe)
+        End Sub
+    End Class
+End Namespace
