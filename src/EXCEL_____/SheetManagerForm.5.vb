@@ -173,7 +173,7 @@ Namespace EXCEL必备工具箱
 
                 wb = Nothing
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                CType(GetAddInInstance(), ThisAddIn).刷新导航()
+                RefreshNavigation(GetAddInInstance())
                 ApplySheetVisibility()
 
                 ' After an early stop, the message still reports the sheets hidden before the
