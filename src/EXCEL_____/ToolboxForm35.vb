@@ -102,7 +102,7 @@ Namespace EXCEL必备工具箱
                         ' With no merged cells UBound is 1, so N is 0 and nothing is merged again.
                         N = UBound(HB) - 1
                         For J = 1 To N
-                            SH(HB(J)).Merge()
+                            SH.Range(HB(J)).Merge()
                         Next
                     End If
                 End With
