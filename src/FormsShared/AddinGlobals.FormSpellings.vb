@@ -23,6 +23,24 @@ Namespace ExcelExport
             F.Owner = GetOwnerForm(F)
         End Sub
 
+        ' The window's gridlines, as the other copies of the globals set them.
+        Friend Sub SetDisplayGridlines(ByVal a As Object, ByVal b As Boolean)
+            CType(a, Microsoft.Office.Interop.Excel.Window).DisplayGridlines = b
+        End Sub
+
+        ' The number of areas, as the other copies of the globals count them.
+        Friend Function GetAreaCount(ByVal a As Object) As Integer
+            Return CType(a, Microsoft.Office.Interop.Excel.Areas).Count
+        End Function
+
+        Friend Sub ActivateWorkbook(ByVal wb As Object)
+            CType(wb, Microsoft.Office.Interop.Excel.Workbook).Activate()
+        End Sub
+
+        Friend Sub ApplySort(ByVal sorter As Object)
+            CType(sorter, Microsoft.Office.Interop.Excel.Sort).Apply()
+        End Sub
+
         ' The error handler under the name ExcelToJSON's Catch blocks call.
         Public Sub HideWaitForm()
             ReportError()
@@ -33,5 +51,10 @@ Namespace ExcelExport
         Public Shared Function GetFormSetting(ByVal F As Form) As Font
             Return AddinGlobals.GetFormFont(F)
         End Function
+
+        ' Report(form): the form's help window (ShowHelp), for MergeCellsForm's help events.
+        Public Shared Sub Report(ByVal F As Form)
+            AddinGlobals.ShowHelp(F)
+        End Sub
     End Class
 End Namespace
