@@ -23,11 +23,6 @@ Namespace ExcelExport
             F.Owner = GetOwnerForm(F)
         End Sub
 
-        ' The window's gridlines, as the other copies of the globals set them.
-        Friend Sub SetDisplayGridlines(ByVal a As Object, ByVal b As Boolean)
-            CType(a, Microsoft.Office.Interop.Excel.Window).DisplayGridlines = b
-        End Sub
-
         ' The number of areas, as the other copies of the globals count them.
         Friend Function GetAreaCount(ByVal a As Object) As Integer
             Return CType(a, Microsoft.Office.Interop.Excel.Areas).Count
