@@ -40,12 +40,12 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub 表格化合并_Click(sender As Object, e As EventArgs)
-            Dim 表格 As New FileSearchForm
+        Private Sub 表格化合并_Click(sender As Object, e As EventArgs) Handles 表格化合并.Click
+            Dim 表格 As New ExcelReportForm
             表格.Show()
         End Sub
 
-        Private Sub RadioButton2_Click(sender As Object, e As EventArgs)
+        Private Sub RadioButton2_Click(sender As Object, e As EventArgs) Handles RadioButton2.Click
             Dim path As String = AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(428388))
             Dim valid As Boolean = True
             Try
@@ -77,22 +77,22 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub RadioButton1_Click(sender As Object, e As EventArgs)
+        Private Sub RadioButton1_Click(sender As Object, e As EventArgs) Handles RadioButton1.Click
             AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(428408), ResourceStrings.StringTable.GetString(2462))
         End Sub
 
-        Private Sub AboutLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
-            Dim 视图 As New AboutForm3
+        Private Sub AboutLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AboutLink.LinkClicked
+            Dim 视图 As New ToolboxForm36
             ' The form hides rather than closes, so it stays loaded while the about window shows.
             Me.Hide()
             视图.Show()
         End Sub
 
-        Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As EventArgs)
+        Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As EventArgs) Handles WebBrowser1.DocumentCompleted
             WebBrowser1.Refresh()
         End Sub
 
-        Private Sub TreeView1_AfterSelect(sender As Object, e As TreeViewEventArgs)
+        Private Sub TreeView1_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeView1.AfterSelect
         End Sub
     End Class
 End Namespace
