@@ -75,7 +75,7 @@ Partial Public Class ToolboxForm19
         BB.Shape.Visible = CType(bz, Microsoft.Office.Core.MsoTriState)
     End Sub
 
-    Private Sub OpenOptionsDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenOptionsDialog2(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' A negative key state means Ctrl is held, which opens the help window instead of the
         ' options dialog.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
