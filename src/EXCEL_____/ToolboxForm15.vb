@@ -9,7 +9,7 @@ Partial Public Class ToolboxForm15
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
         Try
-            EventBinder2.Invoke(Me, ExcelExport.AddinGlobals.GetFormSetting(Me), EventBinder2.Instance01)
+            EventBinder2.Invoke(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), EventBinder2.Instance01)
             ' Failures in this check are swallowed, so a problem here never stops the rest of the
             ' load.
             Try
