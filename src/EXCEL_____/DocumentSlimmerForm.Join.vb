@@ -29,14 +29,7 @@ Namespace EXCEL必备工具箱
         Friend WithEvents Radiofiles As System.Windows.Forms.RadioButton
         Friend WithEvents Czml As System.Windows.Forms.CheckBox
 
-        ' WDJF.vb holds the batch tab's code (批量文档减肥) of this same form under the other name.
         Private StopRequested As Boolean
-
-        Private ReadOnly Property isStopped As Boolean
-            Get
-                Return StopRequested
-            End Get
-        End Property
 
         Private Sub MarkStopRequested(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
             StopRequested = True
@@ -45,10 +38,6 @@ Namespace EXCEL必备工具箱
         Private Sub SetRunning(Optional busy As Boolean = False)
             TabControl1.Enabled = Not busy
             Button1.Enabled = Not busy
-        End Sub
-
-        Private Sub SetRunningState(Optional busy As Boolean = False)
-            SetRunning(busy)
         End Sub
 
         ' Tab 1: "all pictures" box (ZH_DelAllPic) and the hidden-pictures box (ZC_BKJ).
@@ -66,7 +55,7 @@ Namespace EXCEL必备工具箱
             Return f.ZH_DelAllPic
         End Function
 
-        ' Batch tab: folder choice and its sub-folder box; the delete boxes of WDJF.vb.
+        ' Batch tab: folder choice and its sub-folder box.
         Private Function GetThirdDependentControl(f As DocumentSlimmerForm) As RadioButton
             Return f.RadioFold
         End Function
@@ -75,26 +64,5 @@ Namespace EXCEL必备工具箱
             Return f.Czml
         End Function
 
-        Private ReadOnly Property FolderRadioButton As RadioButton
-            Get
-                Return RadioFold
-            End Get
-        End Property
-
-        Private ReadOnly Property CheckBox_DelShape As CheckBox
-            Get
-                Return PL_DelAllPic
-            End Get
-        End Property
-
-        Private ReadOnly Property CheckBox_DelStyle As CheckBox
-            Get
-                Return PL_SCstytle
-            End Get
-        End Property
-
-        Private Function GetLastColumn(ws As Microsoft.Office.Interop.Excel.Worksheet) As Integer
-            Return Validation.ExcelHelper.GetLastColumn(ws)
-        End Function
     End Class
 End Namespace
