@@ -34,7 +34,7 @@ Public Class ExcelToolsRibbon
             tmd.Tag = sender.Tag
             tmd.Show()
         Else
-            Dim tiao As New ToolboxForm44
+            Dim tiao As New ZhwyDialog
             tiao.Show()
         End If
 
