@@ -150,3 +150,15 @@ Namespace roQSwZJU1thpLlVm0RZ
         End Function
     End Class
 End Namespace
+
+Namespace Lv14hKFWInoLQx113cU
+    Public NotInheritable Class R2BRD6FIHI9IT3PMsZj
+        Public Shared Sub FX1UhSjC5tU()
+            ResourceStrings.StringTable.Initialize()
+        End Sub
+
+        Public Shared Function zLJUhY1fV9M(ByVal id As Long) As String
+            Return ResourceStrings.StringTable.GetString(id)
+        End Function
+    End Class
+End Namespace

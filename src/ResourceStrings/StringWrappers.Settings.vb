@@ -20,6 +20,10 @@ Namespace ResourceStrings
             Return ExcelExport.AddinGlobals.ReadSetting(key)
         End Function
 
+        Public Function GetStringResult(ByVal key As String) As Object
+            Return ExcelExport.AddinGlobals.ReadSetting(key)
+        End Function
+
         Public Function GetStringValue(ByVal path As String) As Object
             Return ExcelExport.AddinGlobals.GetParentPath(path)
         End Function

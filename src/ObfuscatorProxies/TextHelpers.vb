@@ -1,0 +1,94 @@
+' Obfuscator proxies for text operations and list items: each slot stands for one plain call.
+
+' String comparison, as `a = b` compiles.
+Friend NotInheritable Class TextComparer
+
+    Friend Shared ReadOnly fgGn5iMSH9 As Func(Of Object, Object, Object, Integer) = Function(t, v, w) Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(t), CStr(v), CBool(w))
+
+    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Integer)) As Integer
+        Return slot(t, v, w)
+    End Function
+End Class
+
+' Replace.
+Friend NotInheritable Class TextReplacer
+
+    Friend Shared ReadOnly FryTA7nxY9 As Func(Of Object, Object, Object, Object) = Function(t, v, w) Replace(CStr(t), CStr(v), CStr(w))
+
+    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
+        Return slot(t, v, w)
+    End Function
+End Class
+
+' Mid.
+Friend NotInheritable Class StringOps
+
+    Friend Shared ReadOnly oVIrFAHMTi As Func(Of Object, Object, Object, Object) = Function(t, v, w) Mid(CStr(t), CInt(v), CInt(w))
+
+    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
+        Return slot(t, v, w)
+    End Function
+End Class
+
+' InStr.
+Friend NotInheritable Class TextSearch
+
+    Friend Shared ReadOnly IxYTeG83bF As Func(Of Object, Object, Object, Object) = Function(t, v, w) InStr(CStr(t), CStr(v), CType(w, CompareMethod))
+
+    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
+        Return slot(t, v, w)
+    End Function
+End Class
+
+' Trim.
+Friend NotInheritable Class StringTrimHelper
+
+    Friend Shared ReadOnly YFlQHt29HZ As Func(Of Object, Object) = Function(t) Trim(CStr(t))
+
+    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
+End Class
+
+' Value to text.
+Friend NotInheritable Class FormulaWriter
+
+    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) CStr(t)
+    Friend Shared ReadOnly KeyBinding As Func(Of Object, Object) = Function(t) CStr(t)
+
+    Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
+End Class
+
+' Value to text.
+Friend NotInheritable Class ValueConverter
+
+    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) CStr(t)
+    Friend Shared ReadOnly KeyBinding As Func(Of Object, Object) = Function(t) CStr(t)
+
+    Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
+End Class
+
+' Adding an item to a list.
+Friend NotInheritable Class ListItemAdder
+
+    Friend Shared ReadOnly AddTarget As Action(Of Object, Object) = Sub(t, v) t.Add(v)
+    Friend Shared ReadOnly AddItemMode As Action(Of Object, Object) = Sub(t, v) t.Add(v)
+
+    Friend Shared Sub AddItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
+        slot(t, v)
+    End Sub
+End Class
+
+' Adding an item to a list.
+Friend NotInheritable Class ComboBoxHelper
+
+    Friend Shared ReadOnly AddItemMode As Action(Of Object, Object) = Sub(t, v) t.Add(v)
+
+    Friend Shared Sub AddItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
+        slot(t, v)
+    End Sub
+End Class
