@@ -7,7 +7,7 @@ Namespace EXCEL必备工具箱
 Public Class ExcelToolsRibbon
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase
 
-    Private Sub ShowResultPanel(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ShowResultPanel(sender As Object, e As RibbonControlEventArgs) Handles Button7.Click
 
         ' Virtual key 17 is Ctrl, and GetKeyState returns a negative value while it is held down.
         ' With Ctrl held, the output window gets the button's Tag. Without Ctrl, an untagged
@@ -22,13 +22,13 @@ Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub 按颜色区段隐藏ToolStripMenuItem_Click(sender As Object, e As RibbonControlEventArgs)
+    Private Sub 按颜色区段隐藏ToolStripMenuItem_Click(sender As Object, e As RibbonControlEventArgs) Handles Button6.Click
         ' Wait is False, so the click handler returns at once without waiting for the started
         ' program.
         Shell(GetString(16974), AppWinStyle.MinimizedFocus, False)
     End Sub
 
-    Private Sub ShowZhwyDialog(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ShowZhwyDialog(sender As Object, e As RibbonControlEventArgs) Handles Button8.Click
         If GetKeyState(17) < 0 Then
             Dim tmd As New OutputForm
             tmd.Tag = sender.Tag
@@ -42,7 +42,7 @@ Public Class ExcelToolsRibbon
     End Sub
 
     '关于
-    Private Sub ShowAboutDialog(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ShowAboutDialog(sender As Object, e As RibbonControlEventArgs) Handles Button40.Click
         If GetKeyState(17) < 0 Then
             Dim an As New OutputForm
             an.Tag = sender.Tag
@@ -54,7 +54,7 @@ Public Class ExcelToolsRibbon
 
     End Sub
 
-    Private Sub OpenGridForm(sender As Object, e As RibbonControlEventArgs)
+    Private Sub OpenGridForm(sender As Object, e As RibbonControlEventArgs) Handles Button9.Click
         If GetKeyState(17) < 0 Then
             Dim baoxiao7 As New OutputForm
             baoxiao7.Tag = sender.Tag
@@ -65,7 +65,7 @@ Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub CreateFormattedSheet(sender As Object, e As RibbonControlEventArgs)
+    Private Sub CreateFormattedSheet(sender As Object, e As RibbonControlEventArgs) Handles Button1.Click
         If GetKeyState(17) < 0 Then
             Dim sheetForm As New OutputForm
             sheetForm.Tag = sender.Tag
@@ -137,7 +137,7 @@ Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenPanelWithTag(sender As Object, e As RibbonControlEventArgs)
+    Private Sub OpenPanelWithTag(sender As Object, e As RibbonControlEventArgs) Handles Button10.Click
         If GetKeyState(17) < 0 Then
             Dim xinxiang0 As New OutputForm
             xinxiang0.Tag = sender.Tag
@@ -149,7 +149,7 @@ Public Class ExcelToolsRibbon
 
     End Sub
 
-    Private Sub OpenConfigDialog(sender As Object, e As RibbonControlEventArgs)
+    Private Sub OpenConfigDialog(sender As Object, e As RibbonControlEventArgs) Handles Button11.Click
         If GetKeyState(17) < 0 Then
             Dim muban As New OutputForm
             muban.Tag = sender.Tag
@@ -163,7 +163,7 @@ Public Class ExcelToolsRibbon
 
     End Sub
 
-    Private Sub ShowRzDialog(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ShowRzDialog(sender As Object, e As RibbonControlEventArgs) Handles Button12.Click
         If GetKeyState(17) < 0 Then
             Dim go As New OutputForm
             go.Tag = sender.Tag
@@ -176,7 +176,7 @@ Public Class ExcelToolsRibbon
 
     End Sub
 
-    Private Sub ShowCzDialog(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ShowCzDialog(sender As Object, e As RibbonControlEventArgs) Handles Button13.Click
         If GetKeyState(17) < 0 Then
             Dim taici0 As New OutputForm
             taici0.Tag = sender.Tag
@@ -187,7 +187,7 @@ Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenLxPanel(sender As Object, e As RibbonControlEventArgs)
+    Private Sub OpenLxPanel(sender As Object, e As RibbonControlEventArgs) Handles Button14.Click
         If GetKeyState(17) < 0 Then
             Dim hecai0 As New OutputForm
             hecai0.Tag = sender.Tag
@@ -198,7 +198,7 @@ Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub ShowYyhDialog(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ShowYyhDialog(sender As Object, e As RibbonControlEventArgs) Handles Button15.Click
         If GetKeyState(17) < 0 Then
             Dim zitichaifen As New OutputForm
             zitichaifen.Tag = sender.Tag

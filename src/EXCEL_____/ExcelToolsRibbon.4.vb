@@ -8,7 +8,7 @@ Namespace EXCEL必备工具箱
     Partial Public Class ExcelToolsRibbon
         Inherits RibbonBase
 
-        Private Sub MergeSameValueCells(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+        Private Sub MergeSameValueCells(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button3.Click
             Dim rowIndex As Integer
             Dim foundIndex As Integer
             Dim answer As MsgBoxResult
@@ -153,7 +153,7 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub OpenMainDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+        Private Sub OpenMainDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button17.Click
             Dim o As MainDialog
             Dim x As OutputForm
             If WorkbookUtilities.GetKeyState(17) >= 0 Then
@@ -167,7 +167,7 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub OpenTagDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+        Private Sub OpenTagDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button18.Click
             Dim o As MainDialog
             Dim x As OutputForm
             If WorkbookUtilities.GetKeyState(17) >= 0 Then
@@ -183,7 +183,7 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub ShowDialogAndEnable(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+        Private Sub ShowDialogAndEnable(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button19.Click
             Dim o As MainDialog
             Dim x As OutputForm
             If WorkbookUtilities.GetKeyState(17) >= 0 Then
@@ -199,7 +199,7 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub OpenProgressDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+        Private Sub OpenProgressDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button20.Click
             Dim x As OutputForm
             If WorkbookUtilities.GetKeyState(17) >= 0 Then
                 Dim o As New GSTY
@@ -211,7 +211,7 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub OpenInfoDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+        Private Sub OpenInfoDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button21.Click
             Dim o As InfoDialog
             Dim x As OutputForm
             If WorkbookUtilities.GetKeyState(17) >= 0 Then

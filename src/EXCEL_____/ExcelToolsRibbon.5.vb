@@ -11,7 +11,7 @@ Partial Public Class ExcelToolsRibbon
     ''' Unlike the workbook-dependent buttons, this one opens DataForm even when no workbook is
     ''' open.
     ''' </summary>
-    Private Sub OpenDataForm(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub OpenDataForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button22.Click
         Dim o As DataForm
         Dim x As OutputForm
         ' GetKeyState returns a negative value while the key is held down, so holding Ctrl when
@@ -27,7 +27,7 @@ Partial Public Class ExcelToolsRibbon
         o.Show()
     End Sub
 
-    Private Sub ShowWorkbookForm(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub ShowWorkbookForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button23.Click
         Dim o As WorkbookForm
         Dim x As OutputForm
         If WorkbookUtilities.GetKeyState(17) < 0 Then
@@ -46,7 +46,7 @@ Partial Public Class ExcelToolsRibbon
         o.Show()
     End Sub
 
-    Private Sub ShowStatusForm(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub ShowStatusForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button24.Click
         Dim o As StatusForm
         Dim x As OutputForm
         If WorkbookUtilities.GetKeyState(17) < 0 Then
@@ -63,7 +63,7 @@ Partial Public Class ExcelToolsRibbon
         o.Show()
     End Sub
 
-    Private Sub ApplySelectedTag(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub ApplySelectedTag(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button25.Click
         Dim o As SelectionForm
         Dim x As OutputForm
         Dim y As ZCTIP
@@ -85,7 +85,7 @@ Partial Public Class ExcelToolsRibbon
     End Sub
 
     ' 增加一级菜单
-    Private Sub ConfigureOptionsPanel(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub ConfigureOptionsPanel(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button38.Click
         Dim o As OutputForm
         If WorkbookUtilities.GetKeyState(17) < 0 Then
             o = New OutputForm
@@ -116,7 +116,7 @@ Partial Public Class ExcelToolsRibbon
         End Try
     End Sub
 
-    Private Sub OpenInstanceForm(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub OpenInstanceForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button39.Click
         Dim o As SettingsDialog
         Dim x As OutputForm
         If WorkbookUtilities.GetKeyState(17) < 0 Then
@@ -130,7 +130,7 @@ Partial Public Class ExcelToolsRibbon
         o.Show()
     End Sub
 
-    Private Sub ShowResultForm(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub ShowResultForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button26.Click
         Dim o As ResultForm
         Dim x As OutputForm
         If WorkbookUtilities.GetKeyState(17) < 0 Then
@@ -143,7 +143,7 @@ Partial Public Class ExcelToolsRibbon
         o.Show()
     End Sub
 
-    Private Sub ShowToolForm(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub ShowToolForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button27.Click
         Dim o As ToolForm
         Dim x As OutputForm
         If WorkbookUtilities.GetKeyState(17) < 0 Then
@@ -160,7 +160,7 @@ Partial Public Class ExcelToolsRibbon
     ''' Rounds numeric cells in the selection to a chosen number of decimals and sets a matching
     ''' number format.
     ''' </summary>
-    Private Sub RoundSelectedRange(ByVal e As Object, ByVal m As RibbonControlEventArgs)
+    Private Sub RoundSelectedRange(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button4.Click
         Dim o As OutputForm
         Dim b As Range
         Dim r As Range, rs As Double, s As String

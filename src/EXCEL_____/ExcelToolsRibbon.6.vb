@@ -7,7 +7,7 @@ Partial Public Class ExcelToolsRibbon
 
 #Region "窗体启动"
 
-    Private Sub OpenSettingsPanel(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub OpenSettingsPanel(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button28.Click
         ' A negative key state means Ctrl is held. In that case the button's Tag goes to
         ' OutputForm so it can show that button's help text instead of running the tool.
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
@@ -20,7 +20,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub CleanSelectionText(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub CleanSelectionText(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button5.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim rng As Excel.Range
             Dim answer As MsgBoxResult
@@ -92,7 +92,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub RefreshTagOnClick(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub RefreshTagOnClick(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button29.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             RunRefreshTool()
         Else
@@ -102,7 +102,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub ApplyControlTag(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub ApplyControlTag(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button30.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             RunApplyTool()
         Else
@@ -112,7 +112,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub UpdateToolTag(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub UpdateToolTag(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button31.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             RunUpdateTool()
         Else
@@ -122,7 +122,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub ShowPrimaryWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub ShowPrimaryWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button41.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New AboutForm
             FM.Show()
@@ -133,7 +133,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenFormattingTool(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub OpenFormattingTool(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button32.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New HelpForm
             FM.Show()
@@ -144,7 +144,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenProgressWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub OpenProgressWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button33.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New ProgressForm
             FM.Show()
@@ -155,7 +155,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenLogWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub OpenLogWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button34.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New LogForm
             FM.Show()
@@ -166,7 +166,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenReportWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub OpenReportWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button35.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New ReportForm
             FM.Show()
@@ -177,7 +177,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenConvertWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub OpenConvertWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button36.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New FormatForm
             FM.Show()
@@ -188,7 +188,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub ToggleButtonLabel(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub ToggleButtonLabel(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles rbQYYC.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             ' The label is set from the new checked state before the form opens.
             If rbQYYC.Checked Then
@@ -205,7 +205,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenPreviewWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub OpenPreviewWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button37.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New PreviewForm
             FM.Show()

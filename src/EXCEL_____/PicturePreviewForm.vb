@@ -6,12 +6,12 @@ Imports System.Drawing.Imaging
 Imports System.Drawing
 Namespace EXCEL必备工具箱
 Public Class PicturePreviewForm
-    Dim R1 As HostContext
+    Dim R1 As ExcelToolsRibbon
 
     ''' <summary>
     ''' Must be called before the form closes, because Closing writes to R1. Always returns Nothing.
     ''' </summary>
-    Public Function Instance(ByVal RB1 As HostContext) As Object
+    Public Function Instance(ByVal RB1 As ExcelToolsRibbon) As Object
         R1 = RB1
         Instance = Nothing
     End Function

@@ -10,13 +10,13 @@ Partial Public Class ToolboxForm3
 
 #Region "属性、方法"
 	'生成窗体实例
-	Public Function Instance(RB1 As PreviewOptions) As Object
+	Public Function Instance(RB1 As ExcelToolsRibbon) As Object
 		_boundHost = RB1
 	End Function
 #End Region
 #Region "全局变量"
 	  '公共部分
-	Private _boundHost As PreviewOptions
+	Private _boundHost As ExcelToolsRibbon
 	Private _isBusy As Boolean
 #End Region
 

@@ -107,7 +107,7 @@ Partial Public Class ToolboxForm43
     Friend WithEvents chk_notClosing As System.Windows.Forms.CheckBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
 
-    Private _hostContext As HostContext
+    Private _hostContext As ExcelToolsRibbon
     Private _isUpdating As Boolean
     Private _isInitialized As Boolean
     Private _isClosing As Boolean

@@ -8,7 +8,7 @@ Partial Public Class ToolboxForm43
     ''' Keeps the given host context for this form to use. The function always returns Nothing, so
     ''' its result carries no value for callers.
     ''' </summary>
-    Public Function Instance(ByVal RB1 As HostContext)
+    Public Function Instance(ByVal RB1 As ExcelToolsRibbon)
         _hostContext = RB1
         Instance = Nothing
     End Function

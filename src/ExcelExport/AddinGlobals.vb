@@ -190,10 +190,10 @@ Partial Module AddinGlobals
         If IsClosing Then
             Exit Sub
         End If
-        CType(GetWrappedValue(OfficeAddIn.AddInHost.GetAppWrapper()), EXCEL必备工具箱.HostContext).DH.Checked = TaskPane.Visible
+        CType(GetWrappedValue(OfficeAddIn.AddInHost.GetAppWrapper()), EXCEL必备工具箱.ExcelToolsRibbon).DH.Checked = TaskPane.Visible
         ' The setting is saved as a non-empty value when the pane is shown and as an empty string
         ' when it is hidden.
-        If CType(GetWrappedValue(OfficeAddIn.AddInHost.GetAppWrapper()), EXCEL必备工具箱.HostContext).DH.Checked Then
+        If CType(GetWrappedValue(OfficeAddIn.AddInHost.GetAppWrapper()), EXCEL必备工具箱.ExcelToolsRibbon).DH.Checked Then
             SaveSetting(CStr(GetResourceString(578574)), CStr(GetResourceString(10170)))
         Else
             SaveSetting(ResourceStrings.StringTable.GetString(578574), "")
