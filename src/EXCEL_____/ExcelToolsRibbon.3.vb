@@ -49,7 +49,7 @@ Partial Public Class ExcelToolsRibbon
             If UBound(ar) = 1 Then MsgBox(文本_无重复, 0 + 64, "提示") : Exit Sub
             For xxx = 1 To UBound(ar) - 1
                 delRng = xlApp.Range(ar(xxx))
-                a = delRng.Cells(1).NumberFormatLocal
+                a = delRng.Cells(1).Formula
                 fmt = delRng.NumberFormatLocal
                 delRng.NumberFormatLocal = "@"
                 delRng.UnMerge()

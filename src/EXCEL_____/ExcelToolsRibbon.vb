@@ -5,6 +5,9 @@ Namespace EXCEL必备工具箱
 Partial Class ExcelToolsRibbon
     Inherits RibbonBase
 
+    ' The message ApplyMergedAreaFormulas shows when the selection holds no merged area; its text is lost.
+    Private 文本_无重复 As String
+
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New(ByVal container As System.ComponentModel.IContainer)
         ' Builds the ribbon through the factory before it joins the container.
