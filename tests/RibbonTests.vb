@@ -1,0 +1,33 @@
+Imports Excel = Microsoft.Office.Interop.Excel
+Imports Microsoft.Office.Tools
+Imports Microsoft.Office.Tools.Ribbon
+
+' The ribbon's inline jobs, started as Excel starts the add-in and raised as a click on the ribbon raises them.
+Public Class RibbonTests
+    Implements IDisposable
+
+    Private ReadOnly app As New Excel.Application
+
+    Public Sub New()
+        AddInLoader.Start(app, IO.Path.GetDirectoryName(GetType(RibbonTests).Assembly.Location))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        AddInLoader.Shutdown()
+    End Sub
+
+    Private Shared Function Control(name As String) As RibbonControl
+        Return AddInLoader.Ribbons.SelectMany(Function(r) r.Tabs).SelectMany(Function(t) t.Groups).SelectMany(Function(g) g.Items).First(Function(c) c.Name = name)
+    End Function
+
+    <Fact>
+    Public Sub UnmergeAndFillWritesTheFirstCellIntoEveryCellOfEachMergedArea()
+        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        ws.Range("A1").Value = "x" : ws.Range("A1:A3").Merge()
+        ws.Range("B1").Value = 5 : ws.Range("B1:B2").Merge()
+        ws.Range("A1:B3").Select()
+        Control("Button2").PerformClick()
+        Assert.False(CBool(ws.Range("A1:B3").MergeCells))
+        Assert.Equal({"x", "x", "x", "5", "5"}, {"A1", "A2", "A3", "B1", "B2"}.Select(Function(a) CStr(ws.Range(a).Value)).ToArray())
+    End Sub
+End Class
