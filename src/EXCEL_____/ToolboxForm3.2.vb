@@ -10,7 +10,7 @@ Partial Public Class ToolboxForm3
 
 #Region "属性、方法"
 	'生成窗体实例
-	Public Function Instance(RB1 As ExcelToolsRibbon) As Object
+	Friend Function Instance(RB1 As ExcelToolsRibbon) As Object
 		_boundHost = RB1
 	End Function
 #End Region
