@@ -7,7 +7,7 @@ Partial Public Class ToolboxForm15
 
     Dim _connectionString As String
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             EventBinder2.Invoke(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), EventBinder2.Instance01)
             ' Failures in this check are swallowed, so a problem here never stops the rest of the
@@ -32,19 +32,19 @@ Partial Public Class ToolboxForm15
         End Try
     End Sub
 
-    Private Sub OnTabDrawItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub OnTabDrawItem(sender As Object, e As DrawItemEventArgs) Handles TabControl1.DrawItem
         ExcelExport.AddinGlobals.DrawTabHeader(Me, TabControl1, e)
     End Sub
 
-    Private Sub OnHelpButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnHelpButtonClick(sender As Object, e As EventArgs) Handles Command1.Click
         FormHelper.Bind(Me, FormHelper.RedoShortcut)
     End Sub
 
-    Private Sub OpenWebsiteLink(sender As Object, e As EventArgs)
+    Private Sub OpenWebsiteLink(sender As Object, e As EventArgs) Handles LinkLabel1.LinkClicked
         Shell(CStr(GetText(654312)))
     End Sub
 
-    Private Sub OpenSupportLink(sender As Object, e As EventArgs)
+    Private Sub OpenSupportLink(sender As Object, e As EventArgs) Handles LinkLabel2.LinkClicked
         Shell(CStr(GetText(654458)))
     End Sub
 End Class
