@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Tools
 
@@ -17,22 +16,6 @@ Public Class BankStatementTests
         AddInLoader.Shutdown()
     End Sub
 
-    ' Presses the start button while closing every message box the job shows; returns their count.
-    Private Shared Function Run(f As Form, start As Button) As Integer
-        Dim shown As Integer = 0
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each o As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If o IsNot f Then shown += 1 : o.Close()
-                               Next
-                           End Sub
-        t.Start()
-        f.Show()
-        start.PerformClick()
-        t.Stop()
-        Return shown
-    End Function
-
     <Fact>
     Public Sub ImportOfTheActiveStatementMakesTheResultWorkbook()
         Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
@@ -45,7 +28,7 @@ Public Class BankStatementTests
         f.SettingValues("Bank") = String.Join(part, {"1", "A" & col & "日期", "B" & col & "摘要", "1", "", "C" & col & "金额", ""})
         f.ComYH.Text = "Bank"
         f.RadioButton3.Checked = True
-        Run(f, f.Button1)
+        FormDialogs.Press(f, f.Button1)
         ' The statement's rows were read and the result workbook made; writing it stops at a hidden address.
         Assert.Equal(2, app.Workbooks.Count)
         Assert.Equal(-30, CInt(ws.Range("C3").Value))
