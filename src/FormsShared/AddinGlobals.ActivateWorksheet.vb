@@ -10,3 +10,17 @@ Namespace ExcelExport
         End Sub
     End Module
 End Namespace
+
+Namespace ExcelExport
+    ' ActivateSheet(sheet) and SetWindowOption(window, show), as ExcelToolboxForm10, ToolboxForm39 and
+    ' ToolboxForm12 call them (the globals' repeat in ExcelToolkit has ActivateSheet): SetWindowOption
+    ' is the window's gridlines (SetDisplayGridlines).
+    Partial Module AddinGlobals
+        Public Sub ActivateSheet(ByVal ws As Object)
+            CType(ws, Microsoft.Office.Interop.Excel._Worksheet).Activate()
+        End Sub
+        Public Sub SetWindowOption(ByVal wnd As Object, ByVal show As Boolean)
+            SetDisplayGridlines(wnd, show)
+        End Sub
+    End Module
+End Namespace
