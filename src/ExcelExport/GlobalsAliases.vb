@@ -4,7 +4,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ' ExcelHost = ExcelExport and AppContext = ExcelExport, ExcelHost.ApplicationState, AppContext.ErrorReporter and the
 ' rest name these classes; each member forwards to ExcelExport.AddinGlobals.
 Namespace ExcelExport
-    Public NotInheritable Class ErrorReporter
+    Partial Public NotInheritable Class ErrorReporter
         Public Shared Property ExcelApp As Excel.Application
             Get
                 Return AddinGlobals.ExcelApp
@@ -350,7 +350,7 @@ Namespace ExcelExport
         End Sub
     End Class
 
-    Public NotInheritable Class WorkbookUtilities
+    Partial Public NotInheritable Class WorkbookUtilities
         Public Shared Property ExcelApp As Excel.Application
             Get
                 Return AddinGlobals.ExcelApp
