@@ -53,7 +53,7 @@ End Class
 ' Value to text.
 Friend NotInheritable Class FormulaWriter
 
-    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) CStr(t)
+    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) TypeName(t)
     Friend Shared ReadOnly KeyBinding As Func(Of Object, Object) = Function(t) CStr(t)
 
     Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
@@ -64,7 +64,7 @@ End Class
 ' Value to text.
 Friend NotInheritable Class ValueConverter
 
-    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) CStr(t)
+    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) TypeName(t)
     Friend Shared ReadOnly KeyBinding As Func(Of Object, Object) = Function(t) CStr(t)
 
     Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
