@@ -14,5 +14,8 @@ Partial Module AddinGlobals
     Public Sub UpdateLastSheetName()
         RefreshLastSheetName()
     End Sub
+    Public Sub RefreshContext()
+        RefreshLastSheetName()
+    End Sub
 End Module
 End Namespace
