@@ -1,9 +1,10 @@
 Namespace EXCEL必备工具箱
     Partial Public Class RIclass
         ''' <summary>
-        ''' The FreeImage library's file-format codes that RepairImage passes to it (FREE_IMAGE_FORMAT).
+        ''' The image-file formats of the FreeImage library that the DllImports above take and
+        ''' return (its FREE_IMAGE_FORMAT numbers); only those this class names.
         ''' </summary>
-        Private Enum ImageFormat2 As Integer
+        Friend Enum ImageFormat2
             FIF_UNKNOWN = -1
             FIF_BMP = 0
             FIF_JPEG = 2
