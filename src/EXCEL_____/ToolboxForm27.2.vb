@@ -41,7 +41,7 @@ Namespace EXCEL必备工具箱
                 folderText = ""
                 progress = New 进度()
 
-                If CBool(Option1) Then
+                If CBool(Option1.Checked) Then
                     useActiveBook = True
                 Else
                     useActiveBook = False
@@ -152,7 +152,7 @@ Namespace EXCEL必备工具箱
                     destSheet.Cells(_pageIndex, 3) = StringResources.StringResources.GetString(550276)
                 End If
 
-                If CBool(QCGS) Then
+                If CBool(QCGS.Checked) Then
                     destSheet.Cells.Font.Size = 9
                     CallByName(destSheet.Columns(1), StringResources.StringResources.GetString(12460), CallType.Let, 25)
                     CallByName(destSheet.Columns(2), StringResources.StringResources.GetString(12460), CallType.Let, 10)
@@ -192,7 +192,7 @@ Namespace EXCEL必备工具箱
                     ' placeholder and the active book is the only file.
                     ExcelExport.AddinGlobals.SelectionCache = ToStringArray(New List(Of String) From {"", destBook.FullName})
                 Else
-                    Validation.ExcelHelper.SelectSourceFiles(CBool(GetConfirmCheck(Me)), CBool(Czml), True, "", CStr(GetResourceText(28018)), StringResources.StringResources.GetString(24354))
+                    Validation.ExcelHelper.SelectSourceFiles(CBool(GetConfirmCheck(Me)), CBool(Czml.Checked), True, "", CStr(GetResourceText(28018)), StringResources.StringResources.GetString(24354))
                     ' When the selection returns the value that the resource type names and that
                     ' value is False, the form closes without changes.
                     If TypeName(ExcelExport.AddinGlobals.SelectionCache) = StringResources.StringResources.GetString(39952) Then
