@@ -58,10 +58,10 @@ Partial Public Class ExcelToolboxForm5
     End Function
 
     ''' <summary>
-    ''' A cell value that ReadCellValue turns into its text (anything but an empty cell).
+    ''' A cell error value, which ReadCellValue turns into its text.
     ''' </summary>
     Private Shared Function IsFileLocked(ByVal value As Object) As Boolean
-        Return value IsNot Nothing
+        Return Validation.ExcelHelper.IsErrorValue(value)
     End Function
 
     ''' <summary>

@@ -39,7 +39,7 @@ Partial Public Class ToolboxForm27
     End Function
 
     Private Shared Function CheckWorkbookState(ByVal value As Object) As Boolean
-        Return IsError(value)
+        Return Validation.ExcelHelper.IsErrorValue(value)
     End Function
 
     Private Shared Function ReadCellValue(ByVal rng As Excel.Range) As Object
