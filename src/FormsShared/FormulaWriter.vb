@@ -11,14 +11,3 @@ Friend NotInheritable Class FormulaWriter
         Return slot(t)
     End Function
 End Class
-
-' Adding an item to a list's or combo box's Items.
-Friend NotInheritable Class ListItemAdder
-
-    Friend Shared ReadOnly AddItemMode As Action(Of Object, Object) = Sub(t, v) t.Add(v)
-    Friend Shared ReadOnly AddTarget As Action(Of Object, Object) = Sub(t, v) t.Add(v)
-
-    Friend Shared Sub AddItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
-        slot(t, v)
-    End Sub
-End Class
