@@ -14,6 +14,9 @@ Partial Module AddinGlobals
     Public Sub UpdateLastSheetName()
         RefreshLastSheetName()
     End Sub
+    Public Sub LoadRegistration()
+        RefreshLastSheetName()
+    End Sub
     Public Sub RefreshContext()
         RefreshLastSheetName()
     End Sub
