@@ -10,6 +10,13 @@ Namespace ExcelExport
         End Sub
 
         ''' <summary>
+        ''' Run at Load: the form's icon and layout (AddinGlobals.InitializeForm).
+        ''' </summary>
+        Public Shared Sub VisualStyles(ByVal F As Form)
+            AddinGlobals.InitializeForm(F)
+        End Sub
+
+        ''' <summary>
         ''' Sends one mail through the SMTP account saved by the mail setup (MailSetup): server,
         ''' port, SSL, user, password (as EncodeValue stored it), sender address and name, HTML
         ''' body unless switched off. Returns "" when sent, else the error text.
