@@ -1,87 +1,98 @@
-Imports Excel = Microsoft.Office.Interop.Excel
+Imports ExcelExport
 
 Namespace EXCEL必备工具箱
 Partial Public Class ExcelReportForm
-
+    ' Controls the code uses but no piece declares, and the accessors and helpers that stand for
+    ' plain members of this form.
+    Friend WithEvents Command1 As System.Windows.Forms.Button
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents ProgressBar2 As System.Windows.Forms.ProgressBar
     Friend WithEvents ProgressBar3 As System.Windows.Forms.ProgressBar
-    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
 
-    Friend Shared Function GetFwGroupBox(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).Frame2
+    Private Shared Function GetFwGroupBox(ByVal f As ExcelReportForm) As GroupBox
+        Return f.Frame2
     End Function
 
-    Friend Shared Function GetFirstProgressBar(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ProgressBar1
+    Private Shared Function GetFirstProgressBar(ByVal f As ExcelReportForm) As ProgressBar
+        Return f.ProgressBar1
     End Function
 
-    Friend Shared Function GetSecondProgressBar(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ProgressBar2
+    Private Shared Function GetSecondProgressBar(ByVal f As ExcelReportForm) As ProgressBar
+        Return f.ProgressBar2
     End Function
 
-    Friend Shared Function GetThirdProgressBar(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ProgressBar3
+    Private Shared Function GetThirdProgressBar(ByVal f As ExcelReportForm) As ProgressBar
+        Return f.ProgressBar3
     End Function
-
-    Friend Shared Function GetGroupButton(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).FetchButton
-    End Function
-
-    Friend Shared Function GetEditButton(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).BT_edit
-    End Function
-
-    Friend Shared Function GetMlGroupBox1(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ML_GroupBox1
-    End Function
-
-    Friend Shared Function GetMlGroupBox3(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ML_GroupBox3
-    End Function
-
-    Friend Shared Function GetMlOptionControl(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ML_GroupBox4
-    End Function
-
-    Friend Shared Function GetInfoControl(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ZmlOptionCheckBox
-    End Function
-
-    Friend Shared Function GetZmlButton(ByVal form As Object) As Object
-        Return DirectCast(form, ExcelReportForm).ZmlCheckBox
-    End Function
-
-    Friend Shared Function GetWorkbookCount(ByVal workbooks As Object) As Integer
-        Return DirectCast(workbooks, Excel.Workbooks).Count
-    End Function
-
-    Friend Shared Sub SetSplitColumn(ByVal window As Object, ByVal column As Integer)
-        DirectCast(window, Excel.Window).SplitColumn = column
-    End Sub
-
-    Friend Shared Sub SetFreezePanes(ByVal window As Object, ByVal value As Boolean)
-        DirectCast(window, Excel.Window).FreezePanes = value
-    End Sub
 
     ''' <summary>
-    ''' Stores a setting (key, value), as read back with ReadSetting.
+    ''' The file-list pane: its group and its run button.
     ''' </summary>
+    Private Shared Function GetGroupButton(ByVal f As ExcelReportForm) As GroupBox
+        Return f.ML_GroupBox4
+    End Function
+
+    Private Shared Function GetEditButton(ByVal f As ExcelReportForm) As Button
+        Return f.Command1
+    End Function
+
+    Private Shared Function GetMlGroupBox1(ByVal f As ExcelReportForm) As GroupBox
+        Return f.ML_GroupBox1
+    End Function
+
+    Private Shared Function GetMlGroupBox3(ByVal f As ExcelReportForm) As GroupBox
+        Return f.ML_GroupBox3
+    End Function
+
+    Private Shared Function GetMlOptionControl(ByVal f As ExcelReportForm) As CheckBox
+        Return f.ZmlOptionCheckBox
+    End Function
+
+    ''' <summary>
+    ''' The file list's "include sub-folders" box.
+    ''' </summary>
+    Private Shared Function GetZmlButton(ByVal f As ExcelReportForm) As CheckBox
+        Return f.ZmlCheckBox
+    End Function
+
+    ''' <summary>
+    ''' The job's progress, whose value the Shown hint stores.
+    ''' </summary>
+    Private Shared Function GetInfoControl(ByVal f As ExcelReportForm) As ProgressBar
+        Return f.ProgressBar2
+    End Function
+
     Private Shared Sub ApplyTextPair(ByVal key As String, ByVal value As Object)
-        ExcelExport.AddinGlobals.SaveSetting(key, CStr(value))
+        AddinGlobals.SaveSetting(key, CStr(value))
+    End Sub
+
+    Private Shared Function GetWorkbookCount(ByVal workbooks As Microsoft.Office.Interop.Excel.Workbooks) As Integer
+        Return workbooks.Count
+    End Function
+
+    Private Shared Sub SetSplitColumn(ByVal window As Microsoft.Office.Interop.Excel.Window, ByVal column As Integer)
+        window.SplitColumn = column
+    End Sub
+
+    Private Shared Sub SetFreezePanes(ByVal window As Microsoft.Office.Interop.Excel.Window, ByVal value As Boolean)
+        window.FreezePanes = value
     End Sub
 
     Private Shared Sub RunFirstStep()
-        ExcelExport.AddinGlobals.ReportError()
+        AddinGlobals.ReportError()
     End Sub
 
-    Private Shared Sub ProcessItem(ByVal form As Form)
-        ExcelExport.AddinGlobals.CloseForm(form)
+    Private Shared Sub ShowMySelf(ByVal f As Form)
+        f.Show()
     End Sub
 
-    Private Shared Sub ShowMySelf(ByVal form As Form)
-        ExcelExport.AddinGlobals.ShowHelp(form)
+    ''' <summary>
+    ''' The exit buttons' step: the window closes.
+    ''' </summary>
+    Private Shared Sub ProcessItem(ByVal f As Form)
+        f.Close()
     End Sub
-
 End Class
 End Namespace
