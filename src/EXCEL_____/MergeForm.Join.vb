@@ -35,6 +35,10 @@ Partial Public Class MergeForm
         sheet.ShowAllData()
     End Sub
 
+    Private Shared Function GetSheetCount(ByVal sheets As Object) As Integer
+        Return DirectCast(sheets, Excel.Sheets).Count
+    End Function
+
     Private Shared Function GetUsedRowCount(ByVal sheet As Excel.Worksheet) As Integer
         Return Validation.ExcelHelper.GetLastColumn(sheet)
     End Function

@@ -25,10 +25,6 @@ Partial Public Class ToolboxForm18
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label14 As System.Windows.Forms.Label
 
-    Private Function GetResourceString(ByVal id As Integer) As Object
-        Return ResourceStrings.StringWrappers.GetResourceString(id)
-    End Function
-
     Private Shared Sub RunBootstrap()
         ExcelExport.AddinGlobals.ReportError()
     End Sub
