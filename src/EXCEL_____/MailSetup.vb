@@ -8,7 +8,7 @@ Partial Public Class MailSetup
     ''' <summary>
     ''' Saves all fields on each click, overwriting earlier values even when a field is left empty.
     ''' </summary>
-    Private Sub SendMailClick(ByVal sender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SendMailClick(ByVal sender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
         ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(497900), Trim(server.Text))
         ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(497924), Trim(UserName.Text))
         ' The password is not trimmed, so leading and trailing spaces stay part of it. It is
@@ -40,11 +40,11 @@ Partial Public Class MailSetup
         End If
     End Sub
 
-    Private Sub CancelClick(ByVal sender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CancelClick(ByVal sender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button1.Click
         Me.Close()
     End Sub
 
-    Private Sub OpenDownloadLink(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OpenDownloadLink(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         System.Diagnostics.Process.Start(ResourceStrings.StringTable.GetString(498088))
     End Sub
 
@@ -52,15 +52,15 @@ Partial Public Class MailSetup
         ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
-    Private Sub ShowAboutMessage(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub ShowAboutMessage(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         MsgBox(ResourceStrings.StringTable.GetString(498208))
     End Sub
 
-    Private Sub OpenHomepageLink(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OpenHomepageLink(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         System.Diagnostics.Process.Start(ResourceStrings.StringTable.GetString(498518))
     End Sub
 
-    Private Sub OpenSupportLink(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OpenSupportLink(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         System.Diagnostics.Process.Start(ResourceStrings.StringTable.GetString(498518))
     End Sub
 
