@@ -9,7 +9,7 @@ Namespace EXCEL必备工具箱
         Private _rawSettings As String
         Public SettingValues As Dictionary(Of String, String)
 
-        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
             Dim parts() As String
             Dim entry As String
             Dim key As String
@@ -94,14 +94,14 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub OnFormShownNoOp(sender As Object, e As EventArgs)
+        Private Sub OnFormShownNoOp(sender As Object, e As EventArgs) Handles Me.Shown
         End Sub
 
-        Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+        Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles Button4.Click
             AddinGlobals.RefreshForm(Me)
         End Sub
 
-        Private Sub OnShowWarning(sender As Object, e As EventArgs)
+        Private Sub OnShowWarning(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged
             ' Nothing is saved while _isRunning is True.
             If _isRunning Then
                 Exit Sub
@@ -109,17 +109,17 @@ Namespace EXCEL必备工具箱
             AddinGlobals.SaveSetting(StringTable.GetString(678522), CStr(IIf(RadioButton3.Checked, StringTable.GetString(16058), StringTable.GetString(678378))))
         End Sub
 
-        Private Sub OnShowInfo(sender As Object, e As EventArgs)
+        Private Sub OnShowInfo(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
             If Not _isRunning Then
                 AddinGlobals.SaveSetting(StringTable.GetString(678504), CStr(IIf(RadioButton1.Checked, StringTable.GetString(41816), StringTable.GetString(54920))))
             End If
         End Sub
 
-        Private Sub OnHelpClick(sender As Object, e As EventArgs)
+        Private Sub OnHelpClick(sender As Object, e As EventArgs) Handles Button2.Click
             Me.Dispose()
         End Sub
 
-        Private Sub OnPresetTextChanged(sender As Object, e As EventArgs)
+        Private Sub OnPresetTextChanged(sender As Object, e As EventArgs) Handles ComYH.TextChanged
             Try
                 If Not _isRunning Then
                     AddinGlobals.SaveSetting(StringTable.GetString(678544), ComYH.Text)

@@ -5,7 +5,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ToolboxForm44
     Inherits System.Windows.Forms.Form
 
-    Private Sub 导出工作簿和工作表信息(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub 导出工作簿和工作表信息(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         Dim sheet As EXCELIns.Worksheet = Nothing
         Try
             AddinGlobals.ExcelApp.ScreenUpdating = False

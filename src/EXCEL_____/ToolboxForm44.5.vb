@@ -5,7 +5,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ToolboxForm44
     Inherits Form
 
-    Private Sub OpenItemPicker(a As Object, b As LinkLabelLinkClickedEventArgs)
+    Private Sub OpenItemPicker(a As Object, b As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
             Dim SettingForm As New ToolboxForm45
             ' SettingValues must be assigned before this link is clicked. Otherwise the exception
@@ -19,7 +19,7 @@ Partial Public Class ToolboxForm44
         End Try
     End Sub
 
-    Private Sub RunDefaultAction(a As Object, b As EventArgs)
+    Private Sub RunDefaultAction(a As Object, b As EventArgs) Handles Button1.Click
         Try
             ImportWorkbook("")
         Catch ex As Exception
@@ -38,7 +38,7 @@ Partial Public Class ToolboxForm44
     End Function
 
 
-    Private Sub ApplyLayout(a As Object, b As EventArgs)
+    Private Sub ApplyLayout(a As Object, b As EventArgs) Handles CheckBox1.CheckedChanged
         Try
             ' While _isRunning is set, nothing runs, not even saving the setting.
             If _isRunning Then
@@ -69,7 +69,7 @@ Partial Public Class ToolboxForm44
         End Try
     End Sub
 
-    Private Sub HandleFileDrop(a As Object, b As DragEventArgs)
+    Private Sub HandleFileDrop(a As Object, b As DragEventArgs) Handles Me.DragEnter
         Try
             If b.Data.GetDataPresent(DataFormats.FileDrop) Then
                 b.Effect = DragDropEffects.All

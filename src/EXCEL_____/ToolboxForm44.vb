@@ -27,7 +27,7 @@ Partial Public Class ToolboxForm44
 
     Private _isClosing As Boolean
 
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' Set once closing starts; nothing here clears it.
         _isClosing = True
     End Sub

@@ -5,7 +5,7 @@ Namespace EXCEL必备工具箱
         Private _dataStore As ToolboxForm44
         Private _isInitializing As Boolean
 
-        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles SRcom.TextChanged, nBT.ValueChanged
             ' Skips while controls are being set up, so the hint is never built from half-filled
             ' values.
             If _isInitializing Then Exit Sub
@@ -17,7 +17,7 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub OnApplyClick(sender As Object, e As EventArgs)
+        Private Sub OnApplyClick(sender As Object, e As EventArgs) Handles ZCcom.TextChanged, nBT.ValueChanged
             If _isInitializing Then Exit Sub
 
             If ZCcom.Text <> "" Then
@@ -25,7 +25,7 @@ Namespace EXCEL必备工具箱
             End If
         End Sub
 
-        Private Sub LoadItemLists(sender As Object, e As EventArgs)
+        Private Sub LoadItemLists(sender As Object, e As EventArgs) Handles Me.Load
             Try
                 ' The helper returns the column letters as one comma-separated string, and the
                 ' same array fills all five lists.
@@ -42,7 +42,7 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub SaveSettingsOnClose(sender As Object, e As ComponentModel.CancelEventArgs)
+        Private Sub SaveSettingsOnClose(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
             Try
                 ' Any exception here is ignored, so the form still closes.
                 _dataStore.Dispose()
@@ -50,7 +50,7 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub UpdatePanelVisibility(sender As Object, e As EventArgs)
+        Private Sub UpdatePanelVisibility(sender As Object, e As EventArgs) Handles JEtype.SelectedIndexChanged
             Try
                 If _isInitializing Then Exit Sub
 

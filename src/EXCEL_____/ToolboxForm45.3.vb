@@ -2,7 +2,7 @@ Namespace EXCEL必备工具箱
     Partial Public Class ToolboxForm45
         Inherits Form
 
-        Private Sub SaveEntryButton_Click(sender As Object, e As EventArgs)
+        Private Sub SaveEntryButton_Click(sender As Object, e As EventArgs) Handles Button1.Click
             Try
                 Dim key As String = ""
 

@@ -23,7 +23,7 @@ Partial Public Class ToolboxForm45
         End Try
     End Sub
 
-    Private Sub LoadSelectedEntry(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LoadSelectedEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComYH.SelectedIndexChanged
         Try
             ' Does nothing while _isInitializing is True.
             If _isInitializing = True Then Return
@@ -62,7 +62,7 @@ Partial Public Class ToolboxForm45
         End Try
     End Sub
 
-    Private Sub ExportEntriesToText(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportEntriesToText(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         Try
             Dim content As String = ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(117580))
             ' The stored setting wins. Entries held in _dataStore are exported only when nothing
@@ -83,7 +83,7 @@ Partial Public Class ToolboxForm45
         End Try
     End Sub
 
-    Private Sub ImportFromFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ImportFromFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
         Try
             If MsgBox(ResourceStrings.StringTable.GetString(117706), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) <> MsgBoxResult.Yes Then Return
             Dim fileName As String = ""
@@ -122,7 +122,7 @@ Partial Public Class ToolboxForm45
         End Try
     End Sub
 
-    Private Sub ConfirmClearEntries(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConfirmClearEntries(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
         Try
             If MsgBox(ResourceStrings.StringTable.GetString(117956), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) = MsgBoxResult.Yes Then
                 ' Saving an empty string here is the one place in this form that clears the stored

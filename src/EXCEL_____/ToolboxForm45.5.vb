@@ -3,7 +3,7 @@ Partial Public Class ToolboxForm45
     Inherits System.Windows.Forms.Form
 
     '删除组合
-    Private Sub OnItemButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnItemButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
         ' A failure at any step goes to ReportError, and steps already done stay done.
         Try
             Dim data As String = ComYH.Text

@@ -9,7 +9,7 @@ Namespace EXCEL必备工具箱
         ''' are built. Any failure at any step goes to ReportError, and the workbook stays as far as
         ''' it had been built.
         ''' </summary>
-        Private Sub BuildWorkbook_Click(sender As Object, e As EventArgs)
+        Private Sub BuildWorkbook_Click(sender As Object, e As EventArgs) Handles Button7.Click
             Dim sh As Excel.Worksheet, wk2 As Excel.Worksheet, wk3 As Excel.Worksheet
             Try
                 ' Turned off so the many single-cell writes below do not each redraw the window.

@@ -55,10 +55,33 @@ Namespace EXCEL必备工具箱
         Friend WithEvents Button2 As System.Windows.Forms.Button
         Friend WithEvents Button7 As System.Windows.Forms.Button
 
-        ' Controls the code reads that no layout creates.
-        Friend WithEvents XStype As ComboBox
-        Friend WithEvents QTcom As ComboBox
-        Friend WithEvents QTbt As TextBox
+        Public Sub New()
+            InitializeComponent()
+        End Sub
+
+        ' The editor works on the import window that opened it (ToolboxForm44 shows it with
+        ' Show(Me)): its presets and its preset list.
+        Private Sub TakeDataStore(sender As Object, e As EventArgs) Handles Me.Load
+            _dataStore = TryCast(Me.Owner, ToolboxForm44)
+        End Sub
+
+        ' The record's fourth part is the amount mode (JEtype, whose index picks the panels), its
+        ' sixth the amount column and title (SRcom/SRbt), under the names the loader reads.
+        Friend ReadOnly Property XStype As ComboBox
+            Get
+                Return JEtype
+            End Get
+        End Property
+        Friend ReadOnly Property QTcom As ComboBox
+            Get
+                Return SRcom
+            End Get
+        End Property
+        Friend ReadOnly Property QTbt As ComboBox
+            Get
+                Return SRbt
+            End Get
+        End Property
 
         ' The start row, the amount-type list and its input panel, under the names the code uses.
         Friend ReadOnly Property StartNumber As NumericUpDown
@@ -76,10 +99,10 @@ Namespace EXCEL必备工具箱
                 Return SZpanel
             End Get
         End Property
-        ' The field stored as the record's fourth part and read back into XStype.
+        ' The field stored as the record's fourth part: the amount mode.
         Friend ReadOnly Property GradeCombo As ComboBox
             Get
-                Return XStype
+                Return JEtype
             End Get
         End Property
 

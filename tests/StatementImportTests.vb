@@ -1,0 +1,69 @@
+Imports System.Windows.Forms
+Imports Excel = Microsoft.Office.Interop.Excel
+
+' The ribbon's ZhwyDialog (ToolboxForm44): a bank statement on the active sheet, read with a saved preset.
+Public Class StatementImportTests
+
+    ' Holds the Excel application as the started add-in does (AddInHost.ThisAddIn.Application).
+    Public Class AddInHolder
+        Public Property Application As Object
+    End Class
+
+    Private Shared ReadOnly app As New Excel.Application
+
+    Shared Sub New()
+        ExcelAddInHost.AddInHost.ThisAddIn = New AddInHolder With {.Application = app}
+    End Sub
+
+    Public Sub New()
+        While app.Workbooks.Count > 0 : app.Workbooks(1).Close(False) : End While
+    End Sub
+
+    <Fact>
+    Public Sub ImportReadsEveryStatementRowOfTheActiveSheetWhenThePresetHeadersMatch()
+        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        ws.Range("A1").Value = "Date" : ws.Range("B1").Value = "Memo" : ws.Range("C1").Value = "Amount"
+        ws.Range("A2").Value = "20240105" : ws.Range("B2").Value = "rent" : ws.Range("C2").Value = 100
+        ws.Range("A3").Value = "2024-01-06" : ws.Range("B3").Value = "fee" : ws.Range("C3").Value = -30
+        ws.Range("A4").Value = "" : ws.Range("B4").Value = "none" : ws.Range("C4").Value = 0
+
+        ' Message boxes (the hidden settings key at Load, the hidden result address) are closed as a user would.
+        Dim closer As New Timer With {.Interval = 200}
+        Dim form As New EXCEL必备工具箱.ToolboxForm44
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(o) o IsNot form).ToList().ForEach(Sub(o) o.Close())
+        closer.Start()
+        form.Show()
+        ' A preset as the preset editor stores it: header row, date, summary, mode 1 (one signed amount column), amount.
+        Dim S = ResourceStrings.StringTable.GetString(117564), C = ResourceStrings.StringTable.GetString(117572)
+        form.SettingValues("bank") = "1" & S & "A" & C & "Date" & S & "B" & C & "Memo" & S & "1" & S & C & S & "C" & C & "Amount" & S & C
+        form.ComYH.Text = "bank"
+        form.Button1.PerformClick()
+        closer.Stop()
+
+        Assert.Equal(3, form.ProgressBar1.Value)
+        Assert.Equal(2, app.Workbooks.Count)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ImportStopsWhenTheSheetHeaderDiffersFromThePreset()
+        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        ws.Range("A1").Value = "When" : ws.Range("B1").Value = "Memo" : ws.Range("C1").Value = "Amount"
+        ws.Range("A2").Value = "20240105" : ws.Range("B2").Value = "rent" : ws.Range("C2").Value = 100
+
+        Dim closer As New Timer With {.Interval = 200}
+        Dim form As New EXCEL必备工具箱.ToolboxForm44
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(o) o IsNot form).ToList().ForEach(Sub(o) o.Close())
+        closer.Start()
+        form.Show()
+        Dim S = ResourceStrings.StringTable.GetString(117564), C = ResourceStrings.StringTable.GetString(117572)
+        form.SettingValues("bank") = "1" & S & "A" & C & "Date" & S & "B" & C & "Memo" & S & "1" & S & C & S & "C" & C & "Amount" & S & C
+        form.ComYH.Text = "bank"
+        form.Button1.PerformClick()
+        closer.Stop()
+
+        Assert.Equal(0, form.ProgressBar1.Value)
+        Assert.Equal(1, app.Workbooks.Count)
+        form.Dispose()
+    End Sub
+End Class
