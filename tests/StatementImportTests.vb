@@ -1,6 +1,9 @@
 Imports System.Windows.Forms
 Imports Excel = Microsoft.Office.Interop.Excel
 
+' The tests drive one stand-in Excel and WinForms windows: they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' The ribbon's ZhwyDialog (ToolboxForm44): a bank statement on the active sheet, read with a saved preset.
 Public Class StatementImportTests
 
@@ -9,11 +12,13 @@ Public Class StatementImportTests
         Public Property Application As Object
     End Class
 
-    Private Shared ReadOnly app As New Excel.Application
+    Private Shared ReadOnly app As Excel.Application = StartedApplication()
 
-    Shared Sub New()
-        ExcelAddInHost.AddInHost.ThisAddIn = New AddInHolder With {.Application = app}
-    End Sub
+    ' The application the add-in holds (set once for all tests).
+    Private Shared Function StartedApplication() As Excel.Application
+        If ExcelAddInHost.AddInHost.ThisAddIn Is Nothing Then ExcelAddInHost.AddInHost.ThisAddIn = New AddInHolder With {.Application = New Excel.Application}
+        Return ExcelAddInHost.AddInHost.ThisAddIn.Application
+    End Function
 
     Public Sub New()
         While app.Workbooks.Count > 0 : app.Workbooks(1).Close(False) : End While
