@@ -1,20 +1,15 @@
 Imports Excel = Microsoft.Office.Interop.Excel
-Imports Microsoft.Office.Tools
 
-' ToolboxForm4's hide-sheets tab (隐藏工作表; the ribbon's CzDialog opens the form), on the add-in
-' started as Excel starts it.
+' ToolboxForm4's hide-sheets tab (隐藏工作表; the ribbon's CzDialog opens the form).
 Public Class HideSheetsTests
-    Implements IDisposable
 
-    Private ReadOnly app As New Excel.Application
+    ' The application the add-in holds, set once for all tests (see StatementImportTests).
+    Private Shared ReadOnly app As Excel.Application = StartedApplication()
 
-    Public Sub New()
-        AddInLoader.Start(app, IO.Path.GetDirectoryName(GetType(HideSheetsTests).Assembly.Location))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        AddInLoader.Shutdown()
-    End Sub
+    Private Shared Function StartedApplication() As Excel.Application
+        If ExcelAddInHost.AddInHost.ThisAddIn Is Nothing Then ExcelAddInHost.AddInHost.ThisAddIn = New StatementImportTests.AddInHolder With {.Application = New Excel.Application}
+        Return ExcelAddInHost.AddInHost.ThisAddIn.Application
+    End Function
 
     <Fact>
     Public Sub StartOnTheHideTabAsksForTheWorkbooksAndStopsWhenCancelled()
@@ -29,5 +24,6 @@ Public Class HideSheetsTests
         ' The folder picker was shown and cancelled: the job leaves False and hides nothing.
         Assert.Equal("Boolean", TypeName(ExcelExport.AddinGlobals.SelectionCache))
         Assert.Equal(Excel.XlSheetVisibility.xlSheetVisible, CType(ws.Visible, Excel.XlSheetVisibility))
+        f.Dispose()
     End Sub
 End Class

@@ -69,7 +69,7 @@ Partial Public Class ToolboxForm44
         End Try
     End Sub
 
-    Private Sub HandleFileDrop(a As Object, b As DragEventArgs) Handles MyBase.DragEnter
+    Private Sub HandleFileDrop(a As Object, b As DragEventArgs) Handles Me.DragEnter
         Try
             If b.Data.GetDataPresent(DataFormats.FileDrop) Then
                 b.Effect = DragDropEffects.All
