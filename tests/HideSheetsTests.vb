@@ -25,5 +25,6 @@ Public Class HideSheetsTests
         Assert.Equal("Boolean", TypeName(ExcelExport.AddinGlobals.SelectionCache))
         Assert.Equal(Excel.XlSheetVisibility.xlSheetVisible, CType(ws.Visible, Excel.XlSheetVisibility))
         f.Dispose()
+        ws.Parent.Close(False)
     End Sub
 End Class
