@@ -14,7 +14,6 @@ Public Class HideSheetsTests
     <Fact>
     Public Sub StartOnTheHideTabAsksForTheWorkbooksAndStopsWhenCancelled()
         Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
-        ExcelExport.AddinGlobals.LastSheetName = "registered"   ' tests start behind the licence gate
         Dim f As New EXCEL必备工具箱.ToolboxForm4()
         f.Show()
         f.TabControl1.SelectedTab = f.T5
