@@ -1,7 +1,7 @@
 ' The ribbon's layout (the designer piece), in the VSTO designer's style: one tab, its groups, one control per
 ' handler (attached by the handler's Handles clause) and the controls other code reads.
 Namespace EXCEL必备工具箱
-Partial Class ExcelToolsRibbon
+Partial Public Class ExcelToolsRibbon
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase
 
     Private components As System.ComponentModel.IContainer
