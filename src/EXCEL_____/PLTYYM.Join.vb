@@ -45,5 +45,55 @@ Namespace EXCEL必备工具箱
         Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
         Friend WithEvents Label12 As System.Windows.Forms.Label
         Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+
+        ' SelectionResult: the result text OnExportClicked clears; no piece creates it.
+        Friend WithEvents SelectionResult As System.Windows.Forms.Label
+
+        ' The "search subfolders" box is Search_Subdir.
+        Private ReadOnly Property SearchSubdirCheck As System.Windows.Forms.CheckBox
+            Get
+                Return Search_Subdir
+            End Get
+        End Property
+
+        ' The footer font box is FontList.
+        Private Shared Function GetZtCombo(form As PLTYYM) As System.Windows.Forms.ComboBox
+            Return form.FontList
+        End Function
+
+        Private Sub 错误处理()
+            ExcelExport.AddinGlobals.ReportError()
+        End Sub
+
+        Private Sub InitializeSettings()
+            ExcelExport.AddinGlobals.ResetState()
+        End Sub
+
+        ' True while the footers are written: the options and list are locked and the progress bar shows.
+        Private Sub SetControlsEnabled(busy As Boolean)
+            GroupBox1.Enabled = Not busy
+            GroupBox2.Enabled = Not busy
+            Button1.Enabled = Not busy
+            ProgressBar1.Visible = busy
+        End Sub
+
+        ' Adds the given files to the list (folder, file name); a name the list already holds is skipped.
+        Private Sub shanchu(files() As String)
+            For Each f As String In files
+                If String.IsNullOrEmpty(f) Then Continue For
+                Dim name As String = IO.Path.GetFileName(f)
+                If ExistFileName(DataGrid.Rows.Cast(Of DataGridViewRow)().ToArray(), "Column2", name) Then Continue For
+                DataGrid.Rows.Add(IO.Path.GetDirectoryName(f), name)
+            Next
+        End Sub
+
+        ' Fills the list from a folder: the files matching the mask box (all files when empty),
+        ' subfolders too when "search subfolders" is checked.
+        Private Sub ProcessFolder(folder As String)
+            Dim mask As String = Trim(FileMask_Box.Text)
+            If mask = "" Then mask = "*.*"
+            Dim depth As IO.SearchOption = If(Search_Subdir.Checked, IO.SearchOption.AllDirectories, IO.SearchOption.TopDirectoryOnly)
+            shanchu(IO.Directory.GetFiles(folder, mask, depth))
+        End Sub
     End Class
 End Namespace
