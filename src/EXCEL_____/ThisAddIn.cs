@@ -375,7 +375,7 @@ namespace EXCEL必备工具箱
             }
         }
 
-        internal Excel.Application Application
+        public Excel.Application Application
         {
             get
             {

@@ -153,9 +153,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Width As Double = 1024
         Public Property Height As Double = 768
 
+        ' The user's XLSTART folder, where Excel opens every workbook at start.
         Public ReadOnly Property StartupPath As String
             Get
-                Return AppDomain.CurrentDomain.BaseDirectory
+                Return Global.System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Microsoft", "Excel", "XLSTART")
             End Get
         End Property
 
@@ -403,8 +404,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ' Office core CommandBars; typed Object until the Office core stand-in gives the type.
-        Public Property CommandBars As Object
+        Public ReadOnly Property CommandBars As New Microsoft.Office.Core.CommandBars
 
         ' Office core FileDialog(MsoFileDialogType); typed Object until the Office core stand-in gives the type.
         Public ReadOnly Property FileDialog(fileDialogType As Object) As Object

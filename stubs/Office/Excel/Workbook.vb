@@ -482,10 +482,15 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Caption As Object
+        Private _caption As Object
+        ' The window's title: the workbook's name until one is set.
+        Public Property Caption As Object
             Get
-                Return Book.Name
+                Return If(_caption, Book.Name)
             End Get
+            Set(value As Object)
+                _caption = value
+            End Set
         End Property
 
         Public ReadOnly Property Hwnd As Integer

@@ -3,7 +3,7 @@ Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.VisualBasic.CompilerServices
 
 Namespace ExcelExport
-    Partial Module ExcelExporter
+    Partial Module AddinGlobals
         Public Sub 导出表格()
             Dim 原计算方式 As Integer
             Dim 保留公式 As Boolean
