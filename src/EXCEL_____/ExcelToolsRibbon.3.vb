@@ -7,7 +7,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ExcelToolsRibbon
     Inherits RibbonBase
 
-    Private Sub ReadSenderTag(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ReadSenderTag(sender As Object, e As RibbonControlEventArgs) Handles Button16.Click
         ' GetKeyState is negative while the key is held; 17 is Ctrl, so Ctrl+click opens
         ' OutputForm with this button's Tag.
         If WorkbookUtilities.GetKeyState(17) < 0 Then
@@ -17,7 +17,7 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub ApplyMergedAreaFormulas(sender As Object, e As RibbonControlEventArgs)
+    Private Sub ApplyMergedAreaFormulas(sender As Object, e As RibbonControlEventArgs) Handles Button2.Click
         If WorkbookUtilities.GetKeyState(17) < 0 Then
             Dim frm As New OutputForm : frm.Tag = sender.Tag : frm.Show() : Exit Sub
         End If
@@ -49,7 +49,7 @@ Partial Public Class ExcelToolsRibbon
             If UBound(ar) = 1 Then MsgBox(文本_无重复, 0 + 64, "提示") : Exit Sub
             For xxx = 1 To UBound(ar) - 1
                 delRng = xlApp.Range(ar(xxx))
-                a = delRng.Cells(1).NumberFormatLocal
+                a = delRng.Cells(1).Formula
                 fmt = delRng.NumberFormatLocal
                 delRng.NumberFormatLocal = "@"
                 delRng.UnMerge()
