@@ -1,0 +1,61 @@
+Imports System.Windows.Forms
+Imports Microsoft.Office.Core
+Imports Microsoft.Office.Tools
+Imports Excel = Microsoft.Office.Interop.Excel
+
+' ThisAddIn's jobs. Each test runs in its own application domain, as a new Excel process would: a new
+' stand-in Excel with a workbook, and the add-in started from AddIn.dll as the host example starts it.
+Public Class AddInTests
+    Private Shared Sub InNewExcel(body As CrossAppDomainDelegate)
+        Dim domain = AppDomain.CreateDomain("Excel", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            domain.DoCallBack(body)
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Sub
+
+    Private Shared Function StartExcel() As Excel.Worksheet
+        Dim app As New Excel.Application
+        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        AddInLoader.Start(app, IO.Path.GetDirectoryName(GetType(AddInTests).Assembly.Location))
+        Return ws
+    End Function
+
+    ' The add-in's menu buttons, in the order ThisAddIn adds them: undo, export data, hide sheets, help,
+    ' export table. The first is the globals' undo button.
+    Private Shared Function MenuButton(index As Integer) As CommandBarButton
+        Return CType(ExcelExport.AddinGlobals.MenuCTCX.Parent.Controls(index), CommandBarButton)
+    End Function
+
+    Private Class CountingPane
+        Inherits EXCEL必备工具箱.MyTaskPane
+        Public Count As Integer
+        Public Overrides Sub Refresh()
+            Count += 1
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub MenuHelpButtonOpensTheHelpWindow()
+        InNewExcel(AddressOf MenuHelp)
+    End Sub
+    Private Shared Sub MenuHelp()
+        StartExcel()
+        MenuButton(4).Execute()
+        Assert.Single(Application.OpenForms.OfType(Of EXCEL必备工具箱.ToolboxForm2)())
+    End Sub
+
+    <Fact>
+    Public Sub SheetActivationRefreshesTheNavigationPane()
+        InNewExcel(AddressOf SheetActivation)
+    End Sub
+    Private Shared Sub SheetActivation()
+        Dim ws = StartExcel()
+        ws.Parent.Worksheets.Add()
+        Dim pane As New CountingPane
+        ScriptHost.ScriptEngine.CurrentPane = pane
+        ws.Activate()
+        Assert.Equal(1, pane.Count)
+    End Sub
+End Class
