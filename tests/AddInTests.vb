@@ -58,4 +58,22 @@ Public Class AddInTests
         ws.Activate()
         Assert.Equal(1, pane.Count)
     End Sub
+
+    <Fact>
+    Public Sub CrosshairToggleMarksTheActiveCellsRowAndColumnWhileOn()
+        InNewExcel(AddressOf Crosshair)
+    End Sub
+    Private Shared Sub Crosshair()
+        Dim ws = StartExcel()
+        Dim ribbon As EXCEL必备工具箱.ExcelToolsRibbon = AddInLoader.Ribbons.OfType(Of EXCEL必备工具箱.ExcelToolsRibbon)().Single()
+        ws.Range("E7:F9").Select()
+        ribbon.FZKCH.PerformClick()
+        Assert.Equal({7, 5}, {EXCEL必备工具箱.KCH.K_Row, EXCEL必备工具箱.KCH.K_Column})
+        ws.Range("B12").Select()
+        Assert.Equal({12, 2}, {EXCEL必备工具箱.KCH.K_Row, EXCEL必备工具箱.KCH.K_Column})
+        ribbon.FZKCH.PerformClick()
+        ws.Range("C3").Select()
+        Assert.False(EXCEL必备工具箱.KCH.K_IsStart)
+        Assert.Equal({0, 0}, {EXCEL必备工具箱.KCH.K_Row, EXCEL必备工具箱.KCH.K_Column})
+    End Sub
 End Class
