@@ -1,7 +1,8 @@
 Namespace ExcelExport
     ' The help window (ShowHelp) and the registered-name loader (RefreshLastSheetName) under the
     ' names further forms call them by. ToolboxForm13 and ToolboxForm11 call ApplySettings(Me) and
-    ' ShowMainForm(Me) from their tabs' help buttons (each tab pairs one with a close button);
+    ' ShowMainForm(Me), ToolboxForm23 ApplyOption(Me), from their tabs' help buttons (each tab
+    ' pairs one with a close button);
     ' ToolboxForm13's licence gate calls ZCRoleChangeModule and ToolboxForm19's ResetSession
     ' where the other gates call RefreshLastSheetName.
     Partial Module AddinGlobals
@@ -10,6 +11,10 @@ Namespace ExcelExport
         End Sub
         Public Sub ShowMainForm(ByVal F As Form)
             ShowHelp(F)
+        End Sub
+        ' ToolboxForm23's help buttons hand the form as Object.
+        Public Sub ApplyOption(ByVal F As Object)
+            ShowHelp(CType(F, Form))
         End Sub
         Public Sub ZCRoleChangeModule()
             RefreshLastSheetName()
