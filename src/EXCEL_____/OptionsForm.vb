@@ -16,7 +16,8 @@ Partial Public Class OptionsForm
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Button1.Click, AddressOf Button1_Click
+        ' AddHandler Button1.Click, AddressOf Button1_Click -- the run handler is lost (no file holds
+        ' Button1_Click), so Button1 stays unattached.
     End Sub
 
     Private ownerToolbox As ToolboxForm19

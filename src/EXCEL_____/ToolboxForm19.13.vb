@@ -75,58 +75,6 @@ Partial Public Class ToolboxForm19
         BB.Shape.Visible = CType(bz, Microsoft.Office.Core.MsoTriState)
     End Sub
 
-    Private Sub OpenOptionsDialog2(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' A negative key state means Ctrl is held, which opens the help window instead of the
-        ' options dialog.
-        If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
-            ' The caption is read late-bound from a property of sender named by resource 107170,
-            ' so every control wired to this handler must have that property.
-            helpForm.Text = CStr(CallByName(sender, CStr(GetResourceString(107170)), CallType.Get))
-            helpForm.Show()
-        Else
-            Try
-                ' The new dialog takes over this form's current choices before this form is hidden
-                ' and hands itself to the dialog.
-                Dim dialog As New OptionsDialog
-                dialog.Text = CStr(CallByName(sender, CStr(GetResourceString(107170)), CallType.Get))
-                GetTimezoneOptionOne(dialog).Checked = GetFormatOptionOne(Me).Checked
-                dialog.FW2.Checked = SheetScopeOption.Checked
-                GetTimezoneOptionThree(dialog).Checked = GetFormatOptionThree(Me).Checked
-                GetTimezoneClosingFlag(dialog).Checked = GetNotClosingCheckBox(Me).Checked
-                Me.Hide()
-                dialog.Instance(Me)
-                Validation.ExcelHelper.RestoreFormState(dialog)
-            Catch ex As Exception
-                ' Any failure while building or showing the dialog is reported rather than thrown
-                ' back to the event.
-                ExcelExport.AddinGlobals.ReportError()
-            End Try
-        End If
-    End Sub
-
-    Private Sub OpenAlternateDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
-            helpForm.Text = CStr(CallByName(sender, CStr(GetResourceString(107170)), CallType.Get))
-            helpForm.Show()
-        Else
-            Try
-                Dim PX As New DuplexOptionsForm
-                PX.Text = CStr(CallByName(sender, CStr(GetResourceString(107170)), CallType.Get))
-                PX.FW1.Checked = FirstRadioButton.Checked
-                GetDuplexOptionTwo(PX).Checked = GetFormatOptionTwo(Me).Checked
-                GetDuplexOptionThree(PX).Checked = WorkbookScopeOption.Checked
-                GetDuplexClosingFlag(PX).Checked = GetNotClosingCheckBox(Me).Checked
-                Me.Hide()
-                PX.Instance(Me)
-                Validation.ExcelHelper.RestoreFormState(PX)
-            Catch ex As Exception
-                ExcelExport.AddinGlobals.ReportError()
-            End Try
-        End If
-    End Sub
-
     Public Sub HyperLinksXD(ByVal R As Excel.Range)
         Dim H As String, IC%
         If R.Hyperlinks.Count <> 0 Then

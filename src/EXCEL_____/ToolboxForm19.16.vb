@@ -148,33 +148,6 @@ Partial Public Class ToolboxForm19
         End Try
     End Sub
 
-    Private Sub FormLoad(sender As Object, e As EventArgs)
-
-        If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2()
-            helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
-            helpForm.Show()
-            Exit Sub
-        End If
-
-        Try
-            Dim optionsDialog As New OptionsDialog2()
-            optionsDialog.Tag = CallByName(sender, CStr(GetResourceString(107170)), CallType.Get)
-            GetTzpzztOptionOne(optionsDialog).Checked = FirstRadioButton.Checked
-            GetTzpzztOptionTwo(optionsDialog).Checked = GetFormatOptionTwo(Me).Checked
-            optionsDialog.FW3.Checked = WorkbookScopeOption.Checked
-            GetTzpzztClosingFlag(optionsDialog).Checked = GetNotClosingCheckBox(Me).Checked
-            ' This form is hidden while the options dialog takes over, and that dialog receives
-            ' this form's scope and closing choices.
-            Me.Hide()
-            optionsDialog.Instance(Me)
-            Validation.ExcelHelper.RestoreFormState(optionsDialog)
-
-        Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
-        End Try
-    End Sub
-
 End Class
 
 End Namespace

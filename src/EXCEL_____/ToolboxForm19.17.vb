@@ -4,32 +4,6 @@ Namespace EXCEL必备工具箱
     Partial Public Class ToolboxForm19
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnOpenDialogClick(ByVal BtnSend As Object, ByVal e As System.EventArgs)
-            ' GetKeyState(17) is negative while Ctrl is held down, so a Ctrl+click opens the help
-            ' window instead of the options dialog.
-            If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-                Dim HelpFm As New ToolboxForm2
-                HelpFm.Text = CStr(CallByName(BtnSend, ResourceStrings.StringTable.GetString(107170), CallType.Get))
-                HelpFm.Show()
-                Exit Sub
-            End If
-            Try
-                Dim Fm As New OptionsForm2
-                Fm.Text = CStr(CallByName(BtnSend, ResourceStrings.StringTable.GetString(107170), CallType.Get))
-                ' The options dialog starts with the same scope and keep-open choices as this
-                ' form.
-                Fm.FW1.Checked = FirstRadioButton.Checked
-                Fm.FW2.Checked = SheetScopeOption.Checked
-                Fm.FW3.Checked = WorkbookScopeOption.Checked
-                Fm.chk_PLnotClosing.Checked = chk_PLnotClosing.Checked
-                Me.Hide()
-                Fm.Instance(Me)
-                Validation.ExcelHelper.RestoreFormState(Fm)
-            Catch ex As Exception
-                ExcelExport.AddinGlobals.ReleaseResources()
-            End Try
-        End Sub
-
         Private Sub ApplySelectionChanges(ByVal i As Object, ByVal e As System.EventArgs)
             Dim c As Excel.Range
             Dim applx As Excel.Application

@@ -8,54 +8,6 @@ Namespace EXCEL必备工具箱
 Partial Public Class ToolboxForm19
     Inherits System.Windows.Forms.Form
 
-	Private Sub OnOpenHelpClick(sender As Object, e As EventArgs)
-		' A negative GetKeyState for key 17 means Ctrl is held, so the help window opens instead
-		' of the feature.
-		If AddinGlobals.GetKeyState(17) < 0 Then
-			Dim helpForm As New ToolboxForm2
-			helpForm.Tag = CallByName(sender, "", CallType.Get)
-			helpForm.Show()
-			Exit Sub
-		End If
-		Try
-			If AddinGlobals.IsDocked Then
-				MsgBox("", MsgBoxStyle.Information, "")
-				Exit Sub
-			End If
-			Dim F As New ExportOptionsForm
-			F.Tag = CallByName(sender, "", CallType.Get)
-			F.FW1.Checked = Me.FirstRadioButton.Checked
-			F.FW2.Checked = Me.SheetScopeOption.Checked
-			F.FW3.Checked = Me.WorkbookScopeOption.Checked
-			F.chk_PLnotClosing.Checked = Me.chk_PLnotClosing.Checked
-			' The dialog gets this form through Instance, so it is hidden rather than closed.
-			Me.Hide()
-			F.Instance(Me)
-			ExcelHelper.RestoreFormState(F)
-		Catch ex As Exception
-			' Any failure is otherwise swallowed after AddinGlobals.RestoreExcelState.
-			AddinGlobals.RestoreExcelState()
-		End Try
-	End Sub
-
-	Private Sub OnPasteOptionsClick(sender As Object, e As EventArgs)
-		If AddinGlobals.GetKeyState(17) < 0 Then
-			Dim helpForm As New ToolboxForm2
-			helpForm.Tag = CallByName(sender, "", CallType.Get)
-			helpForm.Show()
-			Exit Sub
-		End If
-		Dim F As New ScwbyygsOptionsForm
-		F.Tag = CallByName(sender, "", CallType.Get)
-		F.FW1.Checked = Me.FirstRadioButton.Checked
-		F.FW2.Checked = Me.SheetScopeOption.Checked
-		F.FW3.Checked = Me.WorkbookScopeOption.Checked
-		F.chk_PLnotClosing.Checked = Me.chk_PLnotClosing.Checked
-		Me.Hide()
-		F.Instance(Me)
-		ExcelHelper.RestoreFormState(F)
-	End Sub
-
 	Private Sub OnCountUsedCellsClick(sender As Object, e As EventArgs)
 		Dim workbook As Excel.Workbook
 		Dim target As Excel.Range

@@ -4,56 +4,6 @@ Namespace EXCEL必备工具箱
 Partial Public Class ToolboxForm19
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFillClick(sender As Object, e As EventArgs)
-        ' GetKeyState(17) reads the Ctrl key. A negative value means it is held down, so a plain
-        ' click opens the option dialog and a Ctrl-click shows this button's help window.
-        If ExcelExport.AddinGlobals.GetKeyState(17) >= 0 Then
-            Try
-                Dim frm As New PLpicComment
-                ' The caption comes from a sender property named by a resource string and read
-                ' through late binding, so any control type can be the sender.
-                frm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
-                ' Passes this form's scope choice and keep-open setting on to the child dialog.
-                frm.FW1.Checked = FirstRadioButton.Checked
-                frm.FW2.Checked = SheetScopeOption.Checked
-                frm.FW3.Checked = WorkbookScopeOption.Checked
-                frm.chk_PLnotClosing.Checked = chk_PLnotClosing.Checked
-                Me.Hide()
-                frm.Instance(Me)
-                Validation.ExcelHelper.RestoreFormState(frm)
-            Catch ex As Exception
-                ' A failure is swallowed here after the global Excel references are cleared.
-                ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
-            End Try
-        Else
-            Dim helpForm As New ToolboxForm2
-            helpForm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
-            helpForm.Show()
-        End If
-    End Sub
-
-    Private Sub OnFillRowsClick(sender As Object, e As EventArgs)
-        If ExcelExport.AddinGlobals.GetKeyState(17) >= 0 Then
-            Try
-                Dim frm As New FillRowsForm
-                frm.FW1.Checked = FirstRadioButton.Checked
-                frm.FW2.Checked = SheetScopeOption.Checked
-                frm.FW3.Checked = WorkbookScopeOption.Checked
-                frm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
-                frm.chk_PLnotClosing.Checked = chk_PLnotClosing.Checked
-                Me.Hide()
-                frm.Instance(Me)
-                Validation.ExcelHelper.RestoreFormState(frm)
-            Catch ex As Exception
-                ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
-            End Try
-        Else
-            Dim helpForm As New ToolboxForm2
-            helpForm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
-            helpForm.Show()
-        End If
-    End Sub
-
     Private Sub OnFillColumnsClick(sender As Object, e As EventArgs)
         If ExcelExport.AddinGlobals.GetKeyState(17) >= 0 Then
             Try

@@ -4,7 +4,7 @@ Partial Class ToolboxForm21
 
     Private components As System.ComponentModel.IContainer
     Private WithEvents FoldR2 As System.Windows.Forms.RadioButton
-    Private WithEvents chk_PLnotClosing As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_PLnotClosing As System.Windows.Forms.CheckBox
     Private WithEvents Check1 As System.Windows.Forms.CheckBox
     Private WithEvents Check2 As System.Windows.Forms.CheckBox
     Private WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar

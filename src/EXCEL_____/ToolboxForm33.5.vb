@@ -7,7 +7,7 @@ Namespace EXCEL必备工具箱
         ''' kind. Callers must not rely on flag when text is empty, because flag is then left as the
         ''' caller passed it.
         ''' </summary>
-        Private Function ReadWorkbookValue(ByVal text As String, ByRef flag As Boolean) As String
+        Friend Shared Function ReadWorkbookValue(ByVal text As String, ByRef flag As Boolean) As String
             Dim result As String = ""
             Try
                 ' Empty input returns "0" at once, so it never reaches the lookup or the fallback

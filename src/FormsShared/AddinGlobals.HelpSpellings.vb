@@ -34,4 +34,11 @@ Namespace ExcelExport
             RefreshLastSheetName()
         End Sub
     End Module
+
+    Partial Class ErrorReporter
+        ' OptionsForm's help button, as its sibling sub-dialogs call ShowHelp.
+        Public Shared Sub ProcessOptionsForm(ByVal F As Form)
+            AddinGlobals.ShowHelp(F)
+        End Sub
+    End Class
 End Namespace
