@@ -54,17 +54,6 @@ Public Class ExcelToolsRibbon
 
     End Sub
 
-    Private Sub OpenGridForm(sender As Object, e As RibbonControlEventArgs) Handles Button9.Click
-        If GetKeyState(17) < 0 Then
-            Dim baoxiao7 As New OutputForm
-            baoxiao7.Tag = sender.Tag
-            baoxiao7.Show()
-        Else
-            Dim liucai As New GridForm()
-            liucai.Show()
-        End If
-    End Sub
-
     Private Sub CreateFormattedSheet(sender As Object, e As RibbonControlEventArgs) Handles Button1.Click
         If GetKeyState(17) < 0 Then
             Dim sheetForm As New OutputForm
@@ -163,19 +152,6 @@ Public Class ExcelToolsRibbon
 
     End Sub
 
-    Private Sub ShowRzDialog(sender As Object, e As RibbonControlEventArgs) Handles Button12.Click
-        If GetKeyState(17) < 0 Then
-            Dim go As New OutputForm
-            go.Tag = sender.Tag
-            go.Show()
-        Else
-            Dim biaoqian As New RzDialog()
-            biaoqian.Show()
-        End If
-
-
-    End Sub
-
     Private Sub ShowCzDialog(sender As Object, e As RibbonControlEventArgs) Handles Button13.Click
         If GetKeyState(17) < 0 Then
             Dim taici0 As New OutputForm
@@ -196,18 +172,6 @@ Public Class ExcelToolsRibbon
             Dim hecai As New LxPanel()
             hecai.Show()
         End If
-    End Sub
-
-    Private Sub ShowYyhDialog(sender As Object, e As RibbonControlEventArgs) Handles Button15.Click
-        If GetKeyState(17) < 0 Then
-            Dim zitichaifen As New OutputForm
-            zitichaifen.Tag = sender.Tag
-            zitichaifen.Show()
-        Else
-            Dim shuju As New YyhDialog
-            shuju.Show()
-        End If
-
     End Sub
 
 End Class

@@ -7,16 +7,6 @@ Namespace EXCEL必备工具箱
 Partial Public Class ExcelToolsRibbon
     Inherits RibbonBase
 
-    Private Sub ReadSenderTag(sender As Object, e As RibbonControlEventArgs) Handles Button16.Click
-        ' GetKeyState is negative while the key is held; 17 is Ctrl, so Ctrl+click opens
-        ' OutputForm with this button's Tag.
-        If WorkbookUtilities.GetKeyState(17) < 0 Then
-            Dim frm As New OutputForm : frm.Tag = sender.Tag : frm.Show()
-        Else
-            Dim holder As New TagHolder : holder.Show()
-        End If
-    End Sub
-
     Private Sub ApplyMergedAreaFormulas(sender As Object, e As RibbonControlEventArgs) Handles Button2.Click
         If WorkbookUtilities.GetKeyState(17) < 0 Then
             Dim frm As New OutputForm : frm.Tag = sender.Tag : frm.Show() : Exit Sub

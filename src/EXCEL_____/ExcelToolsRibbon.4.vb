@@ -153,52 +153,6 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub OpenMainDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button17.Click
-            Dim o As MainDialog
-            Dim x As OutputForm
-            If WorkbookUtilities.GetKeyState(17) >= 0 Then
-                o = New MainDialog
-                o.Text = StringResources.GetString(6154)
-                o.Show()
-            Else
-                x = New OutputForm
-                x.Tag = CallByName(e, StringResources.GetString(16960), CallType.Get)
-                x.ShowDialog()
-            End If
-        End Sub
-
-        Private Sub OpenTagDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button18.Click
-            Dim o As MainDialog
-            Dim x As OutputForm
-            If WorkbookUtilities.GetKeyState(17) >= 0 Then
-                o = New MainDialog
-                o.Text = StringResources.GetString(6192)
-                ' Unlike the other commands, this dialog opens modally and the help form opens
-                ' modelessly.
-                o.ShowDialog()
-            Else
-                x = New OutputForm
-                x.Tag = CallByName(e, StringResources.GetString(16960), CallType.Get)
-                x.Show()
-            End If
-        End Sub
-
-        Private Sub ShowDialogAndEnable(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button19.Click
-            Dim o As MainDialog
-            Dim x As OutputForm
-            If WorkbookUtilities.GetKeyState(17) >= 0 Then
-                o = New MainDialog
-                o.Text = StringResources.GetString(6256)
-                ' The checkbox is preset before the form is shown, so it opens already ticked.
-                o.CheckBox1.Checked = True
-                o.Show()
-            Else
-                x = New OutputForm
-                x.Tag = CallByName(e, StringResources.GetString(16960), CallType.Get)
-                x.ShowDialog()
-            End If
-        End Sub
-
         Private Sub OpenProgressDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button20.Click
             Dim x As OutputForm
             If WorkbookUtilities.GetKeyState(17) >= 0 Then

@@ -7,19 +7,6 @@ Partial Public Class ExcelToolsRibbon
 
 #Region "窗体启动"
 
-    Private Sub OpenSettingsPanel(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button28.Click
-        ' A negative key state means Ctrl is held. In that case the button's Tag goes to
-        ' OutputForm so it can show that button's help text instead of running the tool.
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            Dim FM As New SettingsForm
-            FM.Show()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
     Private Sub CleanSelectionText(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button5.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim rng As Excel.Range
@@ -92,36 +79,6 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub RefreshTagOnClick(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button29.Click
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            RunRefreshTool()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
-    Private Sub ApplyControlTag(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button30.Click
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            RunApplyTool()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
-    Private Sub UpdateToolTag(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button31.Click
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            RunUpdateTool()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
     Private Sub ShowPrimaryWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button41.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New AboutForm
@@ -155,59 +112,9 @@ Partial Public Class ExcelToolsRibbon
         End If
     End Sub
 
-    Private Sub OpenLogWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button34.Click
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            Dim FM As New LogForm
-            FM.Show()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
     Private Sub OpenReportWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button35.Click
         If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
             Dim FM As New ReportForm
-            FM.Show()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
-    Private Sub OpenConvertWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button36.Click
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            Dim FM As New FormatForm
-            FM.Show()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
-    Private Sub ToggleButtonLabel(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles rbQYYC.Click
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            ' The label is set from the new checked state before the form opens.
-            If rbQYYC.Checked Then
-                rbQYYC.Label = ResourceStrings.StringResources.GetString(18782)
-            Else
-                rbQYYC.Label = ResourceStrings.StringResources.GetString(7818)
-            End If
-            Dim FM As New ConvertForm
-            FM.Show()
-        Else
-            Dim OutFM As New OutputForm
-            OutFM.Tag = sender.Tag
-            OutFM.Show()
-        End If
-    End Sub
-
-    Private Sub OpenPreviewWindow(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button37.Click
-        If AddInContext.WorkbookUtilities.GetKeyState(17) >= 0 Then
-            Dim FM As New PreviewForm
             FM.Show()
         Else
             Dim OutFM As New OutputForm

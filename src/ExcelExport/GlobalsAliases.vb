@@ -362,6 +362,9 @@ Namespace ExcelExport
         Public Shared Function GetKeyState(ByVal nVirtKey As Integer) As Short
             Return AddinGlobals.GetKeyState(nVirtKey)
         End Function
+        Public Shared Function ResolveRange(ByVal rng As Excel.Range, ByVal valueTypes As Integer) As Excel.Range
+            Return Validation.ExcelHelper.LimitToUsedRange(rng, valueTypes)
+        End Function
     End Class
 
 End Namespace
