@@ -10,18 +10,18 @@ Partial Public Class ToolboxForm3
 
 #Region "属性、方法"
 	'生成窗体实例
-	Public Function Instance(RB1 As ExcelToolsRibbon) As Object
+	Friend Function Instance(RB1 As ExcelToolsRibbon) As Object
 		_boundHost = RB1
 	End Function
 #End Region
 #Region "全局变量"
 	  '公共部分
 	Private _boundHost As ExcelToolsRibbon
-	Private _isBusy As Boolean
+	Private _isBusy As Boolean = True
 #End Region
 
 	'加载
-	Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+	Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
 		Try
 			EventBinder2.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), EventBinder2.Slot)
 			' Protected-view documents are not in the Workbooks collection, so the active one is
