@@ -149,8 +149,8 @@ Partial Public Class BlankRowForm
                         ' The address is taken before Insert shifts the data down, so afterwards
                         ' it names the newly inserted blank rows, which is what the undo record
                         ' needs.
-                        ExcelSheetExporter.Jobs(1).Headers(idx) = rowsRange.Address(False, , Excel.XlReferenceStyle.xlA1)
-                        rowsRange.Insert(Excel.XlDirection.xlDown)
+                        ExcelSheetExporter.Jobs(1).Headers(idx) = rowsRange.Address(False, , Microsoft.Office.Interop.Excel.XlReferenceStyle.xlA1)
+                        rowsRange.Insert(Microsoft.Office.Interop.Excel.XlDirection.xlDown)
                         ' Row heights outside the range 0 to 409 points are not applied, and the
                         ' inserted rows keep the sheet's default height.
                         If heightValue > 0 And heightValue < 409 Then
