@@ -24,6 +24,10 @@ Namespace ResourceStrings
             Return ExcelExport.AddinGlobals.ReadSetting(key)
         End Function
 
+        Public Function LookupValue(ByVal key As String) As Object
+            Return ExcelExport.AddinGlobals.ReadSetting(key)
+        End Function
+
         Public Function GetStringValue(ByVal path As String) As Object
             Return ExcelExport.AddinGlobals.GetParentPath(path)
         End Function
