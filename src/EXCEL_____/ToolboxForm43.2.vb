@@ -4,7 +4,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ToolboxForm43
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnTabDrawItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub OnTabDrawItem(sender As Object, e As DrawItemEventArgs) Handles TabControl1.DrawItem
         ExcelExport.AddinGlobals.DrawTabHeader(Me, TabControl1, e)
     End Sub
 
@@ -22,7 +22,7 @@ Partial Public Class ToolboxForm43
             End With
             ' The setting key is the looked-up prefix plus the option's caption, so changing a
             ' checkbox's text changes which setting it maps to.
-            ShowInfoMessage(CStr(LookupText(577968) & XM.text), CStr(LookupText(10170)))
+            ExcelExport.AddinGlobals.SaveSetting(CStr(LookupText(577968) & XM.text), CStr(LookupText(10170)))
         Else
             With RBitem
                 .enabled = True
@@ -31,27 +31,27 @@ Partial Public Class ToolboxForm43
         End If
     End Sub
 
-    Private Sub OnPrimaryButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnPrimaryButtonClick(sender As Object, e As EventArgs) Handles CheckBox1.Click
         YCribbon(sender, _hostContext.DayLight)
     End Sub
 
-    Private Sub OnSecondaryButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnSecondaryButtonClick(sender As Object, e As EventArgs) Handles CheckBox2.Click
         YCribbon(sender, _hostContext.Tab1)
     End Sub
 
-    Private Sub OnBgGroupClick(sender As Object, e As EventArgs)
+    Private Sub OnBgGroupClick(sender As Object, e As EventArgs) Handles CheckBox6.Click
         YCribbon(sender, _hostContext.grpBG)
     End Sub
 
-    Private Sub OnPlGroupClick(sender As Object, e As EventArgs)
+    Private Sub OnPlGroupClick(sender As Object, e As EventArgs) Handles CheckBox7.Click
         YCribbon(sender, _hostContext.GrpPL)
     End Sub
 
-    Private Sub OnClGroupClick(sender As Object, e As EventArgs)
+    Private Sub OnClGroupClick(sender As Object, e As EventArgs) Handles CheckBox9.Click
         YCribbon(sender, _hostContext.grpCLGJ)
     End Sub
 
-    Private Sub OnCheckToggleClick(sender As Object, e As EventArgs)
+    Private Sub OnCheckToggleClick(sender As Object, e As EventArgs) Handles CheckBox10.Click
         ' YCribbon runs first; OtherOptionsGroup then follows CheckBox10 and is usable only while
         ' that box is unticked.
         YCribbon(sender, _hostContext.GRP_HUI)
@@ -62,47 +62,47 @@ Partial Public Class ToolboxForm43
         End If
     End Sub
 
-    Private Sub OnRgGroupClick(sender As Object, e As EventArgs)
+    Private Sub OnRgGroupClick(sender As Object, e As EventArgs) Handles CheckBox12.Click
         YCribbon(sender, _hostContext.grpRG)
     End Sub
 
-    Private Sub OnCloseRequested(sender As Object, e As EventArgs)
+    Private Sub OnCloseRequested(sender As Object, e As EventArgs) Handles Button2.Click
         Me.Close()
     End Sub
 
-    Private Sub OnDhClick(sender As Object, e As EventArgs)
+    Private Sub OnDhClick(sender As Object, e As EventArgs) Handles CheckBox3.Click
         YCribbon(sender, _hostContext.DH)
     End Sub
 
-    Private Sub OnYjClick(sender As Object, e As EventArgs)
+    Private Sub OnYjClick(sender As Object, e As EventArgs) Handles CheckBox5.Click
         YCribbon(sender, _hostContext.YJ)
     End Sub
 
-    Private Sub OnFzkchClick(sender As Object, e As EventArgs)
+    Private Sub OnFzkchClick(sender As Object, e As EventArgs) Handles CheckBox11.Click
         YCribbon(sender, _hostContext.FZKCH)
     End Sub
 
-    Private Sub OnHbdClick(sender As Object, e As EventArgs)
+    Private Sub OnHbdClick(sender As Object, e As EventArgs) Handles CheckBox13.Click
         YCribbon(sender, _hostContext.HBD)
     End Sub
 
-    Private Sub OnZxbzClick(sender As Object, e As EventArgs)
+    Private Sub OnZxbzClick(sender As Object, e As EventArgs) Handles CheckBox14.Click
         YCribbon(sender, _hostContext.ZXBZ)
     End Sub
 
-    Private Sub OnPjClick(sender As Object, e As EventArgs)
+    Private Sub OnPjClick(sender As Object, e As EventArgs) Handles CheckBox15.Click
         YCribbon(sender, _hostContext.PJ)
     End Sub
 
-    Private Sub OnMbClick(sender As Object, e As EventArgs)
+    Private Sub OnMbClick(sender As Object, e As EventArgs) Handles CheckBox8.Click
         YCribbon(sender, _hostContext.MB)
     End Sub
 
-    Private Sub OnGalleryClick(sender As Object, e As EventArgs)
+    Private Sub OnGalleryClick(sender As Object, e As EventArgs) Handles CheckBox4.Click
         YCribbon(sender, _hostContext.ZWZS)
     End Sub
 
-    Private Sub ClearCheckStates(sender As Object, e As EventArgs)
+    Private Sub ClearCheckStates(sender As Object, e As EventArgs) Handles ActionButton1.Click
         ' Only controls placed directly on the form are visited; checkboxes inside group boxes or
         ' tab pages are not ticked.
         For Each control As Object In Me.Controls
@@ -112,7 +112,7 @@ Partial Public Class ToolboxForm43
         Next
     End Sub
 
-    Private Sub OnExitClick(sender As Object, e As EventArgs)
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles ZCHE.Click
         ' The question is asked only when LastSheetName is non-empty; answering No leaves this
         ' window open and shows no form.
         If ExcelExport.AddinGlobals.LastSheetName <> "" Then
@@ -126,7 +126,7 @@ Partial Public Class ToolboxForm43
         Me.Close()
     End Sub
 
-    Private Sub OnCheckBoxValidate(sender As Object, e As EventArgs)
+    Private Sub OnCheckBoxValidate(sender As Object, e As EventArgs) Handles CheckBox16.Click
         If CheckBox16.Checked Then
             ExcelExport.AddinGlobals.SaveSetting(CStr(LookupText(626172)), CStr(LookupText(10170)))
         Else
@@ -161,7 +161,7 @@ Partial Public Class ToolboxForm43
         Next
     End Sub
 
-    Private Sub CallBackRibbonButtonClick(sender As Object, e As EventArgs)
+    Private Sub CallBackRibbonButtonClick(sender As Object, e As EventArgs) Handles DataButton.Click
         RefreshGalleries()
     End Sub
 

@@ -2,7 +2,7 @@ Namespace EXCEL必备工具箱
     Partial Class ToolboxForm43
         Inherits System.Windows.Forms.Form
 
-        Private Sub ApplyButtonClick(sender As Object, e As EventArgs)
+        Private Sub ApplyButtonClick(sender As Object, e As EventArgs) Handles Button11.Click
             Try
                 If FontCombo.SelectedIndex = 0 Then
                     Dim m As String = ShortcutCombo.Text
@@ -26,10 +26,10 @@ Namespace EXCEL必备工具箱
             End Try
         End Sub
 
-        Private Sub OnNoOpClick(sender As Object, e As EventArgs)
+        Private Sub OnNoOpClick(sender As Object, e As EventArgs) Handles Button5.Click
         End Sub
 
-        Private Sub ConfirmClose(sender As Object, e As EventArgs)
+        Private Sub ConfirmClose(sender As Object, e As EventArgs) Handles chk_notClosing.CheckedChanged
             Try
                 ' While _isClosing is set, the keep-open choice is neither applied nor saved.
                 If Not _isClosing Then

@@ -14,7 +14,7 @@ Partial Public Class ToolboxForm43
     End Function
 
     'Window关闭时
-    Private Overloads Sub OnFormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Overloads Sub OnFormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Saves the selected tab index as text so the dialog can reopen on the same tab. The value
         ' is "-1" when no tab is selected.
         ExcelExport.AddinGlobals.SaveSetting("", TabControl1.SelectedIndex.ToString())
