@@ -16,7 +16,7 @@ Partial Public Class ToolboxForm43
     Public Sub YCribbon(XM As Object, RBitem As Object)
         ' XM must expose checked and text, and RBitem must expose enabled; both are late-bound, so
         ' a mismatch fails only at run time.
-        If XM.checked = CheckState.Checked Then
+        If XM.CheckState = CheckState.Checked Then
             With RBitem
                 .enabled = False
             End With
