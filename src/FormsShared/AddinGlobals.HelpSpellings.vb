@@ -1,0 +1,44 @@
+Namespace ExcelExport
+    ' The help window (ShowHelp) and the registered-name loader (RefreshLastSheetName) under the
+    ' names further forms call them by. ToolboxForm13 and ToolboxForm11 call ApplySettings(Me) and
+    ' ShowMainForm(Me), ToolboxForm23 ApplyOption(Me), from their tabs' help buttons (each tab
+    ' pairs one with a close button);
+    ' ToolboxForm13's licence gate calls ZCRoleChangeModule and ToolboxForm19's ResetSession
+    ' where the other gates call RefreshLastSheetName.
+    Partial Module AddinGlobals
+        Public Sub ApplySettings(ByVal F As Form)
+            ShowHelp(F)
+        End Sub
+        Public Sub ShowMainForm(ByVal F As Form)
+            ShowHelp(F)
+        End Sub
+        ' ToolboxForm23's help buttons hand the form as Object.
+        Public Sub ApplyOption(ByVal F As Object)
+            ShowHelp(CType(F, Form))
+        End Sub
+        ' ExcelToolboxForm's two help buttons (each tab pairs one with a close button).
+        Public Sub ShowToolForm(ByVal F As Form)
+            ShowHelp(F)
+        End Sub
+        Public Sub RestoreForm(ByVal F As Form)
+            ShowHelp(F)
+        End Sub
+        ' The error handler, as ExcelToolboxForm's summary Catch calls it.
+        Public Sub ClearAppStatus()
+            ReportError()
+        End Sub
+        Public Sub ZCRoleChangeModule()
+            RefreshLastSheetName()
+        End Sub
+        Public Sub ResetSession()
+            RefreshLastSheetName()
+        End Sub
+    End Module
+
+    Partial Class ErrorReporter
+        ' OptionsForm's help button, as its sibling sub-dialogs call ShowHelp.
+        Public Shared Sub ProcessOptionsForm(ByVal F As Form)
+            AddinGlobals.ShowHelp(F)
+        End Sub
+    End Class
+End Namespace
