@@ -1,29 +1,44 @@
 Imports System.Reflection
 Imports System.Windows.Forms
+Imports Microsoft.Office.Tools
 Imports Microsoft.Office.Tools.Ribbon
 Imports Excel = Microsoft.Office.Interop.Excel
 
-' The ribbon's SettingsDialog (ToolboxForm43), given the ribbon as the ribbon's button gives it.
+' The ribbon's SettingsDialog (ToolboxForm43), opened on the started add-in's ribbon as its button opens it
+' (New, Instance(ribbon), Show), each test in a new Excel as AddInTests does.
 Public Class SettingsDialogTests
-    Public Class AddInHolder
-        Public Property Application As Object
-    End Class
-
-    Private ReadOnly app As Excel.Application
-    Private ReadOnly ribbon As EXCEL必备工具箱.ExcelToolsRibbon
-    Private ReadOnly form As New EXCEL必备工具箱.ToolboxForm43
-
-    Public Sub New()
-        If ExcelAddInHost.AddInHost.ThisAddIn Is Nothing Then ExcelAddInHost.AddInHost.ThisAddIn = New AddInHolder With {.Application = New Excel.Application}
-        If ExcelAddInHost.AddInHost.Factory Is Nothing Then ExcelAddInHost.AddInHost.SetApplicationFactory(New Microsoft.Office.Tools.Excel.ApplicationFactory)
-        app = ExcelAddInHost.AddInHost.ThisAddIn.Application
-        ribbon = New EXCEL必备工具箱.ExcelToolsRibbon
-        form.Instance(ribbon)
-        form.Show()
+    Private Shared Sub InNewExcel(body As CrossAppDomainDelegate)
+        Dim domain = AppDomain.CreateDomain("Excel", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            domain.DoCallBack(body)
+        Finally
+            AppDomain.Unload(domain)
+        End Try
     End Sub
+
+    Private Shared Function Started(ByRef ribbon As EXCEL必备工具箱.ExcelToolsRibbon) As Excel.Worksheet
+        Dim app As New Excel.Application
+        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        AddInLoader.Start(app, IO.Path.GetDirectoryName(GetType(SettingsDialogTests).Assembly.Location))
+        ribbon = AddInLoader.Ribbons.OfType(Of EXCEL必备工具箱.ExcelToolsRibbon)().Single()
+        Return ws
+    End Function
+
+    Private Shared Function Opened(ribbon As EXCEL必备工具箱.ExcelToolsRibbon) As EXCEL必备工具箱.ToolboxForm43
+        Dim o As New EXCEL必备工具箱.ToolboxForm43
+        o.Instance(ribbon)
+        o.Show()
+        Return o
+    End Function
 
     <Fact>
     Public Sub TickingAGroupsBoxDisablesThatRibbonGroupOnly()
+        InNewExcel(AddressOf TickGroup)
+    End Sub
+    Private Shared Sub TickGroup()
+        Dim ribbon As EXCEL必备工具箱.ExcelToolsRibbon = Nothing
+        Started(ribbon)
+        Dim form = Opened(ribbon)
         form.TabControl1.SelectedTab = form.显示设置
         ' A click ticks the box, then saves the choice under the settings key, a hidden string here, which stops it.
         Try
@@ -37,16 +52,20 @@ Public Class SettingsDialogTests
 
     <Fact>
     Public Sub ListingTheRibbonWritesEachControlLabelDownColumnAUnderTheActiveCell()
-        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        InNewExcel(AddressOf ListRibbon)
+    End Sub
+    Private Shared Sub ListRibbon()
+        Dim ribbon As EXCEL必备工具箱.ExcelToolsRibbon = Nothing
+        Dim ws = Started(ribbon)
         ws.Range("A1").Select()
+        Dim form = Opened(ribbon)
         form.TabControl1.SelectedTab = form.WpsTab
         form.DataButton.PerformClick()
 
         Dim labels = ribbon.Tab1.Groups.SelectMany(Function(g) g.Items).SelectMany(
             Function(c) If(TypeOf c Is RibbonGallery, {c.Label}.Concat(CType(c, RibbonGallery).Buttons.Select(Function(b) b.Label)), {c.Label})).ToList()
         Assert.Equal(labels, Enumerable.Range(2, labels.Count).Select(Function(r) CStr(ws.Cells(r, 1).Value)).ToList())
-        Assert.Equal(labels.Count + 1, CInt(app.ActiveCell.Row))
+        Assert.Equal(labels.Count + 1, CInt(ws.Application.ActiveCell.Row))
         form.Dispose()
-        ws.Parent.Close(False)
     End Sub
 End Class
