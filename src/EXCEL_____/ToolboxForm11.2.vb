@@ -19,7 +19,7 @@ Partial Class ToolboxForm11
     Private Sub UpdateGroupState(sender As Object, e As EventArgs)
         ' Checking either R12 or R13 disables the whole GroupBox2; it is re-enabled only when both
         ' are cleared.
-        If R12.Checked Or R13.Checked Then
+        If Group1Radio2.Checked Or Group1Radio3.Checked Then
             GroupBox2.Enabled = False
         Else
             GroupBox2.Enabled = True

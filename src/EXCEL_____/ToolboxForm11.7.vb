@@ -31,7 +31,7 @@ Partial Class ToolboxForm11
                 Return
             End If
             Dim columnLetters As String() = LookupSettingValue(_resultRange.EntireColumn.Address(False, False, Excel.XlReferenceStyle.xlA1)).Split(New Char() {","c})
-            Dim fillColor As Boolean = XT_YS.Checked
+            Dim fillColor As Boolean = YsCheckBox.Checked
             SheetExport.ExcelSheetExporter.BackupRange(dataRange, 0)
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
             Dim cell As Excel.Range = Nothing
