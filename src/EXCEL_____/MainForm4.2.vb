@@ -42,13 +42,13 @@ Partial Public Class MainForm4
     Private Sub HandleFormClosed(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isInitialized Then
             ' XQ1 is stored as "" and XQ2 as resource string 2462.
-            StoreText(ResourceStrings.StringTable.GetString(67080), CStr(IIf(XQ1.Checked, "", GetStringResource(2462))))
+            ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(67080), CStr(IIf(XQ1.Checked, "", GetStringResource(2462))))
         End If
     End Sub
 
     Private Sub HandleTimerTick(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isInitialized Then
-            StoreText(GetStringResource(67096), CStr(IIf(TQ1.Checked, "", GetStringResource(2462))))
+            ExcelExport.AddinGlobals.SaveSetting(GetStringResource(67096), CStr(IIf(TQ1.Checked, "", GetStringResource(2462))))
         End If
     End Sub
 
@@ -64,7 +64,7 @@ Partial Public Class MainForm4
     End Sub
 
     Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        ReleaseObject(Me)
+        ExcelExport.AddinGlobals.ReleaseForm(Me)
     End Sub
 
     Private Sub HandleUnhandledError(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -204,7 +204,7 @@ Partial Public Class MainForm4
                 Me.Hide()
                 If .ShowDialog = DialogResult.OK Then
                     file_全部 = .FileName
-                    ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(17186), CStr(ConvertText(file_全部)))
+                    ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(17186), CStr(ExcelExport.AddinGlobals.GetParentPath(file_全部)))
                     PathTextBox.Text = file_全部
                 End If
                 Me.Show()

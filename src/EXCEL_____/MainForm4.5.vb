@@ -116,7 +116,7 @@ Namespace EXCEL必备工具箱
                                                         记录.NestedTableIndex = 子表序号
                                                         记录.Offset = 子行
                                                         记录.Length = 子列
-                                                        记录.Keyword = CleanText(内容)
+                                                        记录.Keyword = FormatAsText(内容)
                                                         记录.Title = 表序号 & ResourceStrings.StringTable.GetString(26536) & 行 & ResourceStrings.StringTable.GetString(26536) & 列
                                                         记录列表.Add(记录)
                                                     End If
@@ -134,7 +134,7 @@ Namespace EXCEL必备工具箱
                                         记录.TableIndex = 表序号
                                         记录.RowIndex = 行
                                         记录.ColumnIndex = 列
-                                        记录.Label = CleanText(内容)
+                                        记录.Label = FormatAsText(内容)
                                         记录.Title = CStr(表序号)
                                         记录列表.Add(记录)
                                     End If
@@ -261,7 +261,7 @@ Namespace EXCEL必备工具箱
                                         CallByName(.Cells(行号, 2), ResourceStrings.StringTable.GetString(21678), CallType.Let, 当前表)
                                     End If
                                     内容 = Replace(内容, ResourceStrings.StringTable.GetString(67910), "")
-                                    CallByName(.Cells(行号, 序号 + 3), ResourceStrings.StringTable.GetString(21678), CallType.Let, CleanText(内容))
+                                    CallByName(.Cells(行号, 序号 + 3), ResourceStrings.StringTable.GetString(21678), CallType.Let, FormatAsText(内容))
                                 Next
                             Next
                             ' When no table gave any value, the document still gets a row holding

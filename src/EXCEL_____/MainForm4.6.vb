@@ -63,7 +63,7 @@ Partial Public Class MainForm4
         Public TableIndex As Integer            '文档中的表格序号
         Public RowIndex As Integer              '单元格所在行
         Public ColumnIndex As Integer           '单元格所在列
-        Public Position As String
+        Public Label As String
         Public NestedTableIndex As Integer      '单元格内嵌套表格的序号
         Public Offset As Integer
         Public Length As Integer

@@ -1,0 +1,9 @@
+Namespace EXCEL必备工具箱
+    ' Joins MainForm4's pieces: the text box whose text the path handler stores (the one Load fills
+    ' from the same setting).
+    Partial Public Class MainForm4
+        Private Function GetTFN(ByVal F As MainForm4) As TextBox
+            Return F.PathTextBox
+        End Function
+    End Class
+End Namespace
