@@ -49,9 +49,9 @@ Partial Public Class ExcelToolboxForm14
 
         Me.Icon = ExcelExport.AddinGlobals.GetFormIcon(Me)
         ' Val gives 0 for an empty or non-numeric stored value, which selects the first tab.
-        TabControl1.SelectedIndex = CInt(Val(ReadStringValue(ResourceStrings.StringTable.GetString(593378))))
+        TabControl1.SelectedIndex = CInt(Val(ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(593378))))
 
-        Title = CStr(ReadStringValue(ResourceStrings.StringTable.GetString(17186)))
+        Title = CStr(ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(17186)))
         ' The empty check matters because every computer name contains the empty string.
         If Title <> "" Then
             If My.Computer.Name.Contains(Title) Then
@@ -129,11 +129,11 @@ Partial Public Class ExcelToolboxForm14
     End Sub
 
     Private Sub OnCancelClicked(sender As Object, e As EventArgs)
-        ProcessHelperInput(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub OnOkClicked(sender As Object, e As EventArgs)
-        ProcessHelperInput(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub OnHelpRequested(sender As Object, e As EventArgs)

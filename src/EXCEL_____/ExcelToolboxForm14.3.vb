@@ -29,7 +29,7 @@ Namespace EXCEL必备工具箱
                 For i = list.Count - 1 To 0 Step -1
                     ' Binary compare, so matching is case-sensitive. InStr returns 0 when the text
                     ' is absent, and those entries are dropped.
-                    If InStr(CStr(TransformText(list(i))), filterText, CompareMethod.Binary) = 0 Then
+                    If InStr(CStr(GetFileName(list(i))), filterText, CompareMethod.Binary) = 0 Then
                         list.RemoveAt(i)
                     End If
                 Next

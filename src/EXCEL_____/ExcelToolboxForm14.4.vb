@@ -31,7 +31,7 @@ Partial Public Class ExcelToolboxForm14
 
             If ML.Count = 0 Then Exit Sub
 
-            If ML_Cbh.Checked Then
+            If SuffixCheck.Checked Then
                 gc = SuffixTextBox.Text
                 If gc = "" Then
                     MsgBox("STR_594528", MsgBoxStyle.Information, "友情提示")
@@ -50,7 +50,7 @@ Partial Public Class ExcelToolboxForm14
 
             ' Runs after the keep filter, so with both boxes checked a name must contain the first
             ' text and not the second.
-            If ML_Cbbh.Checked Then
+            If PrefixCheck.Checked Then
                 gc = PrefixTextBox.Text
                 If gc = "" Then
                     MsgBox("STR_594554", MsgBoxStyle.Information, "友情提示")
@@ -65,7 +65,7 @@ Partial Public Class ExcelToolboxForm14
                 Next
             End If
         Catch ex As Exception
-            ResetHelperState()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -126,30 +126,30 @@ Partial Public Class ExcelToolboxForm14
             Me.Show()
             Me.TopMost = False
         Catch ex As Exception
-            ResetHelperState()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
     Private Sub HandleBeforeOptionChanged(ByVal j As Object, ByVal Cancel As EventArgs)
-        If isLoading = False Then
+        If Loading = False Then
             ZJbefore.Checked = True
         End If
     End Sub
 
     Private Sub HandleAfterOptionChanged(ByVal j As Object, ByVal Cancel As EventArgs)
-        If isLoading = False Then
+        If Loading = False Then
             ZJafter.Checked = True
         End If
     End Sub
 
     Private Sub HandleWjjBeforeChanged(ByVal j As Object, ByVal Cancel As EventArgs)
-        If isLoading = False Then
+        If Loading = False Then
             WJJbefore.Checked = True
         End If
     End Sub
 
     Private Sub HandleWjjAfterChanged(ByVal j As Object, ByVal Cancel As EventArgs)
-        If isLoading = False Then
+        If Loading = False Then
             WJJafter.Checked = True
         End If
     End Sub
