@@ -6,7 +6,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ' ThisAddIn's jobs. Each test runs in its own application domain, as a new Excel process would: a new
 ' stand-in Excel with a workbook, and the add-in started from AddIn.dll as the host example starts it.
 Public Class AddInTests
-    Private Shared Sub InNewExcel(body As CrossAppDomainDelegate)
+    Friend Shared Sub InNewExcel(body As CrossAppDomainDelegate)
         Dim domain = AppDomain.CreateDomain("Excel", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
             domain.DoCallBack(body)
@@ -15,7 +15,7 @@ Public Class AddInTests
         End Try
     End Sub
 
-    Private Shared Function StartExcel() As Excel.Worksheet
+    Friend Shared Function StartExcel() As Excel.Worksheet
         Dim app As New Excel.Application
         Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
         AddInLoader.Start(app, IO.Path.GetDirectoryName(GetType(AddInTests).Assembly.Location))
