@@ -4,8 +4,8 @@ Imports Microsoft.Office.Tools
 Imports Microsoft.Office.Tools.Ribbon
 Imports Excel = Microsoft.Office.Interop.Excel
 
-' The ribbon's SettingsDialog (ToolboxForm43), opened on the started add-in's ribbon as its button opens it
-' (New, Instance(ribbon), Show), each test in a new Excel as AddInTests does.
+' The ribbon's SettingsDialog (ToolboxForm43), opened by a click on the started add-in's ribbon button, each
+' test in a new Excel as AddInTests does.
 Public Class SettingsDialogTests
     Private Shared Sub InNewExcel(body As CrossAppDomainDelegate)
         Dim domain = AppDomain.CreateDomain("Excel", Nothing, AppDomain.CurrentDomain.SetupInformation)
@@ -25,10 +25,8 @@ Public Class SettingsDialogTests
     End Function
 
     Private Shared Function Opened(ribbon As EXCEL必备工具箱.ExcelToolsRibbon) As EXCEL必备工具箱.ToolboxForm43
-        Dim o As New EXCEL必备工具箱.ToolboxForm43
-        o.Instance(ribbon)
-        o.Show()
-        Return o
+        ribbon.Button39.PerformClick()
+        Return Application.OpenForms.OfType(Of EXCEL必备工具箱.ToolboxForm43)().Single()
     End Function
 
     <Fact>
