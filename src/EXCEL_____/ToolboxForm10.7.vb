@@ -510,7 +510,7 @@ Namespace EXCEL必备工具箱
                     End If
                     ' Page setup is copied from the original sheet, which is still referenced
                     ' through sheet.
-                    If copyPageSetup Then CopyPageSetup(sheet, targetSheet)
+                    If copyPageSetup Then Sub_CopySheetPageSetup(sheet, targetSheet)
                     outSheet = Nothing
 
                     If toSheets Then

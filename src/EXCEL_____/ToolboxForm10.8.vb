@@ -12,7 +12,7 @@ Partial Public Class ToolboxForm10
     Inherits Form
 
     Private Sub OpenDetailsLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        new_OpenNewWindow(New FileNameDialog)
+        new_OpenNewWindow(New FileNameForm)
     End Sub
     ''' <summary>
     ''' Builds an output name from the saved template, keeping FN's folder and extension; on any

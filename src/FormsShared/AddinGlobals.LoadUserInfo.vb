@@ -1,8 +1,12 @@
 Namespace ExcelExport
-    ' LoadUserInfo, the licence gate's loader under the name PageSetupForm and ToolboxForm6 call:
-    ' RefreshLastSheetName (the gate stays closed without a registration).
+    ' The licence gate's loader under the names PageSetupForm and ToolboxForm6 (LoadUserInfo) and
+    ' ToolboxForm10 (InitializeState) call: RefreshLastSheetName (the gate stays closed without a
+    ' registration).
     Partial Module AddinGlobals
         Public Sub LoadUserInfo()
+            RefreshLastSheetName()
+        End Sub
+        Public Sub InitializeState()
             RefreshLastSheetName()
         End Sub
     End Module
