@@ -14,11 +14,11 @@ Partial Public Class ExcelToolForm3
 
     Private _isActive As Boolean
 
-    Private Sub OnFirstButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnFirstButtonClick(sender As Object, e As EventArgs) Handles Button2.Click
         ExcelExport.AddinGlobals.Formclose(Me)
     End Sub
 
-    Private Sub OnApplyClick(sender As Object, e As EventArgs)
+    Private Sub OnApplyClick(sender As Object, e As EventArgs) Handles RQ.CheckedChanged
         ' Both branches pass opposite flags for the same three controls, so chkXS is always
         ' switched opposite to cLWZF and cSJ.
         If CheckedStateHelper.Bind(RQ, CheckedStateHelper.VideoGlyph) Then
@@ -32,14 +32,14 @@ Partial Public Class ExcelToolForm3
         End If
     End Sub
 
-    Private Sub OnXsCheckChanged(sender As Object, e As EventArgs)
+    Private Sub OnXsCheckChanged(sender As Object, e As EventArgs) Handles chkXS.CheckedChanged
         ' Only the checked case acts; unchecking chkXS leaves RQ as it was.
         If CheckedStateHelper.Bind(chkXS, CheckedStateHelper.DocumentGlyph) Then
             ControlEnabler.Bind(RQ, True, ControlEnabler.Instance14)
         End If
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         ' On load, WB follows cLWZF only when it is checked; otherwise WB keeps its designer
         ' state.
         If CheckedStateHelper.Bind(cLWZF, CheckedStateHelper.DocumentGlyph) Then
@@ -47,7 +47,7 @@ Partial Public Class ExcelToolForm3
         End If
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles chkYS.CheckedChanged
         ' While _isActive is set, GroupBox3 is left unchanged.
         If _isActive Then
             Exit Sub

@@ -3,6 +3,10 @@ Namespace EXCEL必备工具箱
     ' helpers the other pieces call under names no piece holds, each standing for the plain member.
     Partial Public Class ExcelToolForm3
 
+        Public Sub New()
+            InitializeComponent()
+        End Sub
+
         Friend WithEvents RadioButton8 As System.Windows.Forms.RadioButton
         Friend WithEvents RadioButton7 As System.Windows.Forms.RadioButton
         Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton

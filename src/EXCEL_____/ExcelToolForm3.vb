@@ -4,7 +4,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ExcelToolForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub RunExcelTask(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunExcelTask(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim 当前工作表 As Excel.Worksheet
         Dim 年份 As String
         Dim 自然日, 时间格式, 进程选项 As Boolean

@@ -7,6 +7,23 @@ Namespace EXCEL必备工具箱
 Partial Public Class ExcelToolsRibbon
     Inherits RibbonBase
 
+    Private Sub ShowStatusForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button24.Click
+        Dim o As StatusForm
+        Dim x As OutputForm
+        If WorkbookUtilities.GetKeyState(17) < 0 Then
+            x = New OutputForm
+            x.Tag = e.Label
+            x.Show()
+            Exit Sub
+        End If
+        If WorkbookUtilities.ExcelApp.Workbooks.Count = 0 Then
+            MsgBox("", MsgBoxStyle.Critical, "EXCEL必备工具箱")
+            Exit Sub
+        End If
+        o = New StatusForm
+        o.Show()
+    End Sub
+
     Private Sub OpenInstanceForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button39.Click
         Dim o As SettingsDialog
         Dim x As OutputForm

@@ -4,7 +4,7 @@ Imports ResourceStrings
 Imports ExcelExport
 
 ' The ribbon handlers that open forms no class in the tree holds (GridForm, RzDialog, YyhDialog, TagHolder,
-' MainDialog, DataForm, WorkbookForm, StatusForm, SelectionForm, FileDialogHelper, ResultForm, ToolForm,
+' MainDialog, DataForm, WorkbookForm, SelectionForm, FileDialogHelper, ResultForm, ToolForm,
 ' SettingsForm, LogForm, FormatForm, ConvertForm, PreviewForm) or call tools that no member holds
 ' (RunRefreshTool, RunApplyTool, RunUpdateTool), moved here whole and unchanged from the pieces
 ' ExcelToolsRibbon.2-.6.vb. Kept out of the build (src/App.vbproj); see RIBBON-MAP.md.
@@ -147,23 +147,6 @@ Partial Public Class ExcelToolsRibbon
             Exit Sub
         End If
         o = New WorkbookForm
-        o.Show()
-    End Sub
-
-    Private Sub ShowStatusForm(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button24.Click
-        Dim o As StatusForm
-        Dim x As OutputForm
-        If WorkbookUtilities.GetKeyState(17) < 0 Then
-            x = New OutputForm
-            x.Tag = e.Label
-            x.Show()
-            Exit Sub
-        End If
-        If WorkbookUtilities.ExcelApp.Workbooks.Count = 0 Then
-            MsgBox("", MsgBoxStyle.Critical, "EXCEL必备工具箱")
-            Exit Sub
-        End If
-        o = New StatusForm
         o.Show()
     End Sub
 
