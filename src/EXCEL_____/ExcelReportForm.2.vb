@@ -8,7 +8,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ExcelReportForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
         Try
             Dim Dialog As New FolderBrowserDialog  '添加查找文件夹
             Dim strFolder As String
@@ -109,7 +109,7 @@ Partial Public Class ExcelReportForm
         ShowMySelf(Me)
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
 
         If _suppressStartupMessage Then Exit Sub
         If ZmlOptionCheckBox.Checked = True Then
@@ -117,7 +117,7 @@ Partial Public Class ExcelReportForm
         End If
     End Sub
 
-    Private Sub ProcessItem_Click(sender As Object, e As EventArgs)
+    Private Sub ProcessItem_Click(sender As Object, e As EventArgs) Handles ML_exit.Click
         ProcessItem(Me)
     End Sub
 

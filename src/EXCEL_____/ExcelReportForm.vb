@@ -23,7 +23,7 @@ Partial Public Class ExcelReportForm
     ''' <summary>
     ''' Only records that the form is closing; the close itself is not cancelled here.
     ''' </summary>
-    Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         _isClosing = True
     End Sub
 
@@ -76,7 +76,7 @@ Partial Public Class ExcelReportForm
     ''' <summary>
     ''' Tab headers are drawn by the shared helper so every form's tabs look the same.
     ''' </summary>
-    Private Sub DrawTabItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub DrawTabItem(sender As Object, e As DrawItemEventArgs) Handles TabControl1.DrawItem
         ExcelHost.AddinGlobals.DrawTabHeader(Me, Me.TabControl1, e)
     End Sub
 
@@ -85,7 +85,7 @@ Partial Public Class ExcelReportForm
     End Sub
 
     '修改
-    Private Sub OnEditClick(sender As Object, e As EventArgs)
+    Private Sub OnEditClick(sender As Object, e As EventArgs) Handles BT_edit.Click
         ProcessItem(Me)
     End Sub
 
@@ -93,7 +93,7 @@ Partial Public Class ExcelReportForm
         FormHelper.Bind(Me, FormHelper.RedoShortcut)
     End Sub
 
-    Private Sub OnExitClick(sender As Object, e As EventArgs)
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles BT_exit.Click
         ProcessItem(Me)
     End Sub
 End Class
