@@ -21,4 +21,26 @@ Module FormDialogs
         t.Stop()
         Return titles
     End Function
+
+    ' Runs action while closing, as a user would with Cancel, each modal window it opens (message boxes,
+    ' dialogs), and only those, the one on top first; returns their titles in the order they were closed.
+    Function ClosingModals(action As Action) As List(Of String)
+        Dim titles As New List(Of String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim o = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                               If o IsNot Nothing Then
+                                   titles.Add(o.Text)
+                                   o.DialogResult = DialogResult.Cancel
+                                   o.Close()
+                               End If
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return titles
+    End Function
 End Module
