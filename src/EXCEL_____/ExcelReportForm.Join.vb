@@ -21,6 +21,8 @@ Partial Public Class ExcelReportForm
 
     ' The layout, which no piece holds: each declared control created and placed plainly, its name as
     ' its text. The page each group stands on follows the Set...Enabled subs that switch them together.
+    ' Left unattached, as no declared control fits them: OnLinkClick and OnShortcutClick (a link label and
+    ' a shortcut), btn_toMenu_Click (its button), ShowStartupMessage (the input whose value it saves).
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
