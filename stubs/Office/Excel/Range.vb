@@ -404,7 +404,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim conv = Function(c As Cell) As Object
                            If c Is Nothing Then Return Nothing
                            Dim v = c.Value
-                           If TypeOf v Is ErrorValue Then Return CVErrValue(v.ToString())
+                           If TypeOf v Is ErrorValue Then Return CInt(CVErrValue(v.ToString())) Or &H800A0000 ' as COM hands it: an Integer, e.g. -2146826281 for #DIV/0!
                            If asDouble AndAlso TypeOf v Is Date Then Return CDate(v).ToOADate()
                            Return v
                        End Function

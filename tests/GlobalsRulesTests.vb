@@ -1,0 +1,54 @@
+Imports Excel = Microsoft.Office.Interop.Excel
+Imports EXCEL必备工具箱
+Imports Microsoft.Office.Tools
+
+' Rules of the add-in's shared parts that every tool rests on: the error handler with its restore of Excel's
+' settings, and the reading crosshair; on the started add-in, in a new application domain as AddInTests does.
+Public Class GlobalsRulesTests
+
+    <Fact>
+    Public Sub ErrorHandlerPutsExcelsSettingsBackAndStaysSilentWhileExcelIsBusy()
+        AddInTests.InNewExcel(AddressOf ErrorHandler)
+    End Sub
+    Private Shared Sub ErrorHandler()
+        Dim app = AddInTests.StartExcel().Application
+        ' A tool turns Excel's settings off, fails with the error number given, and reports it in its Catch.
+        Dim failing = Function(number As Integer) FormDialogs.ClosingModals(
+            Sub()
+                app.ScreenUpdating = False : app.DisplayAlerts = False
+                app.Calculation = Excel.XlCalculation.xlCalculationManual : app.Cursor = Excel.XlMousePointer.xlWait
+                Try
+                    Err.Raise(number)
+                Catch ex As Exception
+                    ExcelExport.AddinGlobals.ReportError()
+                End Try
+            End Sub)
+        Dim restored = Function() {app.ScreenUpdating, app.DisplayAlerts, app.Calculation = Excel.XlCalculation.xlCalculationAutomatic, app.Cursor = Excel.XlMousePointer.xlDefault}
+        ' Excel busy (RPC_E_SERVERCALL_RETRYLATER): no message.
+        Assert.Empty(failing(-2147417846))
+        Assert.Equal({True, True, True, True}, restored())
+        ' Any other error: one message box.
+        Assert.Single(failing(5))
+        Assert.Equal({True, True, True, True}, restored())
+    End Sub
+
+    <Fact>
+    Public Sub CrosshairMarksTheActiveCellOfAMultiAreaSelectionAndDrawsNothingWhileOff()
+        AddInTests.InNewExcel(AddressOf Crosshair)
+    End Sub
+    Private Shared Sub Crosshair()
+        Dim ws = AddInTests.StartExcel()
+        Dim ribbon = AddInLoader.Ribbons.OfType(Of ExcelToolsRibbon)().Single()
+        ribbon.FZKCH.PerformClick()
+        ' The active cell is the first of the first area, which here lies below and right of the second.
+        ws.Range("E5:F6,B2:C3").Select()
+        Assert.Equal({5, 5}, {KCH.K_Row, KCH.K_Column})
+        ' The active cell moves inside the selection; the hooks redraw.
+        ws.Range("C3").Activate()
+        KCH.DrawJGD()
+        Assert.Equal({3, 3}, {KCH.K_Row, KCH.K_Column})
+        ribbon.FZKCH.PerformClick()
+        KCH.DrawJGD()
+        Assert.Equal({0, 0}, {KCH.K_Row, KCH.K_Column})
+    End Sub
+End Class
