@@ -133,6 +133,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         Public Property Caption As String = "Excel"
+        Public Property StandardFont As String = "Calibri"
         Public Property ScreenUpdating As Boolean = True Implements _Application.ScreenUpdating
         Public Property DisplayAlerts As Boolean = True Implements _Application.DisplayAlerts
         Public Property AskToUpdateLinks As Boolean = True
@@ -400,16 +401,15 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property ProtectedViewWindows As ProtectedViewWindows
             Get
-                Return New ProtectedViewWindows(ProtectedList)
+                Return New ProtectedViewWindows(Me)
             End Get
         End Property
 
         Public ReadOnly Property CommandBars As New Microsoft.Office.Core.CommandBars
 
-        ' Office core FileDialog(MsoFileDialogType); typed Object until the Office core stand-in gives the type.
-        Public ReadOnly Property FileDialog(fileDialogType As Object) As Object
+        Public ReadOnly Property FileDialog(fileDialogType As Microsoft.Office.Core.MsoFileDialogType) As Microsoft.Office.Core.FileDialog
             Get
-                Return Nothing
+                Return New Microsoft.Office.Core.FileDialog(fileDialogType)
             End Get
         End Property
 

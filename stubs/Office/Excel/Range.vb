@@ -384,6 +384,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property Value(Optional RangeValueDataType As Object = Nothing) As Object
             Get
+                If CInt(Arg(RangeValueDataType, 10)) = XlRangeValueDataType.xlRangeValueXMLSpreadsheet Then Return XmlSpreadsheet.Write(Me)
                 Return GetValues(False)
             End Get
             Set(value As Object)

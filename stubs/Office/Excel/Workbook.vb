@@ -83,14 +83,25 @@ Namespace Microsoft.Office.Interop.Excel
             Dim full = System.IO.Path.GetFullPath(Filename)
             Dim existing = List.FirstOrDefault(Function(b) String.Equals(b.FullName, full, StringComparison.OrdinalIgnoreCase))
             If existing IsNot Nothing Then existing.Activate() : Return existing
+            Dim wb = Read(Filename, If(IsNo(Delimiter), Nothing, CStr(Delimiter)))
+            wb.IsReadOnly = CBool(Arg([ReadOnly], False))
+            Return Join(wb)
+        End Function
+
+        ' The file as a workbook that is not yet open (Open and ProtectedViewWindows.Open read it so).
+        Friend Function Read(Filename As String, delimiter As String) As Workbook
+            Dim full = System.IO.Path.GetFullPath(Filename)
             If Not File.Exists(full) Then Throw New COMException("Sorry, we couldn't find " & Filename & ". Is it possible it was moved, renamed or deleted?", &H800A03EC)
             Dim wb As New Workbook(App, System.IO.Path.GetFileName(full))
             wb.SetPath(System.IO.Path.GetDirectoryName(full), System.IO.Path.GetFileName(full))
-            WorkbookIO.Load(wb, full, If(IsNo(Delimiter), Nothing, CStr(Delimiter)))
+            WorkbookIO.Load(wb, full, delimiter)
             If wb.SheetList.Count = 0 Then wb.SheetList.Add(New Worksheet(wb, System.IO.Path.GetFileNameWithoutExtension(full)))
             If wb.ActiveSheetObj Is Nothing Then wb.ActiveSheetObj = wb.SheetList.First(Function(s) s.Visible = XlSheetVisibility.xlSheetVisible)
-            wb.IsReadOnly = CBool(Arg([ReadOnly], False))
             wb.Saved = True
+            Return wb
+        End Function
+
+        Friend Function Join(wb As Workbook) As Workbook
             List.Add(wb)
             App.RaiseWorkbookOpen(wb)
             wb.Activate()
@@ -132,7 +143,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private _format As XlFileFormat = XlFileFormat.xlOpenXMLWorkbook
         Private _names As Names
         Private _styles As Styles
-        Private _props As Object
 
         Friend Sub New(app As Application, name As String)
             Me.App = app
@@ -236,22 +246,19 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ' Office core DocumentProperties; typed Object until the Office core stand-in gives the type.
-        Public Property CustomDocumentProperties As Object
-            Get
-                Return _props
-            End Get
-            Set(value As Object)
-                _props = value
-            End Set
-        End Property
+        ' Office core DocumentProperties, typed Object as in Excel.
+        Public Property CustomDocumentProperties As Object = New Microsoft.Office.Core.DocumentProperties
 
-        Public Property BuiltinDocumentProperties As Object
+        Public Property BuiltinDocumentProperties As Object = New Microsoft.Office.Core.DocumentProperties
+
+        Friend ActivatedAt As Long
+        Private Shared Activations As Long
 
         Public Sub Activate() Implements _Workbook.Activate
             Dim old = App.ActiveWorkbookObj
             If old Is Me Then Return
             App.ActiveWorkbookObj = Me
+            Activations += 1 : ActivatedAt = Activations
             If old IsNot Nothing Then App.RaiseWorkbookDeactivate(old)
             App.RaiseWorkbookActivate(Me)
         End Sub
@@ -291,13 +298,13 @@ Namespace Microsoft.Office.Interop.Excel
             If Not IsNo(SaveChanges) AndAlso CBool(SaveChanges) Then
                 If Not IsNo(Filename) Then SaveAs(Filename) Else Save()
             End If
-            Dim i = App.WorkbookList.List.IndexOf(Me)
             App.WorkbookList.List.Remove(Me)
             If App.ClipRange IsNot Nothing AndAlso App.ClipRange.Sheet.Book Is Me Then App.ClipRange = Nothing
             If App.ActiveWorkbookObj Is Me Then
                 App.ActiveWorkbookObj = Nothing
                 App.RaiseWorkbookDeactivate(Me)
-                If App.WorkbookList.Count > 0 Then App.WorkbookList.List(Math.Min(i, App.WorkbookList.Count - 1)).Activate()
+                ' The window under this one comes to the front: the workbook that was active last.
+                If App.WorkbookList.Count > 0 Then App.WorkbookList.List.OrderByDescending(Function(b) b.ActivatedAt).First().Activate()
             End If
         End Sub
 
@@ -741,11 +748,11 @@ Namespace Microsoft.Office.Interop.Excel
                 Return Book
             End Get
         End Property
+        ' Leaving protected view opens the file as a normal workbook.
         Public Function Edit(Optional WriteResPassword As Object = Nothing, Optional UpdateLinks As Object = Nothing) As Workbook
             Book.App.ProtectedList.Remove(Me)
             Book.IsReadOnly = False
-            Book.Activate()
-            Return Book
+            Return Book.App.WorkbookList.Join(Book)
         End Function
         Public Sub Close()
             Book.App.ProtectedList.Remove(Me)
@@ -755,10 +762,20 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class ProtectedViewWindows
         Implements IEnumerable
+        Private ReadOnly App As Application
         Private ReadOnly List As List(Of ProtectedViewWindow)
-        Friend Sub New(list As List(Of ProtectedViewWindow))
-            Me.List = list
+        Friend Sub New(app As Application)
+            Me.App = app
+            List = app.ProtectedList
         End Sub
+        ' Opens the file read-only in a protected view window and raises ProtectedViewWindowOpen.
+        Public Function Open(Filename As String, Optional Password As Object = Nothing, Optional AddToMru As Object = Nothing, Optional RepairMode As Object = Nothing) As ProtectedViewWindow
+            Dim w As New ProtectedViewWindow With {.Book = App.WorkbookList.Read(Filename, Nothing)}
+            w.Book.IsReadOnly = True
+            List.Add(w)
+            App.RaiseProtectedViewWindowOpen(w)
+            Return w
+        End Function
         Public ReadOnly Property Count As Integer
             Get
                 Return List.Count

@@ -39,6 +39,14 @@ Namespace Microsoft.Office.Interop.Excel
                 LoadText(wb, fileName, If(delimiter, If(ext = ".csv", ",", vbTab)))
                 Return
             End If
+            Dim head(63) As Byte
+            Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                fs.Read(head, 0, head.Length)
+            End Using
+            If Encoding.UTF8.GetString(head).TrimStart(ChrW(&HFEFF), " "c, ControlChars.Cr, ControlChars.Lf, ControlChars.Tab).StartsWith("<") Then
+                XmlSpreadsheet.Load(wb, File.ReadAllText(fileName))
+                Return
+            End If
             Dim book As IWorkbook
             Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 book = WorkbookFactory.Create(fs)

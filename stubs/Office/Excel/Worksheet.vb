@@ -912,7 +912,9 @@ Namespace Microsoft.Office.Interop.Excel
                 Return
             End If
             Try
-                If Clipboard.ContainsImage() Then
+                If Clipboard.ContainsData(XmlSpreadsheet.ClipboardFormat) Then
+                    Transfer(XmlSpreadsheet.Parse(Book.App, Clipboard.GetData(XmlSpreadsheet.ClipboardFormat)), dest, XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone, False, False)
+                ElseIf Clipboard.ContainsImage() Then
                     Dim img = Clipboard.GetImage()
                     Dim s = Shapes.AddImage(img, dest.Left, dest.Top)
                 ElseIf Clipboard.ContainsText() Then
