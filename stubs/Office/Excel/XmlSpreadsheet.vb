@@ -61,7 +61,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If p(0) <> "General" Then st.Add(New XElement(SS + "NumberFormat", New XAttribute(SS + "Format", p(0))))
                 styleEls.Add(st)
             Next
-            Dim book As New XElement(SS + "Workbook", New XAttribute("xmlns", SS.NamespaceName), New XAttribute(XNamespace.Xmlns + "ss", SS.NamespaceName),
+            Dim book As New XElement(SS + "Workbook", New XAttribute(XNamespace.Xmlns + "ss", SS.NamespaceName), New XAttribute("xmlns", SS.NamespaceName),
                                      styleEls, New XElement(SS + "Worksheet", New XAttribute(SS + "Name", ws.Name), table))
             Return "<?xml version=""1.0""?>" & vbCrLf & New XDocument(New XProcessingInstruction("mso-application", "progid=""Excel.Sheet"""), book).ToString()
         End Function
