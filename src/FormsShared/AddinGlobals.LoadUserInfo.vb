@@ -1,0 +1,13 @@
+Namespace ExcelExport
+    ' The licence gate's loader under the names PageSetupForm and ToolboxForm6 (LoadUserInfo) and
+    ' ToolboxForm10 (InitializeState) call: RefreshLastSheetName (the gate stays closed without a
+    ' registration).
+    Partial Module AddinGlobals
+        Public Sub LoadUserInfo()
+            RefreshLastSheetName()
+        End Sub
+        Public Sub InitializeState()
+            RefreshLastSheetName()
+        End Sub
+    End Module
+End Namespace
