@@ -578,12 +578,18 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ' Sheet points to screen pixels as Excel converts them: counted from the sheet's top-left corner where the host
+        ' window shows it now (moved or scrolled), at 96 DPI and the window's Zoom.
         Public Function PointsToScreenPixelsX(Points As Integer) As Integer
-            Return CInt(Points * 96 / 72)
+            Return HostWindow.SheetOrigin().X + PixelsOf(Points)
         End Function
 
         Public Function PointsToScreenPixelsY(Points As Integer) As Integer
-            Return CInt(Points * 96 / 72)
+            Return HostWindow.SheetOrigin().Y + PixelsOf(Points)
+        End Function
+
+        Friend Function PixelsOf(points As Double) As Integer
+            Return CInt(points * 96 / 72 * CDbl(Zoom) / 100)
         End Function
 
         Public Function Activate() As Object

@@ -9,9 +9,9 @@ Namespace Microsoft.Office.Interop.Excel
         Private Shared current As HostWindow
         Private ReadOnly app As Object
         Private ReadOnly commandStrip As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
-        Private ReadOnly ribbonTabs As New TabControl With {.Dock = DockStyle.Top, .Height = 130}
+        Private ReadOnly ribbonTabs As New TabControl With {.Dock = DockStyle.Top, .Height = 160}
         Private ReadOnly grid As New DataGridView With {.Dock = DockStyle.Fill, .VirtualMode = True, .ReadOnly = True, .AllowUserToAddRows = False,
-            .AllowUserToResizeRows = False, .RowHeadersWidth = 56, .SelectionMode = DataGridViewSelectionMode.CellSelect}
+            .AllowUserToResizeRows = False, .AllowUserToResizeColumns = False, .RowHeadersWidth = 56, .SelectionMode = DataGridViewSelectionMode.CellSelect}
         Private ReadOnly sheetTabs As New ToolStrip With {.Dock = DockStyle.Bottom, .GripStyle = ToolStripGripStyle.Hidden}
         Private ReadOnly paneArea As New Panel With {.Dock = DockStyle.Right, .Width = 0}
         Private ReadOnly bound As New List(Of KeyValuePair(Of Control, RibbonControl))
@@ -88,17 +88,43 @@ Namespace Microsoft.Office.Interop.Excel
                 For c = 0 To cols - 1
                     grid.Columns(c).HeaderText = ColumnName(c + 1)
                     grid.Columns(c).SortMode = DataGridViewColumnSortMode.NotSortable
-                    grid.Columns(c).Width = 80
                 Next
             End If
             If grid.RowCount <> rows Then grid.RowCount = rows
             For r = 0 To grid.RowCount - 1
                 If grid.Rows(r).HeaderCell.Value Is Nothing Then grid.Rows(r).HeaderCell.Value = CStr(r + 1)
             Next
+            SizeGrid(TryCast(sheet, Worksheet))
             FollowSelection(sheet)
             syncing = False
             grid.Invalidate()
         End Sub
+
+        ' Columns and rows at the sheet's widths and heights in points, drawn as Excel draws them (Window.PixelsOf).
+        Private Sub SizeGrid(ws As Worksheet)
+            If ws Is Nothing Then Return
+            For Each col As DataGridViewColumn In grid.Columns
+                Dim px = ws.Book.WindowObj.PixelsOf(ws.ColsWidth(col.Index + 1, col.Index + 1))
+                If px > 0 AndAlso col.Width <> px Then col.Width = Math.Max(px, col.MinimumWidth)
+                If col.Visible <> (px > 0) Then col.Visible = px > 0
+            Next
+            For r = 0 To grid.RowCount - 1
+                Dim row = grid.Rows(r), px = ws.Book.WindowObj.PixelsOf(ws.RowsHeight(r + 1, r + 1))
+                If px > 0 AndAlso row.Height <> px Then row.Height = Math.Max(px, row.MinimumHeight)
+                If row.Visible <> (px > 0) Then row.Visible = px > 0
+            Next
+        End Sub
+
+        ' The screen pixel of the sheet's top-left corner: the grid's first visible cell, less what is scrolled off.
+        Friend Shared Function SheetOrigin() As Point
+            If current Is Nothing OrElse current.IsDisposed OrElse Not current.Visible Then Return Point.Empty
+            Dim g = current.grid, above = 0
+            For r = 0 To g.FirstDisplayedScrollingRowIndex - 1
+                If g.Rows(r).Visible Then above += g.Rows(r).Height
+            Next
+            Dim corner = g.PointToScreen(New Point(g.RowHeadersWidth, g.ColumnHeadersHeight))
+            Return New Point(corner.X - g.HorizontalScrollingOffset, corner.Y - above)
+        End Function
 
         Private Shared Function ColumnName(col As Integer) As String
             Dim s = ""
@@ -218,10 +244,8 @@ Namespace Microsoft.Office.Interop.Excel
                     Dim page As New TabPage(If(t.Label <> "", t.Label, t.Name))
                     Dim groups As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False, .AutoScroll = True}
                     For Each g In t.Groups
-                        Dim box As New GroupBox With {.Text = g.Label, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
-                        Dim items As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoSize = True, .FlowDirection = FlowDirection.TopDown, .MaximumSize = New Size(0, 72)}
-                        AddItems(items, g.Items)
-                        box.Controls.Add(items)
+                        Dim box As New GroupBox With {.Text = g.Label}
+                        AddItems(box, g.Items)
                         groups.Controls.Add(box)
                         Bind(box, g)
                     Next
@@ -232,7 +256,7 @@ Namespace Microsoft.Office.Interop.Excel
             ribbonTabs.Visible = ribbonTabs.TabPages.Count > 0
         End Sub
 
-        Private Sub AddItems(panel As FlowLayoutPanel, items As IEnumerable(Of RibbonControl))
+        Private Sub AddItems(panel As Control, items As IEnumerable(Of RibbonControl))
             For Each rc In items
                 Dim inner As IEnumerable(Of RibbonControl) = Nothing
                 If TypeOf rc Is RibbonBox Then inner = DirectCast(rc, RibbonBox).Items
@@ -336,6 +360,21 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim cb = TryCast(c, CheckBox)
                 If cb IsNot Nothing Then cb.Checked = If(TypeOf rc Is RibbonToggleButton, DirectCast(rc, RibbonToggleButton).Checked, DirectCast(rc, RibbonCheckBox).Checked)
             Next
+            For Each box In bound.Select(Function(p) TryCast(p.Key, GroupBox)).Where(Function(b) b IsNot Nothing)
+                LayOutGroup(box)
+            Next
+        End Sub
+
+        ' A group's shown controls in columns of up to three rows, as the ribbon stacks them; the box fits them all.
+        Private Sub LayOutGroup(box As GroupBox)
+            Dim x = 6, y = 18, colWidth = 0
+            For Each pair In bound.Where(Function(p) p.Key.Parent Is box AndAlso p.Value.Visible)
+                Dim size = If(pair.Key.AutoSize, pair.Key.PreferredSize, pair.Key.Size)
+                If y > 18 AndAlso y + size.Height > 100 Then x += colWidth + 4 : y = 18 : colWidth = 0
+                pair.Key.Location = New Point(x, y)
+                y += size.Height + 2 : colWidth = Math.Max(colWidth, size.Width)
+            Next
+            box.Size = New Size(Math.Max(x + colWidth, TextRenderer.MeasureText(box.Text, box.Font).Width + 6) + 6, 104)
         End Sub
 
         ' Each visible task pane's control is docked beside the grid.
