@@ -119,7 +119,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Shared Function SheetOrigin() As Point
             If current Is Nothing OrElse current.IsDisposed OrElse Not current.Visible Then Return Point.Empty
             Dim g = current.grid, above = 0
-            For r = 0 To g.FirstDisplayedScrollingRowIndex - 1
+            For r = 0 To g.Rows.GetFirstRow(DataGridViewElementStates.Displayed) - 1
                 If g.Rows(r).Visible Then above += g.Rows(r).Height
             Next
             Dim corner = g.PointToScreen(New Point(g.RowHeadersWidth, g.ColumnHeadersHeight))
