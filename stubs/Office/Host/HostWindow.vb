@@ -109,7 +109,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If col.Visible <> (px > 0) Then col.Visible = px > 0
             Next
             For r = 0 To grid.RowCount - 1
-                Dim row = grid.Rows(r), px = ws.Book.WindowObj.PixelsOf(ws.RowsHeight(r + 1, r + 1))
+                Dim row = grid.Rows(r), px = ws.Book.WindowObj.PixelsOf(ws.RowHeightOf(r + 1))
                 If px > 0 AndAlso row.Height <> px Then row.Height = Math.Max(px, row.MinimumHeight)
                 If row.Visible <> (px > 0) Then row.Visible = px > 0
             Next
