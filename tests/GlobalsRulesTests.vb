@@ -52,3 +52,36 @@ Public Class GlobalsRulesTests
         Assert.Equal({0, 0}, {KCH.K_Row, KCH.K_Column})
     End Sub
 End Class
+
+' The undo record's order (SheetExport.ExcelSheetExporter): the snapshots a tool takes before it commits form one
+' record, undone last first; a commit closes it. Docked (WPS), where the snapshot goes back through a workbook opened
+' from XML Spreadsheet text; the restore's range comparison stops at a hidden member name and says so, closed as a
+' user would.
+Public Class UndoOrderTests
+    <Fact>
+    Public Sub UndoRestoresTheRecordsFirstSnapshotAndACommitStartsANewRecord()
+        AddInTests.InNewExcel(AddressOf UndoOrder)
+    End Sub
+    Private Shared Sub UndoOrder()
+        Dim ws = AddInTests.StartExcel()
+        Dock()
+        Dim a1 = ws.Range("A1")
+        a1.Value = "a"
+        SheetExport.ExcelSheetExporter.BackupRange(a1) : a1.Value = "x"
+        SheetExport.ExcelSheetExporter.BackupRange(a1) : a1.Value = "y"
+        SheetExport.ExcelSheetExporter.CommitBackup("")
+        FormDialogs.ClosingModals(AddressOf SheetExport.ExcelSheetExporter.RunJobs)
+        Assert.Equal("a", CStr(a1.Value))
+
+        SheetExport.ExcelSheetExporter.BackupRange(a1) : a1.Value = "q"
+        SheetExport.ExcelSheetExporter.CommitBackup("")
+        SheetExport.ExcelSheetExporter.BackupRange(a1) : a1.Value = "r"
+        FormDialogs.ClosingModals(AddressOf SheetExport.ExcelSheetExporter.RunJobs)
+        Assert.Equal("q", CStr(a1.Value))
+    End Sub
+
+    ' A method of its own, so that Mono runs the globals' initializer after the add-in started (see UndoTests).
+    Private Shared Sub Dock()
+        ExcelExport.AddinGlobals.IsDocked = True
+    End Sub
+End Class
