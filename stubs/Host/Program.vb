@@ -7,6 +7,9 @@ Module Program
     <STAThread>
     Sub Main(args As String())
         System.Windows.Forms.Application.EnableVisualStyles()
+        ' What an add-in's window throws on the message loop is reported and Excel goes on, as a WinForms host does.
+        System.Windows.Forms.Application.SetUnhandledExceptionMode(System.Windows.Forms.UnhandledExceptionMode.CatchException)
+        AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) Console.Error.WriteLine("Host: " & e.Exception.ToString())
         Dim app As New Microsoft.Office.Interop.Excel.Application()
         For Each path In args
             Try
