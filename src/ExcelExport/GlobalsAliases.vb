@@ -4,150 +4,9 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ' ExcelHost = ExcelExport and AppContext = ExcelExport, ExcelHost.ApplicationState, AppContext.ErrorReporter and the
 ' rest name these classes; each member forwards to ExcelExport.AddinGlobals.
 Namespace ExcelExport
-    Partial Public NotInheritable Class ErrorReporter
+    ' What every alias class below gives: Excel, the form-handle map, the error handler and the settings.
+    Public Class GlobalsAlias
         Public Shared Property ExcelApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property IsInitialized As Boolean
-            Get
-                Return AddinGlobals.IsInitialized
-            End Get
-            Set(value As Boolean)
-                AddinGlobals.IsInitialized = value
-            End Set
-        End Property
-        Public Shared Sub ReportError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub ShowError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub HandleError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub rnhBcg8OkB4()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub Report()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub MsgErr()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub 当过程被中断()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub RestoreExcel()
-            AddinGlobals.RestoreExcelState()
-        End Sub
-        Public Shared Function ReadSetting(ByVal a As String) As String
-            Return AddinGlobals.ReadSetting(a)
-        End Function
-        Public Shared Sub SaveSetting(ByVal a As String, ByVal b As String)
-            AddinGlobals.SaveSetting(a, b)
-        End Sub
-        Public Shared Function GetFormIcon(ByVal F As Form) As Icon
-            Return AddinGlobals.GetFormIcon(F)
-        End Function
-        Public Shared Function GetFormCaption(ByVal F As Form) As String
-            Return AddinGlobals.GetFormTitle(F)
-        End Function
-        Public Shared Sub ShowHelp(ByVal F As Form)
-            AddinGlobals.ShowHelp(F)
-        End Sub
-        Public Shared Sub RefreshForm(ByVal F As Form)
-            AddinGlobals.RefreshForm(F)
-        End Sub
-        Public Shared Sub O1JBhmu0MCK(ByVal F As Form)
-            AddinGlobals.CloseForm(F)
-        End Sub
-        Public Shared Sub 关闭窗体并清除内存(ByVal F As Form)
-            AddinGlobals.CloseForm(F)
-        End Sub
-        Public Shared Sub 选定区域(ByRef ThisForm As Form, ByRef MyTextBox As TextBox, ByRef Rng As Excel.Range, ByVal TS As String, Optional ByVal RangeType As Integer = 4, Optional ByVal IsXD As Boolean = True)
-            AddinGlobals.选定区域(ThisForm, MyTextBox, Rng, TS, RangeType, IsXD)
-        End Sub
-    End Class
-
-    Public NotInheritable Class AppContext
-        Public Shared Property ExcelApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property app As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property Jd4pwt8JQx0 As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property FormHandles As Dictionary(Of String, Integer)
-            Get
-                Return AddinGlobals.CommandIds
-            End Get
-            Set(value As Dictionary(Of String, Integer))
-                AddinGlobals.CommandIds = value
-            End Set
-        End Property
-        Public Shared Property DetailedErrors As Boolean
-            Get
-                Return AddinGlobals.IsDocked
-            End Get
-            Set(value As Boolean)
-                AddinGlobals.IsDocked = value
-            End Set
-        End Property
-        Public Shared Sub ReportError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub ShowError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub HandleError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub 记录错误日志()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub FileErrorHandler()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Function GetSetting(ByVal a As String) As String
-            Return AddinGlobals.ReadSetting(a)
-        End Function
-        Public Shared Sub SaveSetting(ByVal a As String, ByVal b As String)
-            AddinGlobals.SaveSetting(a, b)
-        End Sub
-    End Class
-
-    Public NotInheritable Class ApplicationState
-        Public Shared Property ExcelApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property rsKlixEyjJB As Excel.Application
             Get
                 Return AddinGlobals.ExcelApp
             End Get
@@ -179,20 +38,124 @@ Namespace ExcelExport
                 AddinGlobals.ExcelApp = value
             End Set
         End Property
-        Public Shared Property SelectedFiles As Object
-            Get
-                Return AddinGlobals.SelectionCache
-            End Get
-            Set(value As Object)
-                AddinGlobals.SelectionCache = value
-            End Set
-        End Property
         Public Shared Property FormHandles As Dictionary(Of String, Integer)
             Get
                 Return AddinGlobals.CommandIds
             End Get
             Set(value As Dictionary(Of String, Integer))
                 AddinGlobals.CommandIds = value
+            End Set
+        End Property
+        Public Shared Sub ReportError()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Sub ShowError()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Sub HandleError()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Function ReadSetting(ByVal a As String) As String
+            Return AddinGlobals.ReadSetting(a)
+        End Function
+        Public Shared Sub SaveSetting(ByVal a As String, ByVal b As String)
+            AddinGlobals.SaveSetting(a, b)
+        End Sub
+    End Class
+
+    Partial Public NotInheritable Class ErrorReporter
+        Inherits GlobalsAlias
+        Public Shared Property IsInitialized As Boolean
+            Get
+                Return AddinGlobals.IsInitialized
+            End Get
+            Set(value As Boolean)
+                AddinGlobals.IsInitialized = value
+            End Set
+        End Property
+        Public Shared Sub rnhBcg8OkB4()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Sub Report()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Sub MsgErr()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Sub 当过程被中断()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Sub RestoreExcel()
+            AddinGlobals.RestoreExcelState()
+        End Sub
+        Public Shared Function GetFormIcon(ByVal F As Form) As Icon
+            Return AddinGlobals.GetFormIcon(F)
+        End Function
+        Public Shared Function GetFormCaption(ByVal F As Form) As String
+            Return AddinGlobals.GetFormTitle(F)
+        End Function
+        Public Shared Sub ShowHelp(ByVal F As Form)
+            AddinGlobals.ShowHelp(F)
+        End Sub
+        Public Shared Sub RefreshForm(ByVal F As Form)
+            AddinGlobals.RefreshForm(F)
+        End Sub
+        Public Shared Sub O1JBhmu0MCK(ByVal F As Form)
+            AddinGlobals.CloseForm(F)
+        End Sub
+        Public Shared Sub 关闭窗体并清除内存(ByVal F As Form)
+            AddinGlobals.CloseForm(F)
+        End Sub
+        Public Shared Sub 选定区域(ByRef ThisForm As Form, ByRef MyTextBox As TextBox, ByRef Rng As Excel.Range, ByVal TS As String, Optional ByVal RangeType As Integer = 4, Optional ByVal IsXD As Boolean = True)
+            AddinGlobals.选定区域(ThisForm, MyTextBox, Rng, TS, RangeType, IsXD)
+        End Sub
+    End Class
+
+    Public NotInheritable Class AppContext
+        Inherits GlobalsAlias
+        Public Shared Property Jd4pwt8JQx0 As Excel.Application
+            Get
+                Return AddinGlobals.ExcelApp
+            End Get
+            Set(value As Excel.Application)
+                AddinGlobals.ExcelApp = value
+            End Set
+        End Property
+        Public Shared Property DetailedErrors As Boolean
+            Get
+                Return AddinGlobals.IsDocked
+            End Get
+            Set(value As Boolean)
+                AddinGlobals.IsDocked = value
+            End Set
+        End Property
+        Public Shared Sub 记录错误日志()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Sub FileErrorHandler()
+            AddinGlobals.ReportError()
+        End Sub
+        Public Shared Function GetSetting(ByVal a As String) As String
+            Return AddinGlobals.ReadSetting(a)
+        End Function
+    End Class
+
+    Public NotInheritable Class ApplicationState
+        Inherits GlobalsAlias
+        Public Shared Property rsKlixEyjJB As Excel.Application
+            Get
+                Return AddinGlobals.ExcelApp
+            End Get
+            Set(value As Excel.Application)
+                AddinGlobals.ExcelApp = value
+            End Set
+        End Property
+        Public Shared Property SelectedFiles As Object
+            Get
+                Return AddinGlobals.SelectionCache
+            End Get
+            Set(value As Object)
+                AddinGlobals.SelectionCache = value
             End Set
         End Property
         Public Shared Property ErrorDetailsEnabled As Boolean
@@ -227,12 +190,6 @@ Namespace ExcelExport
                 AddinGlobals.RetryCount = value
             End Set
         End Property
-        Public Shared Sub ReportError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub HandleError()
-            AddinGlobals.ReportError()
-        End Sub
         Public Shared Sub B2vl598f2DS()
             AddinGlobals.ReportError()
         End Sub
@@ -254,37 +211,16 @@ Namespace ExcelExport
         Public Shared Sub ReleaseApplication()
             AddinGlobals.RestoreExcelState()
         End Sub
-        Public Shared Function ReadSetting(ByVal a As String) As String
-            Return AddinGlobals.ReadSetting(a)
-        End Function
         Public Shared Function Syyl5mAxm7V(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
-        Public Shared Sub SaveSetting(ByVal a As String, ByVal b As String)
-            AddinGlobals.SaveSetting(a, b)
-        End Sub
         Public Shared Sub WriteSetting(ByVal a As String, ByVal b As String)
             AddinGlobals.SaveSetting(a, b)
         End Sub
     End Class
 
     Public NotInheritable Class ExcelHost
-        Public Shared Property ExcelApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property Application As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
+        Inherits GlobalsAlias
         Public Shared Property iMWTJY9mPg1 As Excel.Application
             Get
                 Return AddinGlobals.ExcelApp
@@ -331,14 +267,7 @@ Namespace ExcelExport
     End Class
 
     Public NotInheritable Class Session
-        Public Shared Property ExcelApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
+        Inherits GlobalsAlias
         Public Shared Function ReadIniValue(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
@@ -351,14 +280,7 @@ Namespace ExcelExport
     End Class
 
     Partial Public NotInheritable Class WorkbookUtilities
-        Public Shared Property ExcelApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
+        Inherits GlobalsAlias
         Public Shared Function GetKeyState(ByVal nVirtKey As Integer) As Short
             Return AddinGlobals.GetKeyState(nVirtKey)
         End Function
