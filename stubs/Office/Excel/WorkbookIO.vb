@@ -179,8 +179,9 @@ Namespace Microsoft.Office.Interop.Excel
             ElseIf xf Is Nothing AndAlso font.Color <> 32767 AndAlso font.Color <> 8 Then
                 f.Font.Color = PaletteColor(font.Color - 7)
             End If
-            If st.FillPattern = FillPattern.SolidForeground Then
-                Dim xs = TryCast(st, XSSFCellStyle)
+            Dim xs = TryCast(st, XSSFCellStyle)
+            ' A <patternFill/> with no pattern type (as other programs write the default fill) is no fill.
+            If (xs Is Nothing OrElse xs.GetCTFill().patternFill?.IsSetPatternType()) AndAlso st.FillPattern = FillPattern.SolidForeground Then
                 If xs IsNot Nothing AndAlso xs.FillForegroundXSSFColor IsNot Nothing AndAlso xs.FillForegroundXSSFColor.RGB IsNot Nothing Then
                     f.FillColor = Bgr(xs.FillForegroundXSSFColor.RGB)
                 ElseIf xs Is Nothing AndAlso st.FillForegroundColor >= 8 AndAlso st.FillForegroundColor <= 63 Then
