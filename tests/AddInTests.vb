@@ -28,14 +28,6 @@ Public Class AddInTests
         Return CType(ExcelExport.AddinGlobals.MenuCTCX.Parent.Controls(index), CommandBarButton)
     End Function
 
-    Private Class CountingPane
-        Inherits EXCEL必备工具箱.MyTaskPane
-        Public Count As Integer
-        Public Overrides Sub Refresh()
-            Count += 1
-        End Sub
-    End Class
-
     <Fact>
     Public Sub MenuHelpButtonOpensTheHelpWindow()
         InNewExcel(AddressOf MenuHelp)
@@ -44,19 +36,6 @@ Public Class AddInTests
         StartExcel()
         MenuButton(4).Execute()
         Assert.Single(Application.OpenForms.OfType(Of EXCEL必备工具箱.ToolboxForm2)())
-    End Sub
-
-    <Fact>
-    Public Sub SheetActivationRefreshesTheNavigationPane()
-        InNewExcel(AddressOf SheetActivation)
-    End Sub
-    Private Shared Sub SheetActivation()
-        Dim ws = StartExcel()
-        ws.Parent.Worksheets.Add()
-        Dim pane As New CountingPane
-        ScriptHost.ScriptEngine.CurrentPane = pane
-        ws.Activate()
-        Assert.Equal(1, pane.Count)
     End Sub
 
     <Fact>

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Office.Tools
 Imports EXCEL必备工具箱
 
-' The forms the ribbon's buttons open (RIBBON-MAP.md), each through its button on the started add-in, in a
+' The forms the ribbon's buttons open (README, Ribbon), each through its button on the started add-in, in a
 ' new application domain as AddInTests does. The add-in's settings can't be read here (their registry key
 ' is a hidden string): where a form reads them on opening, the error box that follows is closed as a user
 ' would close it.

@@ -7,19 +7,8 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ' The ribbon's SettingsDialog (ToolboxForm43), opened by a click on the started add-in's ribbon button, each
 ' test in a new Excel as AddInTests does.
 Public Class SettingsDialogTests
-    Private Shared Sub InNewExcel(body As CrossAppDomainDelegate)
-        Dim domain = AppDomain.CreateDomain("Excel", Nothing, AppDomain.CurrentDomain.SetupInformation)
-        Try
-            domain.DoCallBack(body)
-        Finally
-            AppDomain.Unload(domain)
-        End Try
-    End Sub
-
     Private Shared Function Started(ByRef ribbon As EXCEL必备工具箱.ExcelToolsRibbon) As Excel.Worksheet
-        Dim app As New Excel.Application
-        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
-        AddInLoader.Start(app, IO.Path.GetDirectoryName(GetType(SettingsDialogTests).Assembly.Location))
+        Dim ws = AddInTests.StartExcel()
         ribbon = AddInLoader.Ribbons.OfType(Of EXCEL必备工具箱.ExcelToolsRibbon)().Single()
         Return ws
     End Function
@@ -31,7 +20,7 @@ Public Class SettingsDialogTests
 
     <Fact>
     Public Sub TickingAGroupsBoxDisablesThatRibbonGroupOnly()
-        InNewExcel(AddressOf TickGroup)
+        AddInTests.InNewExcel(AddressOf TickGroup)
     End Sub
     Private Shared Sub TickGroup()
         Dim ribbon As EXCEL必备工具箱.ExcelToolsRibbon = Nothing
@@ -50,7 +39,7 @@ Public Class SettingsDialogTests
 
     <Fact>
     Public Sub ListingTheRibbonWritesEachControlLabelDownColumnAUnderTheActiveCell()
-        InNewExcel(AddressOf ListRibbon)
+        AddInTests.InNewExcel(AddressOf ListRibbon)
     End Sub
     Private Shared Sub ListRibbon()
         Dim ribbon As EXCEL必备工具箱.ExcelToolsRibbon = Nothing

@@ -1,32 +1,18 @@
 Imports System.Windows.Forms
-Imports Excel = Microsoft.Office.Interop.Excel
 
 ' The tests drive one stand-in Excel and WinForms windows: they run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' The ribbon's ZhwyDialog (ToolboxForm44): a bank statement on the active sheet, read with a saved preset.
+' The ribbon's ZhwyDialog (ToolboxForm44): a bank statement on the active sheet, read with a saved preset, each
+' test in a new Excel as AddInTests does.
 Public Class StatementImportTests
-
-    ' Holds the Excel application as the started add-in does (AddInHost.ThisAddIn.Application).
-    Public Class AddInHolder
-        Public Property Application As Object
-    End Class
-
-    Private Shared ReadOnly app As Excel.Application = StartedApplication()
-
-    ' The application the add-in holds (set once for all tests).
-    Private Shared Function StartedApplication() As Excel.Application
-        If ExcelAddInHost.AddInHost.ThisAddIn Is Nothing Then ExcelAddInHost.AddInHost.ThisAddIn = New AddInHolder With {.Application = New Excel.Application}
-        Return ExcelAddInHost.AddInHost.ThisAddIn.Application
-    End Function
-
-    Public Sub New()
-        While app.Workbooks.Count > 0 : app.Workbooks(1).Close(False) : End While
-    End Sub
 
     <Fact>
     Public Sub ImportReadsEveryStatementRowOfTheActiveSheetWhenThePresetHeadersMatch()
-        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        AddInTests.InNewExcel(AddressOf ImportMatching)
+    End Sub
+    Private Shared Sub ImportMatching()
+        Dim ws = AddInTests.StartExcel()
         ws.Range("A1").Value = "Date" : ws.Range("B1").Value = "Memo" : ws.Range("C1").Value = "Amount"
         ws.Range("A2").Value = "20240105" : ws.Range("B2").Value = "rent" : ws.Range("C2").Value = 100
         ws.Range("A3").Value = "2024-01-06" : ws.Range("B3").Value = "fee" : ws.Range("C3").Value = -30
@@ -46,13 +32,16 @@ Public Class StatementImportTests
         closer.Stop()
 
         Assert.Equal(3, form.ProgressBar1.Value)
-        Assert.Equal(2, app.Workbooks.Count)
+        Assert.Equal(2, ws.Application.Workbooks.Count)
         form.Dispose()
     End Sub
 
     <Fact>
     Public Sub ImportStopsWhenTheSheetHeaderDiffersFromThePreset()
-        Dim ws As Excel.Worksheet = app.Workbooks.Add().Worksheets(1)
+        AddInTests.InNewExcel(AddressOf ImportDiffering)
+    End Sub
+    Private Shared Sub ImportDiffering()
+        Dim ws = AddInTests.StartExcel()
         ws.Range("A1").Value = "When" : ws.Range("B1").Value = "Memo" : ws.Range("C1").Value = "Amount"
         ws.Range("A2").Value = "20240105" : ws.Range("B2").Value = "rent" : ws.Range("C2").Value = 100
 
@@ -68,7 +57,7 @@ Public Class StatementImportTests
         closer.Stop()
 
         Assert.Equal(0, form.ProgressBar1.Value)
-        Assert.Equal(1, app.Workbooks.Count)
+        Assert.Equal(1, ws.Application.Workbooks.Count)
         form.Dispose()
     End Sub
 End Class
