@@ -7,7 +7,7 @@ Imports ExcelExport
 ' MainDialog, DataForm, WorkbookForm, SelectionForm, FileDialogHelper, ResultForm, ToolForm,
 ' SettingsForm, LogForm, FormatForm, ConvertForm, PreviewForm) or call tools that no member holds
 ' (RunRefreshTool, RunApplyTool, RunUpdateTool), moved here whole and unchanged from the pieces
-' ExcelToolsRibbon.2-.6.vb. Kept out of the build (src/App.vbproj); see RIBBON-MAP.md.
+' ExcelToolsRibbon.2-.6.vb. Kept out of the build (src/App.vbproj); see README.md (Ribbon).
 Namespace EXCEL必备工具箱
 Partial Public Class ExcelToolsRibbon
     Inherits RibbonBase

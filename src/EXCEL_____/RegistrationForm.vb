@@ -75,6 +75,8 @@ Partial Class RegistrationForm
     End Sub
 
     Private Sub OnLoadNoop(sender As Object, e As System.EventArgs) Handles Me.Load
+        ComboBox1.SelectedIndex = 0
+        _isInitialized = False
     End Sub
 
     Private Sub ShowLinkOneInfo(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

@@ -14,7 +14,7 @@ Partial Public Class ToolboxForm43
     ''' <param name="XM">选项卡</param>
     ''' <param name="RBitem">选项卡下的控件</param>
     Public Sub YCribbon(XM As Object, RBitem As Object)
-        ' XM must expose checked and text, and RBitem must expose enabled; both are late-bound, so
+        ' XM must expose CheckState and text, and RBitem must expose enabled; both are late-bound, so
         ' a mismatch fails only at run time.
         If XM.CheckState = CheckState.Checked Then
             With RBitem

@@ -5,8 +5,8 @@ Public Class ZCTIP
 
     Private Sub ZCTIP_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Icon = AddinGlobals.GetIcon(Me)
-        Label1.Text = AddinGlobals.StatusText
-        LinkLabel1.Text = "查看我们的" & ChrW(251)
+        Label1.Text = AddinGlobals.GetText(AddinGlobals.StatusText)
+        LinkLabel1.Text = AddinGlobals.GetText("查看我们的" & ChrW(251))
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

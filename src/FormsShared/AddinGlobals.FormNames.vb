@@ -18,6 +18,19 @@ Partial Module AddinGlobals
     End Sub
 
     ''' <summary>
+    ''' ZCTIP's text decoder (the obfuscator's, not rebuilt): like ResolveText it decodes nothing and
+    ''' returns the text as given. The string table's bare GetText(id) moved here from
+    ''' ResourceStrings.StringWrappers: a GetText in both modules would make each bare call ambiguous.
+    ''' </summary>
+    Public Function GetText(ByVal text As String) As String
+        Return ResolveText(text)
+    End Function
+
+    Public Function GetText(ByVal id As Integer) As Object
+        Return ResourceStrings.StringTable.GetString(id)
+    End Function
+
+    ''' <summary>
     ''' Stand-in for the licence library's machine fingerprint (rca.dll is not here): the hex MD5
     ''' of this computer's name, shown to the user to quote when registering. It unlocks nothing.
     ''' </summary>

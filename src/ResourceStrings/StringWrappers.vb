@@ -105,10 +105,6 @@ Namespace ResourceStrings
             Return StringTable.GetString(id)
         End Function
 
-        Public Function GetText(ByVal id As Integer) As Object
-            Return StringTable.GetString(id)
-        End Function
-
         Public Function LoadResourceText(ByVal id As Integer) As Object
             Return StringTable.GetString(id)
         End Function

@@ -77,14 +77,10 @@ Public Module ScriptEngine
     End Sub
 
     ''' <summary>
-    ''' Opens the batch tool whose hide tab runs 隐藏工作表 (ToolboxForm4). It is reached by name
-    ''' while ToolboxForm4 is not in the build; until then nothing opens.
+    ''' Opens the batch tool whose hide tab runs 隐藏工作表 (ToolboxForm4).
     ''' </summary>
     Public Sub 隐藏工作表()
-        Dim tool As Type = GetType(ScriptEngine).Assembly.GetType("EXCEL必备工具箱.ToolboxForm4")
-        If tool IsNot Nothing Then
-            CType(Activator.CreateInstance(tool), Form).Show()
-        End If
+        Call New EXCEL必备工具箱.ToolboxForm4().Show()
     End Sub
 
     Public Sub MenuCommand2()
