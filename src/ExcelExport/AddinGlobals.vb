@@ -28,7 +28,7 @@ Partial Module AddinGlobals
     Public IsClosing As Boolean
     Public LastFilePath As String
     Public LastSheetName As String
-    Public StatusText As String
+    Public StatusText As String = CStr(GetResourceString(584464))
     Public SelectionCache As Object
     Public SheetNames As String()
     Public ExcelAppUpArrayValue As String()
