@@ -19,12 +19,6 @@ Namespace Microsoft.Office.Core
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return bars.Count
-            End Get
-        End Property
-
         Public Function Add(Optional Name As Object = Nothing, Optional Position As Object = Nothing, Optional MenuBar As Object = Nothing, Optional Temporary As Object = Nothing) As CommandBar
             Dim bar As New CommandBar(If(Name Is Nothing, "Custom " & (bars.Count + 1), CStr(Name)))
             bars.Add(bar)
@@ -46,30 +40,19 @@ Namespace Microsoft.Office.Core
 
     Public Class CommandBar
         Public Property Name As String
-        Public Property NameLocal As String
-        Public Property Visible As Boolean = True
-        Public Property Enabled As Boolean = True
         Public ReadOnly Property Controls As New CommandBarControls(Me)
 
         Public Sub New(name As String)
-            Me.Name = name : NameLocal = name
+            Me.Name = name
         End Sub
 
         Public Function FindControl(Optional Type As Object = Nothing, Optional Id As Object = Nothing, Optional Tag As Object = Nothing, Optional Visible As Object = Nothing, Optional Recursive As Object = Nothing) As CommandBarControl
             For Each c As CommandBarControl In Controls
                 If (Type Is Nothing OrElse CInt(Type) = c.Type) AndAlso (Id Is Nothing OrElse CInt(Id) = c.Id) AndAlso
                    (Tag Is Nothing OrElse CStr(Tag) = c.Tag) AndAlso (Visible Is Nothing OrElse Not CBool(Visible) OrElse c.Visible) Then Return c
-                Dim popup = TryCast(c, CommandBarPopup)
-                If popup IsNot Nothing AndAlso Recursive IsNot Nothing AndAlso CBool(Recursive) Then
-                    Dim inner = popup.CommandBar.FindControl(Type, Id, Tag, Visible, Recursive)
-                    If inner IsNot Nothing Then Return inner
-                End If
             Next
             Return Nothing
         End Function
-
-        Public Sub Delete()
-        End Sub
     End Class
 
     Public Class CommandBarControls
@@ -96,19 +79,13 @@ Namespace Microsoft.Office.Core
 
         Public Function Add(Optional Type As Object = Nothing, Optional Id As Object = Nothing, Optional Parameter As Object = Nothing, Optional Before As Object = Nothing, Optional Temporary As Object = Nothing) As CommandBarControl
             Dim kind = If(Type Is Nothing, MsoControlType.msoControlButton, CType(CInt(Type), MsoControlType))
-            Dim c As CommandBarControl = If(kind = MsoControlType.msoControlPopup, New CommandBarPopup(), New CommandBarButton())
+            Dim c As CommandBarControl = New CommandBarButton()
             c.Type = kind
             If Id IsNot Nothing Then c.Id = CInt(Id)
-            If Parameter IsNot Nothing Then c.Parameter = CStr(Parameter)
             c.Parent = owner
             If Before Is Nothing OrElse CInt(Before) > items.Count Then items.Add(c) Else items.Insert(Math.Max(0, CInt(Before) - 1), c)
-            c.Owner = Me
             Return c
         End Function
-
-        Friend Sub Remove(c As CommandBarControl)
-            items.Remove(c)
-        End Sub
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return items.ToArray().GetEnumerator()
@@ -118,47 +95,25 @@ Namespace Microsoft.Office.Core
     Public Class CommandBarControl
         Public Property Caption As String = ""
         Public Property Tag As String = ""
-        Public Property Parameter As String = ""
-        Public Property TooltipText As String = ""
-        Public Property OnAction As String = ""
         Public Property Visible As Boolean = True
         Public Property Enabled As Boolean = True
-        Public Property BeginGroup As Boolean
         Public Property Id As Integer = 1
         Public Property Type As MsoControlType
         Public Property Parent As CommandBar
-        Friend Owner As CommandBarControls
 
         ' Runs the control's command: a button raises its Click.
         Public Overridable Sub Execute()
-        End Sub
-
-        Public Sub Delete(Optional Temporary As Object = Nothing)
-            If Owner IsNot Nothing Then Owner.Remove(Me)
         End Sub
     End Class
 
     Public Class CommandBarButton
         Inherits CommandBarControl
-        Public Property FaceId As Integer
         Public Property Style As MsoButtonStyle
-        Public Property State As Integer
         Public Event Click As _CommandBarButtonEvents_ClickEventHandler
 
         Public Overrides Sub Execute()
             Dim cancel As Boolean = False
             RaiseEvent Click(Me, cancel)
         End Sub
-    End Class
-
-    Public Class CommandBarPopup
-        Inherits CommandBarControl
-        Public ReadOnly Property CommandBar As New CommandBar("")
-
-        Public ReadOnly Property Controls As CommandBarControls
-            Get
-                Return CommandBar.Controls
-            End Get
-        End Property
     End Class
 End Namespace

@@ -24,8 +24,7 @@ Namespace Microsoft.Office.Core
 
         Public Function Add(Name As String, LinkToContent As Boolean, Optional Type As Object = Nothing, Optional Value As Object = Nothing, Optional LinkSource As Object = Nothing) As DocumentProperty
             If items.Exists(Function(x) String.Equals(x.Name, Name, StringComparison.OrdinalIgnoreCase)) Then Throw New ArgumentException("Document property exists: " & Name)
-            Dim p As New DocumentProperty(Me) With {.Name = Name, .Value = Value, .LinkToContent = LinkToContent}
-            p.Type = If(Type Is Nothing, MsoDocProperties.msoPropertyTypeString, CType(CInt(Type), MsoDocProperties))
+            Dim p As New DocumentProperty(Me) With {.Name = Name, .Value = Value}
             items.Add(p)
             Return p
         End Function
@@ -43,9 +42,6 @@ Namespace Microsoft.Office.Core
         Private ReadOnly owner As DocumentProperties
         Public Property Name As String
         Public Property Value As Object
-        Public Property Type As MsoDocProperties
-        Public Property LinkToContent As Boolean
-        Public Property LinkSource As String
 
         Friend Sub New(owner As DocumentProperties)
             Me.owner = owner

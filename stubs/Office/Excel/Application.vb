@@ -7,24 +7,14 @@ Namespace Microsoft.Office.Interop.Excel
         Property Calculation As XlCalculation
         ReadOnly Property Hwnd As Integer
         Property ScreenUpdating As Boolean
-        Property DisplayAlerts As Boolean
-        ReadOnly Property Workbooks As Workbooks
-        ReadOnly Property ActiveWorkbook As Workbook
-        ReadOnly Property ActiveSheet As Object
     End Interface
 
-    Public Delegate Sub AppEvents_NewWorkbookEventHandler(Wb As Workbook)
-    Public Delegate Sub AppEvents_WorkbookOpenEventHandler(Wb As Workbook)
-    Public Delegate Sub AppEvents_WorkbookBeforeCloseEventHandler(Wb As Workbook, ByRef Cancel As Boolean)
     Public Delegate Sub AppEvents_WorkbookActivateEventHandler(Wb As Workbook)
     Public Delegate Sub AppEvents_WorkbookDeactivateEventHandler(Wb As Workbook)
     Public Delegate Sub AppEvents_WorkbookNewSheetEventHandler(Wb As Workbook, Sh As Object)
     Public Delegate Sub AppEvents_SheetActivateEventHandler(Sh As Object)
-    Public Delegate Sub AppEvents_SheetDeactivateEventHandler(Sh As Object)
     Public Delegate Sub AppEvents_SheetSelectionChangeEventHandler(Sh As Object, Target As Range)
-    Public Delegate Sub AppEvents_SheetChangeEventHandler(Sh As Object, Target As Range)
     Public Delegate Sub AppEvents_WindowResizeEventHandler(Wb As Workbook, Wn As Window)
-    Public Delegate Sub AppEvents_WindowActivateEventHandler(Wb As Workbook, Wn As Window)
     Public Delegate Sub AppEvents_ProtectedViewWindowOpenEventHandler(Pvw As ProtectedViewWindow)
 
     <ComVisible(True)>
@@ -34,18 +24,12 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Application
         Implements _Application
 
-        Public Event NewWorkbook As AppEvents_NewWorkbookEventHandler
-        Public Event WorkbookOpen As AppEvents_WorkbookOpenEventHandler
-        Public Event WorkbookBeforeClose As AppEvents_WorkbookBeforeCloseEventHandler
         Public Event WorkbookActivate As AppEvents_WorkbookActivateEventHandler
         Public Event WorkbookDeactivate As AppEvents_WorkbookDeactivateEventHandler
         Public Event WorkbookNewSheet As AppEvents_WorkbookNewSheetEventHandler
         Public Event SheetActivate As AppEvents_SheetActivateEventHandler
-        Public Event SheetDeactivate As AppEvents_SheetDeactivateEventHandler
         Public Event SheetSelectionChange As AppEvents_SheetSelectionChangeEventHandler
-        Public Event SheetChange As AppEvents_SheetChangeEventHandler
         Public Event WindowResize As AppEvents_WindowResizeEventHandler
-        Public Event WindowActivate As AppEvents_WindowActivateEventHandler
         Public Event ProtectedViewWindowOpen As AppEvents_ProtectedViewWindowOpenEventHandler
 
         Friend ReadOnly WorkbookList As Workbooks
@@ -58,7 +42,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private _hwnd As Integer
         Private ReadOnly _wf As WorksheetFunction
         Private ReadOnly _findFormat As New CellFormat
-        Private ReadOnly _replaceFormat As New CellFormat
 
         Public Sub New()
             WorkbookList = New Workbooks(Me)
@@ -67,19 +50,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' ---- events ----
 
-        Friend Sub RaiseNewWorkbook(wb As Workbook)
-            If EnableEvents Then RaiseEvent NewWorkbook(wb)
-        End Sub
-        Friend Sub RaiseWorkbookOpen(wb As Workbook)
-            If EnableEvents Then RaiseEvent WorkbookOpen(wb)
-        End Sub
-        Friend Sub RaiseBeforeClose(wb As Workbook, ByRef cancel As Boolean)
-            If EnableEvents Then RaiseEvent WorkbookBeforeClose(wb, cancel)
-        End Sub
         Friend Sub RaiseWorkbookActivate(wb As Workbook)
-            If Not EnableEvents Then Return
-            RaiseEvent WorkbookActivate(wb)
-            RaiseEvent WindowActivate(wb, wb.WindowObj)
+            If EnableEvents Then RaiseEvent WorkbookActivate(wb)
         End Sub
         Friend Sub RaiseWorkbookDeactivate(wb As Workbook)
             If EnableEvents Then RaiseEvent WorkbookDeactivate(wb)
@@ -87,17 +59,11 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub RaiseNewSheet(wb As Workbook, sh As Object)
             If EnableEvents Then RaiseEvent WorkbookNewSheet(wb, sh)
         End Sub
-        Friend Sub RaiseSheetActivate(sh As Worksheet, old As Worksheet)
-            If Not EnableEvents Then Return
-            If old IsNot Nothing Then RaiseEvent SheetDeactivate(old)
-            RaiseEvent SheetActivate(sh)
+        Friend Sub RaiseSheetActivate(sh As Worksheet)
+            If EnableEvents Then RaiseEvent SheetActivate(sh)
         End Sub
         Friend Sub RaiseSelectionChange(sh As Worksheet, target As Range)
             If EnableEvents Then RaiseEvent SheetSelectionChange(sh, target)
-        End Sub
-        Friend Sub RaiseSheetChange(sh As Worksheet, target As Range)
-            If sh.Book IsNot Nothing Then sh.Book.Saved = False
-            If EnableEvents Then RaiseEvent SheetChange(sh, target)
         End Sub
         Friend Sub RaiseWindowResize(wb As Workbook, wn As Window)
             If EnableEvents Then RaiseEvent WindowResize(wb, wn)
@@ -108,24 +74,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' ---- state ----
 
-        Public ReadOnly Property Application As Application
-            Get
-                Return Me
-            End Get
-        End Property
-
-        Public ReadOnly Property Parent As Object
-            Get
-                Return Me
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String
-            Get
-                Return "Microsoft Excel"
-            End Get
-        End Property
-
         Public ReadOnly Property Version As String
             Get
                 Return "16.0"
@@ -135,41 +83,20 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Caption As String = "Excel"
         Public Property StandardFont As String = "Calibri"
         Public Property ScreenUpdating As Boolean = True Implements _Application.ScreenUpdating
-        Public Property DisplayAlerts As Boolean = True Implements _Application.DisplayAlerts
+        Public Property DisplayAlerts As Boolean = True
         Public Property AskToUpdateLinks As Boolean = True
         Public Property EnableEvents As Boolean = True
-        Public Property Interactive As Boolean = True
-        Public Property DisplayStatusBar As Boolean = True
-        Public Property StatusBar As Object = False
         Public Property Calculation As XlCalculation = XlCalculation.xlCalculationAutomatic Implements _Application.Calculation
         Public Property Cursor As XlMousePointer = XlMousePointer.xlDefault
         Public Property SheetsInNewWorkbook As Integer = 1
         Public Property ShowWindowsInTaskbar As Boolean = True
         Public Property PrintCommunication As Boolean = True
         Public Property ActivePrinter As String = "PDF"
-        Public Property DisplayFullScreen As Boolean
-        Public Property UserName As String = Environment.UserName
-        Public Property Left As Double
-        Public Property Top As Double
-        Public Property Width As Double = 1024
-        Public Property Height As Double = 768
 
         ' The user's XLSTART folder, where Excel opens every workbook at start.
         Public ReadOnly Property StartupPath As String
             Get
                 Return Global.System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Microsoft", "Excel", "XLSTART")
-            End Get
-        End Property
-
-        Public ReadOnly Property Path As String
-            Get
-                Return AppDomain.CurrentDomain.BaseDirectory
-            End Get
-        End Property
-
-        Public ReadOnly Property DefaultFilePath As String
-            Get
-                Return Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
             End Get
         End Property
 
@@ -232,25 +159,19 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' ---- workbooks, sheets, ranges ----
 
-        Public ReadOnly Property Workbooks As Workbooks Implements _Application.Workbooks
+        Public ReadOnly Property Workbooks As Workbooks
             Get
                 Return WorkbookList
             End Get
         End Property
 
-        Public ReadOnly Property ActiveWorkbook As Workbook Implements _Application.ActiveWorkbook
+        Public ReadOnly Property ActiveWorkbook As Workbook
             Get
                 Return ActiveWorkbookObj
             End Get
         End Property
 
-        Public ReadOnly Property ThisWorkbook As Workbook
-            Get
-                Return ActiveWorkbookObj
-            End Get
-        End Property
-
-        Public ReadOnly Property ActiveSheet As Object Implements _Application.ActiveSheet
+        Public ReadOnly Property ActiveSheet As Object
             Get
                 Return If(ActiveWorkbookObj Is Nothing, Nothing, ActiveWorkbookObj.ActiveSheetObj)
             End Get
@@ -387,12 +308,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property ReplaceFormat As CellFormat
-            Get
-                Return _replaceFormat
-            End Get
-        End Property
-
         Public ReadOnly Property ActiveProtectedViewWindow As ProtectedViewWindow
             Get
                 Return ProtectedList.LastOrDefault()
@@ -409,7 +324,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property FileDialog(fileDialogType As Microsoft.Office.Core.MsoFileDialogType) As Microsoft.Office.Core.FileDialog
             Get
-                Return New Microsoft.Office.Core.FileDialog(fileDialogType)
+                Return New Microsoft.Office.Core.FileDialog()
             End Get
         End Property
 
@@ -432,9 +347,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Calculate()
         End Sub
 
-        Public Sub CalculateFull()
-        End Sub
-
         Public Function Wait(Time As Object) As Boolean
             Dim t = CDate(Time)
             Do While Date.Now < t
@@ -455,23 +367,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Run(Macro As Object, ParamArray Args As Object()) As Object
             Throw New COMException("Cannot run the macro '" & CStr(Macro) & "'. The macro may not be available in this workbook or all macros may be disabled.", &H800A03EC)
         End Function
-
-        Public Function Evaluate(Name As Object) As Object
-            Return Range(Name).Value
-        End Function
-
-        Public Sub [Goto](Optional Reference As Object = Nothing, Optional Scroll As Object = Nothing)
-            If TypeOf Reference Is Range Then DirectCast(Reference, Range).Select()
-        End Sub
-
-        Public Sub OnKey(Key As String, Optional Procedure As Object = Nothing)
-        End Sub
-
-        Public Sub Quit()
-            For Each wb In WorkbookList.List.ToList()
-                wb.Close(False)
-            Next
-        End Sub
 
         Friend Sub PrintPreviewOf(sheets As Worksheet())
         End Sub
@@ -519,18 +414,6 @@ Namespace Microsoft.Office.Interop.Excel
                     arr.SetValue(d.FileNames(i), i + 1)
                 Next
                 Return arr
-            End Using
-        End Function
-
-        Public Function GetSaveAsFilename(Optional InitialFilename As Object = Nothing, Optional FileFilter As Object = Nothing, Optional FilterIndex As Object = Nothing,
-                                          Optional Title As Object = Nothing, Optional ButtonText As Object = Nothing) As Object
-            Using d As New SaveFileDialog
-                d.Filter = WinFilter(FileFilter)
-                d.FilterIndex = CInt(Arg(FilterIndex, 1))
-                If Not IsNo(Title) Then d.Title = CStr(Title)
-                If Not IsNo(InitialFilename) Then d.FileName = CStr(InitialFilename)
-                If d.ShowDialog() <> DialogResult.OK Then Return False
-                Return d.FileName
             End Using
         End Function
 
@@ -600,7 +483,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
-    ' Application.FindFormat / ReplaceFormat: the format a search looks for.
+    ' Application.FindFormat: the format a search looks for.
     Public Class CellFormat
         Private _merge As Object
         Public Property MergeCells As Object
@@ -611,18 +494,11 @@ Namespace Microsoft.Office.Interop.Excel
                 _merge = value
             End Set
         End Property
-        Public Property NumberFormat As Object
-        Public Property Locked As Object
         Public Sub Clear()
-            _merge = Nothing : NumberFormat = Nothing : Locked = Nothing
+            _merge = Nothing
         End Sub
         Friend Function Matches(ws As Worksheet, r As Integer, c As Integer) As Boolean
-            If _merge IsNot Nothing AndAlso CBool(_merge) <> (ws.MergedAt(r, c) IsNot Nothing) Then Return False
-            Dim cell = ws.CellAt(r, c, False)
-            Dim fmt = If(cell Is Nothing, ws.DefaultFmt, cell.Fmt)
-            If NumberFormat IsNot Nothing AndAlso CStr(NumberFormat) <> fmt.NumberFormat Then Return False
-            If Locked IsNot Nothing AndAlso CBool(Locked) <> fmt.Locked Then Return False
-            Return True
+            Return _merge Is Nothing OrElse CBool(_merge) = (ws.MergedAt(r, c) IsNot Nothing)
         End Function
     End Class
 
@@ -677,11 +553,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return If(x >= 0, Math.Ceiling(x), Math.Floor(x)) / f
         End Function
 
-        Public Function RoundDown(Arg1 As Double, Arg2 As Double) As Double
-            Dim f = Math.Pow(10, Math.Truncate(Arg2))
-            Return Math.Truncate(Math.Round(Arg1 * f, 9)) / f
-        End Function
-
         Public Function Floor(Arg1 As Double, Arg2 As Double) As Double
             If Arg2 = 0 Then Return 0
             If Arg1 > 0 AndAlso Arg2 < 0 Then Throw Fail("Floor")
@@ -698,45 +569,13 @@ Namespace Microsoft.Office.Interop.Excel
             Return Flat(Args).Count()
         End Function
 
-        Public Function Count(ParamArray Args As Object()) As Double
-            Return Flat(Args).Count(Function(kv) IsNumberType(kv.Key) OrElse TypeOf kv.Key Is Date)
-        End Function
-
-        Public Function CountIf(Arg1 As Range, Arg2 As Object) As Double
-            Dim f As New Filter With {.Criteria1 = If(TypeOf Arg2 Is String, Arg2, "=" & CStr(Arg2)), .Operator = XlAutoFilterOperator.xlAnd}
-            Dim n = 0
-            For Each kv In Arg1.EachCell(False)
-                If Not kv.Value.IsEmpty AndAlso f.Accepts(Arg1.Sheet.TextOf(kv.Value), kv.Value) Then n += 1
-            Next
-            Return n
-        End Function
-
-        Public Function Sum(ParamArray Args As Object()) As Double
-            Return Numbers(Args).Sum()
-        End Function
-
         Public Function Max(ParamArray Args As Object()) As Double
             Dim n = Numbers(Args)
             Return If(n.Count = 0, 0, n.Max())
         End Function
 
-        Public Function Min(ParamArray Args As Object()) As Double
-            Dim n = Numbers(Args)
-            Return If(n.Count = 0, 0, n.Min())
-        End Function
-
-        Public Function Average(ParamArray Args As Object()) As Double
-            Dim n = Numbers(Args)
-            If n.Count = 0 Then Throw Fail("Average")
-            Return n.Average()
-        End Function
-
         Public Function Clean(Arg1 As String) As String
             Return New String(Arg1.Where(Function(ch) AscW(ch) >= 32).ToArray())
-        End Function
-
-        Public Function Trim(Arg1 As String) As String
-            Return String.Join(" ", Arg1.Split({" "c}, StringSplitOptions.RemoveEmptyEntries))
         End Function
 
         Public Function Transpose(Arg1 As Object) As Object
@@ -765,44 +604,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Next
             Next
             Return t
-        End Function
-
-        Public Function Match(Arg1 As Object, Arg2 As Object, Optional Arg3 As Object = Nothing) As Double
-            Dim items As New List(Of Object)
-            If TypeOf Arg2 Is Range Then
-                Dim r = DirectCast(Arg2, Range)
-                For Each c As Range In r.Cells
-                    Dim cell = c.FirstCell()
-                    items.Add(If(cell Is Nothing, Nothing, cell.Value))
-                Next
-            Else
-                For Each x In DirectCast(Arg2, Array)
-                    items.Add(x)
-                Next
-            End If
-            Dim kind = CInt(Arg(Arg3, 1))
-            If kind = 0 Then
-                Dim rx = If(TypeOf Arg1 Is String, Wildcard(CStr(Arg1), True, False), Nothing)
-                For i = 0 To items.Count - 1
-                    Dim v = items(i)
-                    If v Is Nothing Then Continue For
-                    If rx IsNot Nothing Then
-                        If TypeOf v Is String AndAlso rx.IsMatch(CStr(v)) Then Return i + 1
-                    ElseIf Not TypeOf v Is String AndAlso ToDouble(v) = ToDouble(Arg1) Then
-                        Return i + 1
-                    End If
-                Next
-                Throw Fail("Match")
-            End If
-            Dim best = -1
-            For i = 0 To items.Count - 1
-                Dim v = items(i)
-                If v Is Nothing Then Continue For
-                Dim cmp = If(TypeOf Arg1 Is String, String.Compare(CStr(v), CStr(Arg1), StringComparison.CurrentCultureIgnoreCase), ToDouble(v).CompareTo(ToDouble(Arg1)))
-                If (kind > 0 AndAlso cmp <= 0) OrElse (kind < 0 AndAlso cmp >= 0) Then best = i
-            Next
-            If best < 0 Then Throw Fail("Match")
-            Return best + 1
         End Function
     End Class
 End Namespace

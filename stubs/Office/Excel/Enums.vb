@@ -2,41 +2,19 @@
 Namespace Microsoft.Office.Interop.Excel
 
     Public Enum Constants
-        xlAll = -4104
         xlAutomatic = -4105
-        xlBoth = 1
         xlCenter = -4108
-        xlChecker = 9
-        xlCircle = 8
-        xlCorner = 2
-        xlCrissCross = 16
-        xlDistributed = -4117
-        xlGeneral = 1
-        xlGray16 = 17
-        xlGray25 = -4124
-        xlGray50 = -4125
-        xlGray75 = -4126
-        xlJustify = -4130
         xlLeft = -4131
         xlNone = -4142
         xlRight = -4152
-        xlSolid = 1
-        xlTop = -4160
-        xlBottom = -4107
     End Enum
 
     Public Enum XlConstants
         xlAutomatic = -4105
         xlCenter = -4108
-        xlDistributed = -4117
-        xlGeneral = 1
-        xlJustify = -4130
         xlLeft = -4131
         xlNone = -4142
         xlRight = -4152
-        xlSolid = 1
-        xlTop = -4160
-        xlBottom = -4107
     End Enum
 
     Public Enum XlReferenceStyle
@@ -51,8 +29,6 @@ Namespace Microsoft.Office.Interop.Excel
         xlDashDotDot = 5
         xlDot = -4118
         xlDouble = -4119
-        xlSlantDashDot = 13
-        xlLineStyleNone = -4142
     End Enum
 
     Public Enum XlBorderWeight
@@ -63,13 +39,10 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
 
     Public Enum XlBordersIndex
-        xlDiagonalDown = 5
-        xlDiagonalUp = 6
         xlEdgeLeft = 7
         xlEdgeTop = 8
         xlEdgeBottom = 9
         xlEdgeRight = 10
-        xlInsideVertical = 11
         xlInsideHorizontal = 12
     End Enum
 
@@ -80,10 +53,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
 
     Public Enum XlSheetType
-        xlChart = -4109
-        xlDialogSheet = -4116
-        xlExcel4IntlMacroSheet = 4
-        xlExcel4MacroSheet = 3
         xlWorksheet = -4167
     End Enum
 
@@ -113,7 +82,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Enum XlCalculation
         xlCalculationAutomatic = -4105
         xlCalculationManual = -4135
-        xlCalculationSemiautomatic = 2
     End Enum
 
     Public Enum XlLookAt
@@ -138,41 +106,26 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
 
     Public Enum XlThemeColor
-        xlThemeColorDark1 = 1
-        xlThemeColorLight1 = 2
-        xlThemeColorDark2 = 3
         xlThemeColorLight2 = 4
         xlThemeColorAccent1 = 5
-        xlThemeColorAccent2 = 6
-        xlThemeColorAccent3 = 7
         xlThemeColorAccent4 = 8
         xlThemeColorAccent5 = 9
         xlThemeColorAccent6 = 10
-        xlThemeColorHyperlink = 11
-        xlThemeColorFollowedHyperlink = 12
     End Enum
 
     Public Enum XlWindowState
         xlMaximized = -4137
         xlMinimized = -4140
-        xlNormal = -4143
     End Enum
 
     Public Enum XlWindowView
         xlNormalView = 1
         xlPageBreakPreview = 2
-        xlPageLayoutView = 3
     End Enum
 
     Public Enum XlFormatConditionOperator
         xlBetween = 1
-        xlNotBetween = 2
         xlEqual = 3
-        xlNotEqual = 4
-        xlGreater = 5
-        xlLess = 6
-        xlGreaterEqual = 7
-        xlLessEqual = 8
     End Enum
 
     Public Enum XlFormatConditionType
@@ -185,45 +138,22 @@ Namespace Microsoft.Office.Interop.Excel
         xlCSVUTF8 = 62
         xlCurrentPlatformText = -4158
         xlExcel8 = 56
-        xlHtml = 44
         xlOpenXMLWorkbook = 51
         xlOpenXMLWorkbookMacroEnabled = 52
         xlOpenXMLTemplate = 54
         xlTextWindows = 20
         xlUnicodeText = 42
-        xlWorkbookDefault = 51
         xlWorkbookNormal = -4143
     End Enum
 
     Public Enum XlDVType
-        xlValidateInputOnly = 0
-        xlValidateWholeNumber = 1
-        xlValidateDecimal = 2
         xlValidateList = 3
-        xlValidateDate = 4
-        xlValidateTime = 5
-        xlValidateTextLength = 6
-        xlValidateCustom = 7
-    End Enum
-
-    Public Enum XlDVAlertStyle
-        xlValidAlertStop = 1
-        xlValidAlertWarning = 2
-        xlValidAlertInformation = 3
     End Enum
 
     Public Enum XlAutoFilterOperator
         xlAnd = 1
         xlOr = 2
-        xlTop10Items = 3
-        xlBottom10Items = 4
-        xlTop10Percent = 5
-        xlBottom10Percent = 6
         xlFilterValues = 7
-        xlFilterCellColor = 8
-        xlFilterFontColor = 9
-        xlFilterIcon = 10
-        xlFilterDynamic = 11
     End Enum
 
     Public Enum XlColorIndex
@@ -238,14 +168,12 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
 
     Public Enum XlCellType
-        xlCellTypeAllFormatConditions = -4172
         xlCellTypeAllValidation = -4174
         xlCellTypeBlanks = 4
         xlCellTypeComments = -4144
         xlCellTypeConstants = 2
         xlCellTypeFormulas = -4123
         xlCellTypeLastCell = 11
-        xlCellTypeSameFormatConditions = -4173
         xlCellTypeSameValidation = -4175
         xlCellTypeVisible = 12
     End Enum
@@ -253,8 +181,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Enum XlSpecialCellsValue
         xlNumbers = 1
         xlTextValues = 2
-        xlLogical = 4
-        xlErrors = 16
     End Enum
 
     Public Enum XlYesNoGuess
@@ -284,29 +210,21 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Enum XlUnderlineStyle
         xlUnderlineStyleDouble = -4119
-        xlUnderlineStyleDoubleAccounting = 5
-        xlUnderlineStyleNone = -4142
         xlUnderlineStyleSingle = 2
-        xlUnderlineStyleSingleAccounting = 4
     End Enum
 
     Public Enum XlSaveAsAccessMode
-        xlExclusive = 3
         xlNoChange = 1
-        xlShared = 2
     End Enum
 
     Public Enum XlMousePointer
         xlDefault = -4143
-        xlIBeam = 3
-        xlNorthwestArrow = 1
         xlWait = 2
     End Enum
 
     Public Enum XlDirection
         xlDown = -4121
         xlToLeft = -4159
-        xlToRight = -4161
         xlUp = -4162
     End Enum
 
@@ -332,41 +250,27 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Enum XlPictureAppearance
         xlScreen = 1
-        xlPrinter = 2
     End Enum
 
     Public Enum XlCopyPictureFormat
         xlBitmap = 2
-        xlPicture = -4147
     End Enum
 
     Public Enum XlAutoFillType
         xlFillDefault = 0
-        xlFillCopy = 1
-        xlFillSeries = 2
-        xlFillFormats = 3
-        xlFillValues = 4
     End Enum
 
     Public Enum XlFileAccess
         xlReadOnly = 3
-        xlReadWrite = 2
     End Enum
 
     Public Enum XlFixedFormatType
         xlTypePDF = 0
-        xlTypeXPS = 1
-    End Enum
-
-    Public Enum XlFixedFormatQuality
-        xlQualityStandard = 0
-        xlQualityMinimum = 1
     End Enum
 
     Public Enum XlPageBreak
         xlPageBreakAutomatic = -4105
         xlPageBreakManual = -4135
-        xlPageBreakNone = -4142
     End Enum
 
     Public Enum XlSortOrder
@@ -374,36 +278,15 @@ Namespace Microsoft.Office.Interop.Excel
         xlDescending = 2
     End Enum
 
-    Public Enum XlSortOn
-        xlSortOnValues = 0
-        xlSortOnCellColor = 1
-        xlSortOnFontColor = 2
-        xlSortOnIcon = 3
-    End Enum
-
-    Public Enum XlSortDataOption
-        xlSortNormal = 0
-        xlSortTextAsNumbers = 1
-    End Enum
-
-    Public Enum XlSortOrientation
-        xlSortColumns = 1
-        xlSortRows = 2
-    End Enum
-
     Public Enum XlBuiltInDialog
         xlDialogPrinterSetup = 9
         xlDialogPatterns = 84
-        xlDialogFontProperties = 381
     End Enum
 
     Public Enum XlPaperSize
         xlPaperLetter = 1
         xlPaperA3 = 8
         xlPaperA4 = 9
-        xlPaperA5 = 11
-        xlPaperB4 = 12
-        xlPaperB5 = 13
     End Enum
 
     Public Enum XlCutCopyMode
@@ -411,42 +294,20 @@ Namespace Microsoft.Office.Interop.Excel
         xlCut = 2
     End Enum
 
-    Public Enum XlWBATemplate
-        xlWBATChart = -4109
-        xlWBATWorksheet = -4167
-    End Enum
-
     Public Enum XlHyperlinkType
         xlHyperlinkTypeRange = 0
-        xlHyperlinkTypeShape = 1
-        xlHyperlinkTypeInlineRange = 2
     End Enum
 
     Public Enum XlRangeValueDataType
-        xlRangeValueDefault = 10
         xlRangeValueXMLSpreadsheet = 11
-        xlRangeValueMSPersistXML = 12
     End Enum
 
     Public Enum XlCVError
         xlErrDiv0 = 2007
         xlErrNA = 2042
         xlErrName = 2029
-        xlErrNull = 2000
         xlErrNum = 2036
         xlErrRef = 2023
         xlErrValue = 2015
-    End Enum
-
-    Public Enum XlPattern
-        xlPatternAutomatic = -4105
-        xlPatternNone = -4142
-        xlPatternSolid = 1
-    End Enum
-
-    Public Enum XlEnableSelection
-        xlNoRestrictions = 0
-        xlUnlockedCells = 1
-        xlNoSelection = -4142
     End Enum
 End Namespace

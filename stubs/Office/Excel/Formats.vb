@@ -42,22 +42,6 @@ Namespace Microsoft.Office.Interop.Excel
                 SetAll(Sub(x) x.Bold = CBool(value))
             End Set
         End Property
-        Public Property Italic As Object
-            Get
-                Return F.Italic
-            End Get
-            Set(value As Object)
-                SetAll(Sub(x) x.Italic = CBool(value))
-            End Set
-        End Property
-        Public Property Strikethrough As Object
-            Get
-                Return F.Strike
-            End Get
-            Set(value As Object)
-                SetAll(Sub(x) x.Strike = CBool(value))
-            End Set
-        End Property
         Public Property Superscript As Object
             Get
                 Return F.Superscript
@@ -104,15 +88,6 @@ Namespace Microsoft.Office.Interop.Excel
                 SetAll(Sub(x) x.Color = If(i < 1, 0, PaletteColor(i)))
             End Set
         End Property
-        Public Property ThemeColor As Object
-            Get
-                Return 0
-            End Get
-            Set(value As Object)
-                SetAll(Sub(x) x.Color = XlUtil.ThemeColor(CInt(value), 0))
-            End Set
-        End Property
-        Public Property TintAndShade As Object = 0
         Public Property FontStyle As Object
             Get
                 Dim f0 = F
@@ -167,18 +142,6 @@ Namespace Microsoft.Office.Interop.Excel
                        End Sub)
             End Set
         End Property
-        Public Property Pattern As Object
-            Get
-                Return F.Pattern
-            End Get
-            Set(value As Object)
-                Dim p = CInt(value)
-                SetAll(Sub(x)
-                           x.Pattern = p
-                           If p = -4142 Then x.FillColor = -1
-                       End Sub)
-            End Set
-        End Property
         Public Property ThemeColor As Object
             Get
                 Return F.ThemeColor
@@ -200,11 +163,9 @@ Namespace Microsoft.Office.Interop.Excel
                        End Sub)
             End Set
         End Property
-        Public Property PatternColorIndex As Object = XlColorIndex.xlColorIndexAutomatic
     End Class
 
     Public Class Borders
-        Implements IEnumerable
         Private ReadOnly Rng As Range
         Friend Sub New(r As Range)
             Rng = r
@@ -212,11 +173,6 @@ Namespace Microsoft.Office.Interop.Excel
         Default Public ReadOnly Property Item(Index As XlBordersIndex) As Border
             Get
                 Return New Border(Rng, CInt(Index))
-            End Get
-        End Property
-        Public ReadOnly Property Count As Integer
-            Get
-                Return 6
             End Get
         End Property
         Private ReadOnly Property Grid As IEnumerable(Of Border)
@@ -244,29 +200,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Next
             End Set
         End Property
-        Public Property Color As Object
-            Get
-                Return New Border(Rng, 7).Color
-            End Get
-            Set(value As Object)
-                For Each b In Grid
-                    b.Color = value
-                Next
-            End Set
-        End Property
-        Public Property ColorIndex As Object
-            Get
-                Return New Border(Rng, 7).ColorIndex
-            End Get
-            Set(value As Object)
-                For Each b In Grid
-                    b.ColorIndex = value
-                Next
-            End Set
-        End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Grid.GetEnumerator()
-        End Function
     End Class
 
     Public Class Border
@@ -335,28 +268,6 @@ Namespace Microsoft.Office.Interop.Excel
                        End Sub)
             End Set
         End Property
-        Public Property Color As Object
-            Get
-                Return First().Color
-            End Get
-            Set(value As Object)
-                SetAll(Sub(b)
-                           b.Color = CInt(value)
-                           If b.LineStyle = -4142 Then b.LineStyle = 1
-                       End Sub)
-            End Set
-        End Property
-        Public Property ColorIndex As Object
-            Get
-                Return PaletteIndex(First().Color)
-            End Get
-            Set(value As Object)
-                SetAll(Sub(b)
-                           b.Color = If(CInt(value) < 1, 0, PaletteColor(CInt(value)))
-                           If b.LineStyle = -4142 Then b.LineStyle = 1
-                       End Sub)
-            End Set
-        End Property
     End Class
 
     Public Class Characters
@@ -383,17 +294,8 @@ Namespace Microsoft.Office.Interop.Excel
                 Rng.Sheet.Store(Rng.Sheet.CellAt(Rng.A.R1, Rng.A.C1, True), t.Substring(0, s) & value & t.Substring(s + n))
             End Set
         End Property
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Text.Length
-            End Get
-        End Property
         Public Function Delete() As Object
             Text = ""
-            Return True
-        End Function
-        Public Function Insert(String1 As String) As Object
-            Text = String1
             Return True
         End Function
         Public ReadOnly Property Font As Font
@@ -456,12 +358,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return _shape
             End Get
         End Property
-        Public Property Visible As Boolean
-        Public ReadOnly Property AuthorName As String
-            Get
-                Return Author
-            End Get
-        End Property
         Public Sub Delete()
             Dim c = Anchor.Sheet.CellAt(Anchor.A.R1, Anchor.A.C1, False)
             If c IsNot Nothing AndAlso c.Note Is Me Then c.Note = Nothing
@@ -474,16 +370,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(ws As Worksheet)
             List = ws.CellsIn(New Rect(1, 1, MaxRows, MaxCols), False).Where(Function(kv) kv.Value.Note IsNot Nothing).Select(Function(kv) kv.Value.Note).ToList()
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(Index As Integer) As Comment
-            Get
-                Return List(Index - 1)
-            End Get
-        End Property
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List.GetEnumerator()
         End Function
@@ -499,19 +385,9 @@ Namespace Microsoft.Office.Interop.Excel
                 Return _type
             End Get
         End Property
-        Public Property AlertStyle As Object = XlDVAlertStyle.xlValidAlertStop
-        Public Property [Operator] As Object = XlFormatConditionOperator.xlBetween
         Public Property Formula1 As String = ""
-        Public Property Formula2 As String = ""
-        Public Property IgnoreBlank As Boolean = True
-        Public Property InCellDropdown As Boolean = True
-        Public Property InputTitle As String = ""
-        Public Property ErrorTitle As String = ""
         Public Property InputMessage As String = ""
-        Public Property ErrorMessage As String = ""
-        Public Property ShowInput As Boolean = True
         Public Property ShowError As Boolean = True
-        Public Property IMEMode As Integer
 
         Friend Sub SetType(t As Integer)
             _type = t
@@ -520,10 +396,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Add(Type As XlDVType, Optional AlertStyle As Object = Nothing, Optional [Operator] As Object = Nothing, Optional Formula1 As Object = Nothing, Optional Formula2 As Object = Nothing)
             If _type >= 0 Then Throw New COMException("Application-defined or object-defined error", &H800A03EC)
             _type = CInt(Type)
-            Me.AlertStyle = Arg(AlertStyle, XlDVAlertStyle.xlValidAlertStop)
-            Me.Operator = Arg([Operator], XlFormatConditionOperator.xlBetween)
             Me.Formula1 = CStr(Arg(Formula1, ""))
-            Me.Formula2 = CStr(Arg(Formula2, ""))
             For Each r In Target.Rects
                 For Each v In Target.Sheet.Validations
                     v.Rects.RemoveAll(Function(x) r.R1 <= x.R1 AndAlso x.R2 <= r.R2 AndAlso r.C1 <= x.C1 AndAlso x.C2 <= r.C2)
@@ -532,14 +405,6 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Target.Sheet.Validations.RemoveAll(Function(v) v.Rects.Count = 0)
             Target.Sheet.Validations.Add(Me)
-        End Sub
-
-        Public Sub Modify(Optional Type As Object = Nothing, Optional AlertStyle As Object = Nothing, Optional [Operator] As Object = Nothing, Optional Formula1 As Object = Nothing, Optional Formula2 As Object = Nothing)
-            If Not IsNo(Type) Then _type = CInt(Type)
-            Me.AlertStyle = Arg(AlertStyle, Me.AlertStyle)
-            Me.Operator = Arg([Operator], Me.Operator)
-            Me.Formula1 = CStr(Arg(Formula1, Me.Formula1))
-            Me.Formula2 = CStr(Arg(Formula2, Me.Formula2))
         End Sub
 
         Public Sub Delete()
@@ -556,12 +421,6 @@ Namespace Microsoft.Office.Interop.Excel
             v.Rects = rects.ToList()
             Return v
         End Function
-
-        Public ReadOnly Property Value As Boolean
-            Get
-                Return True
-            End Get
-        End Property
     End Class
 
     Public Class FormatConditions
@@ -575,28 +434,13 @@ Namespace Microsoft.Office.Interop.Excel
                 Return Rng.Sheet.Conditions.Where(Function(fc) fc.Target.Rects.Any(Function(a) Rng.Rects.Any(Function(b) a.Overlaps(b)))).ToList()
             End Get
         End Property
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(Index As Object) As FormatCondition
-            Get
-                Return List(CInt(Index) - 1)
-            End Get
-        End Property
         Public Function Add(Type As XlFormatConditionType, Optional [Operator] As Object = Nothing, Optional Formula1 As Object = Nothing, Optional Formula2 As Object = Nothing,
                             Optional [String] As Object = Nothing, Optional TextOperator As Object = Nothing, Optional DateOperator As Object = Nothing,
                             Optional ScopeType As Object = Nothing) As FormatCondition
-            Dim fc As New FormatCondition With {.Target = Rng, .Type = CInt(Type), .Operator = Arg([Operator], Nothing), .Formula1 = CStr(Arg(Formula1, "")), .Formula2 = CStr(Arg(Formula2, ""))}
+            Dim fc As New FormatCondition With {.Target = Rng, .Formula1 = CStr(Arg(Formula1, ""))}
             Rng.Sheet.Conditions.Add(fc)
             Return fc
         End Function
-        Public Sub Delete()
-            For Each fc In List
-                Rng.Sheet.Conditions.Remove(fc)
-            Next
-        End Sub
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List.GetEnumerator()
         End Function
@@ -605,100 +449,42 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class FormatCondition
         Friend Target As Range
         Friend ReadOnly Fmt As New CellFmt With {.FillColor = -1}
-        Public Property Type As Integer
-        Public Property [Operator] As Object
         Public Property Formula1 As String
-        Public Property Formula2 As String
         Public Property StopIfTrue As Boolean
-        Public ReadOnly Property AppliesTo As Range
-            Get
-                Return Target
-            End Get
-        End Property
-        Public ReadOnly Property Priority As Integer
-            Get
-                Return Target.Sheet.Conditions.IndexOf(Me) + 1
-            End Get
-        End Property
         Public ReadOnly Property Interior As Interior
             Get
                 Return New Interior(Function(create) {Fmt})
             End Get
         End Property
-        Public ReadOnly Property Font As Font
-            Get
-                Return New Font(Function(create) {Fmt.Font})
-            End Get
-        End Property
         Public Sub Delete()
             Target.Sheet.Conditions.Remove(Me)
         End Sub
-        Public Sub Modify(Type As XlFormatConditionType, Optional [Operator] As Object = Nothing, Optional Formula1 As Object = Nothing, Optional Formula2 As Object = Nothing)
-            ModifyEx(Type, [Operator], Formula1, Formula2)
-        End Sub
         Public Sub ModifyEx(Type As XlFormatConditionType, Optional [Operator] As Object = Nothing, Optional Formula1 As Object = Nothing, Optional Formula2 As Object = Nothing,
                             Optional [String] As Object = Nothing, Optional [Operator2] As Object = Nothing)
-            Me.Type = CInt(Type)
-            Me.Operator = Arg([Operator], Nothing)
             Me.Formula1 = CStr(Arg(Formula1, ""))
-            Me.Formula2 = CStr(Arg(Formula2, ""))
         End Sub
         Public Sub SetFirstPriority()
             Target.Sheet.Conditions.Remove(Me)
             Target.Sheet.Conditions.Insert(0, Me)
         End Sub
-        Public Sub SetLastPriority()
-            Target.Sheet.Conditions.Remove(Me)
-            Target.Sheet.Conditions.Add(Me)
-        End Sub
     End Class
 
     Public Class Hyperlink
         Friend Anchor As Range
-        Friend ShapeAnchor As Shape
         Public Property Address As String = ""
         Public Property SubAddress As String = ""
         Public Property ScreenTip As String = ""
-        Public Property Name As String = ""
-        Public Property TextToDisplay As String
-            Get
-                Return If(Anchor Is Nothing, Name, CStr(Anchor.Text))
-            End Get
-            Set(value As String)
-                If Anchor IsNot Nothing Then Anchor.Value = value
-                Name = value
-            End Set
-        End Property
         Public ReadOnly Property Range As Range
             Get
                 Return Anchor
             End Get
         End Property
-        Public ReadOnly Property Shape As Shape
-            Get
-                Return ShapeAnchor
-            End Get
-        End Property
+        ' Every link here sits on a cell (Hyperlinks.Add takes a range).
         Public ReadOnly Property Type As Integer
             Get
-                Return If(ShapeAnchor IsNot Nothing, XlHyperlinkType.xlHyperlinkTypeShape, XlHyperlinkType.xlHyperlinkTypeRange)
+                Return XlHyperlinkType.xlHyperlinkTypeRange
             End Get
         End Property
-        Public Sub Delete()
-            If ShapeAnchor IsNot Nothing Then ShapeAnchor.Link = Nothing : Return
-            Dim c = Anchor.Sheet.CellAt(Anchor.A.R1, Anchor.A.C1, False)
-            If c IsNot Nothing AndAlso c.Link Is Me Then c.Link = Nothing
-        End Sub
-        Public Sub Follow(Optional NewWindow As Object = Nothing, Optional AddHistory As Object = Nothing, Optional ExtraInfo As Object = Nothing)
-            If SubAddress <> "" AndAlso Address = "" Then
-                Dim ws = If(Anchor IsNot Nothing, Anchor.Sheet, ShapeAnchor.Sheet)
-                Dim target = ws.ParseAddress(SubAddress, Nothing)
-                target.Sheet.Activate()
-                target.Select()
-            ElseIf Address <> "" Then
-                Process.Start(Address)
-            End If
-        End Sub
         Friend Function CopyTo(r As Range) As Hyperlink
             Dim h = DirectCast(MemberwiseClone(), Hyperlink)
             h.Anchor = r
@@ -723,7 +509,6 @@ Namespace Microsoft.Office.Interop.Excel
                         If kv.Value.Link IsNot Nothing Then res.Add(kv.Value.Link)
                     Next
                 Next
-                If Scope Is Nothing Then res.AddRange(Sheet.ShapeList.Where(Function(s) s.Link IsNot Nothing).Select(Function(s) s.Link))
                 Return res
             End Get
         End Property
@@ -739,11 +524,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Public Function Add(Anchor As Object, Address As String, Optional SubAddress As Object = Nothing, Optional ScreenTip As Object = Nothing, Optional TextToDisplay As Object = Nothing) As Object
             Dim h As New Hyperlink With {.Address = Address, .SubAddress = CStr(Arg(SubAddress, "")), .ScreenTip = CStr(Arg(ScreenTip, ""))}
-            If TypeOf Anchor Is Shape Then
-                h.ShapeAnchor = DirectCast(Anchor, Shape)
-                h.ShapeAnchor.Link = h
-                Return h
-            End If
             Dim r = DirectCast(Anchor, Range)
             h.Anchor = New Range(r.Sheet, r.A.R1, r.A.C1, r.A.R1, r.A.C1)
             Dim c = r.Sheet.CellAt(r.A.R1, r.A.C1, True)
@@ -757,11 +537,6 @@ Namespace Microsoft.Office.Interop.Excel
             c.Link = h
             Return h
         End Function
-        Public Sub Delete()
-            For Each h In List
-                h.Delete()
-            Next
-        End Sub
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List.GetEnumerator()
         End Function

@@ -109,13 +109,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property CountLarge As Object
-            Get
-                If Mode <> 0 Then Return Count
-                Return Rects.Sum(Function(x) CLng(x.Rows) * x.Cols)
-            End Get
-        End Property
-
         Public ReadOnly Property Address(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As Object = Nothing,
                                          Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String
             Get
@@ -223,12 +216,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property [End](Direction As XlDirection) As Range
             Get
                 Return Sheet.EndFrom(A.R1, A.C1, Direction)
-            End Get
-        End Property
-
-        Public ReadOnly Property CurrentRegion As Range
-            Get
-                Return Sheet.Region(A)
             End Get
         End Property
 
@@ -385,28 +372,18 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Value(Optional RangeValueDataType As Object = Nothing) As Object
             Get
                 If CInt(Arg(RangeValueDataType, 10)) = XlRangeValueDataType.xlRangeValueXMLSpreadsheet Then Return XmlSpreadsheet.Write(Me)
-                Return GetValues(False)
+                Return GetValues()
             End Get
             Set(value As Object)
                 SetValues(value, False)
             End Set
         End Property
 
-        Public Property Value2 As Object
-            Get
-                Return GetValues(True)
-            End Get
-            Set(value As Object)
-                SetValues(value, False)
-            End Set
-        End Property
-
-        Private Function GetValues(asDouble As Boolean) As Object
+        Private Function GetValues() As Object
             Dim conv = Function(c As Cell) As Object
                            If c Is Nothing Then Return Nothing
                            Dim v = c.Value
                            If TypeOf v Is ErrorValue Then Return CInt(CVErrValue(v.ToString())) Or &H800A0000 ' as COM hands it: an Integer, e.g. -2146826281 for #DIV/0!
-                           If asDouble AndAlso TypeOf v Is Date Then Return CDate(v).ToOADate()
                            Return v
                        End Function
             If A.Rows = 1 AndAlso A.Cols = 1 Then Return conv(FirstCell())
@@ -459,7 +436,7 @@ Namespace Microsoft.Office.Interop.Excel
                     Next
                 Next
             End If
-            App.RaiseSheetChange(Sheet, Me)
+            If Sheet.Book IsNot Nothing Then Sheet.Book.Saved = False
         End Sub
 
         Public Property Formula As Object
@@ -490,24 +467,6 @@ Namespace Microsoft.Office.Interop.Excel
             If TypeOf v Is Boolean Then Return If(CBool(v), "TRUE", "FALSE")
             Return v.ToString()
         End Function
-
-        Public Property FormulaLocal As Object
-            Get
-                Return Formula
-            End Get
-            Set(value As Object)
-                Formula = value
-            End Set
-        End Property
-
-        Public Property FormulaR1C1 As Object
-            Get
-                Return Formula
-            End Get
-            Set(value As Object)
-                Formula = value
-            End Set
-        End Property
 
         Public Property FormulaArray As Object
             Get
@@ -614,17 +573,6 @@ Namespace Microsoft.Office.Interop.Excel
             Set(value As Object)
                 For Each f In Fmts(True)
                     f.Locked = CBool(value)
-                Next
-            End Set
-        End Property
-
-        Public Property FormulaHidden As Object
-            Get
-                Return Fmts(False).First().FormulaHidden
-            End Get
-            Set(value As Object)
-                For Each f In Fmts(True)
-                    f.FormulaHidden = CBool(value)
                 Next
             End Set
         End Property
@@ -861,10 +809,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return Sheet.FindIn(Me, App.LastFind, TryCast(After, Range), False)
         End Function
 
-        Public Function FindPrevious(Optional After As Object = Nothing) As Range
-            Return Sheet.FindIn(Me, App.LastFind, TryCast(After, Range), True)
-        End Function
-
         Public Function Replace(What As Object, Replacement As Object, Optional LookAt As Object = Nothing, Optional SearchOrder As Object = Nothing,
                                 Optional MatchCase As Object = Nothing, Optional MatchByte As Object = Nothing, Optional SearchFormat As Object = Nothing,
                                 Optional ReplaceFormat As Object = Nothing) As Boolean
@@ -893,27 +837,6 @@ Namespace Microsoft.Office.Interop.Excel
                                    Optional Criteria2 As Object = Nothing, Optional VisibleDropDown As Object = Nothing) As Object
             Sheet.ApplyFilter(Me, Field, Criteria1, [Operator], Criteria2)
             Return True
-        End Function
-
-        Public Function Sort(Optional Key1 As Object = Nothing, Optional Order1 As XlSortOrder = XlSortOrder.xlAscending, Optional Key2 As Object = Nothing,
-                             Optional Type As Object = Nothing, Optional Order2 As XlSortOrder = XlSortOrder.xlAscending, Optional Key3 As Object = Nothing,
-                             Optional Order3 As XlSortOrder = XlSortOrder.xlAscending, Optional Header As XlYesNoGuess = XlYesNoGuess.xlNo) As Object
-            Dim keys As New List(Of KeyValuePair(Of Integer, Boolean))
-            For Each k In {New KeyValuePair(Of Object, XlSortOrder)(Key1, Order1), New KeyValuePair(Of Object, XlSortOrder)(Key2, Order2), New KeyValuePair(Of Object, XlSortOrder)(Key3, Order3)}
-                If IsNo(k.Key) Then Continue For
-                Dim kr = If(TypeOf k.Key Is Range, DirectCast(k.Key, Range), Sheet.ParseAddress(CStr(k.Key), Nothing))
-                keys.Add(New KeyValuePair(Of Integer, Boolean)(kr.A.C1, k.Value = XlSortOrder.xlDescending))
-            Next
-            Sheet.SortRows(A, keys, Header = XlYesNoGuess.xlYes)
-            Return True
-        End Function
-
-        Public Function Calculate() As Object
-            Return True
-        End Function
-
-        Public Function Show() As Object
-            Return Activate()
         End Function
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator

@@ -52,7 +52,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property PrintHeadings As Boolean
         Public Property Draft As Boolean
         Public Property FirstPageNumber As Integer = Constants.xlAutomatic
-        Public Property PrintComments As Integer = Constants.xlNone
         Public ReadOnly Property LeftHeaderPicture As New Graphic
         Public ReadOnly Property CenterHeaderPicture As New Graphic
         Public ReadOnly Property RightHeaderPicture As New Graphic
@@ -149,14 +148,10 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(ws As Worksheet, row As Integer, manual As Boolean)
             Sheet = ws : Me.Row = row : Me.Manual = manual
         End Sub
-        Public Property Location As Range
+        Public ReadOnly Property Location As Range
             Get
                 Return New Range(Sheet, Row, 1, Row, 1)
             End Get
-            Set(value As Range)
-                Sheet.PageBreaksH.Remove(Row)
-                Sheet.PageBreaksH.Add(value.A.R1)
-            End Set
         End Property
         Public ReadOnly Property Type As XlPageBreak
             Get
@@ -200,33 +195,23 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class VPageBreak
         Private ReadOnly Sheet As Worksheet
         Private ReadOnly Col As Integer
-        Private ReadOnly Manual As Boolean
-        Friend Sub New(ws As Worksheet, col As Integer, manual As Boolean)
-            Sheet = ws : Me.Col = col : Me.Manual = manual
+        Friend Sub New(ws As Worksheet, col As Integer)
+            Sheet = ws : Me.Col = col
         End Sub
         Public ReadOnly Property Location As Range
             Get
                 Return New Range(Sheet, 1, Col, 1, Col)
             End Get
         End Property
-        Public ReadOnly Property Type As XlPageBreak
-            Get
-                Return If(Manual, XlPageBreak.xlPageBreakManual, XlPageBreak.xlPageBreakAutomatic)
-            End Get
-        End Property
-        Public Sub Delete()
-            Sheet.PageBreaksV.Remove(Col)
-        End Sub
     End Class
 
     Public Class VPageBreaks
-        Implements IEnumerable
         Private ReadOnly Sheet As Worksheet
         Friend Sub New(ws As Worksheet)
             Sheet = ws
         End Sub
         Private Function List() As List(Of VPageBreak)
-            Return Sheet.ColBreaks().Select(Function(kv) New VPageBreak(Sheet, kv.Key, kv.Value)).ToList()
+            Return Sheet.ColBreaks().Select(Function(kv) New VPageBreak(Sheet, kv.Key)).ToList()
         End Function
         Public ReadOnly Property Count As Integer
             Get
@@ -238,49 +223,23 @@ Namespace Microsoft.Office.Interop.Excel
                 Return List()(Index - 1)
             End Get
         End Property
-        Public Function Add(Before As Object) As VPageBreak
-            Dim c = DirectCast(Before, Range).A.C1
-            If Not Sheet.PageBreaksV.Contains(c) Then Sheet.PageBreaksV.Add(c)
-            Return New VPageBreak(Sheet, c, True)
-        End Function
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List().GetEnumerator()
-        End Function
     End Class
 
     Public Class SortField
         Friend Key As Range
         Public Property Order As XlSortOrder = XlSortOrder.xlAscending
-        Public Property SortOn As XlSortOn = XlSortOn.xlSortOnValues
-        Public Property DataOption As XlSortDataOption = XlSortDataOption.xlSortNormal
-        Public Property CustomOrder As Object
     End Class
 
     Public Class SortFields
-        Implements IEnumerable
         Friend ReadOnly List As New List(Of SortField)
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(Index As Integer) As SortField
-            Get
-                Return List(Index - 1)
-            End Get
-        End Property
         Public Function Add(Key As Range, Optional SortOn As Object = Nothing, Optional Order As Object = Nothing, Optional CustomOrder As Object = Nothing, Optional DataOption As Object = Nothing) As SortField
-            Dim f As New SortField With {.Key = Key, .Order = CType(CInt(Arg(Order, XlSortOrder.xlAscending)), XlSortOrder), .SortOn = CType(CInt(Arg(SortOn, 0)), XlSortOn),
-                                         .CustomOrder = Arg(CustomOrder, Nothing), .DataOption = CType(CInt(Arg(DataOption, 0)), XlSortDataOption)}
+            Dim f As New SortField With {.Key = Key, .Order = CType(CInt(Arg(Order, XlSortOrder.xlAscending)), XlSortOrder)}
             List.Add(f)
             Return f
         End Function
         Public Sub Clear()
             List.Clear()
         End Sub
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     Public Class Sort
@@ -291,14 +250,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
         Public ReadOnly Property SortFields As New SortFields
         Public Property Header As XlYesNoGuess = XlYesNoGuess.xlNo
-        Public Property MatchCase As Boolean
-        Public Property Orientation As XlSortOrientation = XlSortOrientation.xlSortColumns
-        Public Property SortMethod As Integer = 1
-        Public ReadOnly Property Rng As Range
-            Get
-                Return _rng
-            End Get
-        End Property
         Public Sub SetRange(Rng As Range)
             _rng = Rng
         End Sub
@@ -367,7 +318,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Filters
-        Implements IEnumerable
         Private ReadOnly Sheet As Worksheet
         Friend Sub New(ws As Worksheet)
             Sheet = ws
@@ -384,9 +334,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return New Filter
             End Get
         End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Enumerable.Range(1, Count).Select(Function(i) Item(i)).GetEnumerator()
-        End Function
     End Class
 
     Public Class AutoFilter
@@ -404,61 +351,24 @@ Namespace Microsoft.Office.Interop.Excel
                 Return New Filters(Sheet)
             End Get
         End Property
-        Public ReadOnly Property FilterMode As Boolean
-            Get
-                Return Sheet.FilterMode
-            End Get
-        End Property
-        Public Sub ShowAllData()
-            Sheet.ShowAllData()
-        End Sub
-        Public Sub ApplyFilter()
-            Sheet.Refilter()
-        End Sub
     End Class
 
     Public Class Protection
         Public Property AllowFormattingCells As Boolean
-        Public Property AllowFormattingColumns As Boolean
-        Public Property AllowFormattingRows As Boolean
-        Public Property AllowInsertingRows As Boolean
-        Public Property AllowDeletingRows As Boolean
-        Public Property AllowSorting As Boolean
-        Public Property AllowFiltering As Boolean
-    End Class
-
-    Public Class ColorFormat
-        Public Property RGB As Integer
-        Public Property SchemeColor As Integer
-        Public Property ObjectThemeColor As Integer
-        Public Property TintAndShade As Single
     End Class
 
     ' Shape.Fill; Type is Office core MsoFillType, held as its number.
     Public Class FillFormat
         Public Property Type As Object = 1
-        Public Property Visible As Object = -1
-        Public Property Transparency As Single
         Public Property TextureTile As Object = 0
-        Public ReadOnly Property ForeColor As New ColorFormat With {.RGB = &HFFFFFF}
-        Public ReadOnly Property BackColor As New ColorFormat
         Friend PictureFile As String
         Public Sub UserPicture(PictureFile As String)
             Me.PictureFile = PictureFile : Type = 6
-        End Sub
-        Public Sub UserTextured(TextureFile As String)
-            Me.PictureFile = TextureFile : Type = 4 : TextureTile = -1
-        End Sub
-        Public Sub Solid()
-            Type = 1
         End Sub
     End Class
 
     Public Class LineFormat
         Public Property Visible As Object = -1
-        Public Property Weight As Single = 0.75
-        Public Property DashStyle As Object = 1
-        Public ReadOnly Property ForeColor As New ColorFormat
     End Class
 
     ' A drawing object on a sheet. Type and AutoShapeType are Office core enums (MsoShapeType, MsoAutoShapeType), held as numbers.
@@ -466,7 +376,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly Sheet As Worksheet
         Friend Kind As Integer
         Friend Note As Comment
-        Friend Link As Hyperlink
         Friend Picture As Image
         Friend OrigW, OrigH As Double
         Private Shared _nextId As Integer = 1
@@ -489,22 +398,14 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Top As Double
         Public Property Width As Double
         Public Property Height As Double
-        Public Property Rotation As Double
         Public Property Visible As Object = -1
         Public Property Placement As XlPlacement = XlPlacement.xlMoveAndSize
         Public Property LockAspectRatio As Object = 0
-        Public Property AlternativeText As String = ""
-        Public Property OnAction As String = ""
         Public ReadOnly Property Fill As New FillFormat
         Public ReadOnly Property Line As New LineFormat
         Public ReadOnly Property Parent As Object
             Get
                 Return Sheet
-            End Get
-        End Property
-        Public ReadOnly Property Hyperlink As Hyperlink
-            Get
-                Return Link
             End Get
         End Property
 
@@ -579,19 +480,6 @@ Namespace Microsoft.Office.Interop.Excel
             Height = h
         End Sub
 
-        Public ReadOnly Property ShapeRange As ShapeRange
-            Get
-                Return New ShapeRange({Me})
-            End Get
-        End Property
-
-        Public Sub IncrementLeft(Increment As Single)
-            Left += Increment
-        End Sub
-
-        Public Sub IncrementTop(Increment As Single)
-            Top += Increment
-        End Sub
     End Class
 
     Public Class Shapes
@@ -664,24 +552,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return s
         End Function
 
-        Public Function AddTextbox(Orientation As Object, Left As Single, Top As Single, Width As Single, Height As Single) As Shape
-            Return AddKind(17, "TextBox", Left, Top, Width, Height)
-        End Function
-
-        Public ReadOnly Property Range(Index As Object) As ShapeRange
-            Get
-                If TypeOf Index Is Array AndAlso Not TypeOf Index Is String Then
-                    Return New ShapeRange(DirectCast(Index, Array).Cast(Of Object)().Select(Function(i) Item(i)))
-                End If
-                Return New ShapeRange({Item(Index)})
-            End Get
-        End Property
-
-        Public Sub SelectAll()
-            Dim l = List()
-            If l.Count > 0 Then l(0).Select()
-        End Sub
-
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List().GetEnumerator()
         End Function
@@ -693,25 +563,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(items As IEnumerable(Of Shape))
             List = items.ToList()
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(Index As Object) As Shape
-            Get
-                If TypeOf Index Is String Then Return List.First(Function(s) s.Name = CStr(Index))
-                Return List(CInt(Index) - 1)
-            End Get
-        End Property
-        Public Sub Delete()
-            For Each s In List
-                s.Delete()
-            Next
-        End Sub
-        Public Sub [Select](Optional Replace As Object = Nothing)
-            If List.Count > 0 Then List(0).Select()
-        End Sub
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List.GetEnumerator()
         End Function
@@ -719,26 +570,5 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class ListObject
         Friend Rng As Range
-        Public Property Name As String = ""
-        Public Property ShowAutoFilter As Boolean = True
-        Public ReadOnly Property Range As Range
-            Get
-                Return Rng
-            End Get
-        End Property
-        Public ReadOnly Property HeaderRowRange As Range
-            Get
-                Return New Range(Rng.Sheet, Rng.A.R1, Rng.A.C1, Rng.A.R1, Rng.A.C2)
-            End Get
-        End Property
-        Public ReadOnly Property DataBodyRange As Range
-            Get
-                If Rng.A.Rows < 2 Then Return Nothing
-                Return New Range(Rng.Sheet, Rng.A.R1 + 1, Rng.A.C1, Rng.A.R2, Rng.A.C2)
-            End Get
-        End Property
-        Public Sub Unlist()
-            Rng.Sheet.ListObjects.Remove(Me)
-        End Sub
     End Class
 End Namespace

@@ -7,12 +7,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Interface _Workbook
         Sub Activate()
         Sub Close(Optional SaveChanges As Object = Nothing, Optional Filename As Object = Nothing, Optional RouteWorkbook As Object = Nothing)
-        ReadOnly Property FileFormat As XlFileFormat
-        ReadOnly Property Name As String
-        ReadOnly Property FullName As String
-        ReadOnly Property Sheets As Sheets
-        ReadOnly Property Worksheets As Sheets
-        ReadOnly Property ActiveSheet As Object
     End Interface
 
     <ComVisible(True)>
@@ -61,7 +55,6 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             wb.ActiveSheetObj = wb.SheetList(0)
             List.Add(wb)
-            App.RaiseNewWorkbook(wb)
             wb.Activate()
             Return wb
         End Function
@@ -103,7 +96,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend Function Join(wb As Workbook) As Workbook
             List.Add(wb)
-            App.RaiseWorkbookOpen(wb)
             wb.Activate()
             Return wb
         End Function
@@ -111,19 +103,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function OpenXML(Filename As String, Optional Stylesheets As Object = Nothing, Optional LoadOption As Object = Nothing) As Workbook
             Return Open(Filename)
         End Function
-
-        Public Function OpenText(Filename As String, Optional Origin As Object = Nothing, Optional StartRow As Object = Nothing, Optional DataType As Object = Nothing,
-                                 Optional TextQualifier As Object = Nothing, Optional ConsecutiveDelimiter As Object = Nothing, Optional Tab As Object = Nothing,
-                                 Optional Semicolon As Object = Nothing, Optional Comma As Object = Nothing, Optional Space As Object = Nothing, Optional Other As Object = Nothing,
-                                 Optional OtherChar As Object = Nothing) As Workbook
-            Return Open(Filename, Delimiter:=If(CBool(Arg(Comma, False)), ",", If(CBool(Arg(Semicolon, False)), ";", If(CBool(Arg(Other, False)), OtherChar, Nothing))))
-        End Function
-
-        Public Sub Close()
-            For Each wb In List.ToList()
-                wb.Close()
-            Next
-        End Sub
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List.ToList().GetEnumerator()
@@ -170,7 +149,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Name As String Implements _Workbook.Name
+        Public ReadOnly Property Name As String
             Get
                 Return _name
             End Get
@@ -182,13 +161,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property FullName As String Implements _Workbook.FullName
+        Public ReadOnly Property FullName As String
             Get
                 Return If(_path = "", _name, System.IO.Path.Combine(_path, _name))
             End Get
         End Property
 
-        Public ReadOnly Property FileFormat As XlFileFormat Implements _Workbook.FileFormat
+        Public ReadOnly Property FileFormat As XlFileFormat
             Get
                 Return _format
             End Get
@@ -203,24 +182,22 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Saved As Boolean
 
         Public Property ProtectStructure As Boolean
-        Public ReadOnly Property ProtectWindows As Boolean
         Public Property PrecisionAsDisplayed As Boolean
         Public Property CheckCompatibility As Boolean = True
-        Public Property HasPassword As Boolean
 
-        Public ReadOnly Property Sheets As Sheets Implements _Workbook.Sheets
+        Public ReadOnly Property Sheets As Sheets
             Get
                 Return New Sheets(Me, SheetList)
             End Get
         End Property
 
-        Public ReadOnly Property Worksheets As Sheets Implements _Workbook.Worksheets
+        Public ReadOnly Property Worksheets As Sheets
             Get
                 Return New Sheets(Me, SheetList)
             End Get
         End Property
 
-        Public ReadOnly Property ActiveSheet As Object Implements _Workbook.ActiveSheet
+        Public ReadOnly Property ActiveSheet As Object
             Get
                 Return ActiveSheetObj
             End Get
@@ -248,8 +225,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' Office core DocumentProperties, typed Object as in Excel.
         Public Property CustomDocumentProperties As Object = New Microsoft.Office.Core.DocumentProperties
-
-        Public Property BuiltinDocumentProperties As Object = New Microsoft.Office.Core.DocumentProperties
 
         Friend ActivatedAt As Long
         Private Shared Activations As Long
@@ -292,9 +267,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub Close(Optional SaveChanges As Object = Nothing, Optional Filename As Object = Nothing, Optional RouteWorkbook As Object = Nothing) Implements _Workbook.Close
-            Dim cancel = False
-            App.RaiseBeforeClose(Me, cancel)
-            If cancel Then Return
             If Not IsNo(SaveChanges) AndAlso CBool(SaveChanges) Then
                 If Not IsNo(Filename) Then SaveAs(Filename) Else Save()
             End If
@@ -327,12 +299,6 @@ Namespace Microsoft.Office.Interop.Excel
             If CBool(Arg(PrintToFile, False)) AndAlso Not IsNo(PrToFileName) Then PdfWriter.Write(sheets, CStr(PrToFileName)) Else App.PrintPreviewOf(sheets)
         End Sub
 
-        Public Sub PrintOut(Optional From As Object = Nothing, Optional [To] As Object = Nothing, Optional Copies As Object = Nothing, Optional Preview As Object = Nothing,
-                            Optional ActivePrinter As Object = Nothing, Optional PrintToFile As Object = Nothing, Optional Collate As Object = Nothing,
-                            Optional PrToFileName As Object = Nothing, Optional IgnorePrintAreas As Object = Nothing)
-            PrintOutEx(From, [To], Copies, Preview, ActivePrinter, PrintToFile, Collate, PrToFileName, IgnorePrintAreas)
-        End Sub
-
         Public Sub ExportAsFixedFormat(Type As XlFixedFormatType, Optional Filename As Object = Nothing, Optional Quality As Object = Nothing, Optional IncludeDocProperties As Object = Nothing,
                                        Optional IgnorePrintAreas As Object = Nothing, Optional From As Object = Nothing, Optional [To] As Object = Nothing,
                                        Optional OpenAfterPublish As Object = Nothing, Optional FixedFormatExtClassPtr As Object = Nothing)
@@ -352,10 +318,6 @@ Namespace Microsoft.Office.Interop.Excel
             End If
             ws.Book = Me
         End Sub
-
-        Public Function NewWindow() As Window
-            Return WindowObj
-        End Function
 
         Public Overrides Function ToString() As String
             Return _name
@@ -380,12 +342,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Parent As Object
-            Get
-                Return Book
-            End Get
-        End Property
-
         Default Public ReadOnly Property Item(Index As Object) As Object
             Get
                 If TypeOf Index Is String Then
@@ -397,17 +353,6 @@ Namespace Microsoft.Office.Interop.Excel
                 If i < 1 OrElse i > List.Count Then Throw New COMException("Subscript out of range", &H8002000B)
                 Return List(i - 1)
             End Get
-        End Property
-
-        Public Property Visible As Object
-            Get
-                Return List(0).Visible
-            End Get
-            Set(value As Object)
-                For Each s In List
-                    s.Visible = CType(CInt(value), XlSheetVisibility)
-                Next
-            End Set
         End Property
 
         Public Function Add(Optional Before As Object = Nothing, Optional After As Object = Nothing, Optional Count As Object = Nothing, Optional Type As Object = Nothing) As Object
@@ -446,21 +391,11 @@ Namespace Microsoft.Office.Interop.Excel
             target.ActiveSheetObj = target.SheetList(0)
         End Sub
 
-        Public Sub Delete()
-            For Each s In List.ToList()
-                s.Delete()
-            Next
-        End Sub
-
         Public Sub [Select](Optional Replace As Object = Nothing)
             If List.Count > 0 Then List(0).Activate()
         End Sub
 
         Public Sub PrintPreview(Optional EnableChanges As Object = Nothing)
-            Book.App.PrintPreviewOf(List.ToArray())
-        End Sub
-
-        Public Sub PrintOut(Optional From As Object = Nothing, Optional [To] As Object = Nothing, Optional Copies As Object = Nothing, Optional Preview As Object = Nothing)
             Book.App.PrintPreviewOf(List.ToArray())
         End Sub
 
@@ -476,18 +411,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(book As Workbook)
             Me.Book = book
         End Sub
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return Book.App
-            End Get
-        End Property
-
-        Public ReadOnly Property Parent As Object
-            Get
-                Return Book
-            End Get
-        End Property
 
         Private _caption As Object
         ' The window's title: the workbook's name until one is set.
@@ -556,16 +479,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property FreezePanes As Boolean
         Public Property SplitRow As Integer
         Public Property SplitColumn As Integer
-        Public Property Split As Boolean
         Public Property ScrollRow As Integer = 1
-        Public Property ScrollColumn As Integer = 1
         Public Property Zoom As Object = 100
         Public Property View As XlWindowView = XlWindowView.xlNormalView
         Public Property Visible As Boolean = True
-        Public Property Top As Double
-        Public Property Left As Double
-        Public Property Width As Double = 800
-        Public Property Height As Double = 600
 
         Private _state As XlWindowState = XlWindowState.xlMaximized
         Public Property WindowState As XlWindowState
@@ -590,16 +507,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend Function PixelsOf(points As Double) As Integer
             Return CInt(points * 96 / 72 * CDbl(Zoom) / 100)
-        End Function
-
-        Public Function Activate() As Object
-            Book.Activate()
-            Return True
-        End Function
-
-        Public Function Close(Optional SaveChanges As Object = Nothing, Optional Filename As Object = Nothing) As Boolean
-            Book.Close(SaveChanges, Filename)
-            Return True
         End Function
     End Class
 
@@ -632,7 +539,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
         Public Property Name As String
         Public Property RefersTo As Object
-        Public Property Visible As Boolean = True
         Public ReadOnly Property RefersToRange As Range
             Get
                 Dim s = CStr(RefersTo).TrimStart("="c)
@@ -641,11 +547,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Catch ex As COMException
                     Return Nothing
                 End Try
-            End Get
-        End Property
-        Public ReadOnly Property Value As String
-            Get
-                Return CStr(RefersTo)
             End Get
         End Property
         Public Sub Delete()
@@ -660,21 +561,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(book As Workbook)
             Me.Book = book
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(Index As Object, Optional IndexLocal As Object = Nothing, Optional RefersTo As Object = Nothing) As Name
-            Get
-                If TypeOf Index Is String Then
-                    Dim n = Find(CStr(Index))
-                    If n Is Nothing Then Throw New COMException("Exception from HRESULT: 0x800A03EC", &H800A03EC)
-                    Return n
-                End If
-                Return List(CInt(Index) - 1)
-            End Get
-        End Property
         Friend Function Find(nm As String) As Name
             Return List.FirstOrDefault(Function(n) String.Equals(n.Name, nm, StringComparison.OrdinalIgnoreCase))
         End Function
@@ -694,7 +580,7 @@ Namespace Microsoft.Office.Interop.Excel
             End If
             Dim existing = Find(nm)
             If existing IsNot Nothing Then List.Remove(existing)
-            Dim n As New Name(Me) With {.Name = nm, .RefersTo = CStr(ref), .Visible = CBool(Arg(Visible, True))}
+            Dim n As New Name(Me) With {.Name = nm, .RefersTo = CStr(ref)}
             List.Add(n)
             Return n
         End Function
@@ -714,7 +600,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Styles
-        Implements IEnumerable
         Friend ReadOnly List As New List(Of Style)
         Friend Sub New()
             For Each n In {"Normal", "Comma", "Comma [0]", "Currency", "Currency [0]", "Percent", "Hyperlink", "Followed Hyperlink"}
@@ -732,42 +617,19 @@ Namespace Microsoft.Office.Interop.Excel
                 Return List(CInt(Index) - 1)
             End Get
         End Property
-        Public Function Add(Name As String, Optional BasedOn As Object = Nothing) As Style
-            Dim s As New Style With {.Owner = Me, .Name = Name}
-            List.Add(s)
-            Return s
-        End Function
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.ToList().GetEnumerator()
-        End Function
     End Class
 
     Public Class ProtectedViewWindow
         Friend Book As Workbook
-        Public ReadOnly Property Caption As String
-            Get
-                Return Book.Name
-            End Get
-        End Property
-        Public ReadOnly Property Workbook As Workbook
-            Get
-                Return Book
-            End Get
-        End Property
         ' Leaving protected view opens the file as a normal workbook.
         Public Function Edit(Optional WriteResPassword As Object = Nothing, Optional UpdateLinks As Object = Nothing) As Workbook
             Book.App.ProtectedList.Remove(Me)
             Book.IsReadOnly = False
             Return Book.App.WorkbookList.Join(Book)
         End Function
-        Public Sub Close()
-            Book.App.ProtectedList.Remove(Me)
-        End Sub
-        Public Property WindowState As XlWindowState = XlWindowState.xlNormal
     End Class
 
     Public Class ProtectedViewWindows
-        Implements IEnumerable
         Private ReadOnly App As Application
         Private ReadOnly List As List(Of ProtectedViewWindow)
         Friend Sub New(app As Application)
@@ -787,13 +649,5 @@ Namespace Microsoft.Office.Interop.Excel
                 Return List.Count
             End Get
         End Property
-        Default Public ReadOnly Property Item(Index As Object) As ProtectedViewWindow
-            Get
-                Return List(CInt(Index) - 1)
-            End Get
-        End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.ToList().GetEnumerator()
-        End Function
     End Class
 End Namespace

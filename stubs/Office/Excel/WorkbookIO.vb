@@ -124,7 +124,6 @@ Namespace Microsoft.Office.Interop.Excel
                     Next
                     v.SetType(con.GetValidationType())
                     v.Formula1 = If(con.ExplicitListValues IsNot Nothing, String.Join(",", con.ExplicitListValues), If(con.Formula1, ""))
-                    v.Formula2 = If(con.Formula2, "")
                     ws.Validations.Add(v)
                 Next
             Catch ex As Exception
@@ -438,7 +437,7 @@ Namespace Microsoft.Office.Interop.Excel
                     End If
                     Dim dv = dvh.CreateValidation(con, list)
                     dv.ShowErrorBox = v.ShowError
-                    If v.InputMessage <> "" Then dv.CreatePromptBox(v.InputTitle, v.InputMessage)
+                    If v.InputMessage <> "" Then dv.CreatePromptBox("", v.InputMessage)
                     sh.AddValidationData(dv)
                 Catch ex As Exception
                 End Try

@@ -6,13 +6,8 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Interface _Worksheet
         Sub Activate()
-        Property AutoFilterMode As Boolean
-        ReadOnly Property ProtectContents As Boolean
-        Property Name As String
-        ReadOnly Property Cells As Range
         ReadOnly Property Rows As Range
         ReadOnly Property Columns As Range
-        ReadOnly Property UsedRange As Range
         ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As Range
     End Interface
 
@@ -68,7 +63,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Property Name As String Implements _Worksheet.Name
+        Public Property Name As String
             Get
                 Return _name
             End Get
@@ -78,12 +73,6 @@ Namespace Microsoft.Office.Interop.Excel
                 End If
                 _name = value
             End Set
-        End Property
-
-        Public ReadOnly Property CodeName As String
-            Get
-                Return "Sheet" & Index
-            End Get
         End Property
 
         Public ReadOnly Property Index As Integer
@@ -117,21 +106,9 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public ReadOnly Property [Next] As Object
-            Get
-                Return If(Index < Book.SheetList.Count, Book.SheetList(Index), Nothing)
-            End Get
-        End Property
-
-        Public ReadOnly Property Previous As Object
-            Get
-                Return If(Index > 1, Book.SheetList(Index - 2), Nothing)
-            End Get
-        End Property
-
         ' ---- ranges ----
 
-        Public ReadOnly Property Cells As Range Implements _Worksheet.Cells
+        Public ReadOnly Property Cells As Range
             Get
                 Return New Range(Me, 1, 1, MaxRows, MaxCols)
             End Get
@@ -155,7 +132,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property UsedRange As Range Implements _Worksheet.UsedRange
+        Public ReadOnly Property UsedRange As Range
             Get
                 If Store_.Count = 0 Then Return New Range(Me, 1, 1, 1, 1)
                 Dim r1 = Integer.MaxValue, c1 = Integer.MaxValue, r2 = 0, c2 = 0
@@ -824,9 +801,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Activate() Implements _Worksheet.Activate
             If Book.App.ActiveWorkbookObj IsNot Book Then Book.Activate()
             If Book.ActiveSheetObj Is Me Then Return
-            Dim old = Book.ActiveSheetObj
             Book.ActiveSheetObj = Me
-            Book.App.RaiseSheetActivate(Me, old)
+            Book.App.RaiseSheetActivate(Me)
         End Sub
 
         Public Sub [Select](Optional Replace As Object = Nothing)
@@ -841,7 +817,7 @@ Namespace Microsoft.Office.Interop.Excel
             Book.SheetList.Remove(Me)
             If Book.ActiveSheetObj Is Me Then
                 Book.ActiveSheetObj = Book.SheetList.Skip(Math.Max(0, i - 1)).Concat(Book.SheetList).First(Function(s) s._visible = XlSheetVisibility.xlSheetVisible)
-                Book.App.RaiseSheetActivate(Book.ActiveSheetObj, Nothing)
+                Book.App.RaiseSheetActivate(Book.ActiveSheetObj)
             End If
         End Sub
 
@@ -930,13 +906,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Try
         End Sub
 
-        Public ReadOnly Property ProtectContents As Boolean Implements _Worksheet.ProtectContents
-            Get
-                Return _protected
-            End Get
-        End Property
-
-        Public ReadOnly Property ProtectDrawingObjects As Boolean
+        Public ReadOnly Property ProtectContents As Boolean
             Get
                 Return _protected
             End Get
@@ -955,7 +925,6 @@ Namespace Microsoft.Office.Interop.Excel
             _protected = CBool(Arg(Contents, True))
             Me.Password = CStr(Arg(Password, ""))
             Protection.AllowFormattingCells = CBool(Arg(AllowFormattingCells, False))
-            Protection.AllowFiltering = CBool(Arg(AllowFiltering, False))
         End Sub
 
         Public Sub Unprotect(Optional Password As Object = Nothing)
@@ -964,7 +933,7 @@ Namespace Microsoft.Office.Interop.Excel
             Me.Password = ""
         End Sub
 
-        Public Property AutoFilterMode As Boolean Implements _Worksheet.AutoFilterMode
+        Public Property AutoFilterMode As Boolean
             Get
                 Return FilterRange IsNot Nothing
             End Get
@@ -1077,13 +1046,6 @@ Namespace Microsoft.Office.Interop.Excel
                                        Optional OpenAfterPublish As Object = Nothing, Optional FixedFormatExtClassPtr As Object = Nothing)
             PdfWriter.Write({Me}, CStr(Filename))
         End Sub
-
-        Public Sub Calculate()
-        End Sub
-
-        Public Function Evaluate(Name As Object) As Object
-            Return Range(Name).Value
-        End Function
 
         Public Overrides Function ToString() As String
             Return _name

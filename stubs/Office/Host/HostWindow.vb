@@ -13,7 +13,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly grid As New DataGridView With {.Dock = DockStyle.Fill, .VirtualMode = True, .ReadOnly = True, .AllowUserToAddRows = False,
             .AllowUserToResizeRows = False, .AllowUserToResizeColumns = False, .RowHeadersWidth = 56, .SelectionMode = DataGridViewSelectionMode.CellSelect}
         Private ReadOnly sheetTabs As New ToolStrip With {.Dock = DockStyle.Bottom, .GripStyle = ToolStripGripStyle.Hidden}
-        Private ReadOnly paneArea As New Panel With {.Dock = DockStyle.Right, .Width = 0}
         Private ReadOnly bound As New List(Of KeyValuePair(Of Control, RibbonControl))
         Private ReadOnly timer As New Timer With {.Interval = 500}
         Private shownRibbons As Integer = -1, commandKey As String, sheetKey As String, syncing As Boolean
@@ -30,7 +29,6 @@ Namespace Microsoft.Office.Interop.Excel
             Text = "Excel"
             Size = New Size(1200, 800)
             Controls.Add(grid)
-            Controls.Add(paneArea)
             Controls.Add(sheetTabs)
             Controls.Add(ribbonTabs)
             Controls.Add(commandStrip)
@@ -70,7 +68,6 @@ Namespace Microsoft.Office.Interop.Excel
             SyncRibbonControls()
             BuildCommandStrip()
             BuildSheetTabs()
-            SyncTaskPanes()
             Dim sheet = ActiveSheet()
             Dim rows = 100, cols = 26
             If sheet IsNot Nothing Then
@@ -208,30 +205,9 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Private Function CommandItem(c As Microsoft.Office.Core.CommandBarControl) As ToolStripItem
-            Dim popup = TryCast(c, Microsoft.Office.Core.CommandBarPopup)
-            If popup Is Nothing Then
-                Dim b As New ToolStripButton(c.Caption) With {.Enabled = c.Enabled, .ToolTipText = c.TooltipText}
-                AddHandler b.Click, Sub() Run(Sub() c.Execute())
-                Return b
-            End If
-            Dim d As New ToolStripDropDownButton(c.Caption) With {.Enabled = c.Enabled}
-            For Each inner As Microsoft.Office.Core.CommandBarControl In popup.Controls
-                If inner.Visible Then d.DropDownItems.Add(CommandMenuItem(inner))
-            Next
-            Return d
-        End Function
-
-        Private Function CommandMenuItem(c As Microsoft.Office.Core.CommandBarControl) As ToolStripMenuItem
-            Dim m As New ToolStripMenuItem(c.Caption) With {.Enabled = c.Enabled}
-            Dim popup = TryCast(c, Microsoft.Office.Core.CommandBarPopup)
-            If popup Is Nothing Then
-                AddHandler m.Click, Sub() Run(Sub() c.Execute())
-            Else
-                For Each inner As Microsoft.Office.Core.CommandBarControl In popup.Controls
-                    If inner.Visible Then m.DropDownItems.Add(CommandMenuItem(inner))
-                Next
-            End If
-            Return m
+            Dim b As New ToolStripButton(c.Caption) With {.Enabled = c.Enabled}
+            AddHandler b.Click, Sub() Run(Sub() c.Execute())
+            Return b
         End Function
 
         ' One tab page per ribbon tab, one box per group, one WinForms control per ribbon control.
@@ -258,15 +234,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         Private Sub AddItems(panel As Control, items As IEnumerable(Of RibbonControl))
             For Each rc In items
-                Dim inner As IEnumerable(Of RibbonControl) = Nothing
-                If TypeOf rc Is RibbonBox Then inner = DirectCast(rc, RibbonBox).Items
-                If TypeOf rc Is RibbonButtonGroup Then inner = DirectCast(rc, RibbonButtonGroup).Items
-                If inner IsNot Nothing Then
-                    AddItems(panel, inner)
-                Else
-                    Dim c = MakeControl(rc)
-                    If c IsNot Nothing Then panel.Controls.Add(c) : Bind(c, rc)
-                End If
+                Dim c = MakeControl(rc)
+                If c IsNot Nothing Then panel.Controls.Add(c) : Bind(c, rc)
             Next
         End Sub
 
@@ -279,33 +248,14 @@ Namespace Microsoft.Office.Interop.Excel
                     AddHandler cb.Click, Sub() Run(Sub() ctrl.PerformClick())
                     Return cb
                 Case TypeOf rc Is RibbonButton
-                    Dim b As New Button With {.AutoSize = True, .TextImageRelation = TextImageRelation.ImageBeforeText}
-                    If rc.Image IsNot Nothing AndAlso rc.ShowImage Then b.Image = New Bitmap(rc.Image, 16, 16)
+                    Dim b As New Button With {.AutoSize = True}
                     AddHandler b.Click, Sub() Run(Sub() ctrl.PerformClick())
                     Return b
-                Case TypeOf rc Is RibbonSeparator
-                    Return New Label With {.Width = 2, .Height = 60, .BorderStyle = BorderStyle.Fixed3D}
-                Case TypeOf rc Is RibbonLabel
-                    Return New Label With {.AutoSize = True}
-                Case TypeOf rc Is RibbonEditBox
-                    Dim e As New TextBox With {.Width = 100}
-                    AddHandler e.Leave, Sub() Run(Sub() DirectCast(ctrl, RibbonEditBox).PerformTextChanged(e.Text))
-                    Return e
-                Case TypeOf rc Is RibbonComboBox, TypeOf rc Is RibbonDropDown
-                    Dim cbo As New ComboBox With {.Width = 110}
-                    Dim combo = TryCast(rc, RibbonComboBox), drop = TryCast(rc, RibbonDropDown)
-                    Dim list = If(combo IsNot Nothing, combo.Items, drop.Items)
-                    cbo.Items.AddRange(list.Select(Function(i) CObj(i.Label)).ToArray())
-                    If drop IsNot Nothing Then cbo.DropDownStyle = ComboBoxStyle.DropDownList
-                    AddHandler cbo.SelectionChangeCommitted, Sub() Run(Sub()
-                                                                         If drop IsNot Nothing Then drop.PerformSelect(drop.Items(cbo.SelectedIndex)) Else combo.PerformTextChanged(CStr(cbo.SelectedItem))
-                                                                     End Sub)
-                    Return cbo
-                Case TypeOf rc Is RibbonMenu, TypeOf rc Is RibbonGallery, TypeOf rc Is RibbonSplitButton
+                Case TypeOf rc Is RibbonGallery
                     Dim b As New Button With {.AutoSize = True}
                     Dim menu As New ContextMenuStrip
                     AddHandler b.Click, Sub()
-                                            FillMenu(menu.Items, ctrl)
+                                            FillMenu(menu.Items, DirectCast(ctrl, RibbonGallery))
                                             menu.Show(b, 0, b.Height)
                                         End Sub
                     Return b
@@ -313,35 +263,12 @@ Namespace Microsoft.Office.Interop.Excel
             Return Nothing
         End Function
 
-        ' A menu's items, a gallery's items and buttons, a split button's own click and items.
-        Private Sub FillMenu(target As ToolStripItemCollection, rc As RibbonControl)
+        ' A gallery's buttons.
+        Private Sub FillMenu(target As ToolStripItemCollection, gallery As RibbonGallery)
             target.Clear()
-            Dim gallery = TryCast(rc, RibbonGallery)
-            If gallery IsNot Nothing Then
-                For Each item In gallery.Items
-                    Dim it = item
-                    AddHandler target.Add(it.Label).Click, Sub() Run(Sub() gallery.PerformClick(it))
-                Next
-                For Each btn In gallery.Buttons
-                    Dim bt = btn
-                    AddHandler target.Add(bt.Label).Click, Sub() Run(Sub() gallery.PerformButtonClick(bt))
-                Next
-                Return
-            End If
-            Dim split = TryCast(rc, RibbonSplitButton)
-            If split IsNot Nothing Then AddHandler target.Add(split.Label).Click, Sub() Run(Sub() split.PerformClick())
-            Dim items = If(split IsNot Nothing, split.Items, DirectCast(rc, RibbonMenu).Items)
-            For Each child In items
-                Dim c = child
-                If Not c.Visible Then Continue For
-                If TypeOf c Is RibbonSeparator Then target.Add(New ToolStripSeparator()) : Continue For
-                Dim m As New ToolStripMenuItem(c.Label) With {.Enabled = c.Enabled}
-                If TypeOf c Is RibbonMenu OrElse TypeOf c Is RibbonSplitButton OrElse TypeOf c Is RibbonGallery Then
-                    FillMenu(m.DropDownItems, c)
-                Else
-                    AddHandler m.Click, Sub() Run(Sub() c.PerformClick())
-                End If
-                target.Add(m)
+            For Each btn In gallery.Buttons
+                Dim bt = btn
+                AddHandler target.Add(bt.Label).Click, Sub() Run(Sub() bt.PerformClick())
             Next
         End Sub
 
@@ -353,7 +280,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private Sub SyncRibbonControls()
             For Each pair In bound
                 Dim c = pair.Key, rc = pair.Value
-                Dim label = If(rc.Label <> "" OrElse Not rc.ShowLabel, rc.Label, rc.Name)
+                Dim label = If(rc.Label <> "", rc.Label, rc.Name)
                 If TypeOf c IsNot TextBox AndAlso TypeOf c IsNot ComboBox AndAlso c.Text <> label Then c.Text = label
                 c.Enabled = rc.Enabled
                 c.Visible = rc.Visible
@@ -375,21 +302,6 @@ Namespace Microsoft.Office.Interop.Excel
                 y += size.Height + 2 : colWidth = Math.Max(colWidth, size.Width)
             Next
             box.Size = New Size(Math.Max(x + colWidth, TextRenderer.MeasureText(box.Text, box.Font).Width + 6) + 6, 104)
-        End Sub
-
-        ' Each visible task pane's control is docked beside the grid.
-        Private Sub SyncTaskPanes()
-            Dim visible = AddInLoader.TaskPanes.Where(Function(p) p.Visible AndAlso p.Control IsNot Nothing AndAlso Not p.Control.IsDisposed).ToList()
-            For Each c In paneArea.Controls.Cast(Of Control)().ToList()
-                If Not visible.Any(Function(p) p.Control Is c) Then paneArea.Controls.Remove(c)
-            Next
-            For Each p In visible
-                If p.Control.Parent IsNot paneArea Then
-                    p.Control.Dock = DockStyle.Fill
-                    paneArea.Controls.Add(p.Control)
-                End If
-            Next
-            paneArea.Width = If(visible.Count = 0, 0, Math.Max(200, visible.Max(Function(p) p.Width)))
         End Sub
 
         ' Runs one action of the user's, then redraws. Excel drops what an add-in's handler throws; it is logged here.

@@ -17,12 +17,6 @@ End Namespace
 
 Namespace Microsoft.Office.Core
     Public Interface IRibbonExtensibility
-        Function GetCustomUI(RibbonID As String) As String
-    End Interface
-
-    Public Interface IRibbonUI
-        Sub Invalidate()
-        Sub InvalidateControl(ControlID As String)
     End Interface
 End Namespace
 
@@ -86,10 +80,6 @@ Namespace Microsoft.Office.Tools
             Return Nothing
         End Function
 
-        Protected Overridable Function RequestService(serviceGuid As Guid) As Object
-            Return Nothing
-        End Function
-
         ' By default the ribbon classes of the add-in's assemblies are made, as VSTO does.
         Protected Overridable Function CreateRibbonObjects() As Ribbon.IRibbonExtension()
             Dim found As New List(Of Ribbon.IRibbonExtension)
@@ -145,9 +135,6 @@ Namespace Microsoft.Office.Tools
                     If Not Ribbons.Contains(r) Then Ribbons.Add(r)
                 Next
             End If
-            For Each r In Ribbons
-                r.RaiseLoad()
-            Next
             FinishInitialization()
             RequestComAddInAutomationService()
         End Sub
@@ -168,7 +155,6 @@ Namespace Microsoft.Office.Tools.Excel
     Public Class ApplicationFactory
         Inherits Factory
         Private ReadOnly ribbonFactory As New Ribbon.RibbonFactory
-        Friend ReadOnly TaskPaneCollections As New List(Of CustomTaskPaneCollection)
         Friend Shared Current As ApplicationFactory
 
         Public Overrides Function GetRibbonFactory() As Ribbon.RibbonFactory
@@ -176,9 +162,7 @@ Namespace Microsoft.Office.Tools.Excel
         End Function
 
         Public Overrides Function CreateCustomTaskPaneCollection(serviceProvider As IServiceProvider, hostItemProvider As Object, primaryCookie As String, identifier As String, containerComponent As Object) As CustomTaskPaneCollection
-            Dim panes As New CustomTaskPaneCollection
-            TaskPaneCollections.Add(panes)
-            Return panes
+            Return New CustomTaskPaneCollection
         End Function
 
         Public Overrides Function CreateSmartTagCollection(serviceProvider As IServiceProvider, hostItemProvider As Object, primaryCookie As String, identifier As String, containerComponent As Object) As SmartTagCollection

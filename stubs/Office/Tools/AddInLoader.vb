@@ -12,19 +12,10 @@ Namespace Microsoft.Office.Tools
 
         ''' <summary>The running add-in (Nothing before Start or when AddIn.dll is missing).</summary>
         Public Shared ReadOnly Property AddIn As AddInBase
-        Public Shared ReadOnly Property Factory As Excel.ApplicationFactory
-        Public Shared ReadOnly Property Application As Object
 
         Public Shared ReadOnly Property Ribbons As IList(Of Ribbon.RibbonBase)
             Get
                 Return If(AddIn Is Nothing, New List(Of Ribbon.RibbonBase), AddIn.Ribbons)
-            End Get
-        End Property
-
-        Public Shared ReadOnly Property TaskPanes As IEnumerable(Of CustomTaskPane)
-            Get
-                If Factory Is Nothing Then Return New CustomTaskPane() {}
-                Return Factory.TaskPaneCollections.SelectMany(Function(c) c)
             End Get
         End Property
 
@@ -39,18 +30,17 @@ Namespace Microsoft.Office.Tools
         End Function
 
         ''' <summary>Makes the add-in class and runs what Excel runs at load: the constructor (with the factory
-        ''' where it takes one), Initialize, data bindings, InternalStartup, the ribbons and their Load,
+        ''' where it takes one), Initialize, data bindings, InternalStartup, the ribbons,
         ''' FinishInitialization (which raises Startup).</summary>
         Public Shared Function Start(application As Object, addInType As Type) As AddInBase
-            _Application = application
-            _Factory = New Excel.ApplicationFactory()
-            Excel.ApplicationFactory.Current = _Factory
+            Dim factory As New Excel.ApplicationFactory()
+            Excel.ApplicationFactory.Current = factory
             Dim flags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
             Dim withFactory = addInType.GetConstructor(flags, Nothing, {GetType(Excel.ApplicationFactory), GetType(IServiceProvider)}, Nothing)
             Dim made As AddInBase
             Try
                 If withFactory IsNot Nothing Then
-                    made = CType(withFactory.Invoke({_Factory, Nothing}), AddInBase)
+                    made = CType(withFactory.Invoke({factory, Nothing}), AddInBase)
                 Else
                     made = CType(Activator.CreateInstance(addInType, True), AddInBase)
                 End If
@@ -58,7 +48,7 @@ Namespace Microsoft.Office.Tools
                 Throw ex.InnerException
             End Try
             made.HostApplication = application
-            made.HostFactory = _Factory
+            made.HostFactory = factory
             _AddIn = made
             made.RunStartup()
             Return made

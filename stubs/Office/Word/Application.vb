@@ -72,7 +72,6 @@ Namespace Microsoft.Office.Interop.Word
     Public Class View
         Public Property ShowRevisionsAndComments As Boolean = True
         Public Property RevisionsView As Integer
-        Public Property Type As Integer = 3
     End Class
 
     ' Word's built-in dialogs: the print setup one is WinForms' page setup here.
@@ -91,7 +90,6 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Public Class Documents
-        Implements IEnumerable
         Private ReadOnly app As Application
 
         Friend Sub New(app As Application)
@@ -133,10 +131,6 @@ Namespace Microsoft.Office.Interop.Word
             app.DocumentList.Add(doc)
             app.Active = doc
             Return doc
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return app.DocumentList.ToArray().GetEnumerator()
         End Function
     End Class
 

@@ -106,7 +106,6 @@ Namespace Microsoft.Office.Interop.Word
         Friend ReadOnly Body As New List(Of Object) From {New WPara}
         Friend ReadOnly App As Application
         Public Property FullName As String = ""
-        Public Property Saved As Boolean = True
         Public Property [ReadOnly] As Boolean
         Friend Sel As Selection
 
@@ -195,7 +194,6 @@ Namespace Microsoft.Office.Interop.Word
                 container.Insert(container.IndexOf(p) + 1, np)
                 p = np : at = If(lines(k) <> "", 1, 0)
             Next
-            Saved = False
         End Sub
 
         ' Sets a font property on the characters from start to end.
@@ -210,7 +208,6 @@ Namespace Microsoft.Office.Interop.Word
                     e.Item1.Runs(k).Fmt(key) = value
                 Next
             Next
-            Saved = False
         End Sub
 
         Friend Function FormatAt(pos As Integer, key As String) As Object
@@ -233,7 +230,6 @@ Namespace Microsoft.Office.Interop.Word
                 WordFiles.WriteDocx(Me, path)
             End If
             FullName = Global.System.IO.Path.GetFullPath(path)
-            Saved = True
         End Sub
 
         Public Sub SaveAs(Optional FileName As Object = Nothing, Optional FileFormat As Object = Nothing)

@@ -29,7 +29,6 @@ Namespace Microsoft.Office.Interop.Word
                         If line <> "" Then p.Runs.Add(New WRun With {.Text = line})
                         Cell.Blocks.Add(p)
                     Next
-                    Doc.Saved = False
                     Return
                 End If
                 Doc.Replace(Start, [End], value)
@@ -165,11 +164,6 @@ Namespace Microsoft.Office.Interop.Word
             If Extend Is Nothing OrElse CInt(Extend) <> WdMovementType.wdExtend Then Start = target
             Return 1
         End Function
-
-        Public Sub TypeText(Text As String)
-            Doc.Replace(Start, [End], Text)
-            Start += Text.Length : [End] = Start
-        End Sub
     End Class
 
     ' Find on a selection moves the selection onto the match; on a range, the range.
@@ -178,8 +172,6 @@ Namespace Microsoft.Office.Interop.Word
         Public Property Text As String = ""
         Public Property MatchWildcards As Boolean
         Public Property MatchCase As Boolean
-        Public Property Forward As Boolean = True
-        Public Property Found As Boolean
 
         Friend Sub New(doc As Document, rng As Range, sel As Selection)
             Me.doc = doc : Me.rng = rng : Me.sel = sel
@@ -198,9 +190,9 @@ Namespace Microsoft.Office.Interop.Word
             Dim limit = If(sel IsNot Nothing, all.Length, Math.Min(rng.End, all.Length))
             Dim pattern = If(Me.MatchWildcards, WildcardToRegex(Text), Regex.Escape(Text))
             Dim m = New Regex(pattern, If(Me.MatchCase, RegexOptions.None, RegexOptions.IgnoreCase)).Match(all.Substring(0, limit), Math.Min(from, limit))
-            Found = m.Success AndAlso m.Length > 0
-            If Found Then target.Start = m.Index : target.End = m.Index + m.Length
-            Return Found
+            Dim found = m.Success AndAlso m.Length > 0
+            If found Then target.Start = m.Index : target.End = m.Index + m.Length
+            Return found
         End Function
 
         ' Word's wildcards: ? one char, * any run, @ one or more, <> word ends, [..] and {n,m} as in regex, \ escapes.
@@ -316,7 +308,6 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Public Class Tables
-        Implements IEnumerable
         Private ReadOnly doc As Document, list As List(Of Object)
 
         Friend Sub New(doc As Document, blocks As List(Of Object))
@@ -356,12 +347,7 @@ Namespace Microsoft.Office.Interop.Word
             Dim idx = container.IndexOf(e.Item1)
             If e.Item1.Text() = "" Then container.Insert(idx, t) Else container.Insert(idx + 1, t)
             If container.IndexOf(t) = container.Count - 1 Then container.Add(New WPara)
-            doc.Saved = False
             Return New Table(doc, t)
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Items.Select(Function(t) New Table(doc, t)).GetEnumerator()
         End Function
     End Class
 
