@@ -27,7 +27,15 @@ Module Program
             Console.Error.WriteLine("Host: the add-in failed to start: " & ex.ToString())
         End Try
         app.Visible = True
-        System.Windows.Forms.Application.Run()
+        ' Mono raises what a key's dialog handling throws out of Run, past ThreadException: the loop goes on.
+        Do
+            Try
+                System.Windows.Forms.Application.Run()
+                Exit Do
+            Catch ex As Exception
+                Console.Error.WriteLine("Host: " & ex.ToString())
+            End Try
+        Loop
         AddInLoader.Shutdown()
     End Sub
 End Module

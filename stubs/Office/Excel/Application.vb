@@ -39,7 +39,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly LastFind As New FindState
         Friend ReadOnly ProtectedList As New List(Of ProtectedViewWindow)
         Private _visible As Boolean
-        Private _hwnd As Integer
         Private ReadOnly _wf As WorksheetFunction
         Private ReadOnly _findFormat As New CellFormat
 
@@ -100,14 +99,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ' The host window (stubs/Office/Host) sets this to its own handle when it is shown.
-        Public Property Hwnd As Integer Implements _Application.Hwnd
+        ' Excel's main window handle: there is no Windows window here, so it is 0.
+        Public ReadOnly Property Hwnd As Integer Implements _Application.Hwnd
             Get
-                Return _hwnd
+                Return 0
             End Get
-            Friend Set(value As Integer)
-                _hwnd = value
-            End Set
         End Property
 
         Public Property Visible As Boolean
