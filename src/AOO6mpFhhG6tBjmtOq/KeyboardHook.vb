@@ -41,6 +41,10 @@ Namespace AOO6mpFhhG6tBjmtOq
         Private Declare Function IsWindow Lib "user32" (ByVal hwnd As Integer) As Integer
 
         Public Sub InstallHook()
+            If hookHandle <> 0 Then
+                UnhookWindowsHookEx(hookHandle)
+                hookHandle = 0
+            End If
             hookProc = New HookProcedure(AddressOf KeyboardProc)
             ' Hook type 2 is WH_KEYBOARD. Passing the current thread id limits the hook to
             ' keyboard input on Excel's own thread.
@@ -134,6 +138,7 @@ Namespace AOO6mpFhhG6tBjmtOq
                 ' For errors 0 and 5, execution falls through to CallNextHookEx. For any other
                 ' error, objects are released and the key is swallowed.
                 If Err.Number = 0 Or Err.Number = 5 Then
+                    isRunning = False
                     Exit Try
                 End If
                 ToolboxCore.AddinContext.ReleaseObjects()
