@@ -97,6 +97,8 @@ Partial Module ExcelExporter
                             ' area is cleared.
                             CType(tempBook.Worksheets(1), Excel.Worksheet).UsedRange.Copy()
                         Catch ex As Exception
+                            If tempBook IsNot Nothing Then tempBook.Close(False)
+                            Throw
                         End Try
                     End If
                 Else
@@ -156,7 +158,9 @@ Partial Module ExcelExporter
 
                 Try
                     ' Paste failures are ignored, for example when nothing was copied, so the
-                    ' remaining steps still run.
+                    ' remaining steps still run. Clearing ends copy mode, so the temp workbook's
+                    ' data is copied again first.
+                    If tempBook IsNot Nothing Then CType(tempBook.Worksheets(1), Excel.Worksheet).UsedRange.Copy()
                     sheet.Paste(sheet.Range(.PasteRange))
                 Catch ex As Exception
                 End Try
@@ -166,7 +170,7 @@ Partial Module ExcelExporter
                         ' The temp workbook is closed without saving and with alerts off, so no
                         ' save prompt appears. It must be closed before its file can be deleted.
                         ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = False
-                        tempBook.Close(False)
+                        If tempBook IsNot Nothing Then tempBook.Close(False)
                         ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = True
                         IO.File.Delete(tempFile)
                     Catch ex As Exception
