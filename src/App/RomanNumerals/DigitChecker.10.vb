@@ -144,8 +144,8 @@ Partial Module DigitChecker
         ' This is returned when no test matches or when anything in the Try fails.
         Dim encoding As System.Text.Encoding = System.Text.Encoding.Default
         Try
-            Dim stream As New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim reader As New System.IO.BinaryReader(stream)
+            Using stream As New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            Using reader As New System.IO.BinaryReader(stream)
             Dim bytes As Byte()
             bytes = reader.ReadBytes(CInt(stream.Length))
             ' Or and And evaluate every operand, so a file shorter than three bytes raises an
@@ -154,14 +154,16 @@ Partial Module DigitChecker
             If IsValidUtf8(bytes) Or bytes(0) = 239 And bytes(1) = 187 And bytes(2) = 191 Then
                 encoding = System.Text.Encoding.UTF8
             ElseIf bytes(0) = 254 And bytes(1) = 255 And bytes(2) = 0 Then
-                encoding = System.Text.Encoding.Unicode
-            ElseIf bytes(0) = 255 And bytes(1) = 254 And bytes(2) = 65 Then
                 encoding = System.Text.Encoding.BigEndianUnicode
+            ElseIf bytes(0) = 255 And bytes(1) = 254 And bytes(2) = 65 Then
+                encoding = System.Text.Encoding.Unicode
             End If
             reader.Close()
             reader.Dispose()
             stream.Close()
             stream.Dispose()
+            End Using
+            End Using
         Catch ex As Exception
             AppContext.AppContext.FileErrorHandler()
         End Try
