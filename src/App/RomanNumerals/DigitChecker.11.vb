@@ -205,7 +205,8 @@ Partial Module DigitChecker
         ' This default is returned when the preferred font is not installed or enumeration fails.
         Dim fontName As String = DirectCast(GetString(5902), String)
         Try
-            Dim families As Drawing.FontFamily() = New Drawing.Text.InstalledFontCollection().Families
+            Using fontCollection As New Drawing.Text.InstalledFontCollection()
+            Dim families As Drawing.FontFamily() = fontCollection.Families
             Dim index As Integer = 0
             While index <= families.Length - 1
                 If families(index).Name = DirectCast(GetString(30580), String) Then
@@ -213,6 +214,7 @@ Partial Module DigitChecker
                 End If
                 index += 1
             End While
+            End Using
         Catch ex As Exception
         End Try
         Return fontName
@@ -230,7 +232,9 @@ Partial Module DigitChecker
         Dim dpiScale As Double
         Try
             ' 96 DPI is 100% scaling. At 144 DPI the scale is 1.5, giving rows 30 pixels high.
-            dpiScale = Graphics.FromHwnd(ownerForm.Handle).DpiX / 96
+            Using ownerGraphics As Graphics = Graphics.FromHwnd(ownerForm.Handle)
+                dpiScale = ownerGraphics.DpiX / 96
+            End Using
             With grid
                 .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .RowHeadersWidth = CInt(20 * dpiScale)
