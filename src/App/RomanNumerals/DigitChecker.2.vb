@@ -92,12 +92,15 @@ Partial Module DigitChecker
     Public Function FetchRemoteText(ByVal url As String) As String
         Dim temp As String = ""
         Try
-            Dim client As New Net.WebClient
+            Using client As New Net.WebClient
             client.Headers.Add(GetString(55756), ResourceProvider.MessageTable.EFXp7hVamBp(55780))
             Dim wtf As IO.Stream = client.OpenRead(url)
-            temp = New IO.StreamReader(wtf).ReadToEnd()
+            Using reader As New IO.StreamReader(wtf)
+                temp = reader.ReadToEnd()
+            End Using
             wtf = Nothing
             client.Dispose()
+            End Using
         Catch Ex As Exception
             RefreshWorkbook()
         End Try
@@ -113,7 +116,7 @@ Partial Module DigitChecker
             End With
             Dim b As Excel.Worksheet = sheet
             With b
-                ' Only a protected sheet returns False. Every other path returns True.
+                ' Only a protected sheet or a failure returns False. Every other path returns True.
                 If .ProtectContents Then Return False
                 Dim f As Excel.Range = Nothing
                 Dim firstAddress As String = ""
@@ -147,6 +150,7 @@ Partial Module DigitChecker
             b = Nothing
         Catch Ex As Exception
             AppContext.AppContext.KhEpInZepyJ()
+            Return False
         End Try
         Return True
     End Function
