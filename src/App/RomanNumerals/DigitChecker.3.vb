@@ -107,7 +107,7 @@ Namespace App.RomanNumerals
                     isLarge = True
                 End If
                 If isLarge Then
-                    lastCell = CType(sheet.Cells(GetLastRow(sheet, 0), GetWorksheetIndex(sheet)), Excel.Range)
+                    lastCell = CType(sheet.Cells(GetLastRow(sheet, 0), GetLastColumn(sheet)), Excel.Range)
                     ' Intersect keeps the result inside the used range and yields Nothing if the
                     ' two do not overlap.
                     rng = AppContext.ExcelApp.Intersect(rng, sheet.Range(sheet.UsedRange.Cells(1), lastCell))
