@@ -73,7 +73,7 @@ Partial Module DigitChecker
         Next
 
         ' 加上最后一个字符的值
-        total = total + romanValues(Mid(text, Len(text), 1))
+        If Len(text) > 0 Then total = total + romanValues(Mid(text, Len(text), 1))
 
         Return total
     End Function
