@@ -4,13 +4,13 @@ Partial Module DigitChecker
     Public Function ValidateDigits(ByVal a$)
         Dim b%, c$, ux%
 
-        a = Trim(a)
         a = Replace(a, vbLf, "")
         a = Replace(a, vbCr, "")
-        ' ChrW(8203) is a zero-width space and ChrW(160) a no-break space. Trim runs earlier, so a
-        ' space left beside a removed break stays and the length checks below no longer match.
+        ' ChrW(8203) is a zero-width space and ChrW(160) a no-break space. Trim runs afterwards, so a
+        ' space left beside a removed break is dropped before the length checks below.
         a = Replace(a, ChrW(8203), "")
         a = Replace(a, ChrW(160), "")
+        a = Trim(a)
 
         b = 0
         ux = 0
