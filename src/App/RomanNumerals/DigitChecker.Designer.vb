@@ -122,6 +122,8 @@ Partial Module DigitChecker
             If book Is Nothing Then
                 是否同名 = CBool(IIf(LCase(表格界面名称) = LCase(name), True, False))
                 MsgBox(ResourceProvider.MessageTable.GetString(55640) & IIf(是否同名, GetString(55658), "") & ResourceProvider.MessageTable.GetString(28186) & ResourceProvider.MessageTable.GetString(28186) & ResourceProvider.MessageTable.GetString(55732) & 表格界面名称, MsgBoxStyle.Information, ResourceProvider.MessageTable.GetString(380))
+            Else
+                result = True
             End If
         Catch ex As Exception
             RefreshWorkbook()
