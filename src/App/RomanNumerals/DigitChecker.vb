@@ -23,10 +23,14 @@ Partial Module DigitChecker
                     ' Entry names in the package are decoded as GB2312, so non-ASCII entry names
                     ' can be read.
                     zipArchive = New ZipFile(xlsx路径, System.Text.Encoding.GetEncoding("gb2312"))
-                    Dim sheetReader As EXCEL必备工具箱.xmlClass = New EXCEL必备工具箱.xmlClass(zipArchive)
-                    sheetNames = sheetReader.GetSheetNameDic(True).Keys.ToArray
-                    zipArchive.Dispose()
-                    sheetReader.Dispose()
+                    Dim sheetReader As EXCEL必备工具箱.xmlClass = Nothing
+                    Try
+                        sheetReader = New EXCEL必备工具箱.xmlClass(zipArchive)
+                        sheetNames = sheetReader.GetSheetNameDic(True).Keys.ToArray
+                    Finally
+                        zipArchive.Dispose()
+                        If sheetReader IsNot Nothing Then sheetReader.Dispose()
+                    End Try
                 End If
             Catch ex As Exception
 
@@ -43,7 +47,7 @@ Partial Module DigitChecker
                     ElseIf fileType.Length = 4 AndAlso fileType.StartsWith(CStr(GetString(24560))) Then
                         connString = CStr(GetString(55128)) & xlsx路径 & ResourceProvider.MessageTable.GetText(55224)
                     End If
-                    Dim conn As OleDbConnection = New OleDbConnection(connString)
+                    Using conn As OleDbConnection = New OleDbConnection(connString)
                     conn.Open()
                     Dim lastRow As Integer = conn.GetSchema(ResourceProvider.MessageTable.GetText(55310)).Rows.Count - 1
                     For i As Integer = 0 To lastRow
@@ -65,6 +69,7 @@ Partial Module DigitChecker
                         End If
                     Next
                     conn.Close()
+                    End Using
                     sheetNames = CType(ListToArray(tableList), String())
                     tableList = Nothing
                 Catch ex As Exception
