@@ -197,8 +197,8 @@ Partial Module AddInState
             End If
             If b = True Then
                 If l.Contains(StringTable.GetText(10484)) Then
-                    s = InStrRev(a, StringTable.GetText(10484))
-                    l = Right(a, Len(a) - s)
+                    s = InStrRev(l, StringTable.GetText(10484))
+                    l = Right(l, Len(l) - s)
                 End If
             End If
         Catch ex As Exception
