@@ -24,7 +24,7 @@ Partial Module AddInState
                         bolIsBreak = False
                         Exit For
                     End If
-                    If 合并单元格地址信息(ddd, 1) = firstValue Then
+                    If 合并单元格地址信息(ddd, 1) <> firstValue Then
                         bolIsBreak = False
                         Exit For
                     End If
