@@ -393,6 +393,9 @@ Namespace App.Utilities
                 app.DisplayAlerts = True
                 app = Nothing
             Catch ex As Exception
+                If connection IsNot Nothing Then
+                    connection.Dispose()
+                End If
                 ReportError()
             End Try
         End Sub
