@@ -87,10 +87,12 @@ Partial Friend Module AddInState
 					Try
 						down.Show()
 					Catch ex As Exception
+						Call ShowDownloadError()
 					End Try
 				Else
 					Process.Start(desPath)
 				End If
+				response.Close()
 			Else
 				MsgBox(TextResources.StringTable.GetString(666320), MsgBoxStyle.Information, GetStringResource(4056))
 			End If
