@@ -35,11 +35,10 @@ Partial Module AddInState
                     Case 1
                         xRng = xRng.Item(1)
                     Case 2 '行
-                        ' Only the first picked cell's row is kept, even when several rows are
-                        ' selected.
-                        xRng = xRng.Cells(1).EntireRow(1)
+                        ' Every picked row is kept when several rows are selected.
+                        xRng = xRng.EntireRow
                     Case 3
-                        xRng = xRng.Cells(1).EntireColumn(1)
+                        xRng = xRng.EntireColumn
                     Case 4
                         ' For Each takes the cell list once, so reassigning xRng inside the loop
                         ' does not add the merged cells to this pass.
@@ -93,6 +92,9 @@ Partial Module AddInState
                 Dim r As Rectangle = .GetTabRect(e.Index)
                 e.Graphics.FillRectangle(b, r)
                 e.Graphics.DrawString(.TabPages(e.Index).Text, ThisForm.Font, b1, r, sf)
+                sf.Dispose()
+                b.Dispose()
+                b1.Dispose()
 
             End With
 
