@@ -91,9 +91,9 @@ Namespace ClipboardPaste
             Catch ex As Exception
                 ' Error numbers 0 and 5 fall through and pass the key on. Other errors restore
                 ' Excel's state and swallow the key.
+                busy = False
                 If Not (Err.Number = 0 Or Err.Number = 5) Then
                     WorkbookUtilities.RestoreExcelState()
-                    busy = False
                     result = 1
                     Return result
                 End If
