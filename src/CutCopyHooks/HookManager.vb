@@ -102,6 +102,7 @@ Module HookManager
                 lastMouseState.Mode = 0
                 lastMouseState.Detail = 0
             ElseIf mouseMessage = 522 Then   'WM_MOUSEWHEEL
+                Try
                 If AddinGlobals.ExcelApp.CutCopyMode = 0 Then
                     Try
                         control = AddinGlobals.ExcelApp.CommandBars(ResourceStrings.StringTable.GetString(54098)).FindControl(1, 18, , , True)
@@ -117,10 +118,12 @@ Module HookManager
                     Catch ex As Exception
                     End Try
                 End If
+                Catch ex As Exception
+                End Try
             End If
         End If
-        ' Returning 0 lets the mouse message reach Excel.
-        Return 0
+        ' Passing the message on lets it reach later hooks and Excel.
+        Return CallNextHookEx(mouseHook, nCode, wParam, lParam)
     End Function
 
     Private Function WndRetHookProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
@@ -204,14 +207,17 @@ Module HookManager
                 ' Hooks only set the flag, and drawing happens here so the hook procedures return
                 ' quickly.
                 Thread.Sleep(1)
-                If needRedraw Then
-                    ' Checked again because a cut or copy may start after the flag was set.
-                    If AddinGlobals.ExcelApp.CutCopyMode = 0 Then
-                        ToolboxConstants.DrawJGD()
+                Try
+                    If needRedraw Then
+                        ' Cleared before drawing, even when drawing is skipped, so that request is dropped.
+                        needRedraw = False
+                        ' Checked again because a cut or copy may start after the flag was set.
+                        If AddinGlobals.ExcelApp.CutCopyMode = 0 Then
+                            ToolboxConstants.DrawJGD()
+                        End If
                     End If
-                    ' Cleared even when drawing was skipped, so that request is dropped.
-                    needRedraw = False
-                End If
+                Catch ex As Exception
+                End Try
             Loop
         Catch ex As Exception
         End Try
