@@ -80,6 +80,8 @@ Namespace EXCEL必备工具箱
                 ' then resets the application without changing the sheet.
                 startDate = CDate(InputBox(StringResources.GetString(676638), StringResources.GetString(380), startDate.Year & StringResources.GetString(12594) & startDate.Month & StringResources.GetString(12594) & startDate.Day))
 
+                ' Colours on every data row are cleared before any row is marked below.
+                CallByName(CallByName(ws.Rows(StringResources.GetString(676692) & lastRow), StringResources.GetString(17038), CallType.Get), StringResources.GetString(17058), CallType.Let, Excel.Constants.xlNone)
                 ' Index i maps to sheet row i + 1. The loop below runs lastRow - 1 entries to
                 ' match that offset.
                 data = ws.Range(StringResources.GetString(676680) & lastRow).Value
@@ -102,11 +104,6 @@ Namespace EXCEL必备工具箱
                         End If
                     End If
                 Next
-
-                ' This blanket setting covers every data row. The rows gathered in rng are
-                ' unhidden afterwards, so these two lines must stay before that step.
-                CallByName(CallByName(ws.Rows(StringResources.GetString(676692) & lastRow), StringResources.GetString(17038), CallType.Get), StringResources.GetString(17058), CallType.Let, Excel.Constants.xlNone)
-                CallByName(ws.Rows(StringResources.GetString(676692) & lastRow), StringResources.GetString(38530), CallType.Let, True)
 
                 seq = 0
                 seqText = ""
@@ -183,6 +180,9 @@ Namespace EXCEL必备工具箱
                     End If
                 Next
 
+                ' This blanket setting covers every data row. The rows gathered in rng are
+                ' unhidden afterwards, so this line must stay before that step.
+                CallByName(ws.Rows(StringResources.GetString(676692) & lastRow), StringResources.GetString(38530), CallType.Let, True)
                 ws = Nothing
                 If rng IsNot Nothing Then
                     rng.EntireRow.Hidden = False
@@ -194,8 +194,11 @@ Namespace EXCEL必备工具箱
                 Me.Close()
                 MsgBox(String.Format(StringResources.GetString(676700), hiddenCount, pairCount), MsgBoxStyle.Information, StringResources.GetString(380))
             Catch ex As Exception
-                ' Every error ends here with no message to the user, including errors from the
-                ' CDate conversions above.
+                ' Every error ends here. Errors after the data is read are shown to the user; a
+                ' cancelled or unparsable date entry (CDate above) ends with no message.
+                If data IsNot Nothing Then
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.GetString(380))
+                End If
                 AddinGlobals.ResetApplication()
             End Try
         End Sub
