@@ -60,13 +60,6 @@ Partial Public Class About
             ' Val gives 0 for non-numeric text, so the first tab is selected. An index outside the
             ' tab range throws, which the outer Catch reports, and the rest of loading is skipped.
             TabControl1.SelectedIndex = CInt(Val(CStr(ReadText(ResourceStrings.StringTable.GetString(675312)))))
-            ' A failed delete is ignored so loading continues.
-            Try
-                If File.Exists(_settingsFile) Then
-                    File.Delete(_settingsFile)
-                End If
-            Catch ex As Exception
-            End Try
             If Not IsEmptyText(DecodeText(675490)) Then
                 MsgBox(ResourceStrings.StringTable.GetString(675528), MsgBoxStyle.Critical, DecodeText(380))
             Else
@@ -99,6 +92,13 @@ Partial Public Class About
                     End If
                 End Try
             End If
+            ' A failed delete is ignored so loading continues.
+            Try
+                If File.Exists(_settingsFile) Then
+                    File.Delete(_settingsFile)
+                End If
+            Catch ex As Exception
+            End Try
         Catch ex As Exception
             ExcelExport.AddinGlobals.ReportError()
         End Try
