@@ -88,6 +88,7 @@ Partial Public Class BlankRowForm
 
             exCel.ScreenUpdating = False
             If Not ExcelSheetExporter.ValidateInput() Then
+                exCel.ScreenUpdating = True
                 MsgBox("操作准备失败！", MsgBoxStyle.Information, "提示")
                 Exit Sub
             End If
