@@ -375,6 +375,7 @@ Public Class ButtonEX
 
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
         MOUSE_DOWN = False
+        moving = False
         Invalidate()
         MyBase.OnMouseUp(e)
     End Sub
@@ -416,7 +417,7 @@ Public Class ButtonEX
             If Not MOUSE_DOWN AndAlso Not mouse_enter Then
                 Update()
             End If
-            FillRoundRectangleGradient(Pevent.Graphics, Pevent.ClipRectangle)
+            FillRoundRectangleGradient(Pevent.Graphics, ClientRectangle)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -502,9 +503,10 @@ Public Class ButtonEX
 
             ' Text starts 6*scale from the left and is centered vertically by its measured height.
             TextRenderer.DrawText(g, ShowText, textFont, New Point(CInt(6 * BaseScale), CInt((Height - textHeight) / 2)), textColor, Color.Transparent)
+            textFont.Dispose()
 
             If ShowClose Then
-                rct.Offset(CInt(rct.Width - (_CloseSize + 6 * BaseScale)), CInt(textHeight / 2))
+                rct.Offset(CInt(rct.Width - (_CloseSize + 6 * BaseScale)), CInt((Height - FontHeight) / 2))
                 rct.Width = _CloseSize
                 rct.Height = _CloseSize
 
@@ -517,6 +519,7 @@ Public Class ButtonEX
                 Dim p3 As New Point(CInt(rct.Left + 3 * BaseScale), CInt(rct.Top + (rct.Height - 3 * BaseScale)))
                 Dim p4 As New Point(CInt(rct.Left + (rct.Width - 3 * BaseScale)), CInt(rct.Top + 3 * BaseScale))
                 g.DrawLine(closePen, p3, p4)
+                closePen.Dispose()
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -553,6 +556,7 @@ Public Class ButtonEX
 
             Dim pathBorder As New Pen(Color.FromArgb(255, 255, 255))
             g.DrawLines(pathBorder, path_inner.PathPoints)
+            pathBorder.Dispose()
 
             pathBorder = New Pen(clrBorder)
             g.DrawLines(pathBorder, path_outer.PathPoints)
@@ -562,6 +566,10 @@ Public Class ButtonEX
             If Not Selected Then
                 g.DrawLine(pathBorder, rctClient.Left, rctClient.Bottom, rctClient.Right, rctClient.Bottom)
             End If
+            pathBorder.Dispose()
+            brushGradient.Dispose()
+            path_inner.Dispose()
+            path_outer.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -674,10 +682,10 @@ Public Class ButtonEX
                 ' with C dropped on A gives [C,A,B], and A dropped on C gives [B,A,C].
                 If WindowHookManager._classNames.Contains(fname) Then
                     WindowHookManager._classNames.Remove(fname)
-                End If
 
-                If WindowHookManager._classNames.IndexOf(FullName) > -1 Then
-                    WindowHookManager._classNames.Insert(WindowHookManager._classNames.IndexOf(FullName), fname)
+                    If WindowHookManager._classNames.IndexOf(FullName) > -1 Then
+                        WindowHookManager._classNames.Insert(WindowHookManager._classNames.IndexOf(FullName), fname)
+                    End If
                 End If
 
                 ' The tab bar is rebuilt from the reordered list.
