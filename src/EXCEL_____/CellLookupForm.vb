@@ -127,6 +127,9 @@ Public Class CellLookupForm
                 lGHnrhSMGwn(AddinGlobals.ExcelApp.ActiveCell)
             End If
         Catch ex As Exception
+            If Not (Err.Number = 0 Or Err.Number = 5) Then
+                AddinGlobals.rnhBcg8OkB4()
+            End If
         End Try
     End Sub
 
