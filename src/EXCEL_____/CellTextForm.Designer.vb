@@ -76,7 +76,7 @@ Partial Class CellTextForm
         '
         'InputTextBox
         '
-        Me.InputTextBox.ReadOnly = True
+        Me.InputTextBox.ReadOnly = False
         Me.InputTextBox.BackColor = System.Drawing.Color.White
         Me.InputTextBox.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.InputTextBox.ForeColor = System.Drawing.Color.Black
