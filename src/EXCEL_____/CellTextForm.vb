@@ -150,6 +150,7 @@ Partial Public Class CellTextForm
                 End If
             End If
         Catch ex As Exception
+            Return Nothing
         End Try
         Return BCD
     End Function
