@@ -15,6 +15,7 @@ Namespace EXCEL必备工具箱
         Public Function Get机构名称From企查查(ByVal JGDM As String) As String
             Dim nameStr As String = ""
             Dim keyWord As String = JGDM
+            Dim response As HttpWebResponse = Nothing
 
             Try
                 ' 先访问站点以取得会话 Cookie
@@ -30,7 +31,7 @@ Namespace EXCEL必备工具箱
                 End With
                 ' GetResponse throws a WebException on an error status, which ends the lookup with
                 ' an empty result.
-                Dim response As HttpWebResponse = DirectCast(request1.GetResponse(), HttpWebResponse)
+                response = DirectCast(request1.GetResponse(), HttpWebResponse)
 
                 Dim setCookie As String = response.Headers(ResourceStrings.StringTable.GetString(97420))
                 ' Groups(0) is the whole match, so the pattern alone decides the token. No match
@@ -101,6 +102,8 @@ Namespace EXCEL必备工具箱
                 content = Strings.Right(content, Len(content) - InStr(content, ResourceStrings.StringTable.GetString(26838)))
                 nameStr = content
             Catch ex As Exception
+            Finally
+                If response IsNot Nothing Then response.Close()
             End Try
 
             Return nameStr
