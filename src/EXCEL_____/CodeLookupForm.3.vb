@@ -25,9 +25,9 @@ Partial Public Class CodeLookupForm
         Try
             If Len(JGDM) >= 1 Then
                 '读时间戳
-                dtStartTime = New DateTime(1970, 1, 1, 8, 0, 0) '北京时间
+                dtStartTime = New DateTime(1970, 1, 1, 0, 0, 0) 'UTC
                 '统一社会信用代码，末尾为utc时间戳
-                address = "https://public.creditchina.gov.cn/private-api/catalogSearchHome?searchState=2&scenes=defaultScenario&tableName=credit_xyzx_tyshxydm&searchValue=" & JGDM & "&t=" & (DateTime.UtcNow - dtStartTime).TotalMilliseconds
+                address = "https://public.creditchina.gov.cn/private-api/catalogSearchHome?searchState=2&scenes=defaultScenario&tableName=credit_xyzx_tyshxydm&searchValue=" & Uri.EscapeDataString(JGDM) & "&t=" & (DateTime.UtcNow - dtStartTime).TotalMilliseconds
                 request = CType(WebRequest.Create(address), HttpWebRequest)
                 ' Setting Accept-Encoding by hand leaves decompression to this code, because
                 ' HttpWebRequest decompresses on its own only when AutomaticDecompression is set;
@@ -69,6 +69,8 @@ Partial Public Class CodeLookupForm
                 Get机构名称From信用中国 = New Regex("").Match(ms).Groups(0).ToString
             End If
         Catch ex As Exception
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
 #End Region
