@@ -73,6 +73,7 @@ Namespace EXCEL必备工具箱
                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        SetBusy(False)
                         Return
                     End If
                     o = CStr(y.Value)
