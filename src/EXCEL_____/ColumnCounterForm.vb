@@ -45,7 +45,7 @@ Partial Public Class ColumnCounterForm
             ' The active-cell column is applied before the saved properties, so a saved column
             ' replaces it.
             Dim activeCell As Excel.Range = ExcelExport.AddinGlobals.ExcelApp.ActiveCell
-            Dim cellColumn As String = CStr(activeCell.Column)
+            Dim cellColumn As String = CStr(activeCell.EntireColumn.Address(False, False)).Split(New Char() {":"c})(0)
             ' The column is preselected only when it matches a picker item exactly.
             If cCOL1.Items.Contains(cellColumn) Then
                 cCOL1.Text = cellColumn
