@@ -130,8 +130,8 @@ Namespace EXCEL必备工具箱
                         End If
                         FieldNameA = File.ReadAllText(TXTFileNames(i), TXTcodecA)
                         If i + 1 > sheetCount Then
-                            ' Worksheets.Add with no arguments inserts before the active sheet.
-                            ws = wb.Worksheets.Add()
+                            ' Each new sheet is added after the last one, so files keep their order.
+                            ws = wb.Worksheets.Add(After:=wb.Worksheets(wb.Worksheets.Count))
                         Else
                             ws = wb.Worksheets(i + 1)
                         End If
@@ -145,6 +145,7 @@ Namespace EXCEL必备工具箱
                     MsgBox(ResourceStrings.StringTable.GetString(94566) & TXTFileNames.Count, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If
             Catch ex As Exception
+                SetRunning(False)
                 AddinGlobals.HandleError()
             End Try
         End Sub
