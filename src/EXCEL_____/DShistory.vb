@@ -20,7 +20,13 @@ Public Class DShistory
     ''' <summary>
     ''' DPI scale factor relative to 96, e.g. 144 DPI gives 1.5; used to scale pixel padding.
     ''' </summary>
-    Private Scale As Double = Graphics.FromHwnd(Me.Handle).DpiX / 96
+    Private Scale As Double = GetDpiScale()
+
+    Private Function GetDpiScale() As Double
+        Using g As Graphics = Graphics.FromHwnd(Me.Handle)
+            Return g.DpiX / 96
+        End Using
+    End Function
     Private DSuse As DSuse = Nothing
 
     ''' <summary>
@@ -102,6 +108,7 @@ Public Class DShistory
             sf = New StringFormat()
             sf.Alignment = StringAlignment.Center
             e.Graphics.DrawString(txt, e.Font, brush, e.Bounds, sf)
+            sf.Dispose()
             e.DrawFocusRectangle()
 
         Catch ex As Exception
