@@ -119,6 +119,8 @@ Public Class DSmodeForm
 
                     AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(2370), CStr(styleMode))
                     AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(2394), styleValue)
+                Else
+                    Exit Sub
                 End If
             End If
 
