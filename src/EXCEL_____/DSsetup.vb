@@ -52,6 +52,7 @@ Public Class DSsetup
                         WZDict(xuhao) = KEYurl
                     End If
                 Next
+                hkey.Close()
             End If
 
             If WZDict.Keys.Count > 0 Then
@@ -181,20 +182,13 @@ Public Class DSsetup
             End If
 
             ' Removes the name from the deleted list so that a saved built-in is listed again. For
-            ' example, "A&B&C" with "B" becomes "A&C", and "A&B&C" with "C" becomes "A&B&" and
-            ' then "A&B".
+            ' example, "A&B&C" with "B" becomes "A&C", and "A&B&C" with "C" becomes "A&B".
             Dim companyvalue As String = AddinGlobals.ReadSetting("百度WenXin软件ID信息")
             If companyvalue <> "" Then
                 Dim company As String = Trim(Me.DScompany.Text)
-                If InStr(companyvalue, company & "&") > 0 Then
-                    companyvalue = companyvalue.Replace(company & "&", "")
-                End If
-                If companyvalue.EndsWith(company) Then
-                    companyvalue = Strings.Left(companyvalue, Len(companyvalue) - Len(company))
-                End If
-                If companyvalue.EndsWith("&") Then
-                    companyvalue = Strings.Left(companyvalue, Len(companyvalue) - Len("&"))
-                End If
+                Dim deletedNames As List(Of String) = ExcelHelper.SplitByDelimiter(companyvalue, "&").ToList()
+                deletedNames.RemoveAll(Function(n) n = company)
+                companyvalue = String.Join("&", deletedNames)
                 AddinGlobals.SaveSetting("百度WenXin软件ID信息", companyvalue)
             End If
 
@@ -294,6 +288,7 @@ Public Class DSsetup
                             hkey.DeleteValue(valuekey)
                         End If
                     Next
+                    hkey.Close()
                 End If
 
                 ' Rebuilds the list from the built-ins after the deleted list and the registry
