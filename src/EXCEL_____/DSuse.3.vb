@@ -174,7 +174,7 @@ Namespace EXCEL必备工具箱
                         ' keeps only the first 201.
                         lastIndex = Math.Min(UBound(lines, 1), 200)
                         For index = 0 To lastIndex
-                            If lines(index) <> Question Then
+                            If lines(index) <> Question AndAlso lines(index) <> "" Then
                                 rest = rest & lines(index) & separator
                             End If
                         Next
