@@ -31,7 +31,7 @@ Partial Public Class DSuse
                             End If
                             If Line_Str = "}" & Mark_Str AndAlso Start_Pos > 0 Then
                                 .Select(Start_Pos, Code_Len)
-                                CodeStr = Mid(.Text, Start_Pos, Code_Len)
+                                CodeStr = Mid(.Text, Start_Pos + 1, Code_Len)
                                 .SelectionColor = Color.Brown
                                 Start_Pos = 0
                                 Code_Len = 0
