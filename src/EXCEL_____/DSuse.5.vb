@@ -96,9 +96,13 @@ Namespace EXCEL必备工具箱
 
                                         If Not String.IsNullOrWhiteSpace(line) AndAlso line.StartsWith("data:") Then
 
-                                            ' Drops the six-character prefix: "data: {...}"
-                                            ' becomes "{...}".
-                                            Dim jsonPart As String = line.Substring(6).Trim()
+                                            ' Drops the five-character prefix and any spaces:
+                                            ' "data: {...}" and "data:{...}" become "{...}".
+                                            Dim jsonPart As String = line.Substring(5).Trim()
+
+                                            If jsonPart.Length = 0 Then
+                                                Continue While
+                                            End If
 
                                             ' The end marker is not JSON, so it must be checked
                                             ' before parsing.
