@@ -14,6 +14,14 @@ Partial Public Class DependentDropdownForm
     Private Sub ApplyDropdownValidation()
         Dim WB1, WB2 As Workbook, M2, M5 As String, v2 As Boolean, 选区2, ZX2 As Range, M3, v3 As String, M1, M4 As String
         Try
+            If _firstRange Is Nothing Then
+                MsgBox("", MsgBoxStyle.Information, "")
+                Exit Sub
+            End If
+            If _secondRange Is Nothing Then
+                MsgBox("", MsgBoxStyle.Information, "")
+                Exit Sub
+            End If
             Dim WS1 As Worksheet = _secondRange.Parent
             Dim WS2 As Worksheet = _firstRange.Parent
             WB1 = WS1.Parent
@@ -24,14 +32,6 @@ Partial Public Class DependentDropdownForm
             v2 = False
             If WS2.ProtectContents Then
                 MsgBox("" & WS2.Name & "", MsgBoxStyle.Information, "")
-                Exit Sub
-            End If
-            If _firstRange Is Nothing Then
-                MsgBox("", MsgBoxStyle.Information, "")
-                Exit Sub
-            End If
-            If _secondRange Is Nothing Then
-                MsgBox("", MsgBoxStyle.Information, "")
                 Exit Sub
             End If
             ' A whole-column source is cut to the rows from the first used row to the last filled
@@ -93,6 +93,7 @@ Partial Public Class DependentDropdownForm
             End If
             MsgBox(M2 & "", MsgBoxStyle.Information, "")
         Catch ex As Exception
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
