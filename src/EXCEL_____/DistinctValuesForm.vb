@@ -193,6 +193,7 @@ Public Class DistinctValuesForm
                 Me.Close()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
             ExcelExport.AddinGlobals.ReleaseExcel()
         End Try
     End Sub
