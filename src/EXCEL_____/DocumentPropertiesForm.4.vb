@@ -297,9 +297,8 @@ Namespace EXCEL必备工具箱
                     Exit Sub
                 End If
 
-                ' This setting is blanked for the whole run. It is put back only when the loop
-                ' runs to the end. The close exit, the mail-setup exit and the Catch path all
-                ' leave it blank.
+                ' This setting is blanked for the whole run. It is put back in the Finally block,
+                ' however the run ends.
                 savedSetting = AppContext.ErrorReporter.ReadSetting(StringResources.StringResources.GetString(80292))
                 If savedSetting <> "" Then
                     AppContext.ErrorReporter.SaveSetting(StringResources.StringResources.GetString(80292), "")
@@ -318,6 +317,7 @@ Namespace EXCEL必备工具箱
                 headerHtml = ""
 
                 For dataRow As Integer = headerRow + 1 To lastRow
+                    ProgressBar1.Value = dataRow - headerRow
                     If Not hiddenRows.Contains(dataRow) Then
                         CallByName(sheet.Rows(dataRow), StringResources.StringResources.GetString(13336), CallType.Method)
                         ' Lets the form repaint and lets a close request set _isClosing between
@@ -578,12 +578,14 @@ Namespace EXCEL必备工具箱
                     File.WriteAllText(logPath, sendLog, Encoding.GetEncoding(StringResources.StringResources.GetString(1274)))
                     Shell(StringResources.StringResources.GetString(81620) & logPath, AppWinStyle.NormalFocus, False, -1)
                 End If
-                If savedSetting <> "" Then
-                    AppContext.ErrorReporter.SaveSetting(StringResources.StringResources.GetString(80292), savedSetting)
-                End If
             Catch ex As Exception
                 TS.Text = ""
                 AppContext.ErrorReporter.RestoreExcel()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
+            Finally
+                If savedSetting <> "" Then
+                    AppContext.ErrorReporter.SaveSetting(StringResources.StringResources.GetString(80292), savedSetting)
+                End If
             End Try
         End Sub
 
