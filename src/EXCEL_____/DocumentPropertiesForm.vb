@@ -59,7 +59,7 @@ Partial Public Class DocumentPropertiesForm
             ' With no workbook open there is no active workbook to read, so the controls keep
             ' their defaults.
             If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
-            Dim Ws As Excel.Worksheet = CType(AddinGlobals.ExcelApp.ActiveSheet, Excel.Worksheet)
+            Dim Ws As Excel.Worksheet = TryCast(AddinGlobals.ExcelApp.ActiveSheet, Excel.Worksheet)
             ' Properties absent from the workbook leave their controls unchanged, and unlisted
             ' names are ignored.
             For Each P In AddinGlobals.ExcelApp.ActiveWorkbook.CustomDocumentProperties
