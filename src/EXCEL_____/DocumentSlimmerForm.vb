@@ -30,6 +30,7 @@ Namespace EXCEL必备工具箱
             Dim startIndex As Integer
             Dim r As Integer, rowIdx As Integer, colIdx As Integer
             Dim wsliste As List(Of String)
+            Dim wsVisibility As New Dictionary(Of String, Excel.XlSheetVisibility)
             Dim sheetName As String
             Dim filepath As String, lastFolder As String
             Dim fd As Microsoft.Office.Core.FileDialog
@@ -139,14 +140,14 @@ Namespace EXCEL必备工具箱
                         tipstring = ResourceStrings.StringTable.GetString(175218) & ws.Name & ResourceStrings.StringTable.GetString(175228)
                         Application.DoEvents()
                         If StopRequested Then
-                            ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                            ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                            RestoreAfterSlimming(wb, wsliste, wsVisibility)
                             Exit Sub
                         End If
                         ' Hidden sheets are made visible only when the structure is unprotected.
                         ' The name is recorded either way, so every recorded sheet is set back to
-                        ' hidden afterwards.
+                        ' its original visibility afterwards.
                         If ws.Visible <> Excel.XlSheetVisibility.xlSheetVisible Then
+                            wsVisibility(ws.Name) = ws.Visible
                             If Not wb.ProtectStructure Then
                                 ws.Visible = Excel.XlSheetVisibility.xlSheetVisible
                             End If
@@ -163,8 +164,7 @@ Namespace EXCEL必备工具箱
                                 ZC_ProgressBar2.Value += 1
                                 Application.DoEvents()
                                 If StopRequested Then
-                                    ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                                    ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                                    RestoreAfterSlimming(wb, wsliste, wsVisibility)
                                     Exit Sub
                                 End If
                                 ' Comment shapes are always kept. Other shapes that fail to delete
@@ -195,8 +195,7 @@ Namespace EXCEL必备工具箱
                                 ZC_ProgressBar2.Value += 1
                                 Application.DoEvents()
                                 If StopRequested Then
-                                    ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                                    ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                                    RestoreAfterSlimming(wb, wsliste, wsVisibility)
                                     Exit Sub
                                 End If
                                 ' Once any shape has been examined, an extra note is added to the
@@ -306,9 +305,9 @@ Namespace EXCEL必备工具箱
                     If wsliste.Count > 0 Then
                         Try
                             For Each sheetName In wsliste
-                                ' Recorded sheets are always restored as xlSheetHidden. A failure
+                                ' Recorded sheets are restored to their original visibility. A failure
                                 ' stops the restore loop without an error message.
-                                CallByName(wb.Sheets(sheetName), ResourceStrings.StringTable.GetString(133964), CallType.Let, Excel.XlSheetVisibility.xlSheetHidden)
+                                CallByName(wb.Sheets(sheetName), ResourceStrings.StringTable.GetString(133964), CallType.Let, wsVisibility(sheetName))
                             Next
                         Catch ex3 As Exception
                         End Try
@@ -344,6 +343,7 @@ Namespace EXCEL必备工具箱
                     Else
                         ExcelExport.AddinGlobals.ReportError()
                     End If
+                    RestoreAfterSlimming(wb, wsliste, wsVisibility)
                 End Try
             End If
 
@@ -374,10 +374,10 @@ Namespace EXCEL必备工具箱
                     If MsgBox(ResourceStrings.StringTable.GetString(176106) & System.IO.Path.GetFileName(filepath) & ResourceStrings.StringTable.GetString(176120), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) = MsgBoxResult.Yes Then
                         ' The workbook file is opened as a zip package with the system default
                         ' encoding. The named entry is removed and the file is saved in place.
-                        Dim zip As New ZipFile(filepath, System.Text.Encoding.Default)
-                        zip.RemoveEntry(ResourceStrings.StringTable.GetString(85178))
-                        zip.Save()
-                        zip.Dispose()
+                        Using zip As New ZipFile(filepath, System.Text.Encoding.Default)
+                            zip.RemoveEntry(ResourceStrings.StringTable.GetString(85178))
+                            zip.Save()
+                        End Using
                         If Not ExcelExport.AddinGlobals.IsInitialized Then
                             Me.Close()
                         End If
@@ -393,6 +393,20 @@ Namespace EXCEL必备工具箱
             If TabControl1.SelectedIndex = 2 Then
                 批量文档减肥()
             End If
+        End Sub
+
+        Private Sub RestoreAfterSlimming(wb As Excel.Workbook, wsliste As List(Of String), wsVisibility As Dictionary(Of String, Excel.XlSheetVisibility))
+            If wb IsNot Nothing AndAlso wsliste IsNot Nothing Then
+                Try
+                    For Each sheetName As String In wsliste
+                        CallByName(wb.Sheets(sheetName), ResourceStrings.StringTable.GetString(133964), CallType.Let, wsVisibility(sheetName))
+                    Next
+                Catch ex As Exception
+                End Try
+            End If
+            SetRunning(False)
+            ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
+            ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
         End Sub
     End Class
 End Namespace
