@@ -22,6 +22,8 @@ Partial Public Class ExcelBorderForm
                 Dim trng As Excel.Range = Nothing    '合并区域
                 Dim ttxt As String = ""
                 Dim srow As Integer = 0
+                ' HPageBreaks lists automatic breaks reliably only in page break preview.
+                ExcelExport.AddinGlobals.ExcelApp.ActiveWindow.View = Excel.XlWindowView.xlPageBreakPreview
                 Try
                     For Each hpb As Excel.HPageBreak In .HPageBreaks
                         srow = hpb.Location.Row
@@ -46,6 +48,7 @@ Partial Public Class ExcelBorderForm
                     Next
                 Catch ex As Exception
                 End Try
+                ExcelExport.AddinGlobals.ExcelApp.ActiveWindow.View = Excel.XlWindowView.xlNormalView
                 If dicname.Keys.Count = 0 Then Exit Sub
                 Dim X As Integer = 0
                 Dim tv As Object = Nothing
