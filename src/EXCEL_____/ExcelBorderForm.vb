@@ -29,6 +29,7 @@ Partial Public Class ExcelBorderForm
         Dim 区域 As Microsoft.Office.Interop.Excel.Range
         Dim ts1 As String
         Dim c, 临时数据 As Microsoft.Office.Interop.Excel.Range
+        Dim 工作副本 As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Try
             ' Non-numeric text becomes 0 through Val, so empty boxes reach the range checks below
             ' as 0.
@@ -98,6 +99,7 @@ Partial Public Class ExcelBorderForm
             ' here on touches only the copy.
             sht.Copy(sht)
             sht = Excel.ActiveSheet
+            工作副本 = sht
             Excel.ActiveWindow.DisplayGridlines = False
             ' The print area is cleared so that page breaks are laid out over the whole sheet. The
             ' user's area is reapplied at the end.
@@ -202,8 +204,10 @@ Partial Public Class ExcelBorderForm
                 Application.DoEvents()
                 If CancelRequested Then
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                    ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                    ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = False
                     CallByName(Excel.ActiveSheet, StringResources.StringResources.GetString(38084), CallType.Method)
+                    ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                    SetBusy(False)
                     Exit Sub
                 End If
                 临时数据.Copy()
@@ -242,7 +246,7 @@ Partial Public Class ExcelBorderForm
                 查找区域 = sht.Range(yy)
                 If 查找区域 IsNot Nothing Then
                     查找区域 = 查找区域.EntireColumn
-                    查找区域 = ExcelExport.AddinGlobals.ExcelApp.Intersect(sht.Rows(StringResources.StringResources.GetString(56528) & (j + (zs + t) * kbrs)), 查找区域)
+                    查找区域 = ExcelExport.AddinGlobals.ExcelApp.Intersect(sht.Rows(StringResources.StringResources.GetString(56528) & (j + zs * kbrs)), 查找区域)
                     If 查找区域 IsNot Nothing Then
                         sht.PageSetup.PrintArea = 查找区域.Address(, , Microsoft.Office.Interop.Excel.XlReferenceStyle.xlA1)
                     End If
@@ -277,6 +281,7 @@ Partial Public Class ExcelBorderForm
                         sh.ExportAsFixedFormat(Microsoft.Office.Interop.Excel.XlFixedFormatType.xlTypePDF, zhll)
                         ts = True
                     End If
+                    s.Dispose()
                 Else
                     xx = StringResources.StringResources.GetString(215660)
                     MsgBox(StringResources.StringResources.GetString(527072) & xx)
@@ -292,8 +297,19 @@ Partial Public Class ExcelBorderForm
             End If
             Excel = Nothing
         Catch ex As Exception
-            ' On any failure, Excel's state is restored. The error itself is not shown.
+            ' On any failure, the working copy is removed, Excel's state is restored and the error
+            ' is shown.
+            If 工作副本 IsNot Nothing Then
+                Try
+                    ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = False
+                    工作副本.Delete()
+                Catch ex3 As Exception
+                End Try
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+            End If
             ExcelExport.AddinGlobals.RestoreExcelState()
+            SetBusy(False)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
         End Try
     End Sub
 End Class
