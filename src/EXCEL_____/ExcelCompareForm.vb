@@ -82,10 +82,9 @@ Partial Public Class ExcelCompareForm
                     '比较值
                     Dim pos1 As Integer = InStr(errorText, CStr(cell.Value), CompareMethod.Binary)
                     Dim pos2 As Integer = InStr(errorText, CStr(otherCell.Value), CompareMethod.Binary)
-                    ' The text options apply only when both values' text occurs within errorText.
-                    ' If only one does, the pair counts as different. If neither does, the pair
-                    ' stays equal.
-                    If pos1 > 0 And pos2 > 0 Then
+                    ' The text options apply when both values' text occurs within errorText or
+                    ' when neither does. If only one does, the pair counts as different.
+                    If (pos1 > 0) = (pos2 > 0) Then
                         Dim text1 As String = CStr(cell.Value)
                         Dim text2 As String = CStr(otherCell.Value)
                         If trimText Then
