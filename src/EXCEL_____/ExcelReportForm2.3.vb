@@ -197,7 +197,7 @@ Namespace EXCEL必备工具箱
                     ' tu1 is 0 and the loop ends on the first pass.
                     If i > UBound(mmm1) Then Exit Do
 
-                    If tsum = szj Then
+                    If tsum = szj And w = 0 Then
                         resh = True
                         If ism Then
                             If Not resl Then
