@@ -102,6 +102,9 @@ Partial Public Class ExcelToJSON
                         End If
                     End If
                 Next
+                If rowText.EndsWith(",") Then
+                    rowText = rowText.Substring(0, rowText.Length - 1)
+                End If
                 ' Records are separated by commas, with none after the last row.
                 rowText &= "" & IIf(i < UBound(arr, 1), ",", "") & ""
                 json &= rowText
