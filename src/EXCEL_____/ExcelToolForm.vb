@@ -61,10 +61,12 @@ Public Class ExcelToolForm
         Try
             With ExcelExport.AddinGlobals.ExcelApp
                 Dim inputText As String = Trim(Me.TextBox1.Text)
-                ' Empty input or the exact text "0" leaves the sheet untouched.
+                ' Empty input or a zero amount leaves the sheet untouched.
                 If inputText = "" Or inputText = "0" Then Exit Sub
 
                 amount = CDec(Val(inputText))
+                If amount = 0 Then Exit Sub
+                inputText = amount.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 ' The index picks the operation: 0 add, 1 subtract, 2 multiply, 3 divide.
                 mode = Me.ComboBox1.SelectedIndex
 
@@ -86,7 +88,7 @@ Public Class ExcelToolForm
                 ' The empty check applies only to a single cell. In larger ranges, empty cells
                 ' fail IsNumeric and are left as they are.
                 If Validation.ExcelHelper.CountCells(rng) = 1 Then
-                    If TypeName(rng.Value) = vbNullString Then
+                    If rng.Value Is Nothing Then
                         MsgBox("所选单元格为空！", MsgBoxStyle.Information, "提示")
                         Exit Sub
                     End If
@@ -115,7 +117,7 @@ Public Class ExcelToolForm
                             formula = CStr(cell.Formula)
                             Select Case mode
                                 Case 0
-                                    ' Drops the leading "=" and appends the raw input text. For
+                                    ' Drops the leading "=" and appends the input amount. For
                                     ' example, "=A1" with multiply and "3" gives "A1*3", then
                                     ' "=A1*3" or "=ROUND(A1*3,2)".
                                     formula = Strings.Right(formula, Len(formula) - 1) & "+" & inputText
