@@ -100,7 +100,7 @@ Partial Public Class ExcelToolForm3
                     ' For text, the length before and after the named call on the value must
                     ' differ by exactly 2. The other case accepts the special separator with a 6-
                     ' or 8-character number that has no separator at all.
-                    If (TypeName(内容变量) = StringResources.StringResources.GetString(10292) AndAlso Len(内容变量) - Len(CallByName(内容变量, StringResources.StringResources.GetString(80840), CallType.Method, 时间分隔符, "")) = 2) OrElse (时间分隔符 = StringResources.StringResources.GetString(93704) AndAlso IsNumeric(内容变量) AndAlso (Len(内容变量) = 6 Or Len(内容变量) = 8)) Then
+                    If (TypeName(内容变量) = StringResources.StringResources.GetString(10292) AndAlso Len(内容变量) - Len(CallByName(内容变量, StringResources.StringResources.GetString(80840), CallType.Method, 时间分隔符, "")) = 2) OrElse (时间分隔符 = StringResources.StringResources.GetString(93704) AndAlso IsNumeric(内容变量) AndAlso (Len(CStr(内容变量)) = 6 Or Len(CStr(内容变量)) = 8)) Then
                         ' This branch reads fixed positions. For 6 characters the year is 2000
                         ' plus the last two digits, so 010223 gives 01, 02 and 2023. For 8
                         ' characters the last four digits are the year, so 01022023 gives the same
@@ -108,17 +108,21 @@ Partial Public Class ExcelToolForm3
                         If 时间分隔符 = StringResources.StringResources.GetString(93704) Then
                             第一部分 = CInt(Mid(CStr(内容变量), 1, 2))
                             第二部分 = CInt(Mid(CStr(内容变量), 3, 2))
-                            If Len(内容变量) = 6 Then
+                            If Len(CStr(内容变量)) = 6 Then
                                 第三部分 = CInt(2000 + CDbl(Strings.Right(CStr(内容变量), 2)))
                             End If
-                            If Len(内容变量) = 8 Then
+                            If Len(CStr(内容变量)) = 8 Then
                                 第三部分 = CInt(Strings.Right(CStr(内容变量), 4))
                             End If
                         Else
                             Dim 分段() As String = CType(CallByName(内容变量, CStr(GetResourceByIndex(186416)), CallType.Method, 时间分隔符), String())
-                            第一部分 = CInt(分段(0))
-                            第二部分 = CInt(分段(1))
-                            第三部分 = CInt(分段(2))
+                            Try
+                                第一部分 = CInt(分段(0))
+                                第二部分 = CInt(分段(1))
+                                第三部分 = CInt(分段(2))
+                            Catch
+                                Continue For
+                            End Try
                             ' A year-first value is only flagged here, not converted. It keeps its
                             ' original text and is left to IsDate below.
                             If 第一部分 > 1000 AndAlso 第一部分 < 9999 AndAlso 第二部分 > 0 AndAlso 第二部分 < 13 AndAlso 第三部分 > 0 AndAlso 第三部分 <= 31 Then
@@ -191,7 +195,7 @@ Partial Public Class ExcelToolForm3
                     ' converted characters can parse.
                     If IsDate(原时间) Then
                         FillRangeValue(单元格, 日期格式字符串, 样式, 自然日, CDate(原时间), 时间格式, 进程选项)
-                    ElseIf Len(原时间) = 8 AndAlso IsNumeric(原时间) AndAlso InStr(原时间, CStr(GetResourceByIndex(16858))) <= 0 Then
+                    ElseIf Len(原时间) = 8 AndAlso IsNumeric(原时间) AndAlso InStr(原时间, CStr(GetResourceByIndex(16858))) <= 0 AndAlso IsDate(Mid(原时间, 1, 4) & StringResources.StringResources.GetString(12594) & Mid(原时间, 5, 2) & StringResources.StringResources.GetString(12594) & Mid(原时间, 7, 2)) Then
                         ' Eight plain digits are read as year, month and day, so 20230115 is split
                         ' into 2023, 01 and 15.
                         FillRangeValue(单元格, 日期格式字符串, 样式, 自然日, CDate(Mid(原时间, 1, 4) & StringResources.StringResources.GetString(12594) & Mid(原时间, 5, 2) & StringResources.StringResources.GetString(12594) & Mid(原时间, 7, 2)), 时间格式, 进程选项)
