@@ -67,8 +67,9 @@ Partial Public Class ExcelToolForm4
                     ' become True mid-loop; without it the loop could not be stopped.
                     System.Windows.Forms.Application.DoEvents()
                     ' Stopping leaves the cells already written changed and only restores the
-                    ' cursor, screen updating, alerts and link prompts.
+                    ' calculation mode, cursor, screen updating, alerts and link prompts.
                     If _isProcessing Then
+                        If isSZ Then AddinGlobals.ExcelApp.Calculation = XlCalculation.xlCalculationAutomatic
                         AddinGlobals.ExcelApp.Cursor = XlMousePointer.xlDefault
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
