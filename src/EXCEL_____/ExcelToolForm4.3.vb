@@ -164,10 +164,9 @@ Namespace EXCEL必备工具箱
                         ' PrepareRange runs on the active sheet before each write pass.
                         SheetExport.ExcelSheetExporter.PrepareRange(CType(CallByName(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, ResourceStrings.StringTable.GetString(133076), CallType.Get), Range), 0)
                         增加内容(addFront, frontPos, frontText, addBack, backPos, backText, optionValue, False, onlyValueChecked, onlyFormulaChecked, sheet, asText)
-                    End If
                     ' This second pass differs from the first only in the flag passed as True
                     ' instead of False.
-                    If Not cBlankCell.Checked Then
+                    ElseIf Not cBlankCell.Checked Then
                         SheetExport.ExcelSheetExporter.PrepareRange(CType(CallByName(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, ResourceStrings.StringTable.GetString(133076), CallType.Get), Range), 0)
                         增加内容(addFront, frontPos, frontText, addBack, backPos, backText, optionValue, True, onlyValueChecked, onlyFormulaChecked, CType(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, Worksheet), asText)
                     End If
