@@ -136,6 +136,9 @@ Partial Public Class ExcelToolboxForm
                 ' restored before leaving.
                 Application.DoEvents()
                 If _isClosing Then
+                    If openedCounts.ContainsKey(fileName) AndAlso openedCounts(fileName) < fileCounts(fileName) Then
+                        _openedWorkbook.Close(False)
+                    End If
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                     ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                     ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
@@ -236,8 +239,8 @@ Partial Public Class ExcelToolboxForm
                         targetValues(rowIndex - 1, 2) = sheetName
                         columnCount = UBound(sourceValues, 2)
                         For columnIndex = 1 To columnCount
-                            If columnMap.Keys.Contains(columnIndex) Then
-                                targetValues(rowIndex - 1, columnMap(columnIndex)) = Validation.ExcelHelper.ReadCellValue(sourceValues(rowIndex, columnIndex), True, False)
+                            If columnMap.Keys.Contains(columnIndex + headerRange.Column - 1) Then
+                                targetValues(rowIndex - 1, columnMap(columnIndex + headerRange.Column - 1)) = Validation.ExcelHelper.ReadCellValue(sourceValues(rowIndex, columnIndex), True, False)
                             End If
                         Next
                     Next
