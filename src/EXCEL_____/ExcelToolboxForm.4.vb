@@ -15,7 +15,7 @@ Partial Public Class ExcelToolboxForm
         Try
 
             ' Turns off repainting during the many single-cell writes below. It is turned back on
-            ' just before the message box.
+            ' just before the message box, or when an exception ends the work.
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
             Dim FWBook As Excel.Workbook = ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add
             Dim FWS As Excel._Worksheet = ExcelExport.AddinGlobals.ExcelApp.ActiveSheet
@@ -173,7 +173,8 @@ Partial Public Class ExcelToolboxForm
             MsgBox(ResourceStrings.StringTable.GetString(247920), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
 
         Catch ex As Exception
-
+            ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
         End Try
     End Sub
 
