@@ -52,6 +52,8 @@ Namespace EXCEL必备工具箱
                     Else
                         ExcelExport.AddinGlobals.ReportError()
                     End If
+                    信息窗口.Close()
+                    Me.Show()
                     Exit Sub
                 End Try
                 NormalizeValues(firstData)
@@ -99,6 +101,8 @@ Namespace EXCEL必备工具箱
                     Else
                         ExcelExport.AddinGlobals.ReportError()
                     End If
+                    信息窗口.Close()
+                    Me.Show()
                     Exit Sub
                 End Try
                 NormalizeValues(secondData)
