@@ -73,6 +73,10 @@ Namespace EXCEL必备工具箱
                         SecondColumnBox.Items.Clear()
                         _savedPath = filePath
                         AddinGlobals.ExcelApp.ScreenUpdating = False
+                        Dim wasOpen As Boolean = False
+                        For Each openBook As Excel.Workbook In AddinGlobals.ExcelApp.Workbooks
+                            If String.Equals(openBook.FullName, filePath, StringComparison.OrdinalIgnoreCase) Then wasOpen = True
+                        Next
                         book = AddinGlobals.ExcelApp.Workbooks.Open(filePath)
                         sheetCount = book.Sheets.Count
                         For sheetIndex = 1 To sheetCount
@@ -80,7 +84,7 @@ Namespace EXCEL必备工具箱
                         Next
                         ' Closes without saving or prompting, since it was opened only to read
                         ' sheet names.
-                        CType(book, Excel._Workbook).Close(False)
+                        If Not wasOpen Then CType(book, Excel._Workbook).Close(False)
                         ' Opening the file made it active, so focus goes back to the user's
                         ' workbook.
                         CType(activeBook, Excel._Workbook).Activate()
