@@ -393,6 +393,7 @@ Namespace EXCEL必备工具箱
                         ' Workbooks that were open before the command are never closed here.
                         If Not 已打开全名.Contains(源工作簿.FullName) Then
                             源工作簿.Close(False)
+                            源工作簿 = Nothing
                         End If
                     End If
                 Next
@@ -495,6 +496,13 @@ Namespace EXCEL必备工具箱
                 Me.Show()
                 MsgBox(提示, MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground, GetBoxedInt(380))
             Catch ex As Exception
+                If 源工作簿 IsNot Nothing AndAlso Not 已打开全名.Contains(源工作簿.FullName) Then
+                    源工作簿.Close(False)
+                End If
+                If AddinGlobals.IsDocked Then
+                    AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                End If
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 RunStartup()
             End Try
         End Sub
