@@ -143,6 +143,7 @@ Namespace EXCEL必备工具箱
                                 Exit For
                             End If
                         Next
+                        If headerFound Then Exit For
                     Next
 
                     If Not headerFound Then
@@ -222,6 +223,7 @@ Namespace EXCEL必备工具箱
                         ' sheet without them is left as it is.
                         If IsWorksheetProtected(targetSheet) AndAlso Not targetSheet.Protection.AllowFormattingCells Then
                             If MsgBox(ResourceStrings.StringTable.GetString(187542), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, GetLabelTextId(380)) = MsgBoxResult.No Then
+                                RemoveSheetCopy(targetSheet, originalSheet)
                                 Exit Sub
                             End If
                         Else
@@ -239,6 +241,7 @@ Namespace EXCEL必备工具箱
                                     End If
                                 Else
                                     If MsgBox(ResourceStrings.StringTable.GetString(187656), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) = MsgBoxResult.No Then
+                                        RemoveSheetCopy(targetSheet, originalSheet)
                                         Exit Sub
                                     End If
                                 End If
@@ -298,6 +301,10 @@ Namespace EXCEL必备工具箱
                             End If
                         Else
                             Me.Show()
+                            RemoveSheetCopy(targetSheet, originalSheet)
+                            Button1.Text = ResourceStrings.StringTable.GetString(6566)
+                            ProgressBar1.Visible = False
+                            ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                             Exit Sub
                         End If
                     End If
@@ -333,6 +340,7 @@ Namespace EXCEL必备工具箱
                                 MsgBox(ResourceStrings.StringTable.GetString(187938) & targetSheet.Range(cellAddresses(offset)).Address(False, False, Excel.XlReferenceStyle.xlA1) & CStr(GetLabelTextId(187968)), MsgBoxStyle.Information, GetLabelTextId(380))
                                 Button1.Text = ResourceStrings.StringTable.GetString(6566)
                                 ProgressBar1.Visible = False
+                                RemoveSheetCopy(targetSheet, originalSheet)
                                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                                 Exit Sub
                             End If
@@ -396,9 +404,19 @@ Namespace EXCEL必备工具箱
                     ' Any failure restores the Excel application state, so screen updating is not
                     ' left off.
                     ExcelExport.AddinGlobals.ResetExcelState()
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, GetLabelTextId(380))
                 End Try
             End If
 
+        End Sub
+
+        Private Sub RemoveSheetCopy(copySheet As Excel.Worksheet, originalSheet As Excel.Worksheet)
+            If originalSheet IsNot Nothing Then
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = False
+                copySheet.Delete()
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                originalSheet.Activate()
+            End If
         End Sub
 
     End Class
