@@ -156,6 +156,7 @@ Partial Public Class ExcelToolboxForm13
                                     Next
                                 End If
                             End If
+                            colOffset = 0
                             If ListPic.Count > 0 Then
                                 lastCol = CInt(CallByName(PicInsRg.Columns(PicInsRg.Columns.Count), ResourceStrings.StringTable.GetString(8954), CallType.Get))
                                 For Each picPath In ListPic
