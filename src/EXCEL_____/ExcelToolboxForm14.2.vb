@@ -35,7 +35,9 @@ Partial Public Class ExcelToolboxForm14
             End If
 
             tSSTab.DrawMode = TabDrawMode.OwnerDrawFixed
-            DpiScale = Graphics.FromHwnd(Me.Handle).DpiX / 96
+            Using DpiGraphics As Graphics = Graphics.FromHwnd(Me.Handle)
+                DpiScale = DpiGraphics.DpiX / 96
+            End Using
             ' Height is 25 px up to 96 DPI, otherwise 20 px scaled; 144 DPI gives 1.5 x 20 = 30
             ' px, 120 DPI gives 25 px.
             tSSTab.ItemSize = New Size(tSSTab.ItemSize.Width, CInt(IIf(DpiScale <= 1, 25, 20 * DpiScale)))
