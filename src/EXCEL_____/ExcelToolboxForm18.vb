@@ -13,7 +13,7 @@ Namespace EXCEL必备工具箱
         ''' Builds one copy of the template per list row from startRow to endRow. Mode 1 copies the
         ''' template's first sheet into a new workbook (one sheet per row, or one saved file per
         ''' row). Mode 2 saves a full copy of the template file per row. Any exception ends the run
-        ''' through RestoreApplication, with no message.
+        ''' through RestoreApplication and is reported in a message.
         ''' </summary>
         Public Sub Command1_Click(ByVal Sender As System.Object, ByVal eventArgs As System.EventArgs)
             Dim activeBook As Excel.Workbook
@@ -329,11 +329,11 @@ Namespace EXCEL必备工具箱
                                 fileName = fileName & StringTable.GetString(24422)
                             End If
                         End If
-                        ' The existence check runs only once, so the prefixed name is not checked
-                        ' again.
-                        If File.Exists(folder & fileName) Then
+                        ' The prefix is added again until the name is not taken by an existing
+                        ' file.
+                        Do While File.Exists(folder & fileName)
                             fileName = StringTable.GetString(514610) & fileName
-                        End If
+                        Loop
                         ' SaveCopyAs writes the file while the template stays open under its own
                         ' name, so it can be copied again for the next row.
                         sourceBook.SaveCopyAs(folder & fileName)
@@ -349,6 +349,7 @@ Namespace EXCEL必备工具箱
                 ' The template is closed without saving, including a book obtained from the
                 ' embedded object.
                 sourceBook.Close(False)
+                sourceBook = Nothing
                 app.ActiveWindow.WindowState = Excel.XlWindowState.xlMaximized
                 app.ScreenUpdating = True
                 progress.Close()
@@ -356,6 +357,22 @@ Namespace EXCEL必备工具箱
                 app = Nothing
             Catch ex As Exception
                 AddinGlobals.RestoreApplication()
+                If progress IsNot Nothing Then progress.Close()
+                Try
+                    If targetBook IsNot Nothing Then targetBook.Close(False)
+                Catch
+                End Try
+                Try
+                    If sourceBook IsNot Nothing Then sourceBook.Close(False)
+                Catch
+                End Try
+                sourceBook = Nothing
+                MsgBox(ex.Message, MsgBoxStyle.Critical, StringTable.GetString(380))
+            Finally
+                Try
+                    If GetRadioButton2(Me).Checked AndAlso sourceBook IsNot Nothing Then sourceBook.Close(False)
+                Catch
+                End Try
             End Try
         End Sub
     End Class
