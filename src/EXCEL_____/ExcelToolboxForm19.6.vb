@@ -56,7 +56,7 @@ Namespace EXCEL必备工具箱
                             keyList = New List(Of String)
                             itemText = ""
                             For i = 1 To dataRange.Rows.Count
-                                cellValue = CallByName(dataRange.Cells(i, SZ_ComboBox1.SelectedIndex + 1), CStr(GetMessageText(21678)), CallType.Get)
+                                cellValue = CallByName(ws.Cells(dataRange.Row + i - 1, keyColumn), CStr(GetMessageText(21678)), CallType.Get)
                                 If Not ExcelHelper.IsEmptyValue(cellValue) And TypeName(cellValue) <> ResourceStrings.StringTable.GetString(92380) Then
                                     itemText = CStr(cellValue)
                                     ' Trimming or removing text can leave an empty string; such
