@@ -109,7 +109,7 @@ Namespace EXCEL必备工具箱
                         If FW.SelectedIndex = 2 Then
                             ExcelSheetExporter.PrepareWorkbook(selApp.ActiveWorkbook, 1)
                             AddinGlobals.ExcelApp.ScreenUpdating = False
-                            For Each ws In selApp.ActiveWorkbook.Sheets
+                            For Each ws In selApp.ActiveWorkbook.Worksheets
                                 rng = ws.UsedRange
                                 If rng IsNot Nothing Then
                                     For Each cell In rng
@@ -351,6 +351,7 @@ Namespace EXCEL必备工具箱
                             ' whether they are saved.
                             If Not openFullNames.Contains(wb.FullName) Then
                                 wb.Close(saveChanges)
+                                wb = Nothing
                             End If
                         Next
                         ProgressBar1.Visible = False
@@ -371,6 +372,8 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ' Every failure ends here, including a bad pattern or a file that fails to open.
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                If wb IsNot Nothing AndAlso Not openFullNames.Contains(wb.FullName) Then wb.Close(False)
                 AddinGlobals.HandleError()
             End Try
         End Sub
