@@ -209,6 +209,8 @@ Namespace EXCEL必备工具箱
                         Catch ex As Exception
                             If Err.Number <> 1004 Then
                                 ReleaseExcelHandles()
+                                If Not openFullNames.Contains(srcBook.FullName) Then srcBook.Close(False)
+                                Continue For
                             Else
                                 ' On error 1004 the sheets are copied one at a time. The first
                                 ' copy creates the new workbook, and each later sheet is placed
@@ -234,7 +236,7 @@ Namespace EXCEL必备工具箱
 
                         If Not keepFormulas Then
                             If ReadSheetsCount(ExcelExport.AddinGlobals.ExcelApp.ActiveWindow.SelectedSheets) > 1 Then
-                                CallByName(app, ResourceStrings.StringTable.GetString(13336), CallType.Method)
+                                CallByName(newBook.Worksheets(1), ResourceStrings.StringTable.GetString(13336), CallType.Method)
                             End If
                             For Each sheetItem In newBook.Worksheets
                                 targetSheet = sheetItem
@@ -283,34 +285,37 @@ Namespace EXCEL必备工具箱
                             If Not copiedSheet.ProtectContents Then
                                 foundCell = copiedSheet.Cells.Find(GetResourceText(55492), , Excel.XlFindLookIn.xlValues, Excel.XlLookAt.xlWhole, , Excel.XlSearchDirection.xlNext)
                                 If foundCell IsNot Nothing Then
-                                    firstAddress = foundCell.Address
+                                    firstAddress = ""
                                     ' This loop needs both exits. Nothing comes back once every
                                     ' match has been overwritten, and the first address comes back
-                                    ' when Find wraps around on a cell whose source value still
-                                    ' equals the marker.
+                                    ' when Find wraps around to the first cell whose source value
+                                    ' still equals the marker.
                                     Do
                                         sourceCell = originalSheet.Range(foundCell.Address)
                                         foundCell.Value = sourceCell.Value
+                                        If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(GetResourceText(55492)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                         foundCell = copiedSheet.Cells.FindNext(foundCell)
                                     Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                                 End If
 
                                 foundCell = copiedSheet.Cells.Find(GetResourceText(55460), , Excel.XlFindLookIn.xlValues, Excel.XlLookAt.xlWhole, , Excel.XlSearchDirection.xlNext)
                                 If foundCell IsNot Nothing Then
-                                    firstAddress = foundCell.Address
+                                    firstAddress = ""
                                     Do
                                         sourceCell = originalSheet.Range(foundCell.Address)
                                         foundCell.Value = sourceCell.Value
+                                        If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(GetResourceText(55460)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                         foundCell = copiedSheet.Cells.FindNext(foundCell)
                                     Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                                 End If
 
                                 foundCell = copiedSheet.Cells.Find(ResourceStrings.StringTable.GetString(55478), , Excel.XlFindLookIn.xlValues, Excel.XlLookAt.xlWhole, , Excel.XlSearchDirection.xlNext)
                                 If foundCell IsNot Nothing Then
-                                    firstAddress = foundCell.Address
+                                    firstAddress = ""
                                     Do
                                         sourceCell = originalSheet.Range(foundCell.Address)
                                         foundCell.Value = sourceCell.Value
+                                        If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55478)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                         foundCell = copiedSheet.Cells.FindNext(foundCell)
                                     Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                                 End If
@@ -319,6 +324,7 @@ Namespace EXCEL必备工具箱
                     End If
 
                     saveOnClose = False
+                    If copyNames.Count > 0 Then
                     ' The source root is replaced with the save folder, for example C:\In\a\b.xls
                     ' with root C:\In and save folder D:\Out becomes D:\Out\a\b.xls. Replace is
                     ' case-sensitive and replaces every occurrence, and a path without the root is
@@ -342,6 +348,7 @@ Namespace EXCEL必备工具箱
                     ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                     newBook.Close(False)
                     FileIO.FileSystem.RenameFile(targetPath, Path.GetFileName(targetPath).Replace(DirectCast(GetResourceText(110790), String), ""))
+                    End If
                     ExcelExport.AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
                     If Not openFullNames.Contains(srcBook.FullName) Then
                         srcBook.Close(saveOnClose)
