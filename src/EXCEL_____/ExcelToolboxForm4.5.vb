@@ -47,6 +47,7 @@ next11:
         Catch ex As Exception
             ' If an error occurs partway through, the list may be left partly filled.
             AddinGlobals.RestoreApplicationState()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
     Private Sub HandleSaveFolderLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
