@@ -136,6 +136,13 @@ Namespace EXCEL必备工具箱
 
                 cellCount = 0
                 If fillAll Then
+                    ' Filling needs the typed-range mode. Otherwise the fill checkbox is turned
+                    ' off and the run stops.
+                    If Not YI_RangeR2.Checked Then
+                        MsgBox(StringResources.StringResources.GetString(586374), MsgBoxStyle.Information, DecodeText(380))
+                        ControlEnabler.Bind(YI_CheckBox4, False, ControlEnabler.Instance17)
+                        Exit Sub
+                    End If
                     ' For the count only, the fill range is resolved on the active sheet of the
                     ' active workbook. Each target sheet resolves the address again later.
                     cell = CType(CallByName(activeBook.ActiveSheet, CStr(DecodeText(489660)), CallType.Get, YI_TextBox2.Text), Excel.Range)
@@ -147,13 +154,6 @@ Namespace EXCEL必备工具箱
                     ' plus D1 gives 3*2 + 1 = 7. More than 100 cells needs confirmation.
                     If cellCount > 100 Then
                         If MsgBox(StringResources.StringResources.GetString(586304) & cellCount & StringResources.StringResources.GetString(586342), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
-                    End If
-                    ' Filling needs the typed-range mode. Otherwise the fill checkbox is turned
-                    ' off and the run stops.
-                    If Not YI_RangeR2.Checked Then
-                        MsgBox(StringResources.StringResources.GetString(586374), MsgBoxStyle.Information, DecodeText(380))
-                        ControlEnabler.Bind(YI_CheckBox4, False, ControlEnabler.Instance17)
-                        Exit Sub
                     End If
                 End If
 
@@ -604,9 +604,9 @@ Namespace EXCEL必备工具箱
                     Next
 
                     ' Only workbooks opened by this run are closed, and they are saved on close
-                    ' even in find-only mode. Workbooks that were already open stay open without
+                    ' only in replace mode. Workbooks that were already open stay open without
                     ' being saved.
-                    If Not openNames.Contains(filePath) Then book.Close(True)
+                    If Not openNames.Contains(filePath) Then book.Close(Not findOnly)
                 Next
 
                 AddinGlobals.ExcelApp.ScreenUpdating = True
