@@ -532,7 +532,7 @@ Namespace EXCEL必备工具箱
                                                 ' arguments of that Find changes what FindNext
                                                 ' returns.
                                                 foundCell = .FindNext(foundCell)
-                                            ElseIf CBool(findText) Then
+                                            ElseIf findText <> "" Then
                                                 ' Passing the current hit as After makes the search
                                                 ' resume just past it instead of from the top of the
                                                 ' range.
@@ -547,10 +547,10 @@ Namespace EXCEL必备工具箱
                         End If
                     Next
 
-                    ' Only books opened by this routine are closed. Close(True) saves them, and
-                    ' that also happens in search-only mode.
+                    ' Only books opened by this routine are closed. They are saved only in
+                    ' replace mode.
                     If Not openFullNames.Contains(CStr(AddinGlobals.SelectionCache)) Then
-                        currentBook.Close(True)
+                        currentBook.Close(Not searchOnly)
                     End If
                 Next
 
