@@ -218,7 +218,7 @@ Namespace EXCEL必备工具箱
                                 CallByName(resultSheet.Cells(startRow, 1), StringResources.StringResources.GetString(44630), CallType.Let, sourceSheet.Name & StringResources.StringResources.GetString(8970))
                                 currentRow += 1
                                 If addSource Then
-                                    sourceLinks.Add("")
+                                    sourceLinks.Insert(0, "")
                                 End If
                             End If
                             ' Each labelled block leaves currentRow one row past its last data
@@ -243,7 +243,7 @@ Namespace EXCEL必备工具箱
                     currentRow -= 1
                 End If
 
-                If currentRow > 0 Then
+                If currentRow >= startRow Then
                     unionRange = resultSheet.Range(resultSheet.Cells(startRow, 1), resultSheet.Cells(currentRow, lastColumn))
 
                     '添加来源列及超链接
@@ -291,6 +291,7 @@ Namespace EXCEL必备工具箱
 
                 app.CutCopyMode = False
                 app.ScreenUpdating = True
+                app.DisplayAlerts = True
                 ' Clearing the selections means the next run needs a fresh choice of sheets.
                 AddinGlobals.SheetNames = Nothing
                 AddinGlobals.TargetSheetNames = Nothing
@@ -310,6 +311,7 @@ Namespace EXCEL必备工具箱
                     progress.Close()
                 End If
                 AddinGlobals.ResetState()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
             End Try
         End Sub
 
