@@ -45,9 +45,10 @@ Partial Class ExcelToolboxForm9
                 ' gives "2:3".
                 RangeTextBox.Text = target.EntireRow.Address(False, False, Excel.XlReferenceStyle.xlA1)
             End If
-            Me.Show()
         Catch ex As Exception
             ExcelExport.AddinGlobals.ReportError()
+        Finally
+            Me.Show()
         End Try
     End Sub
 
