@@ -153,7 +153,7 @@ Namespace EXCEL必备工具箱
                             CallByName(resultSheet.Cells(startRow, 1), ResourceStrings.StringTable.GetString(44630), CallType.Let, ws.Name & ResourceStrings.StringTable.GetString(8970))
                             currentRow += 1
                             If 加链接 Then
-                                文本数组.Add("")
+                                文本数组.Insert(文本数组.Count - 各包含行, "")
                             End If
                         End If
                         currentRow += 1
@@ -215,6 +215,7 @@ Namespace EXCEL必备工具箱
 
                 obj.CutCopyMode = 0
                 obj.ScreenUpdating = True
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                 ' The selections are cleared, so the next run must choose sheets again.
                 ExcelExport.AddinGlobals.SheetNames = Nothing
                 ExcelExport.AddinGlobals.SheetTitles = Nothing
@@ -232,6 +233,9 @@ Namespace EXCEL必备工具箱
                 If faket IsNot Nothing Then
                     faket.Close()
                 End If
+                ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                 GC.Collect()
             End Try
         End Sub
