@@ -121,6 +121,7 @@ Public Class ExcelToolsRibbon
                 ShowTip(GetString(17440))
                 app = Nothing
             Catch ex As Exception
+                If app IsNot Nothing Then app.ScreenUpdating = True
                 MsgBox(ex.Message, MsgBoxStyle.Information, GetString(17154))
             End Try
         End If
