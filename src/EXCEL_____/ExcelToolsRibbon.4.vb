@@ -86,7 +86,7 @@ Namespace EXCEL必备工具箱
                     ' The range is rebuilt from the found cell's column to the original
                     ' bottom-right corner. The rows are then rescanned with that column as the key
                     ' column.
-                    rng = app.Range(rng.Cells(1, CallByName(rng.Cells(foundIndex), StringResources.GetString(17696), CallType.Get)), rng.Cells(rowCount, columnCount))
+                    rng = app.Range(rng.Cells(1, CInt(CallByName(rng.Cells(foundIndex), StringResources.GetString(17696), CallType.Get)) - rng.Column + 1), rng.Cells(rowCount, columnCount))
                     If rng Is Nothing Then
                         Exit Sub
                     End If
