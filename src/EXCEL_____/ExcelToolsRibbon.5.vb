@@ -112,6 +112,7 @@ Partial Public Class ExcelToolsRibbon
             Console.WriteLine("")
             MsgBox("转换完毕,空单元格的数字格式已由日期型清除为字符串。", MsgBoxStyle.Information, "EXCEL必备工具箱")
         Catch ex As Exception
+            WorkbookUtilities.ExcelApp.ScreenUpdating = True
             MsgBox(ex.Message, MsgBoxStyle.Information, "EXCEL必备工具箱")
         End Try
     End Sub
