@@ -149,6 +149,8 @@ Partial Public Class ToolboxForm12
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
             sh = Nothing
         Catch ex As Exception
+            ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class
