@@ -6,6 +6,7 @@ Public Class FileNameForm
     Private Sub FileNameForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Me.Location = ExcelExport.AddinGlobals.GetFormLocation(Me)
+            myRangeChanging = True
             ComboBox1.SelectedIndex = 0
             ComboBox2.SelectedIndex = 0
             Dim GZ As String = ExcelExport.AddinGlobals.ReadSetting("")     '读取已保存的命名规则
@@ -118,9 +119,8 @@ Public Class FileNameForm
                 If Not F.EndsWith("\") Then
                     F = F & "\"
                 End If
-                GZ = GZ.Replace("小于", WBname)
                 GZ = GZ.Replace("小于或等于", CStr(XH))
-                GZ = GZ.Replace("等于", FGBZ)
+                GZ = GZ.Replace("小于", WBname)
                 Dim DT As Date = Now
                 Dim RQ As String = Format(DT.Year, "") & Format(DT.Month, "") & Format(DT.Day, "")
                 Dim SJ As String = Format(DT.Hour, "") & Format(DT.Minute, "") & Format(DT.Second, "")
@@ -128,6 +128,7 @@ Public Class FileNameForm
                 ' otherwise their text would be consumed by the shorter token.
                 GZ = GZ.Replace("大于或等于", RQ)
                 GZ = GZ.Replace("大于", SJ)
+                GZ = GZ.Replace("等于", FGBZ)
                 '去掉文件名中不允许的字符
                 GZ = GZ.Replace("\", "")
                 GZ = GZ.Replace("/", "")
