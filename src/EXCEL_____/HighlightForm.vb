@@ -68,8 +68,9 @@ Public Class HighlightForm
             myStr = "=AND(A1<>A2,NOT(ISBLANK(A1)))"
             If AddinGlobals.ExcelApp.Workbooks.Count > 0 Then
                 Dim SH As Worksheet = AddinGlobals.ExcelApp.ActiveSheet
-                For Each fc As FormatCondition In SH.Cells.FormatConditions
-                    If fc.Formula1.StartsWith(myStr) Then
+                myStr = ToActiveRef(myStr, SH)
+                For Each fc As Object In SH.Cells.FormatConditions
+                    If TypeOf fc Is FormatCondition AndAlso fc.Formula1.StartsWith(myStr) Then
                         fc.Delete() '删除异常高亮
                         Exit For
                     End If
@@ -98,6 +99,7 @@ Public Class HighlightForm
             ' The active cell serves as a scratch cell for the dialog, so its fill is saved here
             ' and restored afterwards.
             Bjys = CInt(crg.Interior.Color)
+            Dim noFill As Boolean = IsNumeric(crg.Interior.ColorIndex) AndAlso CInt(crg.Interior.ColorIndex) = XlColorIndex.xlColorIndexNone
             If IsNumeric(crg.Interior.ColorIndex) Then
                 crg.Interior.ColorIndex = XlColorIndex.xlColorIndexNone
             End If
@@ -113,7 +115,11 @@ Public Class HighlightForm
                 AddinGlobals.SaveSetting("背景色", CStr(AddinGlobals.DockWidth))
                 NoticeLabel.BackColor = ColorTranslator.FromOle(CInt(crg.Interior.Color))
             End If
-            crg.Interior.Color = Bjys
+            If noFill Then
+                crg.Interior.ColorIndex = XlColorIndex.xlColorIndexNone
+            Else
+                crg.Interior.Color = Bjys
+            End If
             acrg.Select()
             myApp = Nothing
         Catch ex As Exception
@@ -125,11 +131,11 @@ Public Class HighlightForm
     ''' Removes the first rule with the highlight prefix and ignores any error.
     ''' </summary>
     Public Shared Sub RemoveGL(ByRef SH As Worksheet)
-        Dim fc As FormatCondition
+        Dim fc As Object
         Try
-            Dim myStr As String = "=AND(A1<>A2,NOT(ISBLANK(A1)))"
+            Dim myStr As String = ToActiveRef("=AND(A1<>A2,NOT(ISBLANK(A1)))", SH)
             For Each fc In SH.Cells.FormatConditions
-                If fc.Formula1.StartsWith(myStr) Then
+                If TypeOf fc Is FormatCondition AndAlso fc.Formula1.StartsWith(myStr) Then
                     fc.Delete()
                     Exit For
                 End If
@@ -137,6 +143,12 @@ Public Class HighlightForm
         Catch ex As Exception
         End Try
     End Sub
+
+    Private Shared Function ToActiveRef(ByVal formula As String, ByVal SH As Worksheet) As String
+        Dim app As Microsoft.Office.Interop.Excel.Application = AddinGlobals.ExcelApp
+        Dim r1c1 As String = CStr(app.ConvertFormula(formula, XlReferenceStyle.xlA1, XlReferenceStyle.xlR1C1, XlReferenceType.xlRelative, SH.Range("A1")))
+        Return CStr(app.ConvertFormula(r1c1, XlReferenceStyle.xlR1C1, XlReferenceStyle.xlA1, XlReferenceType.xlRelative, app.ActiveCell))
+    End Function
 
     Public Shared Sub UnderLineEvent(ByRef SH As Worksheet, ByRef Target As Range)
         Dim cellValue As Object
@@ -202,15 +214,16 @@ Public Class HighlightForm
             valueText = CStr(cellValue)
             ' Relative A1 on a sheet-wide range makes each cell test itself; the product is
             ' nonzero only when both parts are TRUE.
-            sb = FormulaStr & "*(A1=" & quote & valueText & quote & ")"
+            Dim activePrefix As String = ToActiveRef(FormulaStr, SH)
+            sb = activePrefix & "*(" & Mid(ToActiveRef("=A1", SH), 2) & "=" & quote & valueText & quote & ")"
 
             targetRng = SH.Cells
             fc = Nothing
             Try
                 ' Errors while scanning are ignored, and a new rule is added instead.
-                For Each cond As FormatCondition In targetRng.FormatConditions
-                    If cond.Formula1.StartsWith(FormulaStr) Then
-                        fc = cond
+                For Each cond As Object In targetRng.FormatConditions
+                    If TypeOf cond Is FormatCondition AndAlso CType(cond, FormatCondition).Formula1.StartsWith(activePrefix) Then
+                        fc = CType(cond, FormatCondition)
                         Exit For
                     End If
                 Next

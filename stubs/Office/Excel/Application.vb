@@ -243,6 +243,17 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        ' A formula's references between A1 and R1C1, counted from RelativeTo (the active cell when omitted),
+        ' their $ marks set by ToAbsolute when given.
+        Public Function ConvertFormula(Formula As Object, FromReferenceStyle As XlReferenceStyle, Optional ToReferenceStyle As Object = Nothing,
+                                       Optional ToAbsolute As Object = Nothing, Optional RelativeTo As Object = Nothing) As Object
+            Dim cell = If(TryCast(RelativeTo, Range), ActiveCell), f = CStr(Formula)
+            If FromReferenceStyle = XlReferenceStyle.xlR1C1 Then f = FromR1C1(f, cell.Row, cell.Column)
+            If ToAbsolute IsNot Nothing Then f = SetAbsolute(f, CType(ToAbsolute, XlReferenceType))
+            If CInt(Arg(ToReferenceStyle, FromReferenceStyle)) = XlReferenceStyle.xlR1C1 Then f = ToR1C1(f, cell.Row, cell.Column)
+            Return f
+        End Function
+
         Public Function Intersect(Arg1 As Range, Arg2 As Range, ParamArray Args As Object()) As Range
             Dim cur = Arg1.Rects
             For Each o In New Object() {Arg2}.Concat(Args)

@@ -22,6 +22,13 @@ Namespace Microsoft.Office.Interop.Excel
         xlR1C1 = -4150
     End Enum
 
+    Public Enum XlReferenceType
+        xlAbsolute = 1
+        xlAbsRowRelColumn = 2
+        xlRelRowAbsColumn = 3
+        xlRelative = 4
+    End Enum
+
     Public Enum XlLineStyle
         xlContinuous = 1
         xlDash = -4115

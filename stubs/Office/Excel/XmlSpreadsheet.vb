@@ -168,6 +168,14 @@ Namespace Microsoft.Office.Interop.Excel
                 End Function)
         End Function
 
+        ' A1 references with their $ marks as kind asks (xlAbsolute, xlAbsRowRelColumn, xlRelRowAbsColumn, xlRelative).
+        Friend Function SetAbsolute(f As String, kind As XlReferenceType) As String
+            Return EachRef(f, "(?<![A-Za-z0-9_.])(\$?)([A-Za-z]{1,3})(\$?)(\d+)(?![A-Za-z0-9_(])",
+                Function(m) If(ColNum(m.Groups(2).Value) > MaxCols, m.Value,
+                    If(kind = XlReferenceType.xlAbsolute OrElse kind = XlReferenceType.xlRelRowAbsColumn, "$", "") & m.Groups(2).Value &
+                    If(kind = XlReferenceType.xlAbsolute OrElse kind = XlReferenceType.xlAbsRowRelColumn, "$", "") & m.Groups(4).Value))
+        End Function
+
         Private Function EachRef(f As String, pattern As String, conv As MatchEvaluator) As String
             Dim parts = f.Split(""""c)
             For i = 0 To parts.Length - 1 Step 2
