@@ -47,7 +47,7 @@ ByVal id As Integer, ByVal fsModifiers As Integer, ByVal vk As Integer) As Integ
         ' Returns False when nothing is registered.
         If Me.HotKeyID <> 0 Then
             Dim ret As Integer = UnregisterHotKey(Me.Handle, Me.HotKeyID)
-            Me.ReleaseHandle()
+            Me.DestroyHandle()
             Me.HotKeyID = 0
             Return (ret <> 0)
         End If
