@@ -208,6 +208,7 @@ Namespace EXCEL必备工具箱
                             End If
                             response.Close()
                         Catch ex As Exception
+                            If response IsNot Nothing Then response.Close()
                         End Try
                     End If
 
