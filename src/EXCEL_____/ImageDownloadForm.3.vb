@@ -108,7 +108,9 @@ Partial Public Class ImageDownloadForm
                 Else
                     ' A missing value converts to 0, so the scale falls back to 72, one pixel per
                     ' point.
-                    dpi = CInt(Registry.CurrentUser.OpenSubKey(ResourceStrings.StringTable.GetString(125548)).GetValue(ResourceStrings.StringTable.GetString(125622)))
+                    Using dpiKey As RegistryKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.StringTable.GetString(125548))
+                        dpi = CInt(dpiKey.GetValue(ResourceStrings.StringTable.GetString(125622)))
+                    End Using
                     If dpi = 0 Then
                         dpi = 72
                     End If
