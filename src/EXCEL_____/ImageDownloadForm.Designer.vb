@@ -503,7 +503,7 @@ Partial Class ImageDownloadForm
         ' 
         AutoScaleDimensions = New SizeF(12.0F, 24.0F)
         AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        CancelButton = Button1
+        CancelButton = Button2
         ClientSize = New Size(1054, 856)
         Controls.Add(TSlable)
         Controls.Add(Grp1)
