@@ -9,7 +9,7 @@ Public Class InsertColForm
     ''' <summary>
     ''' While this is True, the change handlers neither save settings nor touch the menu.
     ''' </summary>
-    Private shouldExit As Boolean = False
+    Private shouldExit As Boolean = True
 
     Private Sub InsertColForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
