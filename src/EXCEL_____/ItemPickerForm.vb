@@ -10,7 +10,7 @@ Public Class ItemPickerForm
         Try
             ' The state comes from the sender's Name, not its caption, so renaming either button
             ' changes what it applies.
-            Dim isChecked As Boolean = IIf(sender.Name = "SelectAllButton", True, False)
+            Dim isChecked As Boolean = IIf(sender.Name = "SelectAllButton", False, True)
             For i As Integer = 0 To Me.CheckedListBox1.Items.Count - 1
                 Me.CheckedListBox1.SetItemChecked(i, isChecked)
             Next
