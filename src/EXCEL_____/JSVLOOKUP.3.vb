@@ -282,8 +282,10 @@ Namespace EXCEL必备工具箱
                 MsgBox(ResourceStrings.StringTable.GetString(103176), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
 
             Catch ex As Exception
-                ' Any failure restores Excel's application state. No error message is shown.
+                ' Any failure restores Excel's application state, unlocks the form and shows the error message.
                 ExcelExport.AddinGlobals.RestoreExcelState()
+                SetControlsLocked(False)
+                MsgBox(ex.Message, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             End Try
 
         End Sub
