@@ -671,7 +671,7 @@ Partial Class MailSetup
         Me.AutoScaleDimensions = New System.Drawing.SizeF(12.0!, 24.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoScroll = True
-        Me.CancelButton = Me.Command2
+        Me.CancelButton = Me.Button1
         Me.ClientSize = New System.Drawing.Size(1206, 876)
         Me.Controls.Add(Me.Label16)
         Me.Controls.Add(Me.Label15)
