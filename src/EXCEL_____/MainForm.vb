@@ -77,6 +77,9 @@ Namespace EXCEL必备工具箱
                         MsgBox(StringResources.StringResources.GetString(608312), MsgBoxStyle.Information, GetResourceString(380))
                         ' A workbook whose structure is protected is skipped, because a sheet
                         ' cannot be added to it.
+                        If wb_gzbf.FullName <> wb_active.FullName Then
+                            wb_gzbf.Close(False)
+                        End If
                         Continue For
                     End If
                     xsmljd.Show()
@@ -292,6 +295,9 @@ Namespace EXCEL必备工具箱
                 ExcelApp = Nothing
             Catch ex As Exception
                 ' Any error ends the whole run, and the remaining workbooks are not processed.
+                If xsmljd IsNot Nothing AndAlso Not xsmljd.IsDisposed Then
+                    xsmljd.Close()
+                End If
                 ShowStartupPanel()
             End Try
         End Sub
