@@ -103,7 +103,7 @@ Partial Public Class MainForm4
 
                 Dim tables As Word.Table
 
-                document.Tables.Add(document.Paragraphs(2).Range, 3, 4, Word.WdDefaultTableBehavior.wdWord9TableBehavior)
+                document.Tables.Add(document.Paragraphs.Add().Range, 3, 4, Word.WdDefaultTableBehavior.wdWord9TableBehavior)
                 tables = document.Tables(1)
                 tables.Range.Font.Name = "宋体"
                 tables.Range.Font.Size = 16
@@ -164,7 +164,15 @@ Partial Public Class MainForm4
                 Process.Start(path)
             End If
         Catch ex As Exception
+            SetGroupsEnabled(False)
             ExcelExport.AddinGlobals.ReportError()
+            If WordApp IsNot Nothing Then
+                Try
+                    WordApp.Quit(False)
+                Catch
+                End Try
+                WordApp = Nothing
+            End If
         End Try
     End Sub
 

@@ -304,6 +304,13 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
+        ' A new empty paragraph at the end of the document.
+        Public Function Add() As Paragraph
+            Dim p As New WPara
+            doc.Body.Add(p)
+            Return New Paragraph(doc, p)
+        End Function
+
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return list.Select(Function(p) New Paragraph(doc, p)).GetEnumerator()
         End Function
