@@ -306,9 +306,10 @@ Namespace EXCEL必备工具箱
                 End If
                 MsgBox(ResourceStrings.StringTable.GetString(68086), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             Catch ex As Exception
-                ' Any Word or Excel failure ends here in ResetState. No message is shown on this
+                ' Any Word or Excel failure ends here in ResetState. Its message is shown on this
                 ' path.
                 ResetState()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub
 
