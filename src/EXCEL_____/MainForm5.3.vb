@@ -54,7 +54,7 @@ Partial Public Class MainForm5
             _selectedRange.Select()
             ' A whole column of 1,048,576 cells is cut to its overlap with the sheet's used area.
             ' No overlap clears the pick, so the next run defaults to the current selection.
-            If _selectedRange.Count > 10000 Then
+            If _selectedRange.CountLarge > 10000 Then
                 _selectedRange = app.Intersect(_selectedRange, CallByName(app.ActiveSheet, ResourceStrings.StringTable.GetString(49280), CallType.Get))
                 If _selectedRange Is Nothing Then
                     Me.Show()
@@ -77,6 +77,7 @@ Partial Public Class MainForm5
             Me.Show()
         Catch ex As Exception
             MsgBox(ex.Message)
+            Me.Show()
         End Try
     End Sub
 

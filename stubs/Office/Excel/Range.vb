@@ -109,6 +109,14 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        Public ReadOnly Property CountLarge As Object
+            Get
+                If Mode = 1 Then Return CLng(A.Rows)
+                If Mode = 2 Then Return CLng(A.Cols)
+                Return Rects.Sum(Function(x) CLng(x.Rows) * x.Cols)
+            End Get
+        End Property
+
         Public ReadOnly Property Address(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As Object = Nothing,
                                          Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String
             Get
