@@ -271,6 +271,8 @@ Namespace EXCEL必备工具箱
                 End If
                 ExcelSheetExporter.LogAction(ResourceStrings.StringTable.GetString(673144))
             Catch ex As Exception
+                AddinGlobals.ExcelApp.ScreenUpdating = True
+                SetRunningState(False)
                 MsgBox(ex.Message)
             End Try
         End Sub
