@@ -35,6 +35,7 @@ Namespace EXCEL必备工具箱
                     End If
                     ' Saved so the active cell's fill can be restored after the dialog.
                     Dim c As Integer = CInt(c1.Interior.ColorIndex)
+                    Dim cc As Object = c1.Interior.Color
 
                     '单元格颜色变更
                     .Dialogs(XlBuiltInDialog.xlDialogPatterns).Show()
@@ -47,7 +48,11 @@ Namespace EXCEL必备工具箱
                         LogoPictureBox.BackColor = ColorTranslator.FromOle(CInt(c1.Interior.Color))
                     End If
 
-                    c1.Interior.ColorIndex = c
+                    If c = -4142 Or c = -4105 Then
+                        c1.Interior.ColorIndex = c
+                    Else
+                        c1.Interior.Color = cc
+                    End If
                     r.Select()
                     Me.Show()
                 End With
