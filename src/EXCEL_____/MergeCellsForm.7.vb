@@ -13,7 +13,7 @@ Namespace EXCEL必备工具箱
             Dim Cds As Excel.Range
             Dim current, previous As Object
             Dim ws As Excel.Worksheet
-            Dim app As Excel.Application
+            Dim app As Excel.Application = Nothing
             Try
                 app = ExcelExport.AddinGlobals.ExcelApp
                 ' Anything other than the expected selection type (such as a selected shape)
@@ -48,7 +48,7 @@ Namespace EXCEL必备工具箱
                 ' rows. Trailing blanks outside the used range still belong to a run, so the
                 ' selection is kept whole there.
                 If Option2.Checked = False OrElse CG_OPt_HBKZ.Checked = False Then
-                    Cds = app.Intersect(CType(app.Selection, Excel.Range), ws.UsedRange)
+                    Cds = app.Intersect(Cds, ws.UsedRange)
                 End If
                 ' Intersect returns Nothing when the selection lies entirely outside the used
                 ' range.
@@ -87,6 +87,7 @@ Namespace EXCEL必备工具箱
                     rowCount = GetRangeCount(Cds.Rows)
                     ' Non-numeric text makes CInt throw, which the Catch reports.
                     groupSize = CInt(CG_N_each.Text)
+                    If CG_Opt_each.Checked AndAlso groupSize < 1 Then Exit Sub
 
                     If CG_Opt_ZX.Checked Then
                         If rowCount < 2 Then Exit Sub
@@ -96,15 +97,15 @@ Namespace EXCEL必备工具箱
                                 For k = 1 To Cds.Columns.Count
                                     previous = CallByName(Cds.Cells(1, k), ResourceStrings.StringTable.GetString(21678), CallType.Get)
                                     startIndex = 1
-                                    ' The loop runs one row past the range. Comparing against that
-                                    ' outside cell closes the last run without a separate step
+                                    ' The loop runs one row past the range. That extra pass
+                                    ' closes the last run without a separate step
                                     ' after the loop.
                                     For i = 2 To rowCount + 1
                                         current = CallByName(Cds.Cells(i, k), ResourceStrings.StringTable.GetString(21678), CallType.Get)
                                         ' Values count as equal only when their types also match,
                                         ' so a number and text that compare equal still start a
                                         ' new run.
-                                        If Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
+                                        If i = rowCount + 1 OrElse Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
                                             app.Range(Cds.Cells(startIndex, k), Cds.Cells(i - 1, k)).Merge()
                                             app.Range(Cds.Cells(startIndex, k), Cds.Cells(i - 1, k)).WrapText = True
                                             previous = current
@@ -119,7 +120,7 @@ Namespace EXCEL必备工具箱
                                 startIndex = 1
                                 For i = 2 To rowCount + 1
                                     current = CallByName(Cds.Cells(i, 1), ResourceStrings.StringTable.GetString(21678), CallType.Get)
-                                    If Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
+                                    If i = rowCount + 1 OrElse Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
                                         app.Range(Cds.Cells(startIndex, 1), Cds.Cells(i - 1, colCount)).Merge()
                                         app.Range(Cds.Cells(startIndex, 1), Cds.Cells(i - 1, colCount)).WrapText = True
                                         previous = current
@@ -137,11 +138,11 @@ Namespace EXCEL必备工具箱
                                         current = CallByName(Cds.Cells(i, k), ResourceStrings.StringTable.GetString(21678), CallType.Get)
                                         ' Inside the range, a non-blank cell ends the run above
                                         ' it, which is one value plus the blanks below it. At the
-                                        ' extra row, the last run is merged only if the cell past
-                                        ' the range is blank. For example, with A, blank, blank,
+                                        ' extra row, the last run is always merged
+                                        ' within the range. For example, with A, blank, blank,
                                         ' B, blank, rows 1 to 3 merge when B is reached, and rows
-                                        ' 4 to 5 merge at row 6 if row 6 is blank.
-                                        If i < rowCount + 1 AndAlso CStr(current) <> "" OrElse i = rowCount + 1 AndAlso CStr(current) = "" Then
+                                        ' 4 to 5 merge at row 6.
+                                        If i < rowCount + 1 AndAlso CStr(current) <> "" OrElse i = rowCount + 1 Then
                                             app.Range(Cds.Cells(startIndex, k), Cds.Cells(i - 1, k)).Merge()
                                             app.Range(Cds.Cells(startIndex, k), Cds.Cells(i - 1, k)).WrapText = True
                                             startIndex = i
@@ -152,7 +153,7 @@ Namespace EXCEL必备工具箱
                                 startIndex = 1
                                 For i = 2 To rowCount + 1
                                     current = CallByName(Cds.Cells(i, 1), ResourceStrings.StringTable.GetString(21678), CallType.Get)
-                                    If i < rowCount + 1 AndAlso CStr(current) <> "" OrElse i = rowCount + 1 AndAlso CStr(current) = "" Then
+                                    If i < rowCount + 1 AndAlso CStr(current) <> "" OrElse i = rowCount + 1 Then
                                         app.Range(Cds.Cells(startIndex, 1), Cds.Cells(i - 1, colCount)).Merge()
                                         app.Range(Cds.Cells(startIndex, 1), Cds.Cells(i - 1, colCount)).WrapText = True
                                         startIndex = i
@@ -165,7 +166,7 @@ Namespace EXCEL必备工具箱
                             ' Fixed-size groups start every groupSize rows and span all columns.
                             ' With a groupSize of 4, groups start at rows 1, 5, 9 and so on.
                             For i = 1 To rowCount Step groupSize
-                                超级合并(app.Range(Cds.Cells(i, 1), Cds.Cells(i - 1 + groupSize, colCount)))
+                                超级合并(app.Range(Cds.Cells(i, 1), Cds.Cells(Math.Min(i - 1 + groupSize, rowCount), colCount)))
                             Next
                         End If
                     End If
@@ -182,7 +183,7 @@ Namespace EXCEL必备工具箱
                                     startIndex = 1
                                     For i = 2 To colCount + 1
                                         current = CallByName(Cds.Cells(k, i), ResourceStrings.StringTable.GetString(21678), CallType.Get)
-                                        If Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
+                                        If i = colCount + 1 OrElse Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
                                             app.Range(Cds.Cells(k, startIndex), Cds.Cells(k, i - 1)).Merge()
                                             app.Range(Cds.Cells(k, startIndex), Cds.Cells(k, i - 1)).WrapText = True
                                             previous = current
@@ -197,7 +198,7 @@ Namespace EXCEL必备工具箱
                                 startIndex = 1
                                 For i = 2 To colCount + 1
                                     current = CallByName(Cds.Cells(1, i), ResourceStrings.StringTable.GetString(21678), CallType.Get)
-                                    If Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
+                                    If i = colCount + 1 OrElse Not (TypeName(current) = TypeName(previous) AndAlso current = previous) Then
                                         app.Range(Cds.Cells(1, startIndex), Cds.Cells(rowCount, i - 1)).Merge()
                                         app.Range(Cds.Cells(1, startIndex), Cds.Cells(rowCount, i - 1)).WrapText = True
                                         previous = current
@@ -213,7 +214,7 @@ Namespace EXCEL必备工具箱
                                     startIndex = 1
                                     For i = 2 To colCount + 1
                                         current = CallByName(Cds.Cells(k, i), ResourceStrings.StringTable.GetString(21678), CallType.Get)
-                                        If i < colCount + 1 AndAlso CStr(current) <> "" OrElse i = colCount + 1 AndAlso CStr(current) = "" Then
+                                        If i < colCount + 1 AndAlso CStr(current) <> "" OrElse i = colCount + 1 Then
                                             app.Range(Cds.Cells(k, startIndex), Cds.Cells(k, i - 1)).Merge()
                                             app.Range(Cds.Cells(k, startIndex), Cds.Cells(k, i - 1)).WrapText = True
                                             startIndex = i
@@ -224,7 +225,7 @@ Namespace EXCEL必备工具箱
                                 startIndex = 1
                                 For i = 2 To colCount + 1
                                     current = CallByName(Cds.Cells(1, i), ResourceStrings.StringTable.GetString(21678), CallType.Get)
-                                    If i < colCount + 1 AndAlso CStr(current) <> "" OrElse i = colCount + 1 AndAlso CStr(current) = "" Then
+                                    If i < colCount + 1 AndAlso CStr(current) <> "" OrElse i = colCount + 1 Then
                                         app.Range(Cds.Cells(1, startIndex), Cds.Cells(rowCount, i - 1)).Merge()
                                         app.Range(Cds.Cells(1, startIndex), Cds.Cells(rowCount, i - 1)).WrapText = True
                                         startIndex = i
@@ -236,14 +237,14 @@ Namespace EXCEL必备工具箱
                         If CG_Opt_each.Checked Then
                             ' Groups start every groupSize columns and span all rows.
                             For i = 1 To colCount Step groupSize
-                                超级合并(app.Range(Cds.Cells(1, i), Cds.Cells(rowCount, i - 1 + groupSize)))
+                                超级合并(app.Range(Cds.Cells(1, i), Cds.Cells(rowCount, Math.Min(i - 1 + groupSize, colCount))))
                             Next
                         End If
                     End If
                 End If
 
-                ' Alerts are restored only on this path; the early exits above return before
-                ' reaching it.
+                ' Alerts are restored here; the Finally block also restores them for the early
+                ' exits above.
                 app.DisplayAlerts = True
                 app = Nothing
                 ProcessFileName(BoxIndex(641716))
@@ -253,6 +254,8 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Information, BoxIndex(380))
+            Finally
+                If app IsNot Nothing Then app.DisplayAlerts = True
             End Try
         End Sub
 
