@@ -173,6 +173,7 @@ Namespace EXCEL必备工具箱
                         Next
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                     Catch mergeEx As Exception
+                        CallByName(sortSheet.Columns(helperColumn), ResourceStrings.StringTable.GetString(38084), CallType.Method)
                         InvokeSetup()
                         Exit Sub
                     End Try
