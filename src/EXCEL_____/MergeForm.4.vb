@@ -66,6 +66,7 @@ Namespace EXCEL必备工具箱
                     Next
                     If te Then
                         MsgBox(ResourceStrings.StringTable.GetString(245184), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                        StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
                         Exit Sub
                     End If
                 End If
@@ -73,6 +74,7 @@ Namespace EXCEL必备工具箱
                 ' A workbook with protected structure cannot accept new sheets.
                 If ExcelExport.AddinGlobals.ExcelApp.ActiveWorkbook.ProtectStructure Then
                     MsgBox(ResourceStrings.StringTable.GetString(661024), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                    StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
                     Exit Sub
                 End If
 
