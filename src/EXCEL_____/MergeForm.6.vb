@@ -103,6 +103,7 @@ Namespace EXCEL必备工具箱
                     Next
                     If HasXlsx Then
                         MsgBox(ResourceStrings.StringTable.GetString(661112), MsgBoxStyle.Critical, GetResourceText(380))
+                        Me.Show()
                         Exit Sub
                     End If
                 End If
@@ -129,12 +130,15 @@ Namespace EXCEL必备工具箱
                     proF.TopMost = False
                 End If
                 ' Error 13 is a type mismatch; it restores screen updating and alerts and ends
-                ' here. Any other error falls through into the merge below.
+                ' here. Any other error is reported and returns to the form.
                 If Err.Number = 13 Then
                     AddinGlobals.ExcelApp.ScreenUpdating = True
                     AddinGlobals.ExcelApp.DisplayAlerts = True
                     Exit Sub
                 End If
+                AddinGlobals.ReportError()
+                Me.Show()
+                Exit Sub
             End Try
 
             Try
@@ -485,6 +489,16 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 If proF IsNot Nothing Then
                     proF.TopMost = False
+                    proF.Close()
+                End If
+                If WinState <> 0 AndAlso (WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked) Then
+                    AddinGlobals.ExcelApp.ActiveWindow.WindowState = CType(WinState, Excel.XlWindowState)
+                End If
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                If AddinGlobals.IsInitialized Then
+                    Me.Show()
+                Else
+                    Me.Close()
                 End If
                 AddinGlobals.ReportError()
             End Try
