@@ -15,13 +15,13 @@ Partial Class MergeForm
                 End Try
             End If
             If GetCheckBox1(Me).Checked Then
-                ' Names of 29 or more characters skip renaming, so the prefix keeps at least two
-                ' characters.
-                If Len(sourceWorksheet.Name) < 29 Then
+                ' Names of 27 or more characters skip renaming, so the prefix keeps at least one
+                ' character.
+                If Len(sourceWorksheet.Name) < 27 Then
                     Try
-                        ' For a 4-character source name, at most 26 characters of newSheetName
+                        ' For a 4-character source name, at most 23 characters of newSheetName
                         ' precede ".xls".
-                        targetWorksheet.Name = Strings.Left(newSheetName, 30 - Len(sourceWorksheet.Name)) & ".xls" & sourceWorksheet.Name
+                        targetWorksheet.Name = Strings.Left(newSheetName, 27 - Len(sourceWorksheet.Name)) & ".xls" & sourceWorksheet.Name
                     Catch ex As Exception
                     End Try
                 End If
