@@ -127,6 +127,7 @@ Namespace EXCEL必备工具箱
                     Next
                     If hasNewFormat Then
                         MsgBox(StringResources.StringResources.GetString(661112), MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
+                        Me.Show()
                         Exit Sub
                     End If
                 End If
@@ -293,6 +294,10 @@ Namespace EXCEL必备工具箱
                                             If MsgBox(GetResourceText(92354) & CallByName(srcSheet.Parent, StringResources.StringResources.GetString(43576), CallType.Get) & StringResources.StringResources.GetString(245536) & srcSheet.Name & GetResourceText(245542) & GetResourceText(28186) & StringResources.StringResources.GetString(28186) & GetResourceText(245596), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, StringResources.StringResources.GetString(380)) = MsgBoxResult.No Then
                                                 AddinGlobals.ExcelApp.DisplayAlerts = True
                                                 AddinGlobals.ExcelApp.ScreenUpdating = True
+                                                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                                                If Not openFullNames.Contains(CStr(AddinGlobals.SelectionCache(fileIndex))) Then srcBook.Close(False)
+                                                progress.Close()
+                                                Me.Show()
                                                 Exit Sub
                                             End If
                                             protectConfirmed = True
@@ -367,9 +372,9 @@ Namespace EXCEL必备工具箱
 
                         Clipboard.Clear()
                         ' The source closes without saving, so unhidden rows and cleared filters
-                        ' are discarded. A workbook that was already open before the run is closed
-                        ' as well.
-                        srcBook.Close(False)
+                        ' are discarded. A workbook that was already open before the run is left
+                        ' open.
+                        If Not openFullNames.Contains(CStr(AddinGlobals.SelectionCache(fileIndex))) Then srcBook.Close(False)
                     End If
                 Next
 
