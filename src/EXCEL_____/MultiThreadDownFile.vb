@@ -42,6 +42,8 @@ Partial Public Class MultiThreadDownFile
             End Try
             myWebclient.DownloadFileAsync(New System.Uri(Me.Url), Me.File)
         Catch ex As Exception
+            ErrUri = Me.Url
+            Finished = True
         End Try
     End Sub
     ''' <summary>
