@@ -170,6 +170,8 @@ Partial Public Class PDF
                     AddinGlobals.ExcelApp.ScreenUpdating = True
                     AddinGlobals.ExcelApp.DisplayAlerts = True
                     AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                    _stopRequested = False
+                    SetControlsEnabled(False)
                     Exit Sub
                 End If
                 If ProcessPdf(files(i), bBackup) Then
