@@ -80,6 +80,8 @@ Partial Public Class PDF
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                     ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                     ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                    SetControlsEnabled(False)
+                    If MergedCount > 0 Then Document.Close()
                     Return
                 End If
 
@@ -114,6 +116,7 @@ Partial Public Class PDF
                 End If
 
                 Try
+                    OpReader = Nothing
                     OpReader = New iTextSharp.text.pdf.PdfReader(strFilePath)
                     TotalPage = OpReader.NumberOfPages
                     For j As Integer = 1 To TotalPage
@@ -125,6 +128,7 @@ Partial Public Class PDF
                 Catch ex As Exception
                     ' A failure on one file is reported and the loop moves on, so one bad file
                     ' does not stop the rest.
+                    If OpReader IsNot Nothing Then OpReader.Close()
                     If Err.Number = 5 Then
                         MsgBox(strFilePath & ResourceStrings.StringTable.GetString(89114), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                     Else
