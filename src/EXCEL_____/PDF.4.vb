@@ -23,7 +23,7 @@ Partial Public Class PDF
         Try
             If e.Data.GetDataPresent(DataFormats.FileDrop) = False Then
                 ' 改变光标，给予反馈
-                e.Effect = DragDropEffects.Move
+                e.Effect = DragDropEffects.None
                 Exit Sub
             Else
                 ' 允许拖拽文件，改变光标，给予反馈
