@@ -11,6 +11,7 @@ Namespace EXCEL必备工具箱
             Dim document As iTextSharp.text.Document
             Dim replaceAll As Boolean
             Dim reader As iTextSharp.text.pdf.PdfReader
+            Dim outputStream As FileStream
             Dim page As iTextSharp.text.pdf.PdfImportedPage
             Try
                 If skipSelection = False Then
@@ -47,6 +48,9 @@ Namespace EXCEL必备工具箱
                         Exit Sub
                     End If
                     filePath = files(i)
+                    reader = Nothing
+                    document = Nothing
+                    outputStream = Nothing
                     Try
                         reader = New iTextSharp.text.pdf.PdfReader(filePath)
                         For pageIndex = 1 To reader.NumberOfPages
@@ -78,7 +82,8 @@ Namespace EXCEL必备工具箱
                             End If
 
                             ' FileMode.Create truncates any existing file of that name.
-                            Dim pdfWriter As New iTextSharp.text.pdf.PdfCopy(document, New FileStream(outputFilePath, FileMode.Create))
+                            outputStream = New FileStream(outputFilePath, FileMode.Create)
+                            Dim pdfWriter As New iTextSharp.text.pdf.PdfCopy(document, outputStream)
                             document.Open()
                             page = pdfWriter.GetImportedPage(reader, pageIndex)
                             pdfWriter.AddPage(page)
@@ -99,6 +104,14 @@ Namespace EXCEL必备工具箱
                         Else
                             MsgBox(filePath & CStr(LoadResourceText(89900)), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                         End If
+                        If document IsNot Nothing AndAlso document.IsOpen() Then
+                            Try
+                                document.Close()
+                            Catch
+                            End Try
+                        End If
+                        If outputStream IsNot Nothing Then outputStream.Close()
+                        If reader IsNot Nothing Then reader.Close()
                     End Try
                 Next
 
