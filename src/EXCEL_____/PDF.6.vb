@@ -85,12 +85,14 @@ Namespace EXCEL必备工具箱
                     If IO.File.Exists(pdfPath) Then
                         pdfPath = Validation.ExcelHelper.ExtractTextChunk(pdfPath, False)
                     End If
-                    writer = PdfWriter.GetInstance(document, New IO.FileStream(pdfPath, FileMode.Create)) '创建PDF写入文件
-                    document.Open() '打开文档准备写入内容
-                    img.SetAbsolutePosition(0, 0)
-                    document.Add(img) '添加图片
-                    document.Close() '关闭文档完成写入
-                    writer.Close()
+                    Using fs As New IO.FileStream(pdfPath, FileMode.Create)
+                        writer = PdfWriter.GetInstance(document, fs) '创建PDF写入文件
+                        document.Open() '打开文档准备写入内容
+                        img.SetAbsolutePosition(0, 0)
+                        document.Add(img) '添加图片
+                        document.Close() '关闭文档完成写入
+                        writer.Close()
+                    End Using
                     成功数 += 1
                 Next i
                 SetControlsEnabled(False)
@@ -98,6 +100,8 @@ Namespace EXCEL必备工具箱
                 Exit Sub
             Catch ex As Exception
                 ExcelExport.AddinGlobals.RestoreExcelSettings()
+                SetControlsEnabled(False)
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub
     End Class
