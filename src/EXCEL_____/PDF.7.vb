@@ -190,7 +190,7 @@ Namespace EXCEL必备工具箱
                     writeRow = True
                     ' Duplicates are matched on the exact invoice-number string. The first file
                     ' keeps the row and later ones are dropped.
-                    If skipDuplicates Then
+                    If skipDuplicates AndAlso typeFound Then
                         If invoiceNumbers.Contains(fpinfo.发票号码) Then
                             writeRow = False
                         Else
@@ -234,7 +234,9 @@ Namespace EXCEL必备工具箱
                 shtu.Cells(1, 12).Value = ""
                 ' The array is written in one assignment instead of one call per cell. Resize
                 ' limits it to the filled rows.
-                CType(shtu.Cells(2, 1), Excel.Range).Resize(rowCount, 12).Value = arr
+                If rowCount > 0 Then
+                    CType(shtu.Cells(2, 1), Excel.Range).Resize(rowCount, 12).Value = arr
+                End If
                 shtu.Columns.AutoFit()
                 shtu.Rows.RowHeight = 25
                 shtu.Cells.Font.Name = Validation.ExcelHelper.FindInstalledFont()
