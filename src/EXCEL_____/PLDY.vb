@@ -268,6 +268,9 @@ Namespace EXCEL必备工具箱
                                     ' book, so such a book is skipped with a message.
                                     If book.ProtectStructure Then
                                         MsgBox(book.FullName & GetLocalizedString(266912), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                                        If Not openBookNames.Contains(folderPath & fileName) Then
+                                            book.Close(False)
+                                        End If
                                         Continue For
                                     End If
                                     For Each hiddenName In hiddenStates.Keys
@@ -360,6 +363,9 @@ Namespace EXCEL必备工具箱
                                         If oldVisibility <> -1 Then
                                             If book.ProtectStructure Then
                                                 MsgBox(book.FullName & GetLocalizedString(266960) & indexSheet.Name & GetLocalizedString(12984), MsgBoxStyle.Information, GetLocalizedString(380))
+                                                If Not openBookNames.Contains(folderPath & fileName) Then
+                                                    book.Close(False)
+                                                End If
                                                 Continue For
                                             End If
                                             indexSheet.Visible = XlSheetVisibility.xlSheetVisible
@@ -416,6 +422,16 @@ Namespace EXCEL必备工具箱
 
                             If usePageList Then
                                 If Trim(TextBox1.Text) = "" Then
+                                    If Not openBookNames.Contains(folderPath & fileName) Then
+                                        book.Close(False)
+                                    End If
+                                    If ExcelExport.AddinGlobals.IsDocked Then
+                                        ExcelExport.AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
+                                    End If
+                                    ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                                    ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
+                                    ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                                    DG.Enabled = True
                                     MsgBox(GetLocalizedString(267008), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                                     TextBox1.Focus()
                                     Exit Sub
