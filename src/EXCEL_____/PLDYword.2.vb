@@ -148,7 +148,7 @@ Partial Public Class PLDYword
                                 End Try
 
                                 If hideRevisions Then
-                                    If _wordApp.ActiveProtectedViewWindow IsNot Nothing Then
+                                    If pdfDoc IsNot Nothing Then
                                         不显示修订标记(_wordApp.ActiveWindow.View)
                                     End If
                                 End If
@@ -186,7 +186,6 @@ Partial Public Class PLDYword
                 ' Alerts are turned off so that quitting Word shows no prompts.
                 _wordApp.DisplayAlerts = Word.WdAlertLevel.wdAlertsNone
                 _wordApp.Quit()
-                _wordApp.DisplayAlerts = Word.WdAlertLevel.wdAlertsAll
                 _wordApp = Nothing
 
                 If isExport Then
@@ -204,6 +203,14 @@ Partial Public Class PLDYword
             ExcelExport.AddinGlobals.ReportError()
             ' Re-enables the grid so the form stays usable after an error.
             DG.Enabled = True
+            If _wordApp IsNot Nothing Then
+                Try
+                    _wordApp.DisplayAlerts = Word.WdAlertLevel.wdAlertsNone
+                    _wordApp.Quit(Word.WdSaveOptions.wdDoNotSaveChanges)
+                Catch
+                End Try
+                _wordApp = Nothing
+            End If
         End Try
     End Sub
 

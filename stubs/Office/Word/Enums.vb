@@ -53,6 +53,10 @@ Namespace Microsoft.Office.Interop.Word
         wdPrintRangeOfPages = 4
     End Enum
 
+    Public Enum WdSaveOptions
+        wdDoNotSaveChanges = 0
+    End Enum
+
     Public Enum WdAlertLevel
         wdAlertsAll = -1
         wdAlertsNone = 0
