@@ -51,14 +51,15 @@ Partial Public Class PLDYword
 
             If _wordApp IsNot Nothing Then
 
-                ' If Quit throws, the next line is skipped and the same instance is kept for
-                ' reuse.
+                ' If Quit throws, the cached instance is still dropped so a fresh one is created
+                ' on the next open.
                 _wordApp.Quit()
 
             End If
             _wordApp = Nothing
 
         Catch ex As Exception
+            _wordApp = Nothing
         End Try
 
     End Sub
