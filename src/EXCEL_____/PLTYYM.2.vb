@@ -126,6 +126,7 @@ Partial Public Class PLTYYM
                 Me.Activate()
                 Me.TopMost = False
 
+                Try
                 For Each ws In wb.Worksheets
                     ppage = ws.PageSetup
 
@@ -152,6 +153,10 @@ Partial Public Class PLTYYM
 
                     ppage = Nothing
                 Next
+                Catch
+                    If Not allDataFiles.Contains(wb.FullName) Then wb.Close(False)
+                    Throw
+                End Try
 
                 ' Only workbooks this loop opened are closed, and they are saved only if a footer
                 ' was written.
@@ -172,6 +177,8 @@ Partial Public Class PLTYYM
             AddinGlobals.ResetState()
             DataGrid.Enabled = True
             AddinGlobals.ExcelApp.DisplayAlerts = True
+            AddinGlobals.ExcelApp.AskToUpdateLinks = True
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
         End Try
     End Sub
 
