@@ -26,6 +26,7 @@ Partial Public Class PLTYYM
                     t2 = True
                 End If
             Next
+            installedFonts.Dispose()
             ' The default font is only applied when it is actually installed, so the box never
             ' shows a name that is missing from its list.
             If t2 Then
@@ -52,8 +53,10 @@ Partial Public Class PLTYYM
             s = AddinGlobals.ReadSetting("")
             If s <> "" Then
                 ' Val gives 0 for text that is not numeric. A value outside the control's range
-                ' throws, and the Catch below handles it.
-                DepthBox.Value = Val(s)
+                ' is skipped and the designer value stays.
+                If Val(s) >= DepthBox.Minimum AndAlso Val(s) <= DepthBox.Maximum Then
+                    DepthBox.Value = Val(s)
+                End If
             End If
             s = AddinGlobals.ReadSetting("")
             If s <> "" Then
@@ -138,10 +141,10 @@ Partial Public Class PLTYYM
                 Me.Show()
             End If
             ' Relative paths then resolve against the folder of the first picked file.
-            My.Computer.FileSystem.CurrentDirectory = AddinGlobals.GetParentPath(CStr(dia.SelectedItems(0)))
-            ReDim fn(dia.SelectedItems.Count)
-            For c = 0 To dia.SelectedItems.Count
-                fn(c) = CStr(dia.SelectedItems(c))
+            My.Computer.FileSystem.CurrentDirectory = AddinGlobals.GetParentPath(CStr(dia.SelectedItems(1)))
+            ReDim fn(dia.SelectedItems.Count - 1)
+            For c = 0 To dia.SelectedItems.Count - 1
+                fn(c) = CStr(dia.SelectedItems(c + 1))
             Next
             shanchu(fn)
             dia = Nothing
