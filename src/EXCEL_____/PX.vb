@@ -112,7 +112,12 @@ Partial Public Class PX
             End If
 
         Catch ex As Exception
-            ' Any error ends the run silently apart from releasing the Excel application.
+            ' Any error restores Excel's settings, reports the error and releases the Excel application.
+            Try
+                AddinGlobals.ExcelApp.EnableEvents = True
+            Catch
+            End Try
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
             AddinGlobals.ReleaseExcelApplication()
         End Try
     End Sub
@@ -162,6 +167,7 @@ Partial Public Class PX
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
             AddinGlobals.ReleaseExcelApplication()
         End Try
     End Sub
