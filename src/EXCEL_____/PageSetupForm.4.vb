@@ -42,6 +42,7 @@ Namespace EXCEL必备工具箱
             ' and kept in _imageDpi.
             screenGraphics = Graphics.FromHwnd(New IntPtr(0))
             _imageDpi = CInt(screenGraphics.DpiX)
+            screenGraphics.Dispose()
             ' With no installed printer, the run stops before any sheet is touched.
             If GetInstalledPrinters().Count = 0 Then
                 Me.Close()
@@ -51,7 +52,7 @@ Namespace EXCEL必备工具箱
 
             ' Name matching needs a filter, so the box gets focus for the user to type one.
             If Option3.Checked Then
-                If Text2.Text = "" Then
+                If Trim(Text2.Text) = "" Then
                     MsgBox(WrapIndex(272418), MsgBoxStyle.Information, WrapIndex(380))
                     GetText2(Me).Focus()
                     Exit Sub
@@ -109,6 +110,8 @@ Namespace EXCEL必备工具箱
             Try
                 workbook = Nothing
                 sheet = Nothing
+                progressForm = Nothing
+                openPaths = Nothing
                 fileIndex = 0
                 sheetIndex = 0
 
@@ -139,9 +142,8 @@ Namespace EXCEL必备工具箱
 
                     If Option3.Checked Then
                         sheetMatched = False
-                        ' Trim can turn a spaces-only entry into "", which passes the empty check
-                        ' above. With MH set, InStr then returns 1 for every non-empty name, so
-                        ' every sheet matches.
+                        ' The empty check above also trims, so a spaces-only entry never reaches
+                        ' this point and the filter is never "".
                         sheetNameFilter = Trim(Text2.Text)
                         ' Without MH, a sheet name must equal the filter exactly, and only the
                         ' first matching sheet is changed. With MH, every sheet whose name
@@ -234,6 +236,7 @@ Namespace EXCEL必备工具箱
                             ' not saved.
                             If Not openPaths.Contains(CStr(AddinGlobals.SelectionCache(fileIndex))) Then
                                 workbook.Close(True)
+                                workbook = Nothing
                             End If
                         Next
                     End If
@@ -261,6 +264,7 @@ Namespace EXCEL必备工具箱
                             End If
                             If Not openPaths.Contains(CStr(AddinGlobals.SelectionCache(fileIndex))) Then
                                 workbook.Close(True)
+                                workbook = Nothing
                             End If
                         Next
                     End If
@@ -303,6 +307,7 @@ Namespace EXCEL必备工具箱
                             Next
                             If Not openPaths.Contains(CStr(AddinGlobals.SelectionCache(fileIndex))) Then
                                 workbook.Close(True)
+                                workbook = Nothing
                             End If
                         Next
                     End If
@@ -317,6 +322,13 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.DisplayAlerts = True
                 MsgBox(StringResources.StringResources.GetString(272594), MsgBoxStyle.Information, StringResources.StringResources.GetString(380))
             Catch ex As Exception
+                If workbook IsNot Nothing AndAlso openPaths IsNot Nothing AndAlso Not openPaths.Contains(workbook.FullName) Then
+                    workbook.Close(False)
+                End If
+                If progressForm IsNot Nothing Then
+                    progressForm.Close()
+                    If Not Me.IsDisposed Then Me.Show()
+                End If
                 AddinGlobals.RestoreExcelState()
             End Try
         End Sub
