@@ -32,11 +32,6 @@ Partial Public Class PageSetupForm
                 xlsheet.SetBackgroundPicture("")
             End If
         End If
-        wb = sht1.Parent
-        ' This flag belongs to the parent workbook, so every sheet in it is affected.
-        If Not wb.PrecisionAsDisplayed Then
-            wb.PrecisionAsDisplayed = True
-        End If
         xlsheet = Nothing
         ps = sht1.PageSetup
         If cSZFXN.Checked Then
