@@ -124,7 +124,7 @@ Partial Class PageSetupForm
     ''' browse.
     ''' </summary>
     Private Sub BrowseForFile(sender As Object, e As EventArgs)
-        Dim dialog As OpenFileDialog
+        Dim dialog As OpenFileDialog = Nothing
         Try
             dialog = New OpenFileDialog()
             ' The remembered folder is handed to the dialog only when the check on the next line
@@ -156,6 +156,10 @@ Partial Class PageSetupForm
             ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
             ExcelExport.AddinGlobals.ReportError()
             SharedHolder096.Handle(SharedHolder096.Instance01)
+        Finally
+            If dialog IsNot Nothing Then
+                dialog.Dispose()
+            End If
         End Try
     End Sub
 
