@@ -96,7 +96,10 @@ Public Class PdfToolsForm
         Try
             ' 96 DPI is 100% scaling. At 144 DPI the factor is 1.5 and rows are CInt(37.5) = 38
             ' px.
-            Dim dpi As Double = Graphics.FromHwnd(Me.Handle).DpiX / 96.0F
+            Dim dpi As Double
+            Using g As Graphics = Graphics.FromHwnd(Me.Handle)
+                dpi = g.DpiX / 96.0F
+            End Using
             e.ItemHeight = CInt(25 * dpi)
             ' maxItemWidth only ever grows, so the horizontal extent does not shrink when long
             ' entries are removed.
@@ -113,9 +116,12 @@ Public Class PdfToolsForm
         Try
             e.DrawBackground()
             e.DrawFocusRectangle()
+            If e.Index < 0 Then
+                Exit Sub
+            End If
             Dim offset As Double = (e.Bounds.Height - e.Font.Height) / 2
             Dim textRect As New RectangleF(e.Bounds.X, CSng(e.Bounds.Y + offset), e.Bounds.Width, e.Font.Height)
-            e.Graphics.DrawString(CStr(sender.Items(e.Index)), e.Font, New SolidBrush(Color.Black), textRect)
+            e.Graphics.DrawString(CStr(sender.Items(e.Index)), e.Font, Brushes.Black, textRect)
         Catch ex As Exception
             ExcelExport.AddinGlobals.HandleError()
         End Try
@@ -169,6 +175,7 @@ Public Class PdfToolsForm
             If e.Button = MouseButtons.Left Then
                 Dim index As Integer = List1.IndexFromPoint(e.X, e.Y)
                 If index < 0 Then
+                    dragIndices = Nothing
                     Exit Sub
                 End If
                 mouseDownPoint = e.Location
@@ -276,7 +283,10 @@ Public Class PdfToolsForm
 
     Private Sub ArrangeControls(sender As Object, e As EventArgs)
         Try
-            Dim dpi As Double = Graphics.FromHwnd(Me.Handle).DpiX / 96.0F
+            Dim dpi As Double
+            Using g As Graphics = Graphics.FromHwnd(Me.Handle)
+                dpi = g.DpiX / 96.0F
+            End Using
             List1.Height = Me.ClientSize.Height
             Panel1.Height = Me.ClientSize.Height
             List1.Width = CInt(Me.ClientSize.Width - Panel1.Width - 10 * dpi)
