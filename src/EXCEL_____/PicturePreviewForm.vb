@@ -213,11 +213,14 @@ Public Class PicturePreviewForm
             End Try
             If img Is Nothing Then Exit Sub
             Try
+                img.Dispose()
                 img = System.Drawing.Image.FromFile(picPath)
                 ' For a 400x300 image with width 85.0581, the ratio is 0.75 and the height is
                 ' about 63.79. If this fails, the ratio stays 0 and the fallback below applies.
                 ratio = img.Height / img.Width
             Catch ex As Exception
+            Finally
+                img.Dispose()
             End Try
             picHeight = picWidth * ratio
             If picHeight = 0 Then
