@@ -92,11 +92,13 @@ Partial Public Class QrBarcodeForm
         dg.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         dg.Clear(System.Drawing.Color.FromArgb(255, 255, 255))
 
-        Dim p As Pen = New Pen(New SolidBrush(System.Drawing.Color.Transparent)) '//透明区域大小
+        Dim p As Pen = New Pen(System.Drawing.Color.Transparent) '//透明区域大小
         Dim bgRec As New Rectangle(0, 0, imgSize - 1, imgSize - 1)
         Dim bgPath As Drawing2D.GraphicsPath = GetRoundedRectPath(bgRec, 7)
         dg.DrawPath(p, bgPath)
-        dg.FillPath(New SolidBrush(System.Drawing.Color.Transparent), bgPath)
+        dg.FillPath(System.Drawing.Brushes.Transparent, bgPath)
+        p.Dispose()
+        bgPath.Dispose()
 
         Dim headerImg20 As Bitmap = New Bitmap(bmp.Width, bmp.Width)
         Dim g As Graphics = Graphics.FromImage(headerImg20)
@@ -104,7 +106,7 @@ Partial Public Class QrBarcodeForm
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         g.Clear(System.Drawing.Color.FromArgb(255, 255, 255))
 
-        Dim L1 As Pen = New Pen(New SolidBrush(System.Drawing.Color.Silver)) '//边的颜色
+        Dim L1 As Pen = New Pen(System.Drawing.Color.Silver) '//边的颜色
         Dim bgRec1 As New Rectangle(0, 0, bmp.Width - 1, bmp.Width - 1)
         Dim bgPath1 As Drawing2D.GraphicsPath = GetRoundedRectPath(bgRec1, 7)
         g.DrawPath(L1, bgPath1)
@@ -112,11 +114,16 @@ Partial Public Class QrBarcodeForm
         ' The rounded path clips the tiled logo to corners of radius 7.
         g.FillPath(lbxType8, bgPath1)
         g.Dispose()
+        lbxType8.Dispose()
+        L1.Dispose()
+        bgPath1.Dispose()
 
         '//中间的图标
         Dim center As New PointF(CSng((imgSize - bmp.Width) / 2), CSng((imgSize - bmp.Height) / 2))
         dg.DrawImage(headerImg20, center.X, center.Y, bmp.Width, bmp.Height)
         dg.Dispose()
+        headerImg20.Dispose()
+        bmp.Dispose()
 
 
         Dim b As Bitmap = New System.Drawing.Bitmap(qrImg.Width, qrImg.Height)
@@ -133,6 +140,7 @@ Partial Public Class QrBarcodeForm
 
         g2.DrawImage(dish, New PointF(CSng((qrImg.Width - dish.Width) / 2), CSng((qrImg.Height - dish.Height) / 2)))
         g2.Dispose()
+        dish.Dispose()
         Return b
     End Function
 
