@@ -83,6 +83,7 @@ Namespace EXCEL必备工具箱
                                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
                                 Exit Sub
                             End If
+                            Clipboard.Clear()
                             Try
                                 ' Decoding goes through the clipboard. A failed copy is retried
                                 ' once after 100 ms, and a second failure is ignored before the
@@ -96,7 +97,9 @@ Namespace EXCEL必备工具箱
                                 End Try
                             End Try
                             If Clipboard.ContainsImage() Then
-                                result = reader.Decode(CType(Clipboard.GetImage(), Bitmap))
+                                Using clipImage As Bitmap = CType(Clipboard.GetImage(), Bitmap)
+                                    result = reader.Decode(clipImage)
+                                End Using
                                 If result IsNot Nothing Then
                                     topLeft = shape.TopLeftCell
                                     text = result.Text
@@ -173,6 +176,10 @@ Namespace EXCEL必备工具箱
                                     End If
                                 End If
                             Catch decodeEx As Exception
+                                If img IsNot Nothing Then
+                                    img.Dispose()
+                                    img = Nothing
+                                End If
                                 AddinGlobals.ResetExcelState()
                             End Try
                         End If
@@ -193,8 +200,10 @@ Namespace EXCEL必备工具箱
                     MsgBox(String.Format(ResourceStrings.StringTable.GetString(229504), PLlistbox1.Items.Count, fileCount), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If
             Catch ex As Exception
-                ' Any unexpected error ends the scan without a message.
+                ' Any unexpected error ends the scan and reports the error.
                 AddinGlobals.ResetExcelState()
+                SetControlsEnabled(False)
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub
     End Class
