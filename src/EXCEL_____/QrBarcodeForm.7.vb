@@ -50,6 +50,7 @@ Partial Class QrBarcodeForm
                     For i As Integer = UBound(indices) To 0 Step -1
                         PLlistbox1.Items.RemoveAt(indices(i))
                     Next
+                    targetIndex = Math.Min(targetIndex, PLlistbox1.Items.Count)
                     ' Inserting in reverse at one index keeps the original order. A and B go in as
                     ' B then A, which leaves A at targetIndex and B after it.
                     For i As Integer = UBound(selectedTexts) To 0 Step -1
