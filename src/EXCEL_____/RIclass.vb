@@ -49,8 +49,10 @@ Namespace EXCEL必备工具箱
                     ' The file is read into memory before the save below writes over the same
                     ' path.
                     Dim MyGDIBack As BitmapHandle = FreeImage_LoadX86(fif, FMTFN, Nothing)
-                    FreeImage_SaveX86([TYPE], MyGDIBack, FMTFN, Nothing)
+                    If MyGDIBack.IsInvalid Then Throw New IOException(FMTFN)
+                    Dim Saved As Boolean = FreeImage_SaveX86([TYPE], MyGDIBack, FMTFN, Nothing)
                     FreeImage_UnloadX86(MyGDIBack)
+                    If Not Saved Then Throw New IOException(FMTFN)
                 Else
                     ResultD = ResourceStrings.StringTable.GetString(31226)
                 End If
@@ -68,8 +70,10 @@ Namespace EXCEL必备工具箱
                 Dim fif64 As ImageFormat2 = FreeImage_GetFileTypeX64(FMTFN, Nothing)
                 If fif64 <> ImageFormat2.FIF_UNKNOWN Then
                     Dim MyGDIBack64 As BitmapHandle = FreeImage_LoadX64(fif64, FMTFN, Nothing)
-                    FreeImage_SaveX64([TYPE], MyGDIBack64, FMTFN, Nothing)
+                    If MyGDIBack64.IsInvalid Then Throw New IOException(FMTFN)
+                    Dim Saved64 As Boolean = FreeImage_SaveX64([TYPE], MyGDIBack64, FMTFN, Nothing)
                     FreeImage_UnloadX64(MyGDIBack64)
+                    If Not Saved64 Then Throw New IOException(FMTFN)
                 Else
                     ResultD = ResourceStrings.StringTable.GetString(31226)
                 End If
