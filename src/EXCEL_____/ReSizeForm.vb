@@ -44,7 +44,7 @@ Public Class ReSizeForm
             ' Right and Bottom hold the width and height, not edge coordinates.
             c1.Right = c.Width
             c1.Bottom = c.Height
-            ' FontSize is a whole number, so a font of 8.25pt is stored as 8 before scaling.
+            ' FontSize keeps the fractional size, so a font of 8.25pt is stored as 8.25 before scaling.
             c1.FontSize = c.Font.Size
             If c.GetType.Name = "TabControl" Then
                 tab1 = c
@@ -79,7 +79,7 @@ Public Class ReSizeForm
                 End If
             End If
             If SC_Screen = ResourceStrings.StringTable.GetString(121534) OrElse SC_Screen = ResourceStrings.StringTable.GetString(121490) Then
-                cr.Font = New Font(cr.Font.Name, nn.FontSize * b) '..设置字体大小
+                cr.Font = New Font(cr.Font.Name, nn.FontSize * b, cr.Font.Style, cr.Font.Unit) '..设置字体大小
             End If
             ' 递归
             If cr.Controls.Count > 0 Then
@@ -93,7 +93,7 @@ Public Class ReSizeForm
         Public Top As Integer
         Public Right As Integer
         Public Bottom As Integer
-        Public FontSize As Integer
+        Public FontSize As Single
         Public Width As Integer
         Public Height As Integer
     End Structure
