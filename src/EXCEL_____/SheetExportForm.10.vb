@@ -221,8 +221,11 @@ Namespace EXCEL必备工具箱
                                 Next
                             Else
                                 AddinGlobals.HandleError()
+                                Continue For
                             End If
                         End Try
+                    Else
+                        Continue For
                     End If
 
                     ' This relies on the copy having left the new workbook active. Every step
@@ -355,6 +358,10 @@ Namespace EXCEL必备工具箱
                 protectedNote = CStr(IIf(protectedSheetFound, ResourceStrings.StringTable.GetString(427502), ""))
                 MsgBox(ResourceStrings.StringTable.GetString(427570) & CStr(spliterValueExistlist.Count) & ResourceStrings.StringTable.GetString(427582) & hiddenNote & protectedNote, MsgBoxStyle.Information, GetOwnerAt(380))
             Catch ex As Exception
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                If OriCalculation <> 0 AndAlso AddinGlobals.IsDocked Then
+                    AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                End If
                 AddinGlobals.HandleError()
             End Try
         End Sub
