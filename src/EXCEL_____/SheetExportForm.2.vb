@@ -143,6 +143,9 @@ Namespace EXCEL必备工具箱
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                         AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        If AddinGlobals.IsDocked Then
+                            AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
+                        End If
                         AddinGlobals.ExcelApp.Calculation = CType(oldCalculation, XlCalculation)
                         Exit Sub
                     End If
