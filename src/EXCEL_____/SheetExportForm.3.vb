@@ -52,7 +52,10 @@ Namespace EXCEL必备工具箱
                     ' Sizes are designed for 96 DPI. At 144 DPI the scale is 1.5, so row height 20
                     ' becomes 30 and column 0 width 125 becomes 188 (CInt rounds 187.5 to the even
                     ' number).
-                    Dim dpiScale As Double = Graphics.FromHwnd(Me.Handle).DpiX / 96
+                    Dim dpiScale As Double
+                    Using dpiGraphics As Graphics = Graphics.FromHwnd(Me.Handle)
+                        dpiScale = dpiGraphics.DpiX / 96
+                    End Using
                     .RowHeadersWidth = CInt(20 * dpiScale)
                     .RowTemplate.Height = CInt(20 * dpiScale)
                     .ColumnHeadersHeight = CInt(23 * dpiScale)
