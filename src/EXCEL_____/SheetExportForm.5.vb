@@ -233,6 +233,8 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' On any error, the keys gathered before it are still returned.
                 AddinGlobals.ResetAfterError()
+                Stop_Excel = True
+                SetPreviewControlsEnabled(False)
             End Try
             Return keyList
         End Function
