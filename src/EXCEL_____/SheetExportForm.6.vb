@@ -147,6 +147,10 @@ Namespace EXCEL必备工具箱
                     For Each srcSheet As Excel.Worksheet In sourceBook.Worksheets
                         Application.DoEvents()
                         If _closingRequested Then
+                            If targetBook IsNot Nothing Then
+                                targetBook.Close(False)
+                            End If
+                            SetPreviewControlsEnabled(False)
                             AddinGlobals.ExcelApp.ScreenUpdating = True
                             AddinGlobals.ExcelApp.DisplayAlerts = True
                             AddinGlobals.ExcelApp.AskToUpdateLinks = True
