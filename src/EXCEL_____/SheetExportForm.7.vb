@@ -115,8 +115,8 @@ Namespace EXCEL必备工具箱
                     End Try
                     Try
                         img.Orientation = source.PageSetup.Orientation
-                        ' Called with True whatever the source sheet has.
-                        Validation.ExcelHelper.SetBlackAndWhitePrint(target, True)
+                        ' Called with the source sheet's black-and-white setting.
+                        Validation.ExcelHelper.SetBlackAndWhitePrint(target, source.PageSetup.BlackAndWhite)
                         ' Zoom is copied only when it converts to a positive number; otherwise the
                         ' fit-to-pages values below decide scaling.
                         If CInt(source.PageSetup.Zoom) > 0 Then
