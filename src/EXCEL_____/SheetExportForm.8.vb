@@ -58,6 +58,7 @@ Partial Public Class SheetExportForm
                 wcsh4 = wchj.Worksheets.Add(After:=wchj.Worksheets(GetSheetCount(wchj.Worksheets)))
             Else
                 wcsh4 = wchj.Worksheets(2)
+                CType(wcsh4, Excel._Worksheet).Activate()
             End If
             ' wcsh1 is only another reference to the sheet in wcsh4. Both point to one object.
             wcsh1 = wcsh4
@@ -86,6 +87,7 @@ Partial Public Class SheetExportForm
                 wcsh4 = wchj.Worksheets.Add(After:=wchj.Worksheets(wchj.Worksheets.Count))
             Else
                 wcsh4 = wchj.Worksheets(3)
+                CType(wcsh4, Excel._Worksheet).Activate()
             End If
             wcsh2 = wcsh4
             wcsh2.Name = StringTable.GetString(425402)
@@ -172,6 +174,7 @@ Partial Public Class SheetExportForm
                 wcsh4 = wchj.Worksheets.Add(After:=wchj.Worksheets(GetSheetCount(wchj.Worksheets)))
             Else
                 wcsh4 = wchj.Worksheets(4)
+                CType(wcsh4, Excel._Worksheet).Activate()
             End If
             wcsh3 = wcsh4
             wcsh3.Name = CStr(GetOwnerAt(425442))
