@@ -37,7 +37,7 @@ Partial Public Class SheetManagerForm
             End If
 
         Catch ex As Exception
-
+            AddinGlobals.ErrorsGo()
         End Try
 
 
