@@ -78,6 +78,8 @@ Namespace EXCEL必备工具箱
                 ' The flag is cleared on failure too, so it doesn't stay set.
                 _isLoading = False
                 ReleaseExcelApplication()
+            Finally
+                _isLoading = False
             End Try
         End Sub
 
