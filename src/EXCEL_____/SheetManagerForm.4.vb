@@ -76,7 +76,7 @@ Partial Public Class SheetManagerForm
                                     Where r.Value = matchtxt
                                     Select r
                     For Each item In result_gg
-                        slist.Add(item.Key)
+                        If Not slist.Contains(item.Key) Then slist.Add(item.Key)
                     Next
                     nk2 = nk2 + 1
                 Loop
@@ -138,8 +138,8 @@ Partial Public Class SheetManagerForm
                     xlApp.ScreenUpdating = True
                     Exit Sub
                 End If
-                arrSh = Split(matchtxt, ResourceStrings.StringTable.GetString(12048), -1, CompareMethod.Binary)
-                ' Repeated cell values can give more entries than there are sheets. With 3 sheets
+                arrSh = Split(matchtxt, ResourceStrings.StringTable.GetString(12048), -1, CompareMethod.Binary).Distinct().ToArray()
+                ' Repeated cell values are dropped above; the list is still capped at the sheet count. With 3 sheets
                 ' and 5 matches, only the first 3 are kept.
                 If UBound(arrSh) + 1 > xlApp.Sheets.Count Then
                     ReDim Preserve arrSh(xlApp.Sheets.Count - 1)
