@@ -137,6 +137,7 @@ Namespace EXCEL必备工具箱
                 wb = activeBook
 
                 For Each selectedName In CType(GetSheetList(Me), ListBox).SelectedItems
+                    visibleName = ""
                     sheetCount = wb.Sheets.Count
 
                     For index = 1 To sheetCount
