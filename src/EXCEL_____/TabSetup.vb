@@ -29,7 +29,9 @@ Partial Class TabSetup
         Try
             ' 96 DPI is the 100% baseline. At 144 DPI the scale is 1.5, so the 75-pixel button
             ' area becomes 112.5 pixels.
-            dpiScale = Graphics.FromHwnd(Handle).DpiX / 96.0F
+            Using g As Graphics = Graphics.FromHwnd(Handle)
+                dpiScale = g.DpiX / 96.0F
+            End Using
             ' A checked box stores an empty string. An unchecked box stores string 2462.
             AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(188082), CStr(IIf(MBQ_TIP.Checked, "", ResourceStrings.StringTable.GetString(2462))))
             AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(191750), CStr(IIf(MBQ_SZQY.Checked, "", ResourceStrings.StringTable.GetString(2462))))
