@@ -191,9 +191,9 @@ Module KeyboardHookModule
         Catch ex As System.Exception
             ' Errors numbered 0 or 5 are not reported, and execution falls through to pass the key
             ' to the next hook.
+            _isProcessing = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
                 AddinGlobals.ReportHookError()
-                _isProcessing = False
                 Return 1
             End If
         End Try
