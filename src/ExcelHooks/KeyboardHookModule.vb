@@ -153,9 +153,9 @@ Friend Module KeyboardHookModule
         Catch ex As Exception
             ' Errors 0 and 5 are ignored and the key falls through to the next hook. Any other
             ' error restores Excel's state, clears the guard and swallows the key.
+            Debug模式 = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
                 ToolboxState.RestoreExcelState()
-                Debug模式 = False
                 Return 1
             End If
         End Try
