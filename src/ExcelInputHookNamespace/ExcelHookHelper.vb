@@ -134,9 +134,9 @@ Namespace ExcelInputHookNamespace
             Catch ex As Exception
                 ' Errors 0 and 5 fall through and pass the key on. Any other error resets state
                 ' and swallows the key.
+                isBusy = False
                 If Not (Err.Number = 0 Or Err.Number = 5) Then
                     QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.tYOUajCXO2C()
-                    isBusy = False
                     Return 1
                 End If
             End Try
