@@ -118,9 +118,9 @@ Module ExcelPasteHookState
         Catch ex As Exception
             ' Errors 0 and 5 let the key pass on to the next hook. Other errors reset the guard
             ' and swallow the key.
+            isPasting = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
                 ExcelHost.RecoverFromError()
-                isPasting = False
                 result = 1
                 Return result
             End If
