@@ -128,9 +128,9 @@ Namespace ExcelToolkit
             Catch ex As Exception
                 ' Error numbers 0 and 5 fall through and the key is passed on. Any other error
                 ' releases the Excel objects, clears the flag and consumes the key.
+                isPasting = False
                 If Not (Err.Number = 0 Or Err.Number = 5) Then
                     ReleaseExcelObjects()
-                    isPasting = False
                     Return 1
                 End If
             End Try
