@@ -89,6 +89,8 @@ Partial Module ExcelSheetExporter
                             w_Workbook = ExcelExport.AddinGlobals.ExcelApp.Workbooks.OpenXML(xiaobiaoTeam)
                             CType(w_Workbook.Worksheets(1), Excel.Worksheet).UsedRange.Copy()
                         Catch ex As Exception
+                            If w_Workbook IsNot Nothing Then w_Workbook.Close(False)
+                            Throw
                         End Try
                     End If
                 Else
@@ -137,6 +139,7 @@ Partial Module ExcelSheetExporter
                 End If
                 ' A failed paste is swallowed, so formulas, comments and links are still applied.
                 Try
+                    If w_Workbook IsNot Nothing Then CType(w_Workbook.Worksheets(1), Excel.Worksheet).UsedRange.Copy()
                     Worksheet.Paste(Worksheet.Range(.PasteTarget))
                 Catch ex As Exception
                 End Try
