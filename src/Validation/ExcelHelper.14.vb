@@ -122,8 +122,8 @@ Partial Module ExcelHelper
         ' already passes IsValidUtf8 and gives UTF8.
         myEncoder = System.Text.Encoding.ASCII
         Try
-            Dim fs As New System.IO.FileStream(文件名, IO.FileMode.Open, IO.FileAccess.Read)
-            Dim r As New System.IO.BinaryReader(fs)
+            Using fs As New System.IO.FileStream(文件名, IO.FileMode.Open, IO.FileAccess.Read)
+            Using r As New System.IO.BinaryReader(fs)
             Dim FB() As Byte
             FB = r.ReadBytes(CInt(fs.Length))
             ' Or and And evaluate every operand, so a file under three bytes throws on the
@@ -139,6 +139,8 @@ Partial Module ExcelHelper
             r.Dispose()
             fs.Close()
             fs.Dispose()
+            End Using
+            End Using
         Catch ex As Exception
             ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
