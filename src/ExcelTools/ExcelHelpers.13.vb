@@ -133,8 +133,8 @@ Partial Module ExcelHelpers
     Public Function DetectFileEncoding(ByVal fileName As String) As System.Text.Encoding
         Dim result As Encoding = Encoding.Default
         Try
-            Dim stream As FileStream = New FileStream(fileName, FileMode.Open, FileAccess.Read)
-            Dim reader As BinaryReader = New BinaryReader(stream)
+            Using stream As FileStream = New FileStream(fileName, FileMode.Open, FileAccess.Read)
+            Using reader As BinaryReader = New BinaryReader(stream)
             Dim bytes As Byte() = reader.ReadBytes(stream.Length)
             ' Or and And do not short-circuit, so bytes(0) to bytes(2) are always read; files
             ' under three bytes throw, are caught, and return Encoding.Default. Plain ASCII passes
@@ -151,6 +151,8 @@ Partial Module ExcelHelpers
             reader.Dispose()
             stream.Close()
             stream.Dispose()
+            End Using
+            End Using
         Catch e As Exception
             ExcelHost.HandleError()
         End Try
