@@ -203,7 +203,8 @@ Partial Module ExcelHelper
         Dim sX As String = CStr(GetText(5902))
         Dim i As Integer
         Try
-            Dim fs As FontFamily() = New System.Drawing.Text.InstalledFontCollection().Families
+            Using fontCollection As New System.Drawing.Text.InstalledFontCollection()
+            Dim fs As FontFamily() = fontCollection.Families
             For i = 0 To fs.Length - 1
                 ' The loop does not stop at a match. Any matching family switches the result from
                 ' the default.
@@ -211,6 +212,7 @@ Partial Module ExcelHelper
                     sX = CStr(GetText(30580))
                 End If
             Next
+            End Using
         Catch ex As Exception
         End Try
         Return sX
@@ -228,7 +230,10 @@ Partial Module ExcelHelper
         Try
             ' At 144 DPI the scale is 1.5, so rows are 30 and headers CInt(34.5) = 34, because
             ' CInt rounds half to even.
-            Dim dpiScale As Double = Graphics.FromHwnd(ownerForm.Handle).DpiX / 96.0F
+            Dim dpiScale As Double
+            Using ownerGraphics As Graphics = Graphics.FromHwnd(ownerForm.Handle)
+                dpiScale = ownerGraphics.DpiX / 96.0F
+            End Using
             With grid
                 .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .RowHeadersWidth = CInt(20 * dpiScale)
