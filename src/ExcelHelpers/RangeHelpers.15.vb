@@ -156,7 +156,8 @@ Partial Module RangeHelpers
         ' This default is returned when the font is absent or font enumeration fails.
         FindInstalledFontName = CStr(LookupString(5884))
         Try
-            getAllSysFonts = New System.Drawing.Text.InstalledFontCollection().Families
+            Using fontCollection As New System.Drawing.Text.InstalledFontCollection()
+            getAllSysFonts = fontCollection.Families
             '获取系统所有的字体,返回值类型：System.Drawing.FontFamily[]
             Dim fi As Integer
             For fi = 0 To getAllSysFonts.Length - 1
@@ -164,6 +165,7 @@ Partial Module RangeHelpers
                     FindInstalledFontName = CStr(LookupString(30424))
                 End If
             Next
+            End Using
         Catch ex As Exception
         End Try
     End Function
