@@ -7,7 +7,10 @@ Partial Module RangeHelpers
         ScaleGridColumns = False
         Try
             ' 96 DPI is the baseline. At 144 DPI the factor is 1.5, so a height of 20 becomes 30.
-            Dim scaleFactor As Double = Graphics.FromHwnd(form.Handle).DpiX / 96.0F
+            Dim scaleFactor As Double
+            Using formGraphics As Graphics = Graphics.FromHwnd(form.Handle)
+                scaleFactor = formGraphics.DpiX / 96.0F
+            End Using
             With dataGridView
                 .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ColumnHeadersHeight = CInt(20 * scaleFactor)
