@@ -89,12 +89,15 @@ Namespace Validation
             ' An empty string comes back when the request or the read fails.
             DownloadString = ""
             Try
-                Dim oSt As New WebClient
+                Using oSt As New WebClient
                 oSt.Headers.Add(ResourceStrings.StringTable.GetString(55756), ResourceStrings.StringTable.GetString(55780))
                 Dim oS As System.IO.Stream = oSt.OpenRead(s)
-                DownloadString = (New System.IO.StreamReader(oS)).ReadToEnd
+                Using oReader As New System.IO.StreamReader(oS)
+                    DownloadString = oReader.ReadToEnd
+                End Using
                 oS = Nothing
                 oSt.Dispose()
+                End Using
             Catch ex As Exception
                 WriteErr()
             End Try
@@ -138,8 +141,9 @@ Namespace Validation
                 sheet = Nothing
             Catch ex As Exception
                 WriteErr()
+                Return False
             End Try
-            ' Only a protected sheet gives False; True comes back even after an exception.
+            ' Only a protected sheet or an exception gives False.
             Return True
         End Function
 
