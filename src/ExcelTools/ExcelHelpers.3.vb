@@ -225,12 +225,15 @@ Partial Module ExcelHelpers
     Dim rText As String = ""
 
     Try
-      Dim wClient = New WebClient()
+      Using wClient As New WebClient()
       wClient.Headers("User-Agent") = "Mozilla/5.0 (Windows NT 6.1; Win64; x64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/56.0.2924.67 Safari/537.36"
       Dim sStream = wClient.OpenRead(url)
-      rText = (New StreamReader(sStream)).ReadToEnd()
+      Using sReader As New StreamReader(sStream)
+        rText = sReader.ReadToEnd()
+      End Using
       sStream = Nothing
       wClient.Dispose()
+      End Using
 
     Catch ex As System.Exception
 
