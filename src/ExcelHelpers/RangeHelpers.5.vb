@@ -94,7 +94,7 @@ Partial Module RangeHelpers
                 If CountRangeCells(rng) > 1000000 Then bool_非法 = True
             End If
             If bool_非法 Then
-                last_cell = CType(work_sheet_name工作表.Cells(GetLastUsedRow(work_sheet_name工作表, 0), GetSheetLastRow(work_sheet_name工作表)), Range)
+                last_cell = CType(work_sheet_name工作表.Cells(GetLastUsedRow(work_sheet_name工作表, 0), GetLastColumn(work_sheet_name工作表)), Range)
                 ' Intersect keeps the part of the used range between its first cell and last_cell.
                 rng = ExcelHost.ApplicationState.ExcelApp.Intersect(rng, work_sheet_name工作表.Range(work_sheet_name工作表.UsedRange.Cells(1), last_cell))
             End If
