@@ -7,7 +7,9 @@ Partial Module ExcelHelper
         ' Stays False unless the ping reply is Success; any exception is swallowed.
         Dim result As Boolean = False
         Try
-            If New System.Net.NetworkInformation.Ping().Send(ResourceStrings.StringTable.GetString(56498)).Status = System.Net.NetworkInformation.IPStatus.Success Then result = True
+            Using pinger As New System.Net.NetworkInformation.Ping()
+                If pinger.Send(ResourceStrings.StringTable.GetString(56498)).Status = System.Net.NetworkInformation.IPStatus.Success Then result = True
+            End Using
 
         Catch ex As Exception
         End Try
