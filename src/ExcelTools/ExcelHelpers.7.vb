@@ -77,9 +77,11 @@ Namespace ExcelTools
             Dim result As Boolean = False
             Try
                 ' Send blocks until a reply or timeout. Any failure or exception yields False.
-                If New System.Net.NetworkInformation.Ping().Send("www.baidu.com").Status = System.Net.NetworkInformation.IPStatus.Success Then
+                Using pinger As New System.Net.NetworkInformation.Ping()
+                If pinger.Send("www.baidu.com").Status = System.Net.NetworkInformation.IPStatus.Success Then
                     result = True
                 End If
+                End Using
             Catch ex As Exception
             End Try
             Return result
