@@ -65,9 +65,8 @@ Namespace Validation
                 End If
             Next
 
-            ' The last letter is always added. Empty text has a length of 0, so Mid gets a start
-            ' of 0 and throws.
-            total = total + values(Mid(text, Len(text), 1))
+            ' The last letter is always added. Empty text has no last letter and gives 0.
+            If Len(text) > 0 Then total = total + values(Mid(text, Len(text), 1))
             Return total
         End Function
     End Module
