@@ -18,11 +18,12 @@ Partial Module ExcelHelper
                 ' An .xls or any non-zip file throws here. The empty catch leaves the names
                 ' Nothing, so the OLE DB or Excel route runs next.
                 If 获取文件扩展名(参数_文件路径).EndsWith("xlsx") OrElse 获取文件扩展名(参数_文件路径).EndsWith("xls") Then
-                    Dim IP_压缩包 As New ZipFile(参数_文件路径, System.Text.Encoding.Default)
+                    Using IP_压缩包 As New ZipFile(参数_文件路径, System.Text.Encoding.Default)
                     Dim xz As New EXCEL必备工具箱.xmlClass(IP_压缩包)
                     IP_表单名 = xz.GetSheetNameDic(True).Keys.ToArray()
                     IP_压缩包.Dispose()
                     xz.Dispose()
+                    End Using
                 End If
             Catch ex1 As Exception
             End Try
@@ -39,7 +40,7 @@ Partial Module ExcelHelper
                         ElseIf Len(IP_扩展名) = 4 AndAlso IP_扩展名.StartsWith("") Then
                             IP_连接字符串 = "" & 参数_文件路径 & ""
                         End If
-                        Dim IP_连接 As New OleDbConnection(IP_连接字符串)
+                        Using IP_连接 As New OleDbConnection(IP_连接字符串)
                         IP_连接.Open()
                         ' With no schema rows the bound is -1 and the loop is skipped. The empty
                         ' array that results is not Nothing, so Excel is never opened.
@@ -61,6 +62,7 @@ Partial Module ExcelHelper
                             End If
                         Next
                         IP_连接.Close()
+                        End Using
                         IP_表单名 = IP_表单名列表.ToArray()
                         IP_表单名列表 = Nothing
                     Catch ex2 As Exception
