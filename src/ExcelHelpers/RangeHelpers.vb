@@ -21,11 +21,12 @@ Namespace ExcelHelpers
                 ' turn.
                 Try
                     If LCase(path).EndsWith("") OrElse LCase(path).EndsWith("") Then
-                        Dim zip As New Ionic.Zip.ZipFile(path, Encoding.Default)
+                        Using zip As New Ionic.Zip.ZipFile(path, Encoding.Default)
                         Dim appClass As New EXCEL必备工具箱.xmlClass(zip)
                         sheetNames = appClass.GetSheetNameDic(True).Keys.ToArray
                         zip.Dispose()
                         DisposeXmlHandle(appClass)
+                        End Using
                     End If
                 Catch ex As Exception
                 End Try
@@ -43,7 +44,7 @@ Namespace ExcelHelpers
                         ElseIf Len(ext) = 4 AndAlso ext.StartsWith("") Then
                             connStr = "" & path & ""
                         End If
-                        Dim conn As New OleDbConnection(connStr)
+                        Using conn As New OleDbConnection(connStr)
                         conn.Open()
                         For i As Integer = 0 To conn.GetSchema("").Rows.Count - 1
                             sheetName = conn.GetSchema("").Rows(i)("").ToString
@@ -62,6 +63,7 @@ Namespace ExcelHelpers
                             End If
                         Next
                         conn.Close()
+                        End Using
                         ' If no name qualifies, this is an empty array rather than Nothing, so
                         ' Excel is not tried.
                         sheetNames = tableNames.ToArray
