@@ -22,12 +22,12 @@ Namespace ExcelTools
                 ' Errors here are swallowed so myArr stays Nothing and the next method runs.
                 Try
                     If LCase(FilePathName).EndsWith(CStr(GetStringResource(26524))) OrElse LCase(FilePathName).EndsWith(StringResources.LiteralTable.GetString(26538)) Then
-                        Dim zf As Ionic.Zip.ZipFile
-                        zf = New Ionic.Zip.ZipFile(FilePathName, System.Text.Encoding.UTF8)
+                        Using zf As New Ionic.Zip.ZipFile(FilePathName, System.Text.Encoding.UTF8)
                         With New EXCEL必备工具箱.xmlClass(zf)
                             myArr = .GetSheetNameDic(True).Keys.ToArray
                             zf.Dispose() : .Dispose()
                         End With
+                        End Using
                     End If
                 Catch ex As Exception
                 End Try
@@ -43,7 +43,7 @@ Namespace ExcelTools
                         ElseIf Len(extension) = 4 AndAlso extension.StartsWith(StringResources.LiteralTable.GetString(26552)) Then
                             connString = StringResources.LiteralTable.GetString(26742) & FilePathName & StringResources.LiteralTable.GetString(26838)
                         End If
-                        Dim conn As New OleDb.OleDbConnection(connString)
+                        Using conn As New OleDb.OleDbConnection(connString)
                         conn.Open()
                         For i As Integer = 0 To conn.GetSchema(StringResources.LiteralTable.GetString(26924)).Rows.Count - 1
                             tableName = Trim(conn.GetSchema(CStr(GetStringResource(26924))).Rows(i)(StringResources.LiteralTable.GetString(26940)))
@@ -62,6 +62,7 @@ Namespace ExcelTools
                             End If
                         Next
                         conn.Close()
+                        End Using
                         ' An empty list still gives an empty array, not Nothing, so the Excel
                         ' fallback is skipped when the schema lists no tables.
                         myArr = tableNames.ToArray()
