@@ -108,6 +108,7 @@ Friend Module HookModule
                 Case WM_MOUSEWHEEL
                     ' While a cut or copy is pending, wheel events neither redraw nor hide the
                     ' overlay.
+                    Try
                     If AddinState.ExcelApplication.CutCopyMode = 0 Then
                         Try
                             Dim ctrl As Microsoft.Office.Core.CommandBarControl = AddinState.ExcelApplication.CommandBars("").FindControl(1, 18, , , True)
@@ -121,8 +122,11 @@ Friend Module HookModule
                         Catch ex As Exception
                         End Try
                     End If
+                    Catch ex As Exception
+                    End Try
             End Select
         End If
+        If nCode >= 0 Then MouseHookProc = CallNextHookEx(MouseHookHandle, nCode, wParam, lParam)
     End Function
 
     Private Function WndProcHookProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
@@ -204,12 +208,15 @@ Friend Module HookModule
                 ' produce a single redraw.
                 System.Threading.Thread.Sleep(1)
 
+                Try
                 If NeedRedraw Then
+                    NeedRedraw = False
                     If AddinState.ExcelApplication.CutCopyMode = 0 Then
                         EXCEL必备工具箱.KCH.DrawJGD()
                     End If
-                    NeedRedraw = False
                 End If
+                Catch ex As Exception
+                End Try
             Loop
         Catch ex As Exception
         End Try
