@@ -188,13 +188,16 @@ Friend Module HookModule
             ElseIf msg = WM_MOUSEWHEEL Then
                 ' The wheel only asks for a redraw when no cut or copy is pending; the polling
                 ' thread checks this again.
+                Try
                 If ExcelHost.XHlntg4BIMd.CutCopyMode = 0 Then
                     _needRedraw = True
                 End If
+                Catch ex As Exception
+                End Try
             End If
         End If
 
-        Return 0
+        Return CallNextHookEx(_mouseHook, nCode, wParam, lParam)
     End Function
 
     Private Function CallWndRetProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
@@ -290,14 +293,17 @@ Friend Module HookModule
         Try
             While True
                 Threading.Thread.Sleep(1)
+                Try
                 If _needRedraw Then
+                    ' The flag is cleared even if the redraw is skipped, so a request made while
+                    ' a cut or copy is pending is dropped, not postponed.
+                    _needRedraw = False
                     If ExcelHost.XHlntg4BIMd.CutCopyMode = 0 Then
                         EXCEL必备工具箱.KCH.DrawJGD()
                     End If
-                    ' The flag is cleared even if the redraw was skipped, so a request made while
-                    ' a cut or copy is pending is dropped, not postponed.
-                    _needRedraw = False
                 End If
+                Catch ex As Exception
+                End Try
             End While
         Catch ex As Exception
             Debug.Print(Err.Description)
