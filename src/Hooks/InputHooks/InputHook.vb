@@ -87,7 +87,7 @@ Module InputHook
                 NeedsRedraw = True
             End If
         End If
-        Return 0
+        Return CallNextHookEx(MouseHookHandle, nCode, wParam, lParam)
     End Function
     '*************************功能：定义的回调函数**********************************
     Private Function MessageHookProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
@@ -132,10 +132,13 @@ Module InputHook
         Try
             While (True)
                 System.Threading.Thread.Sleep(1)
+                Try
                 If NeedsRedraw Then
-                    Call EXCEL必备工具箱.OverlayRenderer.DrawJGD()
                     NeedsRedraw = False
+                    Call EXCEL必备工具箱.OverlayRenderer.DrawJGD()
                 End If
+                Catch ex As Exception
+                End Try
             End While
         Catch ex As Exception
         End Try
