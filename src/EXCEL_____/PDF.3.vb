@@ -80,6 +80,7 @@ Partial Public Class PDF
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                     ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                     ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                    _stopRequested = False
                     SetControlsEnabled(False)
                     If MergedCount > 0 Then Document.Close()
                     Return
