@@ -45,6 +45,8 @@ Namespace EXCEL必备工具箱
                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        _stopRequested = False
+                        SetControlsEnabled(False)
                         Exit Sub
                     End If
                     filePath = files(i)
