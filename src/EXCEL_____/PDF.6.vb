@@ -63,6 +63,8 @@ Namespace EXCEL必备工具箱
                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        _stopRequested = False
+                        SetControlsEnabled(False)
                         Exit Sub
                     End If
                     Dim fso As New System.IO.FileInfo(txt)
