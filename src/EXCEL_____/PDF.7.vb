@@ -70,6 +70,8 @@ Namespace EXCEL必备工具箱
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                         AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        _stopRequested = False
+                        SetControlsEnabled(False)
                         Exit Sub
                     End If
 
