@@ -405,6 +405,9 @@ Namespace ExcelExport
                 app.DisplayAlerts = True
                 app = Nothing
             Catch ex As Exception
+                If connection IsNot Nothing Then
+                    connection.Dispose()
+                End If
                 ResetState()
             End Try
         End Sub
