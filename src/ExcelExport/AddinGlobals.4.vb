@@ -78,6 +78,9 @@ Partial Module AddinGlobals
             Dim rect As Rectangle = MyTabControl.GetTabRect(e.Index)
             e.Graphics.FillRectangle(bsh, rect)
             e.Graphics.DrawString(MyTabControl.TabPages(e.Index).Text, ThisForm.Font, fontBrush, rect, format)
+            format.Dispose()
+            bsh.Dispose()
+            fontBrush.Dispose()
         Catch ex As Exception
             ShowErr()
         End Try
