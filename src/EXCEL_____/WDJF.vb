@@ -11,6 +11,7 @@ Partial Public Class DocumentSlimmerForm
         Dim wMaxRow, imaxR, iLastC, xProtectedCount, xStyleErrCount, xShapeErrCount As Integer
         Dim xDelStyle, xChanged As Boolean
         Dim xOpenFullNames, xOpenNames, xHiddenSheets As List(Of String)
+        Dim xVisibility As New Dictionary(Of String, Excel.XlSheetVisibility)
         Dim xWorkbook As Excel.Workbook
         Dim xResult, xFile, xFileName As String
         Dim iMaxC, iStyle As Integer
@@ -120,6 +121,9 @@ Partial Public Class DocumentSlimmerForm
                     Application.DoEvents()
 
                     If isStopped Then
+                        For Each xSheetName As String In xHiddenSheets
+                            CallByName(xWorkbook.Sheets(xSheetName), ResourceStrings.StringTable.GetString(133964), CallType.Let, xVisibility(xSheetName))
+                        Next
                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
@@ -138,9 +142,10 @@ Partial Public Class DocumentSlimmerForm
                         ' protected, so such sheets stay hidden and are never emptied by the
                         ' blank-sheet step, which only handles visible sheets.
                         If Not xWorkbook.ProtectStructure Then
+                            xVisibility(xSheet.Name) = xSheet.Visible
                             xSheet.Visible = Excel.XlSheetVisibility.xlSheetVisible
                             ' Only sheets unhidden here are recorded, by name, so that exactly
-                            ' these are set back to xlSheetHidden after every sheet is done.
+                            ' these are set back to their own visibility after every sheet is done.
                             xHiddenSheets.Add(xSheet.Name)
                         End If
                     End If
@@ -232,7 +237,7 @@ Partial Public Class DocumentSlimmerForm
                 If xHiddenSheets.Count > 0 Then
                     Try
                         For Each xSheetName As String In xHiddenSheets
-                            CallByName(xWorkbook.Sheets(xSheetName), ResourceStrings.StringTable.GetString(133964), CallType.Let, Excel.XlSheetVisibility.xlSheetHidden)
+                            CallByName(xWorkbook.Sheets(xSheetName), ResourceStrings.StringTable.GetString(133964), CallType.Let, xVisibility(xSheetName))
                         Next
                     Catch ex As Exception
                     End Try
