@@ -71,7 +71,9 @@ Partial Module AddinGlobals
     Public Function TrySaveValue(ByVal a As String) As Boolean
         Try
             ' Returns False when the subkey or the value is absent, since either case throws.
-            My.Computer.Registry.CurrentUser.OpenSubKey(ResourceStrings.StringTable.GetString(5168), True).DeleteValue(a)
+            Using key As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(ResourceStrings.StringTable.GetString(5168), True)
+                key.DeleteValue(a)
+            End Using
             TrySaveValue = True
         Catch ex As Exception
         End Try
