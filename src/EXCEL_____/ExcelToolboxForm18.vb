@@ -34,6 +34,7 @@ Namespace EXCEL必备工具箱
             Dim result As Object
             Dim pos, checkRow, compareRow, renameIndex, sheetNo, row, sheetIndex, col, rowIndex, colIndex As Integer
             Dim nameColumn, newName As String
+            Dim templateWasOpen As Boolean
             Try
                 If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
                 activeBook = AddinGlobals.ExcelApp.ActiveWorkbook
@@ -69,6 +70,7 @@ Namespace EXCEL必备工具箱
                         Exit Sub
                     End If
                     SetStatusText(GetResourceString(514148), filePath)
+                    templateWasOpen = ExcelHelper.GetOpenWorkbookNames(True).Contains(filePath)
                     sourceBook = AddinGlobals.ExcelApp.Workbooks.Open(filePath)
                     ' Workbooks.Open makes the opened file active, so the list workbook is
                     ' activated again.
@@ -348,7 +350,7 @@ Namespace EXCEL必备工具箱
 
                 ' The template is closed without saving, including a book obtained from the
                 ' embedded object.
-                sourceBook.Close(False)
+                If Not templateWasOpen Then sourceBook.Close(False)
                 sourceBook = Nothing
                 app.ActiveWindow.WindowState = Excel.XlWindowState.xlMaximized
                 app.ScreenUpdating = True
@@ -363,14 +365,14 @@ Namespace EXCEL必备工具箱
                 Catch
                 End Try
                 Try
-                    If sourceBook IsNot Nothing Then sourceBook.Close(False)
+                    If sourceBook IsNot Nothing AndAlso Not templateWasOpen Then sourceBook.Close(False)
                 Catch
                 End Try
                 sourceBook = Nothing
                 MsgBox(ex.Message, MsgBoxStyle.Critical, StringTable.GetString(380))
             Finally
                 Try
-                    If GetRadioButton2(Me).Checked AndAlso sourceBook IsNot Nothing Then sourceBook.Close(False)
+                    If GetRadioButton2(Me).Checked AndAlso sourceBook IsNot Nothing AndAlso Not templateWasOpen Then sourceBook.Close(False)
                 Catch
                 End Try
             End Try
