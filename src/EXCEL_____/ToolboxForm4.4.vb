@@ -203,6 +203,7 @@ Namespace EXCEL必备工具箱
                         ' right after it.
                         Application.DoEvents()
                         If _isClosing Then
+                            If cClearFormula.Checked Then AddinGlobals.ExcelApp.Calculation = CType(oldCalculation, Excel.XlCalculation)
                             AddinGlobals.ExcelApp.ScreenUpdating = True
                             AddinGlobals.ExcelApp.DisplayAlerts = True
                             AddinGlobals.ExcelApp.AskToUpdateLinks = True
