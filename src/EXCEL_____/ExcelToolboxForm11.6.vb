@@ -139,6 +139,9 @@ Namespace EXCEL必备工具箱
                     Application.DoEvents()
                     ' Restores the three application flags before leaving on close.
                     If _isClosing Then
+                        If 源工作簿 IsNot Nothing AndAlso Not 已打开全名.Contains(源工作簿.FullName) Then
+                            源工作簿.Close(False)
+                        End If
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                         AddinGlobals.ExcelApp.AskToUpdateLinks = True
