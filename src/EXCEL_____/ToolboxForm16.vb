@@ -4,7 +4,7 @@ Imports SheetExport
 Imports Validation
 Namespace EXCEL必备工具箱
 Public Class ToolboxForm16
-    Private isLoading As Boolean '窗体加载中，不保存设置
+    Private isLoading As Boolean = True '窗体加载中，不保存设置
     Private onesWords() As String
     Private tensWords() As String
     Private scaleWords() As String
