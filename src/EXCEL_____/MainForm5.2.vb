@@ -66,7 +66,7 @@ Partial Public Class MainForm5
             _selectedRange2.Select()
             ' Ranges over 10000 cells are cut to the used area. For example, a whole column holds
             ' 1,048,576 cells, nearly all of them empty.
-            If _selectedRange2.Count > 10000 Then
+            If _selectedRange2.CountLarge > 10000 Then
                 _selectedRange2 = excelApp.Intersect(_selectedRange2, CallByName(excelApp.ActiveSheet, StringResources.StringResources.GetString(49280), CallType.Get))
                 ' Intersect returns Nothing when the range lies wholly outside the used area, so
                 ' there is nothing to list.
@@ -91,6 +91,7 @@ Partial Public Class MainForm5
             FormHelper.ApplyAction(Me, FormHelper.Slot2)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            FormHelper.ApplyAction(Me, FormHelper.Slot2)
         End Try
     End Sub
 
