@@ -32,7 +32,9 @@ Namespace EXCEL必备工具箱
             ' DPI comes from the add-in first, then a registry value, then 96. At 120 DPI one
             ' pixel is 0.6 points.
             If 屏幕DPI = 0 Then
-                屏幕DPI = CInt(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(ResourceStrings.StringTable.GetString(125548)).GetValue(CStr(GetResourceText(125622))))
+                Using dpiKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(ResourceStrings.StringTable.GetString(125548))
+                    屏幕DPI = CInt(dpiKey.GetValue(CStr(GetResourceText(125622))))
+                End Using
             End If
             If 屏幕DPI = 0 Then
                 屏幕DPI = 96
