@@ -261,9 +261,9 @@ Namespace EXCEL必备工具箱
                                     End If
                                 Next
 
-                                ' The source closes without saving, even when it was already open
-                                ' before the merge.
-                                Wk.Close(False)
+                                ' The source closes without saving; one already open before the
+                                ' merge is left open.
+                                If Not OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then Wk.Close(False)
                             End If
                         End If
                     Next
@@ -345,7 +345,7 @@ Namespace EXCEL必备工具箱
                                     End If
                                 End If
 
-                                Wk.Close(False)
+                                If Not OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then Wk.Close(False)
                             End If
                         End If
                     Next
@@ -447,7 +447,7 @@ Namespace EXCEL必备工具箱
                                     End If
                                 Next
 
-                                Wk.Close(False)
+                                If Not OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then Wk.Close(False)
                             End If
                         End If
                     Next
