@@ -304,7 +304,7 @@ Namespace EXCEL必备工具箱
 
                         ' Closed without saving, so the visibility and name changes never reach
                         ' the source file.
-                        sourceBook.Close(False)
+                        If Not openBookPaths.Contains(bookPath) Then sourceBook.Close(False)
                     Next
 
                     If newBook.Sheets.Count > sheetCount Then
