@@ -175,6 +175,9 @@ Namespace EXCEL必备工具箱
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                         AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        If AddinGlobals.IsDocked Then
+                            AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                        End If
                         AddinGlobals.ExcelApp.Calculation = OriCalculation
                         Exit Sub
                     End If
