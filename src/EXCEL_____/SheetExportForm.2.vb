@@ -290,6 +290,10 @@ Namespace EXCEL必备工具箱
                 ExcelHelper.ShowMessage(ResourceStrings.StringTable.GetString(424568), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
 
             Catch ex As Exception
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                If AddinGlobals.IsDocked Then
+                    AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
+                End If
                 RunCleanup()
             End Try
         End Sub
