@@ -73,7 +73,7 @@ Partial Public Class ToolboxForm10
 
             Try
                 targetSetup.Orientation = WSSou.PageSetup.Orientation
-                Validation.ExcelHelper.SetBlackAndWhitePrint(WSTar, True)
+                Validation.ExcelHelper.SetBlackAndWhitePrint(WSTar, WSSou.PageSetup.BlackAndWhite)
                 ' When the source uses fit-to-pages, Excel reports Zoom as False, which CInt turns
                 ' into 0. The target then keeps its own zoom and only the FitToPages values below
                 ' carry over.
