@@ -284,35 +284,39 @@ Namespace EXCEL必备工具箱
                         If Not newSheet.ProtectContents Then
                             foundCell = newSheet.Cells.Find(What:=GetOwnerAt(55492), LookIn:=Excel.XlFindLookIn.xlValues, LookAt:=Excel.XlLookAt.xlWhole, SearchDirection:=Excel.XlSearchDirection.xlNext)
                             If foundCell IsNot Nothing Then
-                                firstAddress = foundCell.Address
-                                ' FindNext wraps around to the first match. Stopping on a return
-                                ' to firstAddress ends the loop after one pass. A Nothing result
+                                firstAddress = ""
+                                ' FindNext wraps around to the first cell that still matches after
+                                ' its overwrite. Stopping on a return to it (firstAddress) ends the
+                                ' loop after one pass. A Nothing result
                                 ' ends it once no cell matches any more.
                                 Do
                                     ' Same address on the sheet of the same name in the source
                                     ' workbook, because the copied sheet keeps its name.
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(GetOwnerAt(55492)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
 
                             foundCell = newSheet.Cells.Find(What:=ResourceStrings.StringTable.GetString(55460), LookIn:=Excel.XlFindLookIn.xlValues, LookAt:=Excel.XlLookAt.xlWhole, SearchDirection:=Excel.XlSearchDirection.xlNext)
                             If foundCell IsNot Nothing Then
-                                firstAddress = foundCell.Address
+                                firstAddress = ""
                                 Do
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55460)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
 
                             foundCell = newSheet.Cells.Find(What:=ResourceStrings.StringTable.GetString(55478), LookIn:=Excel.XlFindLookIn.xlValues, LookAt:=Excel.XlLookAt.xlWhole, SearchDirection:=Excel.XlSearchDirection.xlNext)
                             If foundCell IsNot Nothing Then
-                                firstAddress = foundCell.Address
+                                firstAddress = ""
                                 Do
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55478)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
