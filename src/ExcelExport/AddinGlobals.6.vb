@@ -156,12 +156,13 @@ Namespace ExcelExport
                             MsgBox(GetString(695214), MsgBoxStyle.Information, GetString(512))
                             Continue For
                         End If
-                        YOJ = 替换的单元格.Address
+                        YOJ = ""
                         ' FindNext wraps around, so the loop stops when it returns to the first
-                        ' match's address.
+                        ' cell that still matches after its overwrite.
                         Do
                             VF7 = 临时sheet.Range(替换的单元格.Address)
                             替换的单元格.Value = VF7.Value
+                            If YOJ = "" AndAlso StrComp(CStr(替换的单元格.Value), GetString(53704), CompareMethod.Text) = 0 Then YOJ = 替换的单元格.Address
                             替换的单元格 = YS0.Cells.FindNext(替换的单元格)
                         Loop While 替换的单元格 IsNot Nothing AndAlso 替换的单元格.Address <> YOJ
                     End If
@@ -172,10 +173,11 @@ Namespace ExcelExport
                         If YS0.ProtectContents Then
                             Continue For
                         End If
-                        YOJ = 替换的单元格.Address
+                        YOJ = ""
                         Do
                             VF7 = 临时sheet.Range(替换的单元格.Address)
                             替换的单元格.Value = VF7.Value
+                            If YOJ = "" AndAlso StrComp(CStr(替换的单元格.Value), GetString(53672), CompareMethod.Text) = 0 Then YOJ = 替换的单元格.Address
                             替换的单元格 = YS0.Cells.FindNext(替换的单元格)
                         Loop While 替换的单元格 IsNot Nothing AndAlso 替换的单元格.Address <> YOJ
                     End If
@@ -183,10 +185,11 @@ Namespace ExcelExport
                     替换的单元格 = YS0.Cells.Find(GetString(53690), , XlFindLookIn.xlValues, XlLookAt.xlWhole, , XlSearchDirection.xlNext)
                     If 替换的单元格 IsNot Nothing Then
                         If Not IsContentProtected(YS0) Then
-                            YOJ = 替换的单元格.Address
+                            YOJ = ""
                             Do
                                 VF7 = 临时sheet.Range(替换的单元格.Address)
                                 替换的单元格.Value = VF7.Value
+                                If YOJ = "" AndAlso StrComp(CStr(替换的单元格.Value), GetString(53690), CompareMethod.Text) = 0 Then YOJ = 替换的单元格.Address
                                 替换的单元格 = YS0.Cells.FindNext(替换的单元格)
                             Loop While 替换的单元格 IsNot Nothing AndAlso 替换的单元格.Address <> YOJ
                         End If
