@@ -372,6 +372,7 @@ Namespace EXCEL必备工具箱
                 Return
             Catch ex As Exception
                 ExcelExport.AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
+                ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 ReleaseExcelHandles()
             End Try
         End Sub
