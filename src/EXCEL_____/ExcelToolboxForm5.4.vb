@@ -620,6 +620,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' Any error ends the run silently after the application state is restored.
                 ' Workbooks opened so far are not closed here.
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 AddinGlobals.RestoreApplicationState()
             End Try
         End Sub
