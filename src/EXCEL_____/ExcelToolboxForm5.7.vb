@@ -563,6 +563,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(StringTable.GetString(586738) & IIf(searchOnly, GetResourceText(366048), GetResourceText(586786)) & StringTable.GetString(31044), MsgBoxStyle.Information, GetResourceText(380))
                 FormHelper.ApplyAction(Me, FormHelper.ResetAction)
             Catch ex As Exception
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 ResetSettings()
             End Try
         End Sub
