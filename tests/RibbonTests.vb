@@ -22,4 +22,15 @@ Public Class RibbonTests
         Assert.False(CBool(ws.Range("A1:B3").MergeCells))
         Assert.Equal({"x", "x", "x", "5", "5"}, {"A1", "A2", "A3", "B1", "B2"}.Select(Function(a) CStr(ws.Range(a).Value)).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub TotalsOnTopTurnsScreenUpdatingBackOnWhenItStopsOnAnError()
+        AddInTests.InNewExcel(AddressOf TotalsOnTop)
+    End Sub
+    Private Shared Sub TotalsOnTop()
+        Dim ws = AddInTests.StartExcel()
+        ' The job turns screen updating off, then stops at a hidden property name and shows its error box.
+        Assert.Single(ClosingModals(Sub() Control("Button1").PerformClick()))
+        Assert.True(ws.Application.ScreenUpdating)
+    End Sub
 End Class
