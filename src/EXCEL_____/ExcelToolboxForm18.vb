@@ -13,7 +13,7 @@ Namespace EXCEL必备工具箱
         ''' Builds one copy of the template per list row from startRow to endRow. Mode 1 copies the
         ''' template's first sheet into a new workbook (one sheet per row, or one saved file per
         ''' row). Mode 2 saves a full copy of the template file per row. Any exception ends the run
-        ''' through RestoreApplication, with no message.
+        ''' through RestoreApplication and is reported in a message.
         ''' </summary>
         Public Sub Command1_Click(ByVal Sender As System.Object, ByVal eventArgs As System.EventArgs)
             Dim activeBook As Excel.Workbook
@@ -34,6 +34,7 @@ Namespace EXCEL必备工具箱
             Dim result As Object
             Dim pos, checkRow, compareRow, renameIndex, sheetNo, row, sheetIndex, col, rowIndex, colIndex As Integer
             Dim nameColumn, newName As String
+            Dim templateWasOpen As Boolean
             Try
                 If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
                 activeBook = AddinGlobals.ExcelApp.ActiveWorkbook
@@ -69,6 +70,7 @@ Namespace EXCEL必备工具箱
                         Exit Sub
                     End If
                     SetStatusText(GetResourceString(514148), filePath)
+                    templateWasOpen = ExcelHelper.GetOpenWorkbookNames(True).Contains(filePath)
                     sourceBook = AddinGlobals.ExcelApp.Workbooks.Open(filePath)
                     ' Workbooks.Open makes the opened file active, so the list workbook is
                     ' activated again.
@@ -329,11 +331,11 @@ Namespace EXCEL必备工具箱
                                 fileName = fileName & StringTable.GetString(24422)
                             End If
                         End If
-                        ' The existence check runs only once, so the prefixed name is not checked
-                        ' again.
-                        If File.Exists(folder & fileName) Then
+                        ' The prefix is added again until the name is not taken by an existing
+                        ' file.
+                        Do While File.Exists(folder & fileName)
                             fileName = StringTable.GetString(514610) & fileName
-                        End If
+                        Loop
                         ' SaveCopyAs writes the file while the template stays open under its own
                         ' name, so it can be copied again for the next row.
                         sourceBook.SaveCopyAs(folder & fileName)
@@ -348,7 +350,8 @@ Namespace EXCEL必备工具箱
 
                 ' The template is closed without saving, including a book obtained from the
                 ' embedded object.
-                sourceBook.Close(False)
+                If Not templateWasOpen Then sourceBook.Close(False)
+                sourceBook = Nothing
                 app.ActiveWindow.WindowState = Excel.XlWindowState.xlMaximized
                 app.ScreenUpdating = True
                 progress.Close()
@@ -356,6 +359,22 @@ Namespace EXCEL必备工具箱
                 app = Nothing
             Catch ex As Exception
                 AddinGlobals.RestoreApplication()
+                If progress IsNot Nothing Then progress.Close()
+                Try
+                    If targetBook IsNot Nothing Then targetBook.Close(False)
+                Catch
+                End Try
+                Try
+                    If sourceBook IsNot Nothing AndAlso Not templateWasOpen Then sourceBook.Close(False)
+                Catch
+                End Try
+                sourceBook = Nothing
+                MsgBox(ex.Message, MsgBoxStyle.Critical, StringTable.GetString(380))
+            Finally
+                Try
+                    If GetRadioButton2(Me).Checked AndAlso sourceBook IsNot Nothing AndAlso Not templateWasOpen Then sourceBook.Close(False)
+                Catch
+                End Try
             End Try
         End Sub
     End Class

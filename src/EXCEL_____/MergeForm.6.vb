@@ -103,6 +103,7 @@ Namespace EXCEL必备工具箱
                     Next
                     If HasXlsx Then
                         MsgBox(ResourceStrings.StringTable.GetString(661112), MsgBoxStyle.Critical, GetResourceText(380))
+                        Me.Show()
                         Exit Sub
                     End If
                 End If
@@ -129,12 +130,15 @@ Namespace EXCEL必备工具箱
                     proF.TopMost = False
                 End If
                 ' Error 13 is a type mismatch; it restores screen updating and alerts and ends
-                ' here. Any other error falls through into the merge below.
+                ' here. Any other error is reported and returns to the form.
                 If Err.Number = 13 Then
                     AddinGlobals.ExcelApp.ScreenUpdating = True
                     AddinGlobals.ExcelApp.DisplayAlerts = True
                     Exit Sub
                 End If
+                AddinGlobals.ReportError()
+                Me.Show()
+                Exit Sub
             End Try
 
             Try
@@ -257,9 +261,9 @@ Namespace EXCEL必备工具箱
                                     End If
                                 Next
 
-                                ' The source closes without saving, even when it was already open
-                                ' before the merge.
-                                Wk.Close(False)
+                                ' The source closes without saving; one already open before the
+                                ' merge is left open.
+                                If Not OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then Wk.Close(False)
                             End If
                         End If
                     Next
@@ -341,7 +345,7 @@ Namespace EXCEL必备工具箱
                                     End If
                                 End If
 
-                                Wk.Close(False)
+                                If Not OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then Wk.Close(False)
                             End If
                         End If
                     Next
@@ -443,7 +447,7 @@ Namespace EXCEL必备工具箱
                                     End If
                                 Next
 
-                                Wk.Close(False)
+                                If Not OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then Wk.Close(False)
                             End If
                         End If
                     Next
@@ -485,6 +489,16 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 If proF IsNot Nothing Then
                     proF.TopMost = False
+                    proF.Close()
+                End If
+                If WinState <> 0 AndAlso (WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked) Then
+                    AddinGlobals.ExcelApp.ActiveWindow.WindowState = CType(WinState, Excel.XlWindowState)
+                End If
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                If AddinGlobals.IsInitialized Then
+                    Me.Show()
+                Else
+                    Me.Close()
                 End If
                 AddinGlobals.ReportError()
             End Try

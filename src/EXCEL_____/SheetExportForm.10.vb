@@ -175,6 +175,9 @@ Namespace EXCEL必备工具箱
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                         AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        If AddinGlobals.IsDocked Then
+                            AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                        End If
                         AddinGlobals.ExcelApp.Calculation = OriCalculation
                         Exit Sub
                     End If
@@ -221,8 +224,11 @@ Namespace EXCEL必备工具箱
                                 Next
                             Else
                                 AddinGlobals.HandleError()
+                                Continue For
                             End If
                         End Try
+                    Else
+                        Continue For
                     End If
 
                     ' This relies on the copy having left the new workbook active. Every step
@@ -278,35 +284,39 @@ Namespace EXCEL必备工具箱
                         If Not newSheet.ProtectContents Then
                             foundCell = newSheet.Cells.Find(What:=GetOwnerAt(55492), LookIn:=Excel.XlFindLookIn.xlValues, LookAt:=Excel.XlLookAt.xlWhole, SearchDirection:=Excel.XlSearchDirection.xlNext)
                             If foundCell IsNot Nothing Then
-                                firstAddress = foundCell.Address
-                                ' FindNext wraps around to the first match. Stopping on a return
-                                ' to firstAddress ends the loop after one pass. A Nothing result
+                                firstAddress = ""
+                                ' FindNext wraps around to the first cell that still matches after
+                                ' its overwrite. Stopping on a return to it (firstAddress) ends the
+                                ' loop after one pass. A Nothing result
                                 ' ends it once no cell matches any more.
                                 Do
                                     ' Same address on the sheet of the same name in the source
                                     ' workbook, because the copied sheet keeps its name.
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(GetOwnerAt(55492)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
 
                             foundCell = newSheet.Cells.Find(What:=ResourceStrings.StringTable.GetString(55460), LookIn:=Excel.XlFindLookIn.xlValues, LookAt:=Excel.XlLookAt.xlWhole, SearchDirection:=Excel.XlSearchDirection.xlNext)
                             If foundCell IsNot Nothing Then
-                                firstAddress = foundCell.Address
+                                firstAddress = ""
                                 Do
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55460)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
 
                             foundCell = newSheet.Cells.Find(What:=ResourceStrings.StringTable.GetString(55478), LookIn:=Excel.XlFindLookIn.xlValues, LookAt:=Excel.XlLookAt.xlWhole, SearchDirection:=Excel.XlSearchDirection.xlNext)
                             If foundCell IsNot Nothing Then
-                                firstAddress = foundCell.Address
+                                firstAddress = ""
                                 Do
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55478)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
@@ -355,6 +365,10 @@ Namespace EXCEL必备工具箱
                 protectedNote = CStr(IIf(protectedSheetFound, ResourceStrings.StringTable.GetString(427502), ""))
                 MsgBox(ResourceStrings.StringTable.GetString(427570) & CStr(spliterValueExistlist.Count) & ResourceStrings.StringTable.GetString(427582) & hiddenNote & protectedNote, MsgBoxStyle.Information, GetOwnerAt(380))
             Catch ex As Exception
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                If OriCalculation <> 0 AndAlso AddinGlobals.IsDocked Then
+                    AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                End If
                 AddinGlobals.HandleError()
             End Try
         End Sub
