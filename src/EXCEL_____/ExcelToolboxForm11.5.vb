@@ -73,10 +73,7 @@ Namespace EXCEL必备工具箱
                         SecondColumnBox.Items.Clear()
                         _savedPath = filePath
                         AddinGlobals.ExcelApp.ScreenUpdating = False
-                        Dim wasOpen As Boolean = False
-                        For Each openBook As Excel.Workbook In AddinGlobals.ExcelApp.Workbooks
-                            If String.Equals(openBook.FullName, filePath, StringComparison.OrdinalIgnoreCase) Then wasOpen = True
-                        Next
+                        Dim wasOpen As Boolean = ExcelHelper.GetOpenWorkbookNames(True).Contains(filePath)
                         book = AddinGlobals.ExcelApp.Workbooks.Open(filePath)
                         sheetCount = book.Sheets.Count
                         For sheetIndex = 1 To sheetCount

@@ -287,8 +287,8 @@ Namespace EXCEL必备工具箱
                                 firstAddress = ""
                                 ' FindNext wraps around to the first cell that still matches after
                                 ' its overwrite. Stopping on a return to it (firstAddress) ends the
-                                ' loop after one pass. A Nothing result
-                                ' ends it once no cell matches any more.
+                                ' loop after one pass. A Nothing result ends it once no cell
+                                ' matches any more.
                                 Do
                                     ' Same address on the sheet of the same name in the source
                                     ' workbook, because the copied sheet keeps its name.
