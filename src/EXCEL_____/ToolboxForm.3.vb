@@ -53,8 +53,9 @@ Partial Public Class ToolboxForm
                 GenerateBomSheet(CStr(ConstStr_BOMAfirstCell))
             End If
         Catch ex As Exception
-            ' Errors are swallowed here, and the screen and notification state is restored.
+            ' Errors are reported here, and the screen and notification state is restored.
             ExcelExport.AddinGlobals.还原屏幕与通知()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
         End Try
     End Sub
 
@@ -83,9 +84,8 @@ Partial Public Class ToolboxForm
                 Next
             Next
         Catch ex As Exception
-            ' If sorting fails before the ReDim, Nothing is returned. A later failure returns a
-            ' partly filled array.
-            RunStartupTasks()
+            ' If sorting fails, the exception is passed on to the caller.
+            Throw
         End Try
         Return sortedArr
     End Function
