@@ -9,9 +9,10 @@ Namespace EXCEL必备工具箱
                 ' With no workbook open there is no sheet to preview, so nothing happens.
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count <> 0 Then
                     Dim sheet As Excel.Worksheet = ExcelExport.AddinGlobals.ExcelApp.ActiveSheet     '当前工作表
-                    ' A failed check only warns the user; the preview still runs afterwards.
+                    ' A failed check warns the user and the preview does not run.
                     If Validation.ExcelHelper.CheckSheetNull(sheet, False) Then
                         MsgBox(ResourceStrings.StringTable.GetString(620062), vbInformation, ResourceStrings.StringTable.GetString(380))
+                        Exit Sub
                     End If
                     ' The dialog is closed before the preview opens, so the preview is not shown
                     ' with this form still on screen.
