@@ -579,9 +579,10 @@ Namespace EXCEL必备工具箱
                                     If sheetNames.ContainsKey(itemName) Then
                                         suffix = 0
                                         itemName = Strings.Left(itemName, 28)
+                                        Dim baseName As String = itemName
                                         Do While sheetNames.ContainsKey(itemName)
                                             suffix = suffix + 1
-                                            itemName = itemName & suffix
+                                            itemName = baseName & suffix
                                         Loop
                                     End If
                                     sheetNames(itemName) = ""
@@ -624,6 +625,7 @@ Namespace EXCEL必备工具箱
                                 AddinGlobals.ExcelApp.ScreenUpdating = True
                                 AddinGlobals.ExcelApp.DisplayAlerts = True
                                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                                AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
                                 Return
                             End If
                         End If
