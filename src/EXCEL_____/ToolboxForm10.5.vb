@@ -28,9 +28,11 @@ Partial Public Class ToolboxForm10
             End If
 
             If isOpen = True Then
+                Dim newWb As Microsoft.Office.Interop.Excel.Workbook = Nothing
+                Dim wasOpen As Boolean = Validation.ExcelHelper.GetOpenWorkbookNames(True).Contains(saveAsStr)
                 Try
                     ' False stops Excel from updating external links while it opens the target.
-                    Dim newWb As Microsoft.Office.Interop.Excel.Workbook = ExcelExport.AddinGlobals.ExcelApp.Workbooks.Open(saveAsStr, False)
+                    newWb = ExcelExport.AddinGlobals.ExcelApp.Workbooks.Open(saveAsStr, False)
                     targetSheet = newWb.Sheets(1)
                     Dim sourceSheet As Microsoft.Office.Interop.Excel.Worksheet = oldWb.Sheets(1)
                     Dim lastRow As Integer = Validation.ExcelHelper.GetLastRow(targetSheet, 0)
@@ -43,6 +45,12 @@ Partial Public Class ToolboxForm10
                     newWb.Close(True)
                 Catch ex As Exception
                     ExcelExport.AddinGlobals.ReportError()
+                    If newWb IsNot Nothing AndAlso Not wasOpen Then
+                        Try
+                            newWb.Close(False)
+                        Catch
+                        End Try
+                    End If
                 End Try
             Else
                 ' If fSeparator matches none of these strings, nothing is written, but oldWb is
