@@ -388,6 +388,7 @@ Namespace EXCEL必备工具箱
                         If newBook IsNot Nothing Then newBook.Close(False)
                     End If
                     If StateFlag Then
+                        If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                         ActivateWorkbook(wb)
                         KS_JD.Text = ""
                         AddinGlobals.ExcelApp.ScreenUpdating = True
@@ -422,6 +423,11 @@ Namespace EXCEL必备工具箱
                         ElseIf fileFormat = ResourceStrings.StringTable.GetString(617522) Then
                             fileName = folder & fileName & ResourceStrings.StringTable.GetString(424494)
                         End If
+                        If useNameRule Then
+                            ' The naming rule is applied before the existence checks, so those
+                            ' checks see the name that is saved.
+                            fileName = SetFileName(fileName, sheet.Name, bookName, doneCount, groupKey, "")
+                        End If
                     End If
 
                     outSheet = targetSheet
@@ -434,7 +440,7 @@ Namespace EXCEL必备工具箱
                         If skipTitleIfExists Then
                             ' When appending to a file that already exists, title and bottom rows
                             ' are left out so they are not repeated. The check uses the
-                            ' key-derived name built above.
+                            ' file name built above.
                             If File.Exists(fileName) Then
                                 titleRows = 0
                                 bottomRows = 0
@@ -525,6 +531,7 @@ Namespace EXCEL必备工具箱
                         sheetName = Replace(sheetName, CStr(GetLocalizedText(21486)), "")
                         sheetName = sheetName.Replace(ResourceStrings.StringTable.GetString(52428), CStr(GetLocalizedText(7862)))
                         sheetName = sheetName.Replace(CStr(GetLocalizedText(52434)), CStr(GetLocalizedText(7412)))
+                        sheetName = Strings.Left(sheetName, 31)
                         If Validation.ExcelHelper.SheetExists(wb, sheetName) Then
                             suffix = 0
                             ' Excel sheet names are limited to 31 characters, so the name is cut
@@ -537,7 +544,7 @@ Namespace EXCEL必备工具箱
                                 sheetName = sheetName & CStr(suffix)
                             Loop
                         End If
-                        targetSheet.Name = sheetName
+                        If sheetName <> "" Then targetSheet.Name = sheetName
                     Else
                         If Not appendMode Then
                             ' The overwrite question is asked at most once per run. Yes covers
@@ -548,6 +555,7 @@ Namespace EXCEL必备工具箱
                                     overwriteAsked = True
                                     If MsgBox(CStr(GetLocalizedText(619564)) & fileName & CStr(GetLocalizedText(619574)), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) <> MsgBoxResult.Yes Then
                                         AddinGlobals.ExcelApp.CutCopyMode = False
+                                        If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                                         AddinGlobals.ExcelApp.ScreenUpdating = True
                                         AddinGlobals.ExcelApp.DisplayAlerts = True
                                         KS_JD.Text = ""
@@ -556,11 +564,6 @@ Namespace EXCEL必备工具箱
                                     End If
                                 End If
                             End If
-                        End If
-                        If useNameRule Then
-                            ' The naming rule is applied after the existence checks, so those
-                            ' checks saw the key-derived name.
-                            fileName = SetFileName(fileName, sheet.Name, bookName, doneCount, groupKey, "")
                         End If
                         ExportWorkbook(newBook, fileFormat, fileName, appendMode)
                     End If
