@@ -65,12 +65,12 @@ Partial Public Class ToolboxForm10
             sString = sString.Replace("", "")
             sString = sString.Replace("", "")
 
-            sString = sString & sExt
             ' The cap counts the extension but not the folder: a 252-character name plus ".xlsx"
-            ' (257) becomes 255, ending in ".xl".
-            If Len(sString) > 255 Then
-                sString = Strings.Left(sString, 255)
+            ' is cut to 250 characters before ".xlsx" is added, so the extension stays whole.
+            If Len(sString) + Len(sExt) > 255 Then
+                sString = Strings.Left(sString, 255 - Len(sExt))
             End If
+            sString = sString & sExt
             Return sFolder & sString
         Catch ex As Exception
             AddinGlobals.ReportError()
