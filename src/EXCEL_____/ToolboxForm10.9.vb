@@ -193,9 +193,13 @@ Namespace EXCEL必备工具箱
                         ' DoEvents lets the form handle a stop request. When StateFlag is set, the
                         ' loop returns before building another page.
                         If StateFlag Then
+                            ApplyDyVisibility(False)
+                            AddinGlobals.ExcelApp.ActiveWindow.View = originalView
                             AddinGlobals.ExcelApp.ScreenUpdating = True
                             AddinGlobals.ExcelApp.DisplayAlerts = True
                             AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                            AddinGlobals.ExcelApp.Calculation = Excel.XlCalculation.xlCalculationAutomatic
+                            If separateFiles Then Me.TopMost = False
                             Return
                         End If
                         If Not AddinGlobals.IsDocked Then
@@ -294,14 +298,14 @@ Namespace EXCEL必备工具箱
                         If separateFiles Then
                             If DY_FZQT.Checked Then
                                 For otherIndex = 1 To sourceBook.Sheets.Count
-                                    If CallByName(sourceBook.Sheets(otherIndex), GetLocalizedText(43576), CallType.Get) = sourceSheet.Name Then
+                                    If CallByName(sourceBook.Sheets(otherIndex), GetLocalizedText(43576), CallType.Get) <> sourceSheet.Name Then
                                         NewLateBinding.LateCall(sourceBook.Sheets(otherIndex), Nothing, StringResources.StringResources.GetString(13302), New Object() {newBook.Sheets(newBook.Sheets.Count)}, New String() {StringResources.StringResources.GetString(110776)}, Nothing, Nothing, True)
                                     End If
                                 Next
                             End If
-                            ' The folder text is joined as typed, so it has to end with a path
-                            ' separator for the file to land inside that folder.
-                            filePath = DY_SaveMLtext.Text & Validation.ExcelHelper.SanitizeFileName(newSheet.Name & CStr(GetLocalizedText(16858)) & LCase(extension), "")
+                            ' The folder text is joined with Path.Combine, which adds a path
+                            ' separator when one is missing, so the file lands inside that folder.
+                            filePath = Path.Combine(DY_SaveMLtext.Text, Validation.ExcelHelper.SanitizeFileName(newSheet.Name & CStr(GetLocalizedText(16858)) & LCase(extension), ""))
                             doSave = True
                             ' TopMost is dropped so the overwrite question is not hidden behind
                             ' this form. Confirming deletes the old file first so SaveAs does not
