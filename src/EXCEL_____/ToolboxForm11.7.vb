@@ -123,6 +123,8 @@ Partial Class ToolboxForm11
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.RestoreExcelState()
+            SetBusy(False)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
         End Try
     End Sub
 End Class
