@@ -515,6 +515,7 @@ Partial Class ToolboxForm12
         'DL_MLLS
         '
         Me.DL_MLLS.Location = New System.Drawing.Point(85, 18)
+        Me.DL_MLLS.Maximum = New Decimal(New Integer() {1000000, 0, 0, 0})
         Me.DL_MLLS.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.DL_MLLS.Name = "DL_MLLS"
         Me.DL_MLLS.Size = New System.Drawing.Size(52, 21)
