@@ -70,8 +70,7 @@ Namespace EXCEL必备工具箱
                     If InStr(ResourceStrings.StringTable.GetString(630898), TypeName(cell.Value)) > 0 Then
                         If mode = 1 Then
                             taxableIncome = CDec(cell.Value - deduction)
-                            ' Zero or negative taxable income writes nothing, so the next column
-                            ' keeps its old value.
+                            ' Zero or negative taxable income writes zero tax to the next column.
                             If taxableIncome > 0 Then
                                 income = taxableIncome
                                 ' Rate times income minus the quick deduction matches
@@ -100,6 +99,8 @@ Namespace EXCEL必备工具箱
                                     quickDeduction = 181920
                                 End If
                                 cell.Offset(0, 1).Value = app.WorksheetFunction.Round(CDbl(taxableIncome * rate - quickDeduction), 2)
+                            Else
+                                cell.Offset(0, 1).Value = 0
                             End If
                         End If
 
