@@ -216,6 +216,7 @@ Public Class ToolboxForm16
             If Not AddinGlobals.IsInitialized Then Me.Close()
             ExcelSheetExporter.RegisterUndo(ResourceStrings.StringTable.GetString(10308))
         Catch ex As Exception
+            Disenable(False)
             AddinGlobals.ReportError()
         End Try
     End Sub
