@@ -77,11 +77,11 @@ Namespace EXCEL必备工具箱
                 ' when the sheet has no other shapes.
                 If ExcelExport.AddinGlobals.IsDocked Then
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                    CallByName(sheet.Shapes(0), CStr(GetResourceString(49534)), CallType.Let, sheet.Range(GetResourceString(17872)).Top)
-                    CallByName(sheet.Shapes(1), CStr(GetResourceString(49544)), CallType.Let, sheet.Range(ResourceStrings.StringTable.GetString(17968)).Height)
-                    CallByName(sheet.Shapes(1), ResourceStrings.StringTable.GetString(49534), CallType.Let, sheet.Range(GetResourceString(17968)).Top)
-                    CallByName(sheet.Shapes(2), CStr(GetResourceString(49544)), CallType.Let, sheet.Range(ResourceStrings.StringTable.GetString(18064)).Height)
-                    CallByName(sheet.Shapes(2), CStr(GetResourceString(49534)), CallType.Let, sheet.Range(GetResourceString(18064)).Top)
+                    CallByName(sheet.Shapes(1), CStr(GetResourceString(49534)), CallType.Let, sheet.Range(GetResourceString(17872)).Top)
+                    CallByName(sheet.Shapes(2), CStr(GetResourceString(49544)), CallType.Let, sheet.Range(ResourceStrings.StringTable.GetString(17968)).Height)
+                    CallByName(sheet.Shapes(2), ResourceStrings.StringTable.GetString(49534), CallType.Let, sheet.Range(GetResourceString(17968)).Top)
+                    CallByName(sheet.Shapes(3), CStr(GetResourceString(49544)), CallType.Let, sheet.Range(ResourceStrings.StringTable.GetString(18064)).Height)
+                    CallByName(sheet.Shapes(3), CStr(GetResourceString(49534)), CallType.Let, sheet.Range(GetResourceString(18064)).Top)
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
                 End If
                 mainSheet = Nothing
@@ -98,7 +98,7 @@ Namespace EXCEL必备工具箱
                 CallByName(listSheet.Cells(3, 2), ResourceStrings.StringTable.GetString(21678), CallType.Let, GetResourceString(49824))
                 CallByName(listSheet.Cells(1, 4), CStr(GetResourceString(21678)), CallType.Let, GetResourceString(49840))
                 CallByName(listSheet.Cells(2, 3), CStr(GetResourceString(21678)), CallType.Let, GetResourceString(49362))
-                CallByName(listSheet.Cells(3, 3), CStr(GetResourceString(21678)), CallType.Let, GetResourceString(49354))
+                CallByName(listSheet.Cells(3, 3), CStr(GetResourceString(21678)), CallType.Let, GetResourceString(49370))
                 listSheet.Range(ResourceStrings.StringTable.GetString(18152)).Value = ResourceStrings.StringTable.GetString(45160)
                 listSheet.Range(ResourceStrings.StringTable.GetString(18240)).Value = GetResourceString(49854)
                 CallByName(listSheet.Rows(ResourceStrings.StringTable.GetString(49990)), CStr(GetResourceString(12486)), CallType.Let, 165)
