@@ -210,6 +210,8 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormState)
                 ExcelExport.AddinGlobals.ExcelApp.CutCopyMode = False
+                SetControlsEnabled(False)
+                DT_TS.Text = ""
                 RunBootstrap()
             End Try
         End Sub
