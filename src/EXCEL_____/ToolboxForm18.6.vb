@@ -204,8 +204,9 @@ Partial Public Class ToolboxForm18
             If Not AddinGlobals.IsInitialized Then Me.Activate()
             MsgBox(String.Format(CStr(GetResourceString(50942)), d), vbInformation, ResourceStrings.StringTable.GetString(380))
         Catch ex As Exception
-            ' On any error the form is disabled and screen updating is restored.
-            Me.Enabled = False
+            ' On any error the form is re-enabled and screen updating is restored.
+            Me.Enabled = True
+            SetAllControlsEnabled(False)
 
             AddinGlobals.ExcelApp.CutCopyMode = False
             AddinGlobals.RestoreScreenUpdating()
