@@ -9,7 +9,7 @@ Partial Public Class ToolboxForm18
     Friend WithEvents YC_TS As Label
     Friend WithEvents YC_Button4 As Button
 
-    Dim _isLoading As Object
+    Dim _isLoading As Object = True
     Dim _isShuttingDown As Boolean
 
     Private Sub ShowStartupMessage(sender As Object, e As EventArgs)
