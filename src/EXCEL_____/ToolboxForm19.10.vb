@@ -65,7 +65,7 @@ Partial Public Class ToolboxForm19
                 Next
             End If
             If GetFormatOptionThree(Me).Checked Then
-                For Each r In x.ActiveWorkbook.Sheets
+                For Each r In x.ActiveWorkbook.Worksheets
                     For Each rg In r.UsedRange
                         字符统计(rg, l, c, n, k)
                     Next
