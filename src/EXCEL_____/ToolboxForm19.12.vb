@@ -52,9 +52,9 @@ Namespace EXCEL必备工具箱
                     Exit Sub
                 End If
 
-                ' Only 1 to 21 is accepted. Anything outside that range returns to the form with
+                ' Only 0 to 22 is accepted. Anything outside that range returns to the form with
                 ' nothing changed.
-                If input > 0 And input < 22 Then
+                If input >= 0 And input <= 22 Then
                     shapeType = CInt(input)
                 Else
                     Me.Show()
@@ -65,6 +65,7 @@ Namespace EXCEL必备工具箱
 
                 If GetFormatOptionOne(Me).Checked Then
                     If TypeName(app.Selection) <> ResourceStrings.StringTable.GetString(8906) Then
+                        Me.Show()
                         Exit Sub
                     End If
 
