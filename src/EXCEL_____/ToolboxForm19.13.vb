@@ -82,7 +82,7 @@ Partial Public Class ToolboxForm19
             ' InStrRev gives the 1-based position of the last "#", or 0 when there is none; only
             ' the first hyperlink of the range is read.
             IC = InStrRev(H, "#")
-            If IC > 0 Then R.Hyperlinks(1).Address = Strings.Left(H, Len(H) - IC)
+            If IC > 0 Then R.Hyperlinks(1).Address = Strings.Left(H, IC - 1)
         End If
     End Sub
 
