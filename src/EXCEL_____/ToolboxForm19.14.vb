@@ -105,7 +105,7 @@ Namespace EXCEL必备工具箱
                 If WorkbookScopeOption.Checked Then
                     ' The whole workbook is backed up once, before any sheet is touched.
                     SheetExport.ExcelSheetExporter.BackupWorkbook(app.ActiveWorkbook, 1)
-                    For Each mySheet In app.ActiveWorkbook.Sheets
+                    For Each mySheet In app.ActiveWorkbook.Worksheets
                         For i = 1 To mySheet.Hyperlinks.Count
                             If mySheet.Hyperlinks(i).Type = 0 Then
                                 hlRange = mySheet.Hyperlinks(i).Range
@@ -137,6 +137,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ExcelExport.AddinGlobals.ExcelApp.Calculation = calcMode
+                MsgBox(ex.Message, MsgBoxStyle.Critical, GetResourceString(380))
                 ReleaseResources()
             End Try
         End Sub
