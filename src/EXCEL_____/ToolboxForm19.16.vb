@@ -78,7 +78,7 @@ Partial Public Class ToolboxForm19
                 SheetExport.ExcelSheetExporter.PrepareWorkbook(app.ActiveWorkbook, 1)
                 ' This loop reuses the sheet variable, so the active sheet is no longer held in it
                 ' afterwards.
-                For Each sheet In app.ActiveWorkbook.Sheets
+                For Each sheet In app.ActiveWorkbook.Worksheets
                     targetRange = sheet.UsedRange
                     If targetRange IsNot Nothing Then
                         For Each cell In targetRange
