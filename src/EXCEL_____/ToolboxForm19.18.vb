@@ -155,14 +155,14 @@ Namespace EXCEL必备工具箱
                             If ch = ResourceStrings.StringTable.GetString(10498) Then
                                 ' Pending digits join the running total before the multiply, and
                                 ' the product becomes the base that later large units add to.
-                                value = (value + CDbl(digits)) * CDbl(part)
+                                value = (value + If(digits = "", 0, CDbl(digits))) * CDbl(part)
                                 lastLarge = value
                             Else
                                 ' Only the last 8 characters of the running total are kept. This
                                 ' scales just the amount counted since the previous large unit,
                                 ' without what lastLarge already holds. For example, "123456789"
                                 ' becomes 23456789.
-                                portion = CDbl(Strings.Right(CStr(value + CDbl(digits)), 8))
+                                portion = CDbl(Strings.Right(CStr(value + If(digits = "", 0, CDbl(digits))), 8))
                                 value = lastLarge + portion * CDbl(part)
                             End If
                         Else
@@ -183,8 +183,9 @@ Namespace EXCEL必备工具箱
                     End If
                 Next
             Catch ex As Exception
-                ' On an error the value summed up to that point is returned.
+                ' On an error the run is returned as it was given.
                 ReleaseResources()
+                Return text
             End Try
             Return CStr(value)
         End Function
