@@ -27,8 +27,8 @@ Partial Public Class ToolboxForm19
 			workbook.Windows(1).DisplayFormulas = False
 			target = Nothing
 			total = 0
-			' A protected active sheet stops every scope, workbook scope included.
-			If sheet.ProtectContents Then
+			' A protected active sheet stops the selection and sheet scopes; workbook scope skips it.
+			If sheet.ProtectContents AndAlso Not Me.WorkbookScopeOption.Checked Then
 				MsgBox("", MsgBoxStyle.Information, "")
 				Exit Sub
 			End If
