@@ -97,8 +97,9 @@ Partial Public Class ToolboxForm19
             End If
         Catch ex As Exception
             ReleaseResources()
+            Throw
         End Try
-        ' Reached for text shorter than two characters and after an exception.
+        ' Reached for text shorter than two characters.
         Return 0
     End Function
 
