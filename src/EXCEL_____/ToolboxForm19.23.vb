@@ -120,6 +120,7 @@ Partial Public Class ToolboxForm19
             MsgBox("此文件已删除公式" & myCount, MsgBoxStyle.Information, Title:=DTStitle)
         Catch ex As Exception
             ReleaseResources()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Title:=DTStitle)
         End Try
     End Sub
 End Class
