@@ -22,6 +22,7 @@ Namespace EXCEL必备工具箱
             Dim wb As Excel.Workbook
             Dim tokenStart As Integer
             Dim sheetName As String
+            Dim cutText As String = ""
             Dim inString As Boolean, isRef As Boolean
             Dim nextChar As String
             Dim count As Long = 0
@@ -110,6 +111,7 @@ Namespace EXCEL必备工具箱
                                     ' The name and three separator characters were already
                                     ' appended, so they are cut off again. The value then replaces
                                     ' the whole sheet-qualified reference.
+                                    cutText = Strings.Right(newFormula, Len(sheetName) + 3)
                                     newFormula = Strings.Left(newFormula, Len(newFormula) - Len(sheetName) - 3)
                                 Else
                                     sepIdx = 0
@@ -128,6 +130,7 @@ Namespace EXCEL必备工具箱
                                         sheetName = Mid(x, nameStart + 1, nameEnd - nameStart - 1)
                                     End If
                                     ' This removes the copied name and the one separator after it.
+                                    cutText = Strings.Right(newFormula, Len(sheetName) + 1)
                                     newFormula = Strings.Left(newFormula, Len(newFormula) - Len(sheetName) - 1)
                                 End If
                             End If
@@ -174,6 +177,8 @@ Namespace EXCEL必备工具箱
                                                     newFormula = newFormula & quote & CStr(cellValue) & quote
                                                     changed = True
                                                 End If
+                                            Else
+                                                newFormula = newFormula & cutText & refText
                                             End If
                                         End If
                                     Catch ex As Exception
