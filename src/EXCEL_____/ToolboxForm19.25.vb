@@ -64,9 +64,10 @@ Namespace EXCEL必备工具箱
                     End If
                 Next
             Catch ex As Exception
-                ' Any failure ends the loop. Cells already rewritten stay rewritten, and the count
-                ' reflects only those reached.
+                ' Any failure ends the loop and is passed on to the caller. Cells already rewritten
+                ' stay rewritten.
                 ExcelExport.AddinGlobals.ReleaseResources()
+                Throw
             End Try
             Return count
         End Function
