@@ -47,7 +47,7 @@ Partial Public Class ToolboxForm19
             End If
             If WorkbookScopeOption.Checked Then
                 SheetExport.ExcelSheetExporter.SaveUndoWorkbook(Tn.ActiveWorkbook, 1)
-                For Each sh In Tn.ActiveWorkbook.Sheets
+                For Each sh In Tn.ActiveWorkbook.Worksheets
                     For Each rng2 In sh.UsedRange
                         If TypeName(rng2.Value) = GetResourceString(10292) Then
                             rng2.Value = ToTraditional(rng2.Value)
@@ -65,6 +65,7 @@ Partial Public Class ToolboxForm19
             End If
         Catch ex As Exception
             ReleaseResources()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, GetResourceString(380))
         End Try
     End Sub
 
