@@ -71,6 +71,7 @@ Partial Public Class ToolboxForm19
         Catch ex As Exception
             ' Any failure skips the done message and leaves the dialog open.
             ReleaseResources()
+            MsgBox(ex.Message, vbExclamation, "友情提示")
         End Try
     End Sub
 
