@@ -42,7 +42,7 @@ Namespace EXCEL必备工具箱
                     rowOffset = 0
                     colOffset = 0
                     ' The form is hidden while the modal dialog is up and is shown again or closed
-                    ' on every path except an exception.
+                    ' on every path.
                     Me.Hide()
                     Dim positionDialog As New PositionDialog
                     positionDialog.Instance(Me)
@@ -177,7 +177,7 @@ Namespace EXCEL必备工具箱
 
                     wbs = Nothing
                     SheetExport.ExcelSheetExporter.ShowStatus(CStr(GetResourceString(668854)))
-                    If justShowOne Then
+                    If Not justShowOne Then
                         MsgBox("不能批量引用仅占A1的区域！", MsgBoxStyle.Information, "错误提醒")
                     End If
                     ' A checked keep-open box shows the form again for another run; otherwise it
@@ -189,9 +189,10 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
             Catch ex As Exception
-                ' Any failure ends the run here without a message and without showing or closing
-                ' the form.
+                ' Any failure ends the run here with a message and shows the form again.
                 ReleaseResources()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "错误提醒")
+                Me.Show()
             End Try
         End Sub
     End Class
