@@ -48,6 +48,7 @@ Partial Public Class ToolboxForm19
                         ' yet.
                         If selRange Is Nothing Then
                             MsgBox(ResourceStrings.StringTable.GetString(72790), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                            Me.Show()
                             Exit Sub
                         End If
                         ' The backup is taken before the fill writes to the range.
@@ -77,6 +78,7 @@ Partial Public Class ToolboxForm19
                         selRange = Validation.ExcelHelper.GetSelectedRange(True)
                         If selRange Is Nothing Then
                             MsgBox(ResourceStrings.StringTable.GetString(72790), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                            Me.Show()
                             Exit Sub
                         End If
                         SheetExport.ExcelSheetExporter.BackupRange(selRange, 0)
