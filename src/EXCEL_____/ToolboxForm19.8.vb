@@ -63,7 +63,7 @@ Partial Public Class ToolboxForm19
                         A = D.Cells(H, K)
                         If A.Row > 1 Then
                             If GetRangeRow(A) = CallByName(D.Cells(1), CStr(GetResourceString(17012)), CallType.Get) Then
-                                If A.Formula = "" And A.Offset(-1, 0).Formula = "" Then
+                                If A.Formula <> "" And A.Offset(-1, 0).Formula = "" Then
                                     Dim C As Object = A.Value
                                     If C IsNot Nothing AndAlso Not CheckValueEmpty(C) Then
                                         Dim S As Range = A.Offset(-1, 0)
