@@ -228,7 +228,7 @@ Namespace EXCEL必备工具箱
                 Else
                     ExcelHelper.SelectFiles(RadioFold.Checked, SecondaryCheck.Checked, True, "", GetResourceString(28018), ResourceStrings.StringTable.GetString(24354))
                     ' A cached value of False here ends the run without a message.
-                    If CStr(AddinGlobals.SelectionCache) = ResourceStrings.StringTable.GetString(39952) Then
+                    If TypeName(AddinGlobals.SelectionCache) = ResourceStrings.StringTable.GetString(39952) Then
                         If AddinGlobals.SelectionCache = False Then
                             Me.Activate()
                             Exit Sub
@@ -339,8 +339,9 @@ Namespace EXCEL必备工具箱
                     Shell(ResourceStrings.StringTable.GetString(501800) & LogFile, AppWinStyle.NormalFocus, False, -1)
                 End If
             Catch ex As Exception
-                ' Any error restores the Excel state without showing a message.
+                ' Any error restores the Excel state and shows the error message.
                 AddinGlobals.RestoreExcelState()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, GetResourceString(380))
             End Try
         End Sub
     End Class
