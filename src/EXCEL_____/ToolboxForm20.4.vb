@@ -225,7 +225,7 @@ Namespace EXCEL必备工具箱
                                         ' case-insensitive while the original casing of the
                                         ' unmatched text is kept.
                                         j = InStr(UCase(Rest), UCase(FindText), CompareMethod.Binary)
-                                        If j = 0 Then
+                                        If j = 0 Or FindText = "" Then
                                             NameText = Rest
                                         Else
                                             ' Each pass replaces the leftmost match and continues
@@ -301,12 +301,18 @@ Namespace EXCEL必备工具箱
                                 Selected(i) = False
                             Else
                                 ' Only the first clash per sheet is reported. The other sheet j is
-                                ' dropped, and sheet i keeps its new name.
+                                ' dropped, and sheet i keeps its new name, unless j would still
+                                ' clash with its old name; then sheet i is dropped instead.
                                 For j = 1 To SheetCount
                                     If j <> i Then
-                                        If NewNames(j) = NameText Then
-                                            改名 = 改名 & CStr(GetResourceString(13256)) & CStr(j) & ResourceStrings.StringTable.GetString(605384) & OldNames(j) & ResourceStrings.StringTable.GetString(605412) & NewNames(j) & CStr(GetResourceString(605430)) & CStr(i) & CStr(GetResourceString(605440)) & NewNames(i) & CStr(GetResourceString(605468))
-                                            Selected(j) = False
+                                        Dim OtherName As String = If(Selected(j), NewNames(j), OldNames(j))
+                                        If StrComp(OtherName, NameText, CompareMethod.Text) = 0 Then
+                                            改名 = 改名 & CStr(GetResourceString(13256)) & CStr(j) & ResourceStrings.StringTable.GetString(605384) & OldNames(j) & ResourceStrings.StringTable.GetString(605412) & OtherName & CStr(GetResourceString(605430)) & CStr(i) & CStr(GetResourceString(605440)) & NewNames(i) & CStr(GetResourceString(605468))
+                                            If Selected(j) AndAlso StrComp(OldNames(j), NameText, CompareMethod.Text) <> 0 Then
+                                                Selected(j) = False
+                                            Else
+                                                Selected(i) = False
+                                            End If
                                             Exit For
                                         End If
                                     End If
