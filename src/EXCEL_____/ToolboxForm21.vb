@@ -17,6 +17,7 @@ Namespace EXCEL必备工具箱
             Dim lastRow As Integer
             Dim lastCol As Integer
             Dim deleted As Boolean
+            Dim fileDeleted As Boolean
             Dim sheetName As String
             Dim ws As Excel.Worksheet
             Dim app As Excel.Application
@@ -323,6 +324,7 @@ Namespace EXCEL必备工具箱
                                 Continue For
                             End Try
                         End If
+                        fileDeleted = False
                         For Each ws In wb.Worksheets
                             deleteRange = Nothing
                             ' An empty sheetName means every sheet is processed. When FoldR1 was
@@ -364,15 +366,16 @@ Namespace EXCEL必备工具箱
                                 If deleteRange IsNot Nothing Then
                                     deleteRange.Delete()
                                     deleted = True
+                                    fileDeleted = True
                                 End If
                             End If
                         Next
                         If Not openFullNames.Contains(wb.FullName) Then
-                            ' deleted is never reset between files, so once any file has had
-                            ' something removed, every later workbook opened here is saved on
-                            ' close as well. Workbooks that were already open stay open and are
-                            ' not saved.
-                            wb.Close(deleted)
+                            ' fileDeleted is reset for each file, so a workbook opened here is
+                            ' saved on close only when something was removed from it. Workbooks
+                            ' that were already open stay open and are not saved.
+                            wb.Close(fileDeleted)
+                            wb = Nothing
                         End If
                     Next
                 End If
@@ -404,6 +407,11 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ExcelExport.AddinGlobals.ReportError()
+                ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                SetControlsEnabled(False)
+                If wb IsNot Nothing AndAlso openFullNames IsNot Nothing AndAlso Not openFullNames.Contains(wb.FullName) Then
+                    wb.Close(False)
+                End If
             End Try
         End Sub
     End Class
