@@ -80,6 +80,7 @@ Partial Public Class ToolboxForm22
         Dim r As Integer
         Dim K As Integer
         Dim x As Integer
+        Dim isFull As Boolean
         Dim driveList As List(Of String)
         Dim strCell As String
         Try
@@ -98,13 +99,14 @@ Partial Public Class ToolboxForm22
                 If CheckBox1.Checked Then
                     ' Only visible cells are kept when the box is checked. SpecialCells can reach
                     ' beyond the selection, so the result is intersected with the selection again.
-                    ' If SpecialCells throws, the empty Catch leaves Rng as the whole selection.
+                    ' If SpecialCells throws, Rng is cleared so that no cell is processed.
                     Rng = Rng.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
                     If Rng IsNot Nothing Then
                         Rng = AddinGlobals.ExcelApp.Intersect(Rng, CType(AddinGlobals.ExcelApp.Selection, Excel.Range))
                     End If
                 End If
             Catch ex As Exception
+                Rng = Nothing
             End Try
 
             If Rng IsNot Nothing Then
@@ -171,7 +173,7 @@ Partial Public Class ToolboxForm22
                     strName = Replace(strName, ">", "_")
                     strName = Replace(strName, "|", "_")
                     strFullName = Mid(strCell, 1, 3) & strName
-                    K = K + 1
+                    isFull = True
                 Else
                     '相对路径
                     strCell = Replace(strCell, "/", "_")
@@ -184,6 +186,7 @@ Partial Public Class ToolboxForm22
                     strCell = Replace(strCell, "|", "_")
                     strFullName = strPath & strCell
                     x = x + 1
+                    isFull = False
                 End If
 
                 ' Folders that already exist are skipped and not counted. A failed create is
@@ -192,6 +195,7 @@ Partial Public Class ToolboxForm22
                     Try
                         My.Computer.FileSystem.CreateDirectory(strFullName)
                         r = r + 1
+                        If isFull Then K = K + 1
                     Catch ex As Exception
                     End Try
                 End If
@@ -208,7 +212,7 @@ Partial Public Class ToolboxForm22
             End If
 
             ' The base folder opens only when the number of created folders exceeds the number of
-            ' full-path cells. For example, 3 created with 1 full path opens it.
+            ' full-path folders created. For example, 3 created with 1 full path opens it.
             If r - K > 0 Then
                 Process.Start(strPath)
             End If
