@@ -148,6 +148,7 @@ Namespace EXCEL必备工具箱
                         End If
                         format = CType(ConvertImage(img), System.Drawing.Imaging.ImageFormat)
                         If format Is Nothing Then
+                            img.Dispose()
                             Continue For
                         End If
 
