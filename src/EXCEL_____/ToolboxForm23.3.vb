@@ -90,20 +90,20 @@ Partial Public Class ToolboxForm23
             Exit Sub
         End If
         SecondaryRadio.Checked = True
-        ' When this option is on, the height box is emptied and made editable. When it is off, the
-        ' box is disabled.
+        ' When this option is on, the height box is emptied and disabled. When it is off, the
+        ' box is editable.
         If GetBlackCheck(Me).Checked Then
             ProcessPair(StringResources.StringResources.GetString(220736), "")
             TZ_txtHeight.Text = ""
-            TZ_txtHeight.Enabled = True
+            TZ_txtHeight.Enabled = False
             ' Set the background color together with Enabled so the box looks editable only when
             ' it can be edited.
-            TZ_txtHeight.BackColor = SystemColors.Window
+            TZ_txtHeight.BackColor = SystemColors.Control
         Else
             ExcelExport.AddinGlobals.SaveSetting(StringResources.StringResources.GetString(220736), CStr(GetText(2462)))
-            GetHeightBox(Me).Enabled = False
-            ' The grey control color shows that the box is disabled.
-            GetHeightBox(Me).BackColor = SystemColors.Control
+            GetHeightBox(Me).Enabled = True
+            ' The window color shows that the box is enabled.
+            GetHeightBox(Me).BackColor = SystemColors.Window
         End If
     End Sub
 
