@@ -100,6 +100,7 @@ Partial Public Class ToolboxForm23
                 End If
 
                 已修改 = False
+                Dim 原格式 As System.Drawing.Imaging.ImageFormat = 图片.RawFormat
                 Select Case 操作
                     Case 1
                         图片.RotateFlip(RotateFlipType.Rotate90FlipNone)
@@ -139,14 +140,19 @@ Partial Public Class ToolboxForm23
                             End Select
                             ' Orientation 1 or any value outside 2–8 leaves the picture unchanged
                             ' and unsaved.
-                            If 方向 >= 2 AndAlso 方向 <= 8 Then 已修改 = True
+                            If 方向 >= 2 AndAlso 方向 <= 8 Then
+                                Dim 方向项 As System.Drawing.Imaging.PropertyItem = 图片.GetPropertyItem(274)
+                                方向项.Value(0) = 1
+                                图片.SetPropertyItem(方向项)
+                                已修改 = True
+                            End If
                         Catch ex As Exception
                         End Try
                 End Select
 
                 If 已修改 Then
                     计数 += 1
-                    图片.Save(文件名)
+                    图片.Save(文件名, 原格式)
                 End If
                 图片.Dispose()
                 图片 = Nothing
