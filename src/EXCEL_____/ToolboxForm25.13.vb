@@ -365,7 +365,7 @@ Namespace EXCEL必备工具箱
 
                     If (startType2 = CStr(GetLookupItem(150688)) AndAlso itemIndex > UBound(kind1Starts)) OrElse
                        (startType2 = ResourceStrings.StringTable.GetString(441468) AndAlso itemIndex > UBound(kind2Starts)) OrElse
-                       (startType2 = ResourceStrings.StringTable.GetString(447290) AndAlso itemIndex > UBound(numberStarts)) Then
+                       (startType2 = ResourceStrings.StringTable.GetString(51948) AndAlso itemIndex > UBound(numberStarts)) Then
                         If GetLbHq(Me).Checked Then
                             result = ""
                         Else
