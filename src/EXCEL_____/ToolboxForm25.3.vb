@@ -113,8 +113,8 @@ Partial Public Class ToolboxForm25
     End Function
 
     ''' <summary>
-    ''' Errors in the tab action are swallowed, and the form still closes if chk_closeForm is
-    ''' checked.
+    ''' Errors that escape the tab action are shown in a message, and the form then stays open
+    ''' even if chk_closeForm is checked. The tab routines catch their own errors.
     ''' </summary>
     Private Sub ApplyColorScheme(sender As Object, e As EventArgs)
         Try
@@ -135,6 +135,8 @@ Partial Public Class ToolboxForm25
                     字体颜色()
             End Select
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
         End Try
 
         Try
