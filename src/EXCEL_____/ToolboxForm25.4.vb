@@ -132,6 +132,7 @@ Namespace EXCEL必备工具箱
                         If mode <> CStr(GetLookupItem(441360)) Then
                             cellText = 字符处理(cell, mode, keepEnds, sep, customText)
                         Else
+                            cellText = ""
                             cellValue = cell.Value
                             If cellValue IsNot Nothing Then
                                 If Not Validation.ExcelHelper.IsErrorValue(cellValue) Then
@@ -245,6 +246,7 @@ Namespace EXCEL必备工具箱
                 OpenFile(GetLookupItem(447538))
             Catch ex As Exception
                 ExcelExport.AddinGlobals.RestoreApplication()
+                MsgBox(ex.Message, vbCritical, GetLookupItem(380))
             End Try
         End Sub
 
