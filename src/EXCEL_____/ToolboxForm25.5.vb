@@ -13,6 +13,7 @@ Namespace EXCEL必备工具箱
             Dim r3 As Excel.Range
             Dim rng1, rng2 As Excel.Range
             Dim ts, ts1 As String
+            Dim backedUp As Boolean = False
             Try
                 '如无表数据，则退出
                 If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
@@ -43,6 +44,7 @@ Namespace EXCEL必备工具箱
                 ' The whole used range is saved before any write, so undo can restore cells both
                 ' inside and beside the selection.
                 ExcelSheetExporter.BackupRange(sht.UsedRange, 0)
+                backedUp = True
                 ts = ""
                 ts1 = ""
                 ' Cells already filled with results are held in rng1 and skipped, so a selection
@@ -78,7 +80,9 @@ Namespace EXCEL必备工具箱
                 ExcelSheetExporter.RegisterUndo("")
             Catch ex As Exception
                 ' Any error stops the loop, so cells after the failing one stay unchanged.
+                If backedUp Then ExcelSheetExporter.RegisterUndo("")
                 AddinGlobals.ResetApplication()
+                MsgBox(ex.Message, vbCritical, 提示标题)
             End Try
         End Sub
     End Class
