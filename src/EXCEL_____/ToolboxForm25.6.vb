@@ -12,6 +12,7 @@ Namespace EXCEL必备工具箱
             Dim result As String
             Dim doneRange As Excel.Range
             Dim targetCell As Excel.Range
+            Dim backedUp As Boolean = False
             Try
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
                     MsgBox("* 没有发现工作表，无法执行！", MsgBoxStyle.Information, "提示")
@@ -53,6 +54,7 @@ Namespace EXCEL必备工具箱
                 ' The backup is taken before any cell is written so the undo step can restore
                 ' every change. It covers all of UsedRange, not just the selection.
                 SheetExport.ExcelSheetExporter.BackupForUndo(ws.UsedRange, 0)
+                backedUp = True
                 cellText = ""
                 result = ""
                 For Each cell As Excel.Range In rng
@@ -86,7 +88,10 @@ Namespace EXCEL必备工具箱
                 Next
                 SheetExport.ExcelSheetExporter.RegisterUndo(GetLookupItem(447780))
             Catch ex As Exception
-                ' On any error the undo step is not registered, because RegisterUndo is skipped.
+                ' On an error after the backup, the undo step is still registered so partly
+                ' written cells can be restored.
+                If backedUp Then SheetExport.ExcelSheetExporter.RegisterUndo(GetLookupItem(447780))
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
                 ResetState()
             End Try
         End Sub
