@@ -157,7 +157,7 @@ Namespace EXCEL必备工具箱
                             tiaoshu += 1
                             ' Pieces are written starting one column to the right, so the source
                             ' cell itself keeps its text.
-                            t.Offset(0, 1).Resize(1, LieDY.Count).Value = values
+                            If colCount > 0 Then t.Offset(0, 1).Resize(1, colCount).Value = values
                         End If
                     End If
                 Next
