@@ -144,7 +144,7 @@ Namespace EXCEL必备工具箱
                                         rngx.Characters(M.Index + 1, M.Length).Font.ColorIndex = wz
                                     Next
                             End Select
-                            If tgr <> "" Then
+                            If tgr <> "" And yxhs = 1 Then
                                 ' An empty kzt also passes EndsWith, but then nothing is cut.
                                 If tgr.EndsWith(kzt) Then
                                     tgr = Strings.Left(tgr, Len(tgr) - Len(kzt))
@@ -202,7 +202,7 @@ Namespace EXCEL必备工具箱
                                         Next
                                     End If
                                 Else
-                                    rngx.Value = tgr
+                                    If yxhs = 1 Or rege.IsMatch(texts) Then rngx.Value = tgr
                                 End If
                             Else
                                 ' nn comes from the column-offset control. The target cell is
@@ -214,6 +214,7 @@ Namespace EXCEL必备工具箱
                                 Else
                                     sbfw = tqrg
                                 End If
+                                If yxhs = 1 And chcsl And ls.Count > 1 Then sbfw = AddinGlobals.ExcelApp.Union(sbfw, tqrg.Resize(1, ls.Count))
                                 If yxhs = 1 And chcsl Then
                                     tqrg.Value = Nothing
                                     If ls.Count > 0 Then
