@@ -90,10 +90,10 @@ Namespace EXCEL必备工具箱
                         Do
                             ' _entries must hold at least one one-character surname, or this retry
                             ' loop never ends.
-                            surname = _entries(randnum.Next(0, _entries.Count - 1))
+                            surname = _entries(randnum.Next(0, _entries.Count))
                         Loop While Len(surname) <> 1
                     Else
-                        surname = _entries(randnum.Next(0, _entries.Count - 1))
+                        surname = _entries(randnum.Next(0, _entries.Count))
                     End If
 
                     If isMale AndAlso isFemale Then
@@ -132,13 +132,13 @@ Namespace EXCEL必备工具箱
                         ' rejects a given character equal to a one-character surname.
                         middle = surname
                         Do While middle = surname
-                            middle = Mid(charPool, randnum.Next(1, hq), 1)
+                            middle = Mid(charPool, randnum.Next(1, hq + 1), 1)
                         Loop
                     Else
                         middle = CStr(IIf(Len(surname) = 1, padding, ""))
                     End If
 
-                    last = Mid(charPool, randnum.Next(1, hq), 1)
+                    last = Mid(charPool, randnum.Next(1, hq + 1), 1)
                     fullName = surname & middle & last
 
                     If randnum.Next(1, 3) = 1 Then
@@ -167,7 +167,7 @@ Namespace EXCEL必备工具箱
                         names = charPool.Split(","c)
                         ' Picks one entry from the comma-separated name list as the whole given
                         ' name; the generated middle character is dropped.
-                        last = names(randnum.Next(1, names.Length) - 1)
+                        last = names(randnum.Next(1, names.Length + 1) - 1)
                         fullName = surname & last
                     End If
 
@@ -203,6 +203,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ExcelExport.AddinGlobals.RestoreExcelState()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, LookupString(380))
             End Try
         End Sub
 
