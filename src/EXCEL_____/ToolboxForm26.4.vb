@@ -111,7 +111,7 @@ Partial Public Class ToolboxForm26
                 ' Whatever is left goes to one randomly picked cell so the values add up to the
                 ' total.
                 If rest <> 0 Then
-                    pick = rd.Next(0, cellCount - 1)
+                    pick = rd.Next(0, cellCount)
                     values(pick) += rest
                 End If
             End If
