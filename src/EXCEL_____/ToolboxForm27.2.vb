@@ -276,6 +276,11 @@ Namespace EXCEL必备工具箱
                                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                                 ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                                If Not openFullNames.Contains(srcBook.FullName) Then
+                                    srcBook.Close(False)
+                                End If
+                                SetControlsEnabled(False)
+                                progress.Close()
                                 Exit Sub
                             End If
 
@@ -383,6 +388,11 @@ Namespace EXCEL必备工具箱
                                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                                 ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                                If Not openFullNames.Contains(srcBook.FullName) Then
+                                    srcBook.Close(False)
+                                End If
+                                SetControlsEnabled(False)
+                                progress.Close()
                                 Exit Sub
                             End If
 
@@ -452,11 +462,23 @@ Namespace EXCEL必备工具箱
                 app = Nothing
 
             Catch ex As Exception
+                RefreshSheets()
                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                 ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                RefreshSheets()
+                If srcBook IsNot Nothing AndAlso openFullNames IsNot Nothing Then
+                    Try
+                        If Not openFullNames.Contains(srcBook.FullName) Then
+                            srcBook.Close(False)
+                        End If
+                    Catch
+                    End Try
+                End If
+                SetControlsEnabled(False)
+                If progress IsNot Nothing Then
+                    progress.Close()
+                End If
             End Try
         End Sub
 
