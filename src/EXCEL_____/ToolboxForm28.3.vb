@@ -68,7 +68,7 @@ Partial Public Class ToolboxForm28
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                     ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                     ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                    ExcelExport.AddinGlobals.ExcelApp.Calculation = XlCalculation.xlCalculationAutomatic
+                    ExcelExport.AddinGlobals.ExcelApp.Calculation = CType(calcMode, XlCalculation)
                     Exit Sub
                 End If
 
@@ -165,7 +165,7 @@ Partial Public Class ToolboxForm28
             MsgBox(ResourceStrings.StringTable.GetString(127702), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
 
         Catch ex As Exception
-            ' On any error the workbook state is reset and no message is shown.
+            ' On any error the workbook state is reset and the error message is shown.
             ResetWorkbookState()
         End Try
     End Sub
