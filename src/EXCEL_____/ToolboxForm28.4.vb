@@ -19,9 +19,8 @@ Partial Public Class ToolboxForm28
             If perc = CStr(LookupText(2222)) Then
                 Select Case _secondaryText
                     Case ResourceStrings.StringTable.GetString(29512)
-                        ' Math.Round on a Decimal rounds halves to even, so 2.5 at 0 places gives
-                        ' 2, not 3.
-                        result = Math.Round(num, _decimalPlaces)
+                        ' Halves round away from zero, so 2.5 at 0 places gives 3, not 2.
+                        result = Math.Round(num, _decimalPlaces, MidpointRounding.AwayFromZero)
 
                     Case ResourceStrings.StringTable.GetString(29502)
                         '对传入的数据进行四舍五入处理，按照指定的精度结果
@@ -52,7 +51,7 @@ Partial Public Class ToolboxForm28
                             Case ResourceStrings.StringTable.GetString(2244)
                                 ' Floor goes toward negative infinity, so -1.25 at 1 place gives
                                 ' -1.3.
-                                result = CDec(Math.Floor(num * Math.Pow(10, _decimalPlaces)) / Math.Pow(10, _decimalPlaces))
+                                result = CDec(Math.Floor(num * CDec(Math.Pow(10, _decimalPlaces))) / CDec(Math.Pow(10, _decimalPlaces)))
 
                             Case ResourceStrings.StringTable.GetString(2262)
                                 ' For example, 2.1 gives 3 and 2.05 gives 2.
