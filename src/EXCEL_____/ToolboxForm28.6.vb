@@ -75,7 +75,7 @@ Namespace EXCEL必备工具箱
                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                        ExcelExport.AddinGlobals.ExcelApp.Calculation = Excel.XlCalculation.xlCalculationAutomatic
+                        ExcelExport.AddinGlobals.ExcelApp.Calculation = CType(savedCalculation, Excel.XlCalculation)
                         Exit Sub
                     End If
                     cellValue = cell.Value
@@ -124,8 +124,8 @@ Namespace EXCEL必备工具箱
         End Sub
 
         ''' <summary>
-        ''' Any exception from the worksheet function is swallowed and 0 is returned, so that cell
-        ''' is then written as 0.
+        ''' Any exception from the worksheet function is passed on to the caller, so that cell
+        ''' is not written.
         ''' </summary>
         Private Function RoundToMultiple(value As Decimal, multiple As Decimal, roundDown As Boolean) As Decimal
             Dim result As Decimal
@@ -139,6 +139,7 @@ Namespace EXCEL必备工具箱
                 End If
                 app = Nothing
             Catch ex As Exception
+                Throw
             End Try
             Return result
         End Function
