@@ -81,7 +81,8 @@ Namespace EXCEL必备工具箱
 
                     ' Old properties with this 3-character prefix are removed first, so a shorter
                     ' new list leaves no stale entries behind.
-                    For Each prop In AddinGlobals.ExcelApp.ActiveWorkbook.CustomDocumentProperties
+                    For i = CInt(AddinGlobals.ExcelApp.ActiveWorkbook.CustomDocumentProperties.Count) To 1 Step -1
+                        prop = CType(AddinGlobals.ExcelApp.ActiveWorkbook.CustomDocumentProperties(i), DocumentProperty)
                         If Strings.Left(prop.Name, 3) = ResourceStrings.StringTable.GetString(49314) Then prop.Delete()
                     Next
 
