@@ -40,6 +40,7 @@ Public Class ToolboxForm31
             If SheetRadio.Checked = True Then
                 If shapeCount = 0 Then
                     MsgBox("工作表中未发现有印章", MsgBoxStyle.Information, "提示")
+                    Exit Sub
                 End If
             End If
             Dim isr As MSExcel.Range = Nothing
