@@ -86,13 +86,13 @@ Namespace EXCEL必备工具箱
                 If amountText.Contains(ResourceStrings.StringTable.GetString(12048)) Then
                     hasSeparator = False
                     ' A separator counts only with a character from the set on both sides. The
-                    ' scan stops at the first separator that fails, and the text is rejected if
-                    ' that was the first separator.
+                    ' scan stops at the first separator that fails, and the text is then rejected.
                     For i = 1 To Len(amountText)
                         If Mid(amountText, i, 1) = ResourceStrings.StringTable.GetString(12048) Then
                             If i > 1 AndAlso i < Len(amountText) AndAlso CStr(GetResourceString(64190)).Contains(Mid(amountText, i - 1, 1)) AndAlso CStr(GetResourceString(64190)).Contains(Mid(amountText, i + 1, 1)) Then
                                 hasSeparator = True
                             Else
+                                hasSeparator = False
                                 Exit For
                             End If
                         End If
@@ -186,11 +186,16 @@ Namespace EXCEL必备工具箱
                     integerText = amountText
                 End If
                 ' Without the split mark, a text holding either fraction mark is read as fraction
-                ' only, with an empty integer part.
+                ' only, with an integer part holding at most a leading sign.
                 If Not amountText.Contains(CStr(GetResourceString(10510))) Then
                     If amountText.Contains(CStr(GetResourceString(100968))) Or amountText.Contains(ResourceStrings.StringTable.GetString(10522)) Then
-                        integerText = ""
-                        fractionText = amountText
+                        If Mid(amountText, 1, 1) = ResourceStrings.StringTable.GetString(24518) OrElse Mid(amountText, 1, 1) = ResourceStrings.StringTable.GetString(100974) Then
+                            integerText = Mid(amountText, 1, 1)
+                            fractionText = Mid(amountText, 2)
+                        Else
+                            integerText = ""
+                            fractionText = amountText
+                        End If
                     End If
                 End If
 
