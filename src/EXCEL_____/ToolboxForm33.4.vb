@@ -38,10 +38,10 @@ Namespace EXCEL必备工具箱
                                 ' this saved value rather than on top of the running total.
                                 lastTotal = total
                             Else
-                                ' Only the first 8 characters of the running total's text are
-                                ' kept, so 123456789 becomes 12345678 before it is scaled and
-                                ' added to lastTotal.
-                                truncated = Val(Strings.Left(CStr(total + Val(digits)), 8))
+                                ' Only the first 8 characters of the text of the part of the
+                                ' running total above lastTotal are kept, so 123456789 becomes
+                                ' 12345678 before it is scaled and added to lastTotal.
+                                truncated = Val(Strings.Left(CStr(total - lastTotal + Val(digits)), 8))
                                 total = lastTotal + truncated * Val(unitValue)
                             End If
                         Else
