@@ -61,9 +61,8 @@ Partial Public Class ToolboxForm35
                     TextSetter.Bind(ZDY_Tseries, "", TextSetter.PasteButton)
                     Exit Sub
                 End If
-                ' The whole selection is stored as picked; the first-area and used-range results
-                ' above only decide whether it is accepted.
-                _dataRange = CType(selection, Excel.Range)
+                ' The checked first area, clipped to the used area, is stored.
+                _dataRange = rng
                 TextSetter.Bind(ZDY_Tseries, _dataRange.Address(False, False, Excel.XlReferenceStyle.xlA1), TextSetter.PasteButton)
             End If
         Catch ex As Exception
