@@ -81,7 +81,7 @@ Public Class ToolboxForm37
     End Try
   End Sub
 
-  Private Sub ToolboxForm37_Load(sender As System.Object, e As System.EventArgs)
+  Private Sub ToolboxForm37_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
     Try
       Me.Icon = ExcelExport.AddinGlobals.GetFormIcon(Me)
       Dim i As Integer
