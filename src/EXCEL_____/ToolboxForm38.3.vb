@@ -358,9 +358,11 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
             Catch ex As Exception
-                ' Any exception, including a failed copy or directory creation, ends the run here
-                ' with no message. Only the Excel application state is restored.
+                ' Any exception, including a failed copy or directory creation, ends the run here.
+                ' The Excel application state and the controls are restored and the error is shown.
                 ExcelExport.AddinGlobals.RestoreExcelState()
+                SetControlsEnabled(False)
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, LookupText(380))
             End Try
         End Sub
     End Class
