@@ -21,6 +21,7 @@ Partial Public Class ToolboxForm38
             FB.Description = ResourceStrings.StringTable.GetString(17206)
             ' Cancel leaves the text box and the saved start folder unchanged.
             If FB.ShowDialog() <> DialogResult.OK Then
+                FB.Dispose()
                 Exit Sub
             End If
             N = FB.SelectedPath
@@ -43,6 +44,7 @@ Partial Public Class ToolboxForm38
             FB.Description = ResourceStrings.StringTable.GetString(17206)
             FB.ShowNewFolderButton = True
             If FB.ShowDialog() <> DialogResult.OK Then
+                FB.Dispose()
                 Exit Sub
             End If
             N = FB.SelectedPath
