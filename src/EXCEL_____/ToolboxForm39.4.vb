@@ -338,6 +338,8 @@ Namespace EXCEL必备工具箱
                 MsgBox(StringResources.StringResources.GetString(530298) & String.Format(StringResources.StringResources.GetString(530336), Now.Subtract(startTime).TotalSeconds), MsgBoxStyle.Information, "提示")
                 excelApp = Nothing
             Catch ex As Exception
+                GetHintLabel(Me).Text = ""
+                SetControlsEnabled(False)
                 RefreshResources()
             End Try
         End Sub
