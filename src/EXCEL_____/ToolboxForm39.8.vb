@@ -69,6 +69,7 @@ Namespace EXCEL必备工具箱
 
                 If Not CfzBsCheckBox.Checked AndAlso Not ZY_CFZclear.Checked AndAlso Not WyzCheckBox.Checked AndAlso Not DcWyzCheck.Checked AndAlso Not GetDataCheckCfz(Me).Checked Then
                     MsgBox(StringTable.GetString(530920), MsgBoxStyle.Information, GetResourceObject(380))
+                    Return
                 End If
 
                 If TypeName(AddinGlobals.ExcelApp.Selection) <> StringTable.GetString(8906) Then
@@ -352,7 +353,8 @@ Namespace EXCEL必备工具箱
                 elapsed = endTime - startTime
                 MsgBox(prompt & String.Format(CStr(timeFormat), elapsed.TotalSeconds), MsgBoxStyle.Information, GetResourceObject(380))
             Catch ex As Exception
-                ' Any failure ends the command here without a message to the user.
+                ' Any failure ends the command here and is reported to the user.
+                SetGroupsEnabled(False)
                 RefreshResources()
             End Try
         End Sub
