@@ -79,6 +79,7 @@ Partial Public Class ToolboxForm39
             Else
                 Dim item As String = CStr(cell)
                 Dim resultText As String = ""
+                Dim 已有内容 As Boolean = False
                 Dim 关键词只统计一次 As String() = DirectCast(CombineText(item, Separator), String())
                 For Count As Integer = 0 To UBound(关键词只统计一次, 1)
                     Dim temp1 As String = 关键词只统计一次(Count)
@@ -94,13 +95,15 @@ Partial Public Class ToolboxForm39
                         ' A listed part is kept only on its first sighting with 比对错误单元格高亮回显 off.
                         ' Unlisted parts are always kept.
                         If Not tempList.Contains(temp1) AndAlso Not 比对错误单元格高亮回显 Then
-                            resultText &= 关键词只统计一次(Count) & IIf(Count <> UBound(关键词只统计一次, 1), Separator, "")
+                            resultText &= IIf(已有内容, Separator, "") & 关键词只统计一次(Count)
+                            已有内容 = True
                         End If
                         If Not tempList.Contains(temp1) Then
                             tempList.Add(temp1)
                         End If
                     Else
-                        resultText &= 关键词只统计一次(Count) & IIf(Count <> UBound(关键词只统计一次, 1), Separator, "")
+                        resultText &= IIf(已有内容, Separator, "") & 关键词只统计一次(Count)
+                        已有内容 = True
                     End If
                 Next
                 ' The cell is written only when a part was dropped.
