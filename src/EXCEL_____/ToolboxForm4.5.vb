@@ -58,6 +58,7 @@ Partial Public Class ToolboxForm4
             End If
             Me.Show()
         Catch ex As Exception
+            Me.Show()
             AddinGlobals.ReCopy()
         End Try
 
