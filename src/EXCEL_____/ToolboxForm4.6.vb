@@ -171,7 +171,9 @@ Namespace EXCEL必备工具箱
                                 MsgBox(wb.FullName & "文件中有工作表处于隐藏中！", MsgBoxStyle.Information, "学习交流QQ群123456789")
                                 If Not openFullNames.Contains(wb.FullName) Then
                                     wb.Close(False)
+                                    wb = Nothing
                                 End If
+                                Exit For
                             ElseIf CountVisibleSheets(wb) > 1 Then
                                 ' A sheet already at the target state is not reassigned but is
                                 ' still counted as hidden.
@@ -186,9 +188,10 @@ Namespace EXCEL必备工具箱
 
                     ' Only workbooks opened here are closed. They are saved only if some sheet was
                     ' counted as hidden.
-                    If Not openFullNames.Contains(wb.FullName) Then
+                    If wb IsNot Nothing AndAlso Not openFullNames.Contains(wb.FullName) Then
                         wb.Close(changed)
                     End If
+                    wb = Nothing
                 Next
 
                 app.ScreenUpdating = True
@@ -221,7 +224,16 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.EnableEvents = True
                 AddinGlobals.ExcelApp.ScreenUpdating = True
                 AddinGlobals.ExcelApp.DisplayAlerts = True
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                SetControlsEnabled(False)
                 MsgBox("出错了！错误号：" & CStr(Err.Number) & "，错误描述：" & Err.Description & "，出错文件：" & filePath, MsgBoxStyle.Information, "学习交流QQ群123456789")
+                Try
+                    If wb IsNot Nothing AndAlso openFullNames IsNot Nothing AndAlso Not openFullNames.Contains(wb.FullName) Then
+                        wb.Close(False)
+                    End If
+                Catch
+                End Try
+                wb = Nothing
             End Try
         End Sub
     End Class
