@@ -225,7 +225,8 @@ Partial Public Class ToolboxForm40
             ExcelExport.AddinGlobals.ExcelApplication.ScreenUpdating = True
 
         Catch ex As Exception
-
+            ExcelExport.AddinGlobals.ExcelApplication.ScreenUpdating = True
+            MsgBox(ex.Message, vbCritical, "提示")
         End Try
 
     End Sub
