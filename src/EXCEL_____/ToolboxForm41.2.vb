@@ -203,7 +203,8 @@ Namespace EXCEL必备工具箱
                 End If
                 MsgBox(ResourceStrings.StringTable.GetString(112618), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             Catch ex As Exception
-                ' Any failure ends the run after releasing COM objects, with no message shown.
+                ' Any failure ends the run after showing the error and releasing COM objects.
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                 ReleaseComObjects()
             End Try
         End Sub
