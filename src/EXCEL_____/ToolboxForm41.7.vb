@@ -11,7 +11,8 @@ Partial Public Class ToolboxForm41
     ''' <summary>
     ''' Applies the base layout, names the sheet, writes the template text, then draws borders,
     ''' merges and colours. ByRef is never used to replace the sheet. Any exception stops the
-    ''' remaining steps, ReleaseComObjects runs, and the caller gets no exception back.
+    ''' remaining steps, ReleaseComObjects runs, the error is reported, and the caller gets no
+    ''' exception back.
     ''' </summary>
     Private Sub FormatWorksheet2(ByRef atsheet As Excel.Worksheet)
 
@@ -168,6 +169,7 @@ Partial Public Class ToolboxForm41
             ' This runs only on failure, so formatting already applied before the error stays on
             ' the sheet.
             ReleaseComObjects()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
