@@ -74,7 +74,7 @@ Partial Public Class ToolboxForm44
             If b.Data.GetDataPresent(DataFormats.FileDrop) Then
                 b.Effect = DragDropEffects.All
             Else
-                b.Effect = DragDropEffects.Move
+                b.Effect = DragDropEffects.None
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.ShowError()
