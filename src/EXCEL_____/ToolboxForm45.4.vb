@@ -103,9 +103,9 @@ Partial Public Class ToolboxForm45
             Me.Show()
             Dim content As String = ""
             content = File.ReadAllText(fileName, Encoding.GetEncoding(ResourceStrings.StringTable.GetString(1274)))
-            ' A file that has both the 43628 and 117564 separators but lacks 117572 is rejected,
+            ' A file that lacks any of the 43628, 117564 and 117572 separators is rejected,
             ' and the stored setting is left untouched.
-            If content.Contains(ResourceStrings.StringTable.GetString(43628)) AndAlso content.Contains(ResourceStrings.StringTable.GetString(117564)) AndAlso Not content.Contains(ResourceStrings.StringTable.GetString(117572)) Then
+            If Not (content.Contains(ResourceStrings.StringTable.GetString(43628)) AndAlso content.Contains(ResourceStrings.StringTable.GetString(117564)) AndAlso content.Contains(ResourceStrings.StringTable.GetString(117572))) Then
                 MsgBox(fileName & ResourceStrings.StringTable.GetString(117842), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 Return
             End If
