@@ -169,6 +169,7 @@ Namespace EXCEL必备工具箱
                         If hasMarker Then
                             Me.Hide()
                             If MsgBox(ResourceStrings.StringTable.GetString(138396), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) = MsgBoxResult.No Then
+                                Me.Show()
                                 Exit Sub
                             End If
                             Me.Show()
@@ -482,6 +483,7 @@ Namespace EXCEL必备工具箱
                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        zip.Dispose()
                         Exit Sub
                     End If
 
@@ -711,6 +713,7 @@ Namespace EXCEL必备工具箱
                                                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                                                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                                                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                                                        zip.Dispose()
                                                         Exit Sub
                                                     End If
                                                 End If
