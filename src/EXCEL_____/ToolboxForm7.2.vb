@@ -79,16 +79,25 @@ Partial Public Class ToolboxForm7
 					If 图片合并 IsNot Nothing Then
 						图片格式 = 图片合并.RawFormat
 						Dim bm2 As New Bitmap(图片合并.Width, 图片合并.Height)
-						Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bm2)
-						g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
-						g.DrawImage(图片合并, 0, 0, 图片合并.Width, 图片合并.Height)
+						Dim g As System.Drawing.Graphics = Nothing
+						Try
+							g = System.Drawing.Graphics.FromImage(bm2)
+							g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
+							g.DrawImage(图片合并, 0, 0, 图片合并.Width, 图片合并.Height)
 
-						' The source image holds the file open until disposed, so it must be
-						' released before saving over the same path.
-						g.Dispose()
-						图片合并.Dispose()
-						bm2.Save(hengxiang, 图片格式)
-						bm2.Dispose()
+							' The source image holds the file open until disposed, so it must be
+							' released before saving over the same path.
+							g.Dispose()
+							图片合并.Dispose()
+							bm2.Save(hengxiang, 图片格式)
+						Catch ex As Exception
+							ExcelExport.AddinGlobals.rnhBcg8OkB4()
+							Continue For
+						Finally
+							If g IsNot Nothing Then g.Dispose()
+							图片合并.Dispose()
+							bm2.Dispose()
+						End Try
 
 						' Saving rewrites the file's times, so the values read before loading are
 						' put back here.
