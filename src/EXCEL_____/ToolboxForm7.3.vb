@@ -360,12 +360,14 @@ Namespace EXCEL必备工具箱
 
                 End If
 
-                MsgBox(String.Format(CStr(GetResourceString(109398)), MsgBoxStyle.Information, GetResourceString(380)))
+                MsgBox(String.Format(CStr(GetResourceString(109398))), MsgBoxStyle.Information, GetResourceString(380))
 
             Catch ex As Exception
 
-                ' Any failure puts the Excel application settings back.
+                ' Any failure puts the Excel application settings back and is shown to the user.
                 AddinGlobals.RestoreApplicationState()
+
+                MsgBox(ex.Message, MsgBoxStyle.Critical, GetResourceString(380))
 
             End Try
 
