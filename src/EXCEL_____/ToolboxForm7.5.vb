@@ -100,6 +100,7 @@ Partial Public Class ToolboxForm7
                             End If
                         End Try
                         If picture IsNot Nothing Then
+                            Try
                             imageFormat = picture.RawFormat
                             coordinate = CStr(sheet.Range(StringResources.StringResources.GetString(38402) & row).Value)
                             reference = CStr(GetResourceString(38604))
@@ -127,7 +128,9 @@ Partial Public Class ToolboxForm7
                             ' disposed, so the image is saved to the temporary file, disposed, and
                             ' only then copied over the original.
                             picture.Save(tempPath, imageFormat)
-                            picture.Dispose()
+                            Finally
+                                picture.Dispose()
+                            End Try
                             File.Copy(tempPath, filePath, True)
                             Dim targetInfo As FileInfo = New FileInfo(filePath)
                             targetInfo.CreationTime = creationTime
@@ -148,6 +151,8 @@ Partial Public Class ToolboxForm7
         Catch ex As Exception
             ' Any unexpected error ends the run after the application settings are restored.
             AddinGlobals.RestoreSettings()
+            SetOptionsEnabled(False)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
         End Try
     End Sub
 
