@@ -19,7 +19,7 @@ Partial Class ToolboxForm7
     Private Function BuildHeaderBytes(ByVal text As String) As Byte()
         ' Three rationals in order: degrees/1, minutes/1, seconds/denominator, each as two 4-byte
         ' integers from BitConverter.
-        Dim result(24) As Byte
+        Dim result(23) As Byte
         Dim degrees As Integer = 0
         Dim minutes As Integer = 0
         Dim seconds As Integer = 0
