@@ -67,7 +67,7 @@ Partial Public Class ToolboxForm7
         Try
             ' ff keeps the leading dot, so ".jpeg" needs a five-character check. Its last four
             ' characters are "jpeg", which matches none of the four-character tests.
-            If Strings.Right(ff, 4) = ".jpg" OrElse Strings.Right(ff, 4) = ".png" OrElse Strings.Right(ff, 5) = ".jpeg" OrElse Strings.Right(ff, 4) = ".bmp" OrElse Strings.Right(ff, 4) = StringResources.StringResources.GetString(108456) OrElse Strings.Right(ff, 4) = ".gif" Then
+            If LCase(Strings.Right(ff, 4)) = ".jpg" OrElse LCase(Strings.Right(ff, 4)) = ".png" OrElse LCase(Strings.Right(ff, 5)) = ".jpeg" OrElse LCase(Strings.Right(ff, 4)) = ".bmp" OrElse LCase(Strings.Right(ff, 4)) = LCase(StringResources.StringResources.GetString(108456)) OrElse LCase(Strings.Right(ff, 4)) = ".gif" Then
                 GetFullPICName = FullName
             End If
         Catch ex As Exception
