@@ -339,6 +339,7 @@ Namespace EXCEL必备工具箱
                         attempts = 0
                         Do While rowGroups(row) = 0
                             attempts += 1
+                            randomGroup = groupRandom.Next(1, groupCount + 1)
                             ' The attempt limit is rowCount * groupCount divided by the row counts
                             ' of similarNames and departments, each taken as 1 when empty, using
                             ' floating division. With 40 rows, 4 groups, 8 similar-name rows and
@@ -349,7 +350,6 @@ Namespace EXCEL必备工具箱
                                 rowGroups(row) = randomGroup
                                 Exit Do
                             End If
-                            randomGroup = groupRandom.Next(1, groupCount + 1)
                             ' A full group, a true result from HasMatchingEntry or a gender count
                             ' at its cap rejects the drawn group, and a new one is drawn.
                             If CountKeysWithValue(rowGroups, randomGroup) >= groupSizes(randomGroup) Then Continue Do
@@ -521,12 +521,12 @@ Namespace EXCEL必备工具箱
                                     End If
                                 End If
                             Next
-                            ' If any candidate group has nobody among those ranks yet, the row
-                            ' goes to its snake group preferredGroup and the spread comparison is
-                            ' skipped.
+                            ' If any candidate group has nobody among those ranks yet, an unplaced
+                            ' row goes to the first such candidate in scan order from
+                            ' preferredGroup and the spread comparison is skipped.
                             For Each grp As Integer In candidates
-                                If Not counts.Keys.Contains(grp) Then
-                                    rowGroups(currentRow) = preferredGroup
+                                If rowGroups(currentRow) = 0 AndAlso Not counts.Keys.Contains(grp) Then
+                                    rowGroups(currentRow) = grp
                                     Exit For
                                 End If
                             Next
@@ -1073,9 +1073,10 @@ Namespace EXCEL必备工具箱
                 End If
                 MsgBox(ResourceStrings.StringTable.GetString(38876), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             Catch ex As Exception
-                ' Any exception ends the run through RestoreApplication with no message. The
-                ' cancel branches restore the Excel settings themselves instead.
+                ' Any exception ends the run through RestoreApplication and shows the error
+                ' message. The cancel branches restore the Excel settings themselves instead.
                 ExcelExport.AddinGlobals.RestoreApplication()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, GetLocalizedText(380))
             End Try
         End Sub
 
