@@ -98,7 +98,9 @@ Partial Class TranslateForm
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
                 _webClient.Headers.Add("", "")
                 responseStream = _webClient.OpenRead(url)
-                page = New StreamReader(responseStream).ReadToEnd()
+                Using reader As New StreamReader(responseStream)
+                    page = reader.ReadToEnd()
+                End Using
                 firstMatch = New Regex("", RegexOptions.IgnoreCase).Match(page).Value
                 secondMatch = New Regex("", RegexOptions.IgnoreCase).Match(page).Value
                 paramsMatch = New Regex("", RegexOptions.IgnoreCase).Match(page).Value
