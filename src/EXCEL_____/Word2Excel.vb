@@ -118,7 +118,7 @@ Public Class Word2Excel
         Dim xlsxFile, htmlFile, html As String
         Dim tagStart, tagEnd As Integer
         Dim positions As List(Of Integer)
-        Dim wb3 As Excel.Workbook
+        Dim wb3 As Excel.Workbook = Nothing
         Dim filesFolder As String
         Dim baseName As String
         Dim num As Integer
@@ -134,7 +134,7 @@ Public Class Word2Excel
             Next
 
             xlsxFile = ExcelExport.AddinGlobals.ChangeKZM(docFile, ResourceStrings.StringTable.GetString(24422))
-            If File.Exists(xlsxFile) Then
+            If File.Exists(xlsxFile) OrElse openBooks.Contains(Path.GetFileName(xlsxFile)) Then
                 ' Cut five characters off the end, so the counter goes before the extension that
                 ' is added back.
                 baseName = Strings.Left(xlsxFile, Len(xlsxFile) - 5)
@@ -221,6 +221,18 @@ Public Class Word2Excel
             wb3.Close(False)
             Doc2xlsX = True
         Catch ex As Exception
+            If wb3 IsNot Nothing AndAlso Not Doc2xlsX Then
+                Try
+                    wb3.Close(False)
+                Catch ex2 As Exception
+                End Try
+                Try
+                    If File.Exists(htmlFile) Then
+                        File.Delete(htmlFile)
+                    End If
+                Catch ex3 As Exception
+                End Try
+            End If
             ExcelExport.AddinGlobals.RestoreExcel()
         End Try
     End Function
