@@ -115,6 +115,7 @@ Namespace EXCEL必备工具箱
                             sourceBook = AddinGlobals.ExcelApp.Workbooks.Open(workbookPath, False)
                             AddinGlobals.ExcelApp.ScreenUpdating = True
                         Catch ex As Exception
+                            AddinGlobals.ExcelApp.ScreenUpdating = True
                             ' Open failures whose message contains this text end quietly. All
                             ' others are reported.
                             If Not ex.Message.Contains(StringTable.GetString(13168)) Then
@@ -159,6 +160,7 @@ Namespace EXCEL必备工具箱
                     If Not SettingValues.Keys.Contains(bankName) Then
                         If filePath <> "" Then Continue For
                         MsgBox(bankName & StringTable.GetString(679602), MsgBoxStyle.Information, StringTable.GetString(380))
+                        If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                         Exit Sub
                     End If
                     ' Layout parts: 0 is the header row, 1 is the date column and title, 2 is the
@@ -206,12 +208,14 @@ Namespace EXCEL必备工具箱
                     If Trim(cellText) <> dateTitle Then
                         If filePath <> "" Then Continue For
                         MsgBox(BuildMessage(dateColumn, headerRow, cellText, dateTitle), MsgBoxStyle.Information, StringTable.GetString(380))
+                        If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                         Exit Sub
                     End If
                     cellText = CStr(ExcelHelper.ReadCellValue(headerSheet.Range(summaryColumn & headerRow).Value, False, False))
                     If Trim(cellText) <> summaryTitle Then
                         If filePath <> "" Then Continue For
                         MsgBox(BuildMessage(summaryColumn, headerRow, cellText, summaryTitle), MsgBoxStyle.Information, StringTable.GetString(380))
+                        If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                         Exit Sub
                     End If
                     If amountMode = 2 Then
@@ -219,6 +223,7 @@ Namespace EXCEL必备工具箱
                         If Trim(cellText) <> signTitle Then
                             If filePath <> "" Then Continue For
                             MsgBox(BuildMessage(signColumn, headerRow, cellText, signTitle), MsgBoxStyle.Information, StringTable.GetString(380))
+                            If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                             Exit Sub
                         End If
                     End If
@@ -226,6 +231,7 @@ Namespace EXCEL必备工具箱
                     If Trim(cellText) <> amountTitle Then
                         If filePath <> "" Then Continue For
                         MsgBox(BuildMessage(amountColumn, headerRow, cellText, amountTitle), MsgBoxStyle.Information, StringTable.GetString(380))
+                        If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                         Exit Sub
                     End If
                     If amountMode = 0 Then
@@ -233,6 +239,7 @@ Namespace EXCEL必备工具箱
                         If Trim(cellText) <> creditTitle Then
                             If filePath <> "" Then Continue For
                             MsgBox(BuildMessage(creditColumn, headerRow, cellText, creditTitle), MsgBoxStyle.Information, StringTable.GetString(380))
+                            If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                             Exit Sub
                         End If
                     End If
@@ -242,6 +249,7 @@ Namespace EXCEL必备工具箱
 
                 If Not headerMatched Then
                     MsgBox(StringTable.GetString(679644) & Path.GetFileName(filePath) & StringTable.GetString(679660), MsgBoxStyle.Information, StringTable.GetString(380))
+                    If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                     Exit Sub
                 End If
 
@@ -250,6 +258,7 @@ Namespace EXCEL必备工具箱
                 ' A header on the last used row means there are no data rows to read.
                 If headerRow = lastRow Then
                     MsgBox(StringTable.GetString(679796), MsgBoxStyle.Information, StringTable.GetString(380))
+                    If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
                     Exit Sub
                 End If
                 ' The array has one row more than the data rows: row 0 is left empty for the
@@ -282,6 +291,8 @@ Namespace EXCEL必备工具箱
                     ' _isClosing is checked right after it.
                     Application.DoEvents()
                     If _isClosing Then
+                        If Not openFullNames.Contains(workbookPath) Then sourceBook.Close(False)
+                        SetBusyState(False)
                         ' Restore the application flags before leaving early.
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
@@ -387,9 +398,9 @@ Namespace EXCEL必备工具箱
                                     Case 17
                                         ' Seventeen-character text that contains the marker keeps
                                         ' only its first eight characters, read as YYYYMMDD, and
-                                        ' only if those pass IsDate.
+                                        ' only if those form a valid date.
                                         If cellText.Contains(StringTable.GetString(7406)) Then
-                                            If IsDate(Strings.Left(cellText, 8)) Then
+                                            If IsDate(Mid(cellText, 1, 4) & StringTable.GetString(24518) & Mid(cellText, 5, 2) & StringTable.GetString(24518) & Mid(cellText, 7, 2)) Then
                                                 dateText = StringTable.GetString(21076) & Mid(cellText, 1, 4) & StringTable.GetString(24518) & Mid(cellText, 5, 2) & StringTable.GetString(24518) & Mid(cellText, 7, 2)
                                             End If
                                         End If
@@ -468,6 +479,7 @@ Namespace EXCEL必备工具箱
                                 Exit Sub
                             Else
                                 Me.Close()
+                                Exit Sub
                             End If
                         End Try
                     Else
@@ -478,6 +490,7 @@ Namespace EXCEL必备工具箱
                             Exit Sub
                         Else
                             Me.Close()
+                            Exit Sub
                         End If
                     End If
                 End If
