@@ -20,9 +20,9 @@ Partial Public Class ToolboxForm12
             If YL_新增工作表.Checked = False Then
                   YL_链接方式.Checked = False
             End If
-            ' Clear-formulas is forced off only while both boxes are enabled; otherwise it is
+            ' Clear-formulas is forced off only while both boxes are checked; otherwise it is
             ' forced back on, overriding the user's choice.
-            If YL_链接方式.Enabled And YL_新增工作表.Enabled Then
+            If YL_链接方式.Checked And YL_新增工作表.Checked Then
                   YL_清除公式.Enabled = False
                   YL_清除公式.Checked = False
             Else
