@@ -84,8 +84,8 @@ Namespace EXCEL必备工具箱
                                     a(rowIndex, 2) = childNode.Attributes(1).Value
                                 End If
                                 keys.Add(key)
+                                rowIndex += 1
                             End If
-                            rowIndex += 1
                         Next
                     End If
                 Next
