@@ -312,7 +312,10 @@ Public Class xmlClass
             If a <> IsWorkNameLike Then
                 str = "" & a
                 If Not zipDoc.ContainsEntry(str) Then Return c
-                LoadXml(xmlDoc, zipDoc, str)
+                If Not LoadXml(xmlDoc, zipDoc, str) Then
+                    IsWorkNameLike = ""
+                    Return c
+                End If
                 IsWorkNameLike = a
             End If
             '取出地址中的行号
@@ -556,9 +559,10 @@ Public Class xmlClass
             s0.Close()
         Catch ex As Exception
             AppContext.ErrorReporter.ReportError()
+            Return False
         End Try
-        ' This returns True whether or not the load succeeded. Failures show only through the
-        ' ErrorReporter.
+        ' This returns True when the load succeeded and False when it failed. Failures are
+        ' also reported through the ErrorReporter.
         Return True
     End Function
 
