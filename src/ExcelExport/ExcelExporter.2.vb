@@ -95,7 +95,10 @@ Partial Module ExcelExporter
         Try
             ' If the parent key cannot be opened, the exception is caught and False is returned.
             ' An existing subkey is opened rather than created, so it still gives True.
-            My.Computer.Registry.CurrentUser.OpenSubKey(CStr(GetString(4274)), True).CreateSubKey(name)
+            Using parentKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(CStr(GetString(4274)), True)
+                Using subKey As Microsoft.Win32.RegistryKey = parentKey.CreateSubKey(name)
+                End Using
+            End Using
             created = True
         Catch ex As Exception
         End Try
