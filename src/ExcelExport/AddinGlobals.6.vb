@@ -53,11 +53,13 @@ Namespace ExcelExport
                 smd.Filter = GetString(695020)
                 smd.Title = GetString(695128)
                 If smd.ShowDialog() <> DialogResult.OK Then
+                    smd.Dispose()
                     Exit Sub
                 End If
 
                 文件类型 = smd.FilterIndex
                 dlbz = smd.FileName
+                smd.Dispose()
                 ' Calculation stays manual while the copy is built and converted. An early exit
                 ' before this line needs no restore.
                 ExcelApp.Calculation = XlCalculation.xlCalculationManual
@@ -87,6 +89,7 @@ Namespace ExcelExport
                         Next
                     Else
                         ResetState()
+                        Throw
                     End If
                 End Try
 
