@@ -34,7 +34,7 @@ Partial Module ExcelExporter
             ' Type 8 makes Excel's InputBox return a Range object.
             Res = ExcelApp.InputBox(TS, GetString(512), , , , , , 8)
 
-            If CStr(Res) = GetString(19422) Then
+            If TypeName(Res) = GetString(19422) Then
                 Select Case RangeType
                     Case 1
                         Res = CallByName(Res, GetString(107668), CallType.Get, 1)
@@ -60,21 +60,21 @@ Partial Module ExcelExporter
                 End If
                 Rng = Res
             End If
-
+        Catch ex As Exception
+            ResetState()
+        Finally
             If ThisForm IsNot Nothing Then
                 ThisForm.Show()
             End If
-        Catch ex As Exception
-            ResetState()
         End Try
     End Sub
 
     Public Sub DrawTabItem(ByRef ThisForm As Form, ByRef MyTabControl As TabControl, ByVal e As DrawItemEventArgs)
+        Dim BackBrush As SolidBrush = Nothing
+        Dim ForeBrush As SolidBrush = Nothing
+        Dim Format As StringFormat = Nothing
         Try
-            Dim BackBrush As SolidBrush = Nothing
-            Dim ForeBrush As SolidBrush = Nothing
             Dim TabRect As Rectangle
-            Dim Format As StringFormat
 
             ' Only the tab at SelectedIndex gets the system highlight colour.
             If e.Index = MyTabControl.SelectedIndex Then
@@ -94,6 +94,10 @@ Partial Module ExcelExporter
             e.Graphics.DrawString(MyTabControl.TabPages(e.Index).Text, ThisForm.Font, ForeBrush, RectangleF.op_Implicit(TabRect), Format)
         Catch ex As Exception
             ResetState()
+        Finally
+            If BackBrush IsNot Nothing Then BackBrush.Dispose()
+            If ForeBrush IsNot Nothing Then ForeBrush.Dispose()
+            If Format IsNot Nothing Then Format.Dispose()
         End Try
     End Sub
 
