@@ -88,7 +88,7 @@ Namespace ExcelHelpers
                 Dim k As Integer
                 '获取字符串前边连续的数字个数
                 For i = 1 To Len(a)
-                    If Not CheckFileExists(Mid(a, i, 1)) Then Exit For
+                    If Not MatchesPattern(Mid(a, i, 1)) Then Exit For
                     digitsA = i
                 Next
                 For k = 1 To Len(b)
@@ -160,6 +160,7 @@ Namespace ExcelHelpers
                 Next
             Catch ex As Exception
                 ExcelHost.ApplicationState.Restore()
+                Throw
             End Try
             Return result
         End Function
