@@ -62,6 +62,9 @@ Partial Module RangeHelpers
 			End If
 		Next
 		' The final letter has no successor, so it is always added.
+		If ErrorCodeReader.ClocaCtJ8(text, ErrorCodeReader.JyxHN68UAx) = 0 Then
+			Return total
+		End If
 		total = total + values(StringOps.ClocaCtJ8(text, ErrorCodeReader.ClocaCtJ8(text, ErrorCodeReader.JyxHN68UAx), 1, StringOps.oVIrFAHMTi))
 		Return total
 	End Function
