@@ -157,9 +157,9 @@ Partial Module RangeHelpers
                     If IsValidUtf8(b) Or b(0) = &HEF And b(1) = &HBB And b(2) = &HBF Then
                         'linux系统UTF-8文本不一定有BOM，所以需要区分
                         DetectFileEncoding = Encoding.UTF8
-                    ElseIf b(0) = &HFE And b(1) = &HFF And b(2) = &H0 Then
+                    ElseIf b(0) = &HFE And b(1) = &HFF Then
                         DetectFileEncoding = Encoding.BigEndianUnicode
-                    ElseIf b(0) = &HFF And b(1) = &HFE And b(2) = &H41 Then
+                    ElseIf b(0) = &HFF And b(1) = &HFE Then
                         DetectFileEncoding = Encoding.Unicode
                     End If
                     br.Close()
