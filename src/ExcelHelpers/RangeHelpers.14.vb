@@ -13,11 +13,11 @@ Partial Module RangeHelpers
         Try
             If IsHostReachable() Then
                 ' 创建一个HTTP客户端
-                Dim client As New WebClient()
+                Using client As New WebClient()
                 Dim ming As String
-                Dim res As Stream = client.OpenRead(StringResources.ComponentInitializer.GetString(64470))
+                Using res As Stream = client.OpenRead(StringResources.ComponentInitializer.GetString(64470))
                 ' 创建一个StreamReader对象来读取响应内容
-                Dim reader As New StreamReader(res)
+                Using reader As New StreamReader(res)
                 ' 逐行读取响应内容
                 Do Until reader.EndOfStream
                     ming = Trim(reader.ReadLine())
@@ -32,9 +32,9 @@ Partial Module RangeHelpers
                         Exit Do
                     End If
                 Loop
-                reader.Close()
-                res.Close()
-                client.Dispose()
+                End Using
+                End Using
+                End Using
             End If
         Catch ex As Exception
         End Try
