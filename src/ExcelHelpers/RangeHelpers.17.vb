@@ -74,7 +74,7 @@ Partial Module RangeHelpers
         Try
             If ExcelHost.ApplicationState.IsEnabled Then
                 s1 = ExcelHost.ApplicationState.GetNamedValue(ChrW(31196))
-                If Left(s1, 1) <> ChrW(382) Then
+                If Right(s1, 1) <> ChrW(382) Then
                     s1 = s1 & ChrW(382)
                 End If
                 s2 = s1 & ""
