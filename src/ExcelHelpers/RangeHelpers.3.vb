@@ -205,8 +205,8 @@ Namespace ExcelHelpers
 
         Public Function ExtractEmbeddedFile(ByVal Nresource As String) As Boolean
             Dim rs As System.Reflection.Assembly
-            Dim resourceStream As System.IO.Stream
-            Dim outStream As System.IO.FileStream
+            Dim resourceStream As System.IO.Stream = Nothing
+            Dim outStream As System.IO.FileStream = Nothing
             Dim buffer() As Byte
 
             ' Stays False if any step throws.
@@ -234,6 +234,16 @@ Namespace ExcelHelpers
                 resourceStream.Flush()
                 ExtractEmbeddedFile = True
             Catch ex As Exception
+                If outStream IsNot Nothing Then
+                    Try
+                        outStream.Close()
+                        IO.File.Delete(Trim(LookupString(370)) & LookupString(382) & Nresource)
+                    Catch
+                    End Try
+                End If
+            Finally
+                If outStream IsNot Nothing Then outStream.Close()
+                If resourceStream IsNot Nothing Then resourceStream.Close()
             End Try
 
         End Function
