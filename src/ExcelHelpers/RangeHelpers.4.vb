@@ -104,7 +104,7 @@ Partial Module RangeHelpers
       ExcelHost.ApplicationState.SelectedFiles = Nothing
       SelectFilesDialog(is_one_file, is_back_up, False, dir, title_1, title_2)
       ' Nothing here and an empty list below let callers tell the two outcomes apart.
-      If CStr(ExcelHost.ApplicationState.SelectedFiles) = CStr(LookupString(39796)) AndAlso ExcelHost.ApplicationState.SelectedFiles = False Then
+      If (TypeOf ExcelHost.ApplicationState.SelectedFiles Is Boolean OrElse TypeOf ExcelHost.ApplicationState.SelectedFiles Is String) AndAlso CStr(ExcelHost.ApplicationState.SelectedFiles) = CStr(LookupString(39796)) AndAlso ExcelHost.ApplicationState.SelectedFiles = False Then
         file_list = Nothing
       ElseIf ExcelHost.ApplicationState.SelectedFiles Is Nothing OrElse ExcelHost.ApplicationState.SelectedFiles.Count = 0 Then
         file_list = New List(Of String)
