@@ -43,12 +43,13 @@ Partial Module RangeHelpers
         ' Any failed status or exception, such as a lookup error, leaves this False.
         IsHostReachable = False
         Try
-            Dim pingsender As New System.Net.NetworkInformation.Ping
+            Using pingsender As New System.Net.NetworkInformation.Ping
             Dim reply As PingReply = pingsender.Send("www.baidu.com")
 
             If reply.Status = System.Net.NetworkInformation.IPStatus.Success Then
                 IsHostReachable = True
             End If
+            End Using
         Catch ex As Exception
         End Try
 
