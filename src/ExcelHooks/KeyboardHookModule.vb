@@ -54,6 +54,11 @@ Friend Module KeyboardHookModule
     Public Sub InstallHook()
         Dim threadID As UInteger = GetCurrentThreadId()
 
+        If HOOK_COUNT_2 <> 0 Then
+            UnhookWindowsHookEx(HOOK_COUNT_2)
+            HOOK_COUNT_2 = 0
+        End If
+
         HOOK_COUNT = AddressOf 仅允许写不允许读
 
         ' Hook type 2 is WH_KEYBOARD, bound to this thread only, so no module handle is needed.
@@ -151,8 +156,8 @@ Friend Module KeyboardHookModule
                 End If
             End If
         Catch ex As Exception
-            ' Errors 0 and 5 are ignored and the key falls through to the next hook. Any other
-            ' error restores Excel's state, clears the guard and swallows the key.
+            ' Every error clears the guard. Errors 0 and 5 let the key fall through to the next
+            ' hook. Any other error restores Excel's state and swallows the key.
             Debug模式 = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
                 ToolboxState.RestoreExcelState()
