@@ -116,8 +116,8 @@ Module ExcelPasteHookState
                 End If
             End If
         Catch ex As Exception
-            ' Errors 0 and 5 let the key pass on to the next hook. Other errors reset the guard
-            ' and swallow the key.
+            ' Every error resets the guard. Errors 0 and 5 let the key pass on to the next hook.
+            ' Other errors swallow the key.
             isPasting = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
                 ExcelHost.RecoverFromError()
