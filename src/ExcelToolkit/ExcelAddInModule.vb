@@ -660,6 +660,7 @@ Namespace ExcelToolkit
                 app1.DisplayAlerts = True
                 app1 = Nothing
             Catch ex As Exception
+                If oAdd1 IsNot Nothing Then oAdd1.Close()
                 QTTpw3cJRgh()
             End Try
         End Sub
