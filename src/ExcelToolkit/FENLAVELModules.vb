@@ -126,8 +126,8 @@ Namespace ExcelToolkit
                     End If
                 End If
             Catch ex As Exception
-                ' Error numbers 0 and 5 fall through and the key is passed on. Any other error
-                ' releases the Excel objects, clears the flag and consumes the key.
+                ' The flag is cleared for every error. Error numbers 0 and 5 fall through and the
+                ' key is passed on. Any other error releases the Excel objects and consumes the key.
                 isPasting = False
                 If Not (Err.Number = 0 Or Err.Number = 5) Then
                     ReleaseExcelObjects()
