@@ -49,7 +49,7 @@ Partial Friend Module ExcelHelpers
             End If
         Next
         ' The last symbol has nothing after it, so it is always added.
-        total = total + values(Mid(text, Len(text), 1))
+        If Len(text) > 0 Then total = total + values(Mid(text, Len(text), 1))
         Return total
     End Function
 End Module
