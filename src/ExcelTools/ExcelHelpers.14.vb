@@ -11,9 +11,9 @@ Partial Friend Module ExcelHelpers
         Try
             If IsNetworkAvailable() Then
                 Dim hkstr As String = ""
-                Dim wc As New System.Net.WebClient()
-                Dim s As System.IO.Stream = wc.OpenRead("http://update.example/iw.txt")
-                Dim str As New System.IO.StreamReader(s)
+                Using wc As New System.Net.WebClient()
+                Using s As System.IO.Stream = wc.OpenRead("http://update.example/iw.txt")
+                Using str As New System.IO.StreamReader(s)
                 Do While Not str.EndOfStream
                     hkstr = Trim(str.ReadLine)
                     ' Both markers must be on the same line, and the first matching line wins.
@@ -29,6 +29,9 @@ Partial Friend Module ExcelHelpers
                 str.Close()
                 s.Close()
                 wc.Dispose()
+                End Using
+                End Using
+                End Using
             End If
         Catch ex As Exception
         End Try
