@@ -17,6 +17,7 @@ Partial Module ExcelHelpers
         Try
             If Left(ExcelHost.ExcelHost.cqLTJPhk7HJ(ds, True), 2) = CStr(GetStringResource(12724)) Then
                 ExtractPathPart = ""
+                Exit Function
             End If
             If ExcelHost.ExcelHost.pR5TJmOimAR Then
                 ' The ending matches either at the very end or with one more character after it,
