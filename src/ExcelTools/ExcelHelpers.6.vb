@@ -59,10 +59,10 @@ Partial Module ExcelHelpers
             For Each filename As String In paths
                 If Not Path.GetFileName(filename).Equals("") Then
                     For Each suffixitem As String In suffixArray
-                        ' Split leaves empty pieces from the outer bars, and Path.GetExtension
-                        ' gives "" for a file with no extension, so such files also match. A path
+                        ' Split leaves empty pieces from the outer bars; these are skipped, so a
+                        ' file with no extension does not match them. A path
                         ' equal to defaultpath is never added.
-                        If Trim(Path.GetExtension(filename)) = Trim(suffixitem) AndAlso filename <> defaultpath Then
+                        If Trim(suffixitem) <> "" AndAlso Trim(Path.GetExtension(filename)) = Trim(suffixitem) AndAlso filename <> defaultpath Then
                             If Not resultList.Contains(filename) Then resultList.Add(filename)
                         End If
                     Next
