@@ -18,8 +18,12 @@ Partial Module ExcelHelpers
         Dim intMaxRow As Integer, intMaxCol As Integer, intLastRow As Integer, intLastCol As Integer
         Dim intRow As Integer, intCol As Integer
 
-        ' Every early exit returns Nothing.
+        ' Every early exit returns Nothing, except a missing rngObic, which returns rngObiect.
         IntersectAreaEdges = Nothing
+
+        If rngObic Is Nothing Then
+            Return rngObiect
+        End If
 
         '不在同一工作表
         If CallByName(rngObiect.Parent, CStr(GetStringResource(14670)), CallType.Get) <> CallByName(rngObic.Parent, CStr(GetStringResource(14670)), CallType.Get) Then
@@ -117,6 +121,9 @@ Partial Module ExcelHelpers
             If rngMerge IsNot Nothing Then
                 If rngResult IsNot Nothing Then
                     rngResult = xlApp.Intersect(rngResult, rngMerge)
+                    If rngResult Is Nothing Then
+                        Exit Function
+                    End If
                 Else
                     rngResult = rngMerge
                 End If
