@@ -426,7 +426,7 @@ Namespace OfficeDocumentTools
                                         floatingPicture = inlinePicture.ConvertToShape()
                                         floatingPicture.WrapFormat.Type = Word.WdWrapType.wdWrapNone
                                         floatingPicture.Left = horizontalPosition - floatingPicture.Width / 2 + 20
-                                        floatingPicture.Top = horizontalPosition - floatingPicture.Height - 10
+                                        floatingPicture.Top = verticalPosition - floatingPicture.Height - 10
                                     End If
                                 Else
                                     ' With TextANDPic set, the tag is erased silently. Otherwise a
