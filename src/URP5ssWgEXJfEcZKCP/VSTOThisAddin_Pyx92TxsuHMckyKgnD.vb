@@ -110,6 +110,7 @@ Partial Module Word模板填充
         查找.ClearFormatting()
         查找.Text = ""
         查找.MatchWildcards = True
+        查找.Wrap = WdFindWrap.wdFindStop
 
         ' Execute searches from the current selection, so every path must leave the selection past
         ' the handled field. Otherwise the same match would be found again.
@@ -339,7 +340,7 @@ Partial Module Word模板填充
                             ' The aspect ratio is locked before the width is set, so the height
                             ' scales with it. A width of 5 gives about 141.7 points.
                             If 图片宽度 > 0 Then
-                                图片.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoCTrue
+                                图片.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoTrue
                                 图片.Width = WD1.CentimetersToPoints(图片宽度)
                             End If
                         Else
