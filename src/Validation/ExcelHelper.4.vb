@@ -171,19 +171,22 @@ Partial Module ExcelHelper
             Dim buffer(0) As Byte
             Dim currentAssembly As Assembly = Assembly.GetExecutingAssembly()
             ' The resource name is the assembly name, a separator, then a; a missing resource
-            ' yields Nothing, which fails below and returns False.
-            Dim m1 As Stream = currentAssembly.GetManifestResourceStream(currentAssembly.GetName().Name & ResourceStrings.StringTable.GetString(16858) & a)
-            Dim m2 As FileStream = File.Create(SharedHolder14.GetMessageText(ResourceStrings.StringTable.GetString(388), SharedHolder14.Instance01) & ResourceStrings.StringTable.GetString(400) & a)
-            ' Copies one byte at a time until ReadByte returns -1 at end of stream.
-            d = m1.ReadByte()
-            While Not d = -1
-                buffer(0) = CByte(d)
-                m2.Write(buffer, 0, buffer.Length)
-                d = m1.ReadByte()
-            End While
-            m2.Close()
-            m2.Dispose()
-            m1.Close()
+            ' yields Nothing, and the function returns False without creating a file.
+            Using m1 As Stream = currentAssembly.GetManifestResourceStream(currentAssembly.GetName().Name & ResourceStrings.StringTable.GetString(16858) & a)
+                If m1 Is Nothing Then Exit Function
+                Using m2 As FileStream = File.Create(SharedHolder14.GetMessageText(ResourceStrings.StringTable.GetString(388), SharedHolder14.Instance01) & ResourceStrings.StringTable.GetString(400) & a)
+                    ' Copies one byte at a time until ReadByte returns -1 at end of stream.
+                    d = m1.ReadByte()
+                    While Not d = -1
+                        buffer(0) = CByte(d)
+                        m2.Write(buffer, 0, buffer.Length)
+                        d = m1.ReadByte()
+                    End While
+                    m2.Close()
+                    m2.Dispose()
+                End Using
+                m1.Close()
+            End Using
             ExtractResourceToFile = True
         Catch ex As System.Exception
             Exit Function
