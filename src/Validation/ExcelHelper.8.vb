@@ -30,6 +30,7 @@ Namespace Validation
             Dim result As Excel.Range = Nothing
             areaComplement = Nothing
             Dim outside As Excel.Range = Nothing
+            Dim outsideSeeded As Boolean = False
 
             Try
                 If range1 Is Nothing Then
@@ -123,13 +124,14 @@ Namespace Validation
                         End If
                     End If
 
-                    If areaComplement IsNot Nothing Then
-                        If outside Is Nothing Then
-                            outside = areaComplement
-                        Else
-                            outside = app.Intersect(outside, areaComplement)
-                            outside = UnionUniqueAreas(outside)
-                        End If
+                    If Not outsideSeeded Then
+                        outside = areaComplement
+                        outsideSeeded = True
+                    ElseIf outside IsNot Nothing AndAlso areaComplement IsNot Nothing Then
+                        outside = app.Intersect(outside, areaComplement)
+                        outside = UnionUniqueAreas(outside)
+                    Else
+                        outside = Nothing
                     End If
                 Next
 
