@@ -27,7 +27,7 @@ Partial Public Module WindowHookModule
     Public Declare Function SetActiveWindow Lib "user32" (ByVal hWnd As Integer) As Integer
     Private Declare Function GetWindowText Lib "user32" Alias "GetWindowTextA" (ByVal hwnd As Integer, ByVal lpString As String, ByVal cch As Integer) As Integer
     Private Declare Function GetWindowRect Lib "user32.dll " (ByVal hWnd As Integer, ByRef lpRect As WindowRect) As Integer
-    Private Declare Function GetClientRect Lib "user32" (ByVal hwnd As Integer, ByVal lpRect As WindowRect) As Integer
+    Private Declare Function GetClientRect Lib "user32" (ByVal hwnd As Integer, ByRef lpRect As WindowRect) As Integer
     Private Declare Function ScreenToClient Lib "user32" (ByVal hwnd As Integer, ByRef lpPoint As Point) As Boolean
 
     ''' <summary>
