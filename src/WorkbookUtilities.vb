@@ -322,6 +322,7 @@ Module WorkbookUtilities
         result = Nothing
         ' Ranges whose parents compare differently, or identical addresses, give Nothing without
         ' any subtraction.
+        If m Is Nothing Then Return e
         If CallByName(e.Parent, StringResources.GetString(24352), CallType.Get) <> CallByName(m.Parent, StringResources.GetString(24352), CallType.Get) Then Return result
         If e.Address = m.Address Then Return result
 
@@ -399,6 +400,7 @@ Module WorkbookUtilities
                         rngAll = rng
                     Else
                         rngAll = .Intersect(rngAll, rng)
+                        If rngAll Is Nothing Then Return result
                     End If
                 End If
             Next
