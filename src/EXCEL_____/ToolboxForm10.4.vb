@@ -622,6 +622,7 @@ Namespace EXCEL必备工具箱
                             ' always finishes.
                             Application.DoEvents()
                             If StateFlag Then
+                                If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                                 AddinGlobals.ExcelApp.ScreenUpdating = True
                                 AddinGlobals.ExcelApp.DisplayAlerts = True
                                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
@@ -734,6 +735,7 @@ Namespace EXCEL必备工具箱
                         Me.TopMost = False
                         Application.DoEvents()
                         If StateFlag Then
+                            If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                             AddinGlobals.ExcelApp.ScreenUpdating = True
                             AddinGlobals.ExcelApp.DisplayAlerts = True
                             AddinGlobals.ExcelApp.AskToUpdateLinks = True
