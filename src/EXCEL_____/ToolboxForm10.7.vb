@@ -537,11 +537,12 @@ Namespace EXCEL必备工具箱
                             ' Excel sheet names are limited to 31 characters, so the name is cut
                             ' to 28 to leave room for a numeric suffix.
                             sheetName = Strings.Left(sheetName, 28)
+                            Dim baseName As String = sheetName
                             Do While Validation.ExcelHelper.SheetExists(wb, sheetName)
                                 suffix += 1
-                                ' The counter is appended to the current name on each pass, so "A"
-                                ' becomes "A1", and then "A12" if "A1" is taken.
-                                sheetName = sheetName & CStr(suffix)
+                                ' The counter is appended to the cut name on each pass, so "A"
+                                ' becomes "A1", and then "A2" if "A1" is taken.
+                                sheetName = baseName & CStr(suffix)
                             Loop
                         End If
                         If sheetName <> "" Then targetSheet.Name = sheetName
