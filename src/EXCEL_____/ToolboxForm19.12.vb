@@ -108,7 +108,7 @@ Namespace EXCEL必备工具箱
 
                 If WorkbookScopeOption.Checked Then
                     SheetExport.ExcelSheetExporter.PrepareWorkbook(app.ActiveWorkbook, 1)
-                    For Each sheet In app.ActiveWorkbook.Sheets
+                    For Each sheet In app.ActiveWorkbook.Worksheets
                         ' The loop stops at the first protected sheet. Sheets earlier in the
                         ' workbook have already been changed by then.
                         If sheet.ProtectContents Then
