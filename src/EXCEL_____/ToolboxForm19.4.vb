@@ -51,7 +51,7 @@ Partial Public Class ToolboxForm19
             End If
             If WorkbookScopeOption.Checked Then
                 ExcelSheetExporter.BackupWorkbook(app.ActiveWorkbook, 1)
-                For Each sht In app.ActiveWorkbook.Sheets
+                For Each sht In app.ActiveWorkbook.Worksheets
                     For Each cell In sht.UsedRange
                         If TypeName(cell.Value) = "" Then
                             cell.Value = ConvertToSimplified(cell.Value)
