@@ -52,7 +52,7 @@ Partial Public Class ToolboxForm19
             If FW3.Checked Then
                 ' The whole workbook is backed up first because the loop below can stop partway.
                 ExcelSheetExporter.BackupWorkbook(xl.ActiveWorkbook, 1)
-                For Each xSht In xl.ActiveWorkbook.Sheets
+                For Each xSht In xl.ActiveWorkbook.Worksheets
                     ' Stopping here leaves earlier sheets already cleared and skips the record.
                     If xSht.ProtectContents Then
                         MsgBox(xSht.Name & GetResourceString(668734), MsgBoxStyle.Information, "提示")
