@@ -153,7 +153,7 @@ Namespace EXCEL必备工具箱
                         SheetExport.ExcelSheetExporter.PrepareWorkbook(wbs.ActiveWorkbook, 1)
                         ' Reuses wss, so after this loop it no longer refers to the sheet that was
                         ' active.
-                        For Each wss In wbs.ActiveWorkbook.Sheets
+                        For Each wss In wbs.ActiveWorkbook.Worksheets
                             addressAll = wss.UsedRange
                             If addressAll IsNot Nothing Then
                                 For Each celss As Excel.Range In addressAll
