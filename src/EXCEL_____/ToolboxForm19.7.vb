@@ -66,7 +66,7 @@ Partial Public Class ToolboxForm19
                         SheetExport.ExcelSheetExporter.BackupWorkbook(app.ActiveWorkbook, 1)
                         ' This reuses the sheet variable, so after the loop it no longer points to
                         ' the active sheet.
-                        For Each sheet In app.ActiveWorkbook.Sheets
+                        For Each sheet In app.ActiveWorkbook.Worksheets
                             count += 向下填充(sheet.UsedRange)
                         Next
                     End If
@@ -90,7 +90,7 @@ Partial Public Class ToolboxForm19
                     End If
                     If WorkbookScopeOption.Checked Then
                         SheetExport.ExcelSheetExporter.BackupWorkbook(app.ActiveWorkbook, 1)
-                        For Each sheet In app.ActiveWorkbook.Sheets
+                        For Each sheet In app.ActiveWorkbook.Worksheets
                             count += 向上填充(sheet.UsedRange)
                         Next
                     End If
