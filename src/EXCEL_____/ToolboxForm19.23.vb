@@ -25,9 +25,9 @@ Partial Public Class ToolboxForm19
             wb.Windows(1).DisplayFormulas = False
             Dim rng As Excel.Range = Nothing
             myCount = 0
-            ' Only the active sheet is checked here, so a protected active sheet stops every mode,
-            ' including the workbook-wide one.
-            If sht.ProtectContents Then
+            ' Only the active sheet is checked here; a protected active sheet stops the selection
+            ' and sheet modes, and the workbook-wide one skips it.
+            If sht.ProtectContents AndAlso Not GetFormatOptionThree(Me).Checked Then
                 MsgBox("工作表已保护,请先撤销保护!", MsgBoxStyle.Information, Title:=DTStitle)
                 Exit Sub
             End If
