@@ -18,6 +18,7 @@ Namespace EXCEL必备工具箱
             Dim RangeX As Range
             Dim i As Integer
             Dim ii As Integer
+            Dim backedUp As Boolean = False
 
             Try
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
@@ -110,6 +111,7 @@ Namespace EXCEL必备工具箱
                 lie1 = sheet2.Columns.Count - RangeX.Column
                 ' The used range is saved before any cell is changed, so the split can be undone.
                 SheetExport.ExcelSheetExporter.SaveForUndo(sheet2.UsedRange, 0)
+                backedUp = True
 
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
 
@@ -173,7 +175,11 @@ Namespace EXCEL必备工具箱
                     MsgBox(String.Format(CStr(GetLookupItem(448006)), tiaoshu), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If
             Catch ex As Exception
+                ' On an error after the backup, the undo step is still registered so partly
+                ' written cells can be restored.
+                If backedUp Then OpenFile(GetLookupItem(447978))
                 ResetState()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub
 
