@@ -30,6 +30,7 @@ Namespace EXCEL必备工具箱
             Dim parts As String()
             Dim defaultSep As String
             Dim ch As String
+            Dim backedUp As Boolean = False
 
             Try
                 cellText = ""
@@ -123,6 +124,7 @@ Namespace EXCEL必备工具箱
                 Else
                     SheetExport.ExcelSheetExporter.SaveUndo(wks.UsedRange, 0)
                 End If
+                backedUp = True
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
 
                 If Not FormatRadio3.Checked Then
@@ -245,6 +247,7 @@ Namespace EXCEL必备工具箱
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                 OpenFile(GetLookupItem(447538))
             Catch ex As Exception
+                If backedUp Then OpenFile(GetLookupItem(447538))
                 ExcelExport.AddinGlobals.RestoreApplication()
                 MsgBox(ex.Message, vbCritical, GetLookupItem(380))
             End Try
