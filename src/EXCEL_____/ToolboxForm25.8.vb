@@ -20,6 +20,7 @@ Namespace EXCEL必备工具箱
             Dim sbfw As Excel.Range, tqrg As Excel.Range, rngx As Excel.Range
             Dim vl As Object, texts As String, tgr As String, kzt As String
             Dim ls As List(Of String), chcsl As Boolean
+            Dim backedUp As Boolean = False
             Try
                 If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
                     MsgBox(GetLookupItem(434386), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
@@ -80,6 +81,7 @@ Namespace EXCEL必备工具箱
                 kzt = kzt.Replace(ResourceStrings.StringTable.GetString(441584), ResourceStrings.StringTable.GetString(79756))
                 ' Clears earlier coloring across the whole used range on every run, in every mode.
                 ExcelSheetExporter.ResetFontColor(sht.UsedRange, 0)
+                backedUp = True
                 AddinGlobals.ExcelApp.ScreenUpdating = False
                 For Each rngx In rng
                     ' sbfw holds the output cells already written. Skipping them stops results
@@ -247,6 +249,7 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.ScreenUpdating = True
                 OpenFile(ResourceStrings.StringTable.GetString(448096))
             Catch ex As Exception
+                If backedUp Then OpenFile(ResourceStrings.StringTable.GetString(448096))
                 AddinGlobals.HandleError()
             End Try
         End Sub
