@@ -5,6 +5,7 @@ Namespace EXCEL必备工具箱
         Inherits System.Windows.Forms.Form
 
         Public Sub 字体颜色()
+            Dim backedUp As Boolean = False
             Try
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
                 Dim sht As Excel.Worksheet = ExcelExport.AddinGlobals.ExcelApp.ActiveSheet
@@ -39,6 +40,7 @@ Namespace EXCEL必备工具箱
                 Dim hq As Boolean = YsRhqRadio.Checked
 
                 SheetExport.ExcelSheetExporter.WWtn9k4wCob(sht.UsedRange, 0)
+                backedUp = True
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
 
                 If hq Then
@@ -158,6 +160,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(GetLookupItem(448190), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 OpenFile(ResourceStrings.StringTable.GetString(448204))
             Catch ex As Exception
+                If backedUp Then OpenFile(ResourceStrings.StringTable.GetString(448204))
                 ExcelExport.AddinGlobals.rnhBcg8OkB4()
             End Try
         End Sub
