@@ -117,7 +117,7 @@ Namespace EXCEL必备工具箱
 
                 AddinGlobals.ExcelApp.ScreenUpdating = False
 
-                If sheetNames Is Nothing Then
+                If sheetNames.Count = 0 Then
                     MsgBox(ResourceStrings.StringTable.GetString(143362), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                     Me.Activate()
                     Return
@@ -203,6 +203,7 @@ Namespace EXCEL必备工具箱
                         ' right after it.
                         Application.DoEvents()
                         If _isClosing Then
+                            newBook.Close(False)
                             If cClearFormula.Checked Then AddinGlobals.ExcelApp.Calculation = CType(oldCalculation, Excel.XlCalculation)
                             AddinGlobals.ExcelApp.ScreenUpdating = True
                             AddinGlobals.ExcelApp.DisplayAlerts = True
@@ -305,6 +306,7 @@ Namespace EXCEL必备工具箱
                         ' Closed without saving, so the visibility and name changes never reach
                         ' the source file.
                         If Not openBookPaths.Contains(bookPath) Then sourceBook.Close(False)
+                        sourceBook = Nothing
                     Next
 
                     If newBook.Sheets.Count > sheetCount Then
@@ -375,9 +377,19 @@ Namespace EXCEL必备工具箱
                 MsgBox(ResourceStrings.StringTable.GetString(143416), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 Process.Start(outputFolder)
             Catch ex As Exception
-                ' Any error ends the whole run without a message. Only the Excel state is
-                ' restored.
+                ' Any error ends the whole run. Workbooks opened by the run are closed, the
+                ' Excel state is restored and the error is shown.
+                Try
+                    If newBook IsNot Nothing Then
+                        newBook.Close(False)
+                    End If
+                    If sourceBook IsNot Nothing AndAlso Not openBookPaths.Contains(sourceBook.FullName) Then
+                        sourceBook.Close(False)
+                    End If
+                Catch closeEx As Exception
+                End Try
                 AddinGlobals.RestoreExcelState()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub
 
