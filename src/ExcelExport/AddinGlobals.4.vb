@@ -53,6 +53,7 @@ Partial Module AddinGlobals
             End If
             If ThisForm IsNot Nothing Then ShowFrmVisible(ThisForm)
         Catch ex As Exception
+            If ThisForm IsNot Nothing Then ShowFrmVisible(ThisForm)
             ShowErr()
         End Try
     End Sub
