@@ -60,6 +60,7 @@ Partial Module AddInState
 
             If Not ThisForm Is Nothing Then ThisForm.Show()
         Catch ex As Exception
+            If Not ThisForm Is Nothing Then ThisForm.Show()
             Error_trap()
         End Try
     End Sub
