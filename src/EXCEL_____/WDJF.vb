@@ -30,7 +30,7 @@ Partial Public Class DocumentSlimmerForm
             '选择需要处理的文件
             Validation.ExcelHelper.SelectFiles(FolderRadioButton.Checked, Czml.Checked, True, "", ResourceStrings.StringTable.GetString(176292), ResourceStrings.StringTable.GetString(176328))
 
-            If CStr(ExcelExport.AddinGlobals.SelectionCache) = ResourceStrings.StringTable.GetString(39952) Then
+            If TypeName(ExcelExport.AddinGlobals.SelectionCache) = ResourceStrings.StringTable.GetString(39952) Then
                 If ExcelExport.AddinGlobals.SelectionCache = False Then
                     Me.Refresh()
                     Exit Sub
@@ -72,6 +72,8 @@ Partial Public Class DocumentSlimmerForm
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                     ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                     ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                    SetRunningState(False)
+                    ExcelExport.AddinGlobals.SelectionCache = Nothing
                     Exit Sub
                 End If
 
@@ -124,9 +126,14 @@ Partial Public Class DocumentSlimmerForm
                         For Each xSheetName As String In xHiddenSheets
                             CallByName(xWorkbook.Sheets(xSheetName), ResourceStrings.StringTable.GetString(133964), CallType.Let, xVisibility(xSheetName))
                         Next
+                        If Not xOpenFullNames.Contains(xWorkbook.FullName) Then
+                            xWorkbook.Close(False)
+                        End If
                         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                        SetRunningState(False)
+                        ExcelExport.AddinGlobals.SelectionCache = Nothing
                         Exit Sub
                     End If
 
@@ -270,6 +277,12 @@ Partial Public Class DocumentSlimmerForm
         Catch ex As Exception
             ExcelExport.AddinGlobals.ExcelApp.EnableEvents = True
             ReportError()
+            ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+            Try
+                If xWorkbook IsNot Nothing AndAlso Not xOpenFullNames.Contains(xWorkbook.FullName) Then xWorkbook.Close(False)
+            Catch
+            End Try
+            SetRunningState(False)
         End Try
     End Sub
 
