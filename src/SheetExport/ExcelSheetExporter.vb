@@ -90,6 +90,7 @@ Partial Module ExcelSheetExporter
                             CType(w_Workbook.Worksheets(1), Excel.Worksheet).UsedRange.Copy()
                         Catch ex As Exception
                             If w_Workbook IsNot Nothing Then w_Workbook.Close(False)
+                            w_Workbook = Nothing
                             Throw
                         End Try
                     End If
@@ -150,6 +151,7 @@ Partial Module ExcelSheetExporter
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = False
                         If w_Workbook IsNot Nothing Then
                             w_Workbook.Close(False)
+                            w_Workbook = Nothing
                         End If
                         ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                         IO.File.Delete(xiaobiaoTeam)
@@ -185,6 +187,16 @@ Partial Module ExcelSheetExporter
                 End If
             End With
         Catch ex As Exception
+            Try
+                ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = False
+                If w_Workbook IsNot Nothing Then
+                    w_Workbook.Close(False)
+                End If
+                If xiaobiaoTeam <> "" AndAlso IO.File.Exists(xiaobiaoTeam) Then
+                    IO.File.Delete(xiaobiaoTeam)
+                End If
+            Catch
+            End Try
             ExcelExport.AddinGlobals.EnableScreenUpdating()         '开启屏幕刷新
         End Try
     End Sub
