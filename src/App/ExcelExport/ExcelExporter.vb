@@ -98,6 +98,7 @@ Partial Module ExcelExporter
                             CType(tempBook.Worksheets(1), Excel.Worksheet).UsedRange.Copy()
                         Catch ex As Exception
                             If tempBook IsNot Nothing Then tempBook.Close(False)
+                            tempBook = Nothing
                             Throw
                         End Try
                     End If
@@ -171,6 +172,7 @@ Partial Module ExcelExporter
                         ' save prompt appears. It must be closed before its file can be deleted.
                         ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = False
                         If tempBook IsNot Nothing Then tempBook.Close(False)
+                        tempBook = Nothing
                         ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = True
                         IO.File.Delete(tempFile)
                     Catch ex As Exception
@@ -216,6 +218,12 @@ Partial Module ExcelExporter
         Catch ex As Exception
             ' Any failure stops the remaining steps. Insertions, hides and clears already done are
             ' not undone.
+            Try
+                ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = False
+                If tempBook IsNot Nothing Then tempBook.Close(False)
+                If tempFile <> "" AndAlso IO.File.Exists(tempFile) Then IO.File.Delete(tempFile)
+            Catch
+            End Try
             ExcelHost.ApplicationState.B2vl598f2DS()
         End Try
     End Sub
