@@ -143,7 +143,7 @@ Partial Module ExcelHelpers
                 result = Encoding.UTF8
             ElseIf bytes(0) = 254 And bytes(1) = 255 And bytes(2) = 0 Then
                 result = Encoding.BigEndianUnicode
-            ElseIf bytes(0) = 255 And bytes(1) = 254 And bytes(2) = 65 Then
+            ElseIf bytes(0) = 255 And bytes(1) = 254 Then
                 result = Encoding.Unicode
             End If
 
