@@ -141,7 +141,7 @@ Partial Module ExcelHelpers
             ' IsValidUtf8 and is reported as UTF-8.
             If IsValidUtf8(bytes) Or bytes(0) = 239 And bytes(1) = 187 And bytes(2) = 191 Then
                 result = Encoding.UTF8
-            ElseIf bytes(0) = 254 And bytes(1) = 255 And bytes(2) = 0 Then
+            ElseIf bytes(0) = 254 And bytes(1) = 255 Then
                 result = Encoding.BigEndianUnicode
             ElseIf bytes(0) = 255 And bytes(1) = 254 Then
                 result = Encoding.Unicode
