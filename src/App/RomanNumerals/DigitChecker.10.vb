@@ -153,9 +153,9 @@ Partial Module DigitChecker
             ' UTF-8.
             If IsValidUtf8(bytes) Or bytes(0) = 239 And bytes(1) = 187 And bytes(2) = 191 Then
                 encoding = System.Text.Encoding.UTF8
-            ElseIf bytes(0) = 254 And bytes(1) = 255 And bytes(2) = 0 Then
+            ElseIf bytes(0) = 254 And bytes(1) = 255 Then
                 encoding = System.Text.Encoding.BigEndianUnicode
-            ElseIf bytes(0) = 255 And bytes(1) = 254 And bytes(2) = 65 Then
+            ElseIf bytes(0) = 255 And bytes(1) = 254 Then
                 encoding = System.Text.Encoding.Unicode
             End If
             reader.Close()
