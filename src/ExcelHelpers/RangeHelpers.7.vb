@@ -124,6 +124,7 @@ Partial Module RangeHelpers
                     Else
                         rTemp0 = xlApp.Intersect(rTemp0, rUnion)
                         rTemp0 = CollectUniqueAreas(rTemp0)
+                        If rTemp0 Is Nothing Then Return Nothing
                     End If
                 End If
             Next
