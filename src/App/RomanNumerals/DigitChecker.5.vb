@@ -78,6 +78,7 @@ Partial Module DigitChecker
                     If 剩余区 IsNot Nothing Then
                         剩余区 = app.Intersect(剩余区, 合并区)
                         剩余区 = CollectUniqueAreas(剩余区)
+                        If 剩余区 Is Nothing Then Return Nothing
                     Else
                         剩余区 = 合并区
                     End If
