@@ -44,6 +44,10 @@ Namespace ExcelInputHookNamespace
 
         Public Sub InstallHook()
             Dim threadId As UInteger = GetCurrentThreadId()
+            If hookHandle <> 0 Then
+                UnhookWindowsHookEx(hookHandle)
+                hookHandle = 0
+            End If
             hookDelegate = New HookProcedure(AddressOf HookCallback)
             ' Hook type 2 is WH_KEYBOARD, scoped to the calling thread only, so the module handle
             ' is 0. The handle is kept for CallNextHookEx.
