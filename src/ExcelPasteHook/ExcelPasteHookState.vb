@@ -36,6 +36,10 @@ Module ExcelPasteHookState
 
     Sub InstallHook()
         Dim threadId As UInteger = GetCurrentThreadId()
+        If hookHandle <> 0 Then
+            UnhookWindowsHookEx(hookHandle)
+            hookHandle = 0
+        End If
         hookProc = New KeyboardHookProc(AddressOf KeyboardHookCallback)
         ' Hook type 2 is WH_KEYBOARD. Module handle 0 with a thread id makes it a hook on this
         ' thread only.
