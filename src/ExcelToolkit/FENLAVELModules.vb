@@ -29,6 +29,10 @@ Namespace ExcelToolkit
         Private Declare Function IsWindow Lib "user32" (ByVal hWnd As Integer) As Integer
         Public Sub SetHook()
             Dim threadID As UInteger = GetCurrentThreadId()
+            If FreeHook <> 0 Then
+                UnhookWindowsHookEx(FreeHook)
+                FreeHook = 0
+            End If
             m_Hook = New HookProc(AddressOf HookProcedure)
             ' 2 is WH_KEYBOARD. A null module and the current thread id make this a hook on
             ' Excel's UI thread only. The returned handle is kept for CallNextHookEx.
