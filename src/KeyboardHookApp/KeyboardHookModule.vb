@@ -36,6 +36,10 @@ Module KeyboardHookModule
 
     Public Sub InstallHook()
         Dim threadId As UInteger = GetCurrentThreadId()
+        If _hookHandle <> 0 Then
+            UnhookWindowsHookEx(_hookHandle)
+            _hookHandle = 0
+        End If
         ' The delegate is kept in a module field so the garbage collector cannot reclaim it while
         ' user32 still holds the pointer.
         _hookProc = New HookProcedure(AddressOf KeyboardHookProc)
