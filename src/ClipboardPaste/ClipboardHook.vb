@@ -32,6 +32,10 @@ Namespace ClipboardPaste
         Public Sub InstallHook()
             Dim threadId As UInteger
             threadId = GetCurrentThreadId()
+            If hookHandle <> 0 Then
+                UnhookWindowsHookEx(hookHandle)
+                hookHandle = 0
+            End If
             hookProc = New HookProcedure(AddressOf KeyboardProc)
             hookHandle = SetWindowsHookEx(WH_KEYBOARD, hookProc, 0, threadId)
         End Sub
