@@ -119,7 +119,7 @@ Module KeyboardHookModule
 
                 ' A key name matching no case leaves keyCode at 0, which no virtual-key code uses.
                 If wParam <> keyCode Then
-                    Return 0
+                    Return CallNextHookEx(_hookHandle, nCode, wParam, lParam)
                 End If
 
                 Dim modifierPressed As Boolean
@@ -141,7 +141,7 @@ Module KeyboardHookModule
                         End If
                     End If
                     If Not modifierPressed Then
-                        Return 0
+                        Return CallNextHookEx(_hookHandle, nCode, wParam, lParam)
                     End If
                 End If
 
