@@ -120,6 +120,7 @@ Namespace DocumentTools
             finder.ClearFormatting()
             finder.Text = GetResourceString(398342)
             finder.MatchWildcards = True
+            finder.Wrap = Word.WdFindWrap.wdFindStop
 
             Do While finder.Execute()
                 pictureAdded = False
@@ -336,7 +337,7 @@ Namespace DocumentTools
                                 pic = wordApp.Selection.InlineShapes.AddPicture(picPath)
                                 pictureAdded = True
                                 If picWidth > 0 Then
-                                    pic.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoCTrue
+                                    pic.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoTrue
                                     ' The width is given in centimetres. For example, 5 cm becomes
                                     ' about 141.75 points. The locked aspect ratio keeps the
                                     ' height in proportion.
