@@ -66,7 +66,7 @@ Module WindowHookManager
     Private Declare Function SetParent Lib "user32" Alias "SetParent" (ByVal hWndChild As Integer, ByVal hWndNewParent As Integer) As Integer
 
     Private Declare Function GetWindowRect Lib "user32.dll " (ByVal hwnd As Integer, ByRef lpRect As WindowRect) As Integer
-    Private Declare Function GetClientRect Lib "user32" (ByVal hwnd As Int32, ByVal lpRect As WindowRect) As Int32
+    Private Declare Function GetClientRect Lib "user32" (ByVal hwnd As Int32, ByRef lpRect As WindowRect) As Int32
     Private Declare Function ScreenToClient Lib "user32" (ByVal hWnd As Integer, ByRef lpPoint As Point) As Boolean
     Public Declare Function IsWindow Lib "user32" (ByVal hwnd As Integer) As Integer
 
