@@ -73,7 +73,7 @@ Friend Module ExcelTabHost
     Private Declare Function MoveWindow Lib "user32" (ByVal hWnd As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal BRePaint As Integer) As Integer
     Private Declare Function SetParent Lib "user32" (ByVal hWndChild As Integer, ByVal hWndNewParent As Integer) As Integer
     Private Declare Function GetWindowRect Lib "user32.dll " (ByVal hWnd As Integer, ByRef lpRect As WindowRect) As Integer
-    Private Declare Function GetClientRect Lib "user32" (ByVal hWnd As Integer, ByVal lpRect As WindowRect) As Integer
+    Private Declare Function GetClientRect Lib "user32" (ByVal hWnd As Integer, ByRef lpRect As WindowRect) As Integer
     Private Declare Function ScreenToClient Lib "user32" (ByVal hWnd As Integer, ByRef lpPoint As Point) As Boolean
     Public Declare Function IsWindow Lib "user32" (ByVal hWnd As Integer) As Integer
     Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
