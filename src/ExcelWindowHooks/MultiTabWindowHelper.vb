@@ -49,7 +49,7 @@ Partial Module MultiTabWindowHelper
     Private Declare Function MoveWindow Lib "user32" (ByVal hwnd As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal bRepaint As Integer) As Integer
     Private Declare Function SetParent Lib "user32" (ByVal hWndChild As Integer, ByVal hWndNewParent As Integer) As Integer
     Private Declare Function GetWindowRect Lib "user32.dll " (ByVal hWnd As Integer, ByRef lpRct As WindowRect) As Integer
-    Private Declare Function GetClientRect Lib "user32" (ByVal hWnd As Int32, ByVal lpRct As WindowRect) As Int32
+    Private Declare Function GetClientRect Lib "user32" (ByVal hWnd As Int32, ByRef lpRct As WindowRect) As Int32
     Private Declare Function ScreenToClient Lib "user32" (ByVal hwnd As Integer, ByRef lpPoint As Point) As Boolean
     Public Declare Function IsWindow Lib "user32" (ByVal hWnd As Int32) As Int32
 
