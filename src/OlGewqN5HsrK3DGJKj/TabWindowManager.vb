@@ -73,7 +73,7 @@ Partial Module TabWindowManager
     End Function
 
     <DllImport("user32", CharSet:=System.Runtime.InteropServices.CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-    Private Function GetClientRect(ByVal hWnd As Integer, ByVal r As WindowRect) As Integer
+    Private Function GetClientRect(ByVal hWnd As Integer, ByRef r As WindowRect) As Integer
     End Function
 
     <DllImport("user32", CharSet:=System.Runtime.InteropServices.CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
