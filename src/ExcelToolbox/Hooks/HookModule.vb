@@ -145,6 +145,7 @@ Friend Module HookModule
             Catch ex As Exception
             End Try
         End If
+        If nCode >= 0 Then WndProcHookProc = CallNextHookEx(WndProcHookHandle, nCode, wParam, lParam)
     End Function
 
     Private Function CbtHookProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
@@ -162,6 +163,7 @@ Friend Module HookModule
             Catch ex As Exception
             End Try
         End If
+        If nCode >= 0 Then CbtHookProc = CallNextHookEx(CbtHookHandle, nCode, wParam, lParam)
     End Function
 
     Public Sub UninstallHooks()
