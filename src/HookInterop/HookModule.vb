@@ -222,6 +222,7 @@ Friend Module HookModule
             Catch ex As Exception
                 Debug.Print(Err.Description)
             End Try
+            result = CallNextHookEx(_callWndRetHook, nCode, wParam, lParam)
         End If
         Return result
     End Function
