@@ -243,6 +243,7 @@ Friend Module HookModule
                 Debug.Print(Err.Description)
             End Try
         End If
+        If nCode >= 0 Then result = CallNextHookEx(_cbtHook, nCode, wParam, lParam)
         Return result
     End Function
 
