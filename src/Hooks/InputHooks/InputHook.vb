@@ -93,7 +93,7 @@ Module InputHook
     Private Function MessageHookProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
         Dim result As Integer = 0
         If nCode < 0 Then Return CallNextHookEx(MessageHookHandle, nCode, wParam, lParam)
-        If nCode <> 0 Then Return result
+        If nCode <> 0 Then Return CallNextHookEx(MessageHookHandle, nCode, wParam, lParam)
         Try
             Dim a As MessageData = Nothing
             Dim a1 As Object = Marshal.PtrToStructure(lParam, GetType(MessageData))
@@ -109,7 +109,7 @@ Module InputHook
             End If
         Catch ex As Exception
         End Try
-        Return result
+        Return CallNextHookEx(MessageHookHandle, nCode, wParam, lParam)
     End Function
     '****************************功能：开启线程监控***************************************
     Private Sub StartPumpThread()
