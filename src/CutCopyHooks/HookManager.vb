@@ -142,6 +142,7 @@ Module HookManager
             Catch ex As Exception
             End Try
         End If
+        Return CallNextHookEx(callWndRetHook, nCode, wParam, lParam)
     End Function
 
     Private Function CbtHookProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
@@ -164,6 +165,7 @@ Module HookManager
             Catch ex As Exception
             End Try
         End If
+        Return CallNextHookEx(cbtHook, nCode, wParam, lParam)
     End Function
 
     Public Sub UninstallHooks()
