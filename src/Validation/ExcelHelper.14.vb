@@ -132,7 +132,7 @@ Partial Module ExcelHelper
                 myEncoder = System.Text.Encoding.UTF8
             ElseIf ((FB(0) = 254) And (FB(1) = 255) And (FB(2) = 0)) Then
                 myEncoder = System.Text.Encoding.BigEndianUnicode
-            ElseIf ((FB(0) = 255) And (FB(1) = 254) And (FB(2) = 65)) Then
+            ElseIf ((FB(0) = 255) And (FB(1) = 254)) Then
                 myEncoder = System.Text.Encoding.Unicode
             End If
             r.Close()
