@@ -127,6 +127,8 @@ Namespace Validation
                     xRange = sheet.Cells.Find(What:=tx, After:=System.Reflection.Missing.Value, LookIn:=System.Reflection.Missing.Value, LookAt:=Excel.XlLookAt.xlPart, SearchOrder:=System.Reflection.Missing.Value, SearchDirection:=Excel.XlSearchDirection.xlNext, MatchCase:=System.Reflection.Missing.Value, MatchByte:=System.Reflection.Missing.Value, SearchFormat:=System.Reflection.Missing.Value)
                     If Not xRange Is Nothing Then
                         firstAddress = xRange.Address(RowAbsolute:=System.Reflection.Missing.Value, ColumnAbsolute:=System.Reflection.Missing.Value, ReferenceStyle:=Excel.XlReferenceStyle.xlA1, External:=System.Reflection.Missing.Value, RelativeTo:=System.Reflection.Missing.Value)
+                        Dim visited As New HashSet(Of String)
+                        visited.Add(firstAddress)
                         Do
                             ' Find matches cells that contain the text, but only a cell whose
                             ' whole value equals the key, case included, is rewritten.
@@ -134,7 +136,7 @@ Namespace Validation
                                 xRange.Value = n(tx)
                             End If
                             xRange = sheet.Cells.FindNext(xRange)
-                        Loop While xRange IsNot Nothing AndAlso xRange.Address(RowAbsolute:=System.Reflection.Missing.Value, ColumnAbsolute:=System.Reflection.Missing.Value, ReferenceStyle:=Excel.XlReferenceStyle.xlA1, External:=System.Reflection.Missing.Value, RelativeTo:=System.Reflection.Missing.Value) <> firstAddress
+                        Loop While xRange IsNot Nothing AndAlso visited.Add(xRange.Address(RowAbsolute:=System.Reflection.Missing.Value, ColumnAbsolute:=System.Reflection.Missing.Value, ReferenceStyle:=Excel.XlReferenceStyle.xlA1, External:=System.Reflection.Missing.Value, RelativeTo:=System.Reflection.Missing.Value))
                     End If
                 Next
                 AddinGlobals.ExcelApp.ScreenUpdating = scu
