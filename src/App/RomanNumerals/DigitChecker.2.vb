@@ -135,12 +135,14 @@ Partial Module DigitChecker
                     f = .Cells.Find(dd, , , Microsoft.Office.Interop.Excel.XlLookAt.xlPart, , Microsoft.Office.Interop.Excel.XlSearchDirection.xlNext)
                     If f IsNot Nothing Then
                         firstAddress = f.Address(, , Excel.XlReferenceStyle.xlA1)
+                        Dim visited As New HashSet(Of String)
+                        visited.Add(firstAddress)
                         Do
                             If CStr(f.Value) = dd Then
                                 f.Value = r(dd)
                             End If
                             f = .Cells.FindNext(f)
-                        Loop While f IsNot Nothing AndAlso f.Address(, , Excel.XlReferenceStyle.xlA1) <> firstAddress
+                        Loop While f IsNot Nothing AndAlso visited.Add(f.Address(, , Excel.XlReferenceStyle.xlA1))
                     End If
                 Next
             End With
