@@ -88,7 +88,7 @@ Namespace EXCEL必备工具箱
                 End If
 
                 Validation.ExcelHelper.PickWorkbookFiles(ReadFoldRadio(Me).Checked, Czml.Checked, True, "", ResourceStrings.StringTable.GetString(110626), DirectCast(GetResourceText(110666), String))
-                If CStr(ExcelExport.AddinGlobals.SelectionCache) = ResourceStrings.StringTable.GetString(39952) Then
+                If TypeName(ExcelExport.AddinGlobals.SelectionCache) = ResourceStrings.StringTable.GetString(39952) Then
                     If ExcelExport.AddinGlobals.SelectionCache = False Then
                         Me.Activate()
                         Return
