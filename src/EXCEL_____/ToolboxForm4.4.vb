@@ -389,6 +389,8 @@ Namespace EXCEL必备工具箱
                 Catch closeEx As Exception
                 End Try
                 AddinGlobals.RestoreExcelState()
+                AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                SetControlsEnabled(False)
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub
