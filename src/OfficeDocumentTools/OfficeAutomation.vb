@@ -149,6 +149,7 @@ Namespace OfficeDocumentTools
                 finder.ClearFormatting()
                 finder.Text = ResourceStrings.StringTable.GetString(503580)
                 finder.MatchWildcards = True
+                finder.Wrap = Word.WdFindWrap.wdFindStop
                 ' Each successful Execute selects the next match, so every read and write below
                 ' acts on WD.Selection.
                 Do While finder.Execute()

@@ -71,6 +71,10 @@ Namespace Microsoft.Office.Interop.Word
         wdWrapNone = 3
     End Enum
 
+    Public Enum WdFindWrap
+        wdFindStop = 0
+    End Enum
+
     Public Enum WdWordDialog
         wdDialogFilePrintSetup = 97
     End Enum

@@ -172,6 +172,8 @@ Namespace Microsoft.Office.Interop.Word
         Public Property Text As String = ""
         Public Property MatchWildcards As Boolean
         Public Property MatchCase As Boolean
+        ' The search stops at the end of the document (wdFindStop); no caller wraps.
+        Public Property Wrap As WdFindWrap
 
         Friend Sub New(doc As Document, rng As Range, sel As Selection)
             Me.doc = doc : Me.rng = rng : Me.sel = sel
