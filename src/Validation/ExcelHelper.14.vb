@@ -130,7 +130,7 @@ Partial Module ExcelHelper
             ' indexing even when it is valid UTF-8, and the result stays ASCII.
             If (IsValidUtf8(FB) Or ((FB(0) = 239) And (FB(1) = 187) And (FB(2) = 191))) Then
                 myEncoder = System.Text.Encoding.UTF8
-            ElseIf ((FB(0) = 254) And (FB(1) = 255) And (FB(2) = 0)) Then
+            ElseIf ((FB(0) = 254) And (FB(1) = 255)) Then
                 myEncoder = System.Text.Encoding.BigEndianUnicode
             ElseIf ((FB(0) = 255) And (FB(1) = 254)) Then
                 myEncoder = System.Text.Encoding.Unicode
