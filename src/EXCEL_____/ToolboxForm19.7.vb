@@ -18,6 +18,8 @@ Partial Public Class ToolboxForm19
                 Validation.ExcelHelper.RestoreFormState(frm)
             Catch ex As Exception
                 ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                Me.Show()
             End Try
         Else
             Dim helpForm As New ToolboxForm2
@@ -117,6 +119,8 @@ Partial Public Class ToolboxForm19
                 End If
             Catch ex As Exception
                 ReleaseResources()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                Me.Show()
             End Try
         Else
             Dim helpForm As New ToolboxForm2
