@@ -172,7 +172,7 @@ Namespace EXCEL必备工具箱
                                                 End If
                                                 If cellValue Is Nothing Then cellValue = ""
                                                 If TypeName(cellValue) = CStr(GetResourceString(10292)) AndAlso cellValue = "" Then
-                                                    newFormula = newFormula & refText
+                                                    newFormula = newFormula & cutText & refText
                                                 Else
                                                     newFormula = newFormula & quote & CStr(cellValue) & quote
                                                     changed = True
@@ -184,6 +184,7 @@ Namespace EXCEL必备工具箱
                                     Catch ex As Exception
                                     End Try
                                 Else
+                                    If sheetName <> "" Then newFormula = newFormula & cutText
                                     newFormula = newFormula & refText
                                 End If
                                 ' The sheet name is cleared after each reference so a later
