@@ -22,6 +22,7 @@ Namespace EXCEL必备工具箱
             Dim wb As Excel.Workbook
             Dim tokenStart As Integer
             Dim sheetName As String
+            Dim cutText As String = ""
             Dim inString As Boolean, isRef As Boolean
             Dim nextChar As String
             Dim count As Long = 0
@@ -110,6 +111,7 @@ Namespace EXCEL必备工具箱
                                     ' The name and three separator characters were already
                                     ' appended, so they are cut off again. The value then replaces
                                     ' the whole sheet-qualified reference.
+                                    cutText = Strings.Right(newFormula, Len(sheetName) + 3)
                                     newFormula = Strings.Left(newFormula, Len(newFormula) - Len(sheetName) - 3)
                                 Else
                                     sepIdx = 0
@@ -128,6 +130,7 @@ Namespace EXCEL必备工具箱
                                         sheetName = Mid(x, nameStart + 1, nameEnd - nameStart - 1)
                                     End If
                                     ' This removes the copied name and the one separator after it.
+                                    cutText = Strings.Right(newFormula, Len(sheetName) + 1)
                                     newFormula = Strings.Left(newFormula, Len(newFormula) - Len(sheetName) - 1)
                                 End If
                             End If
@@ -169,16 +172,19 @@ Namespace EXCEL必备工具箱
                                                 End If
                                                 If cellValue Is Nothing Then cellValue = ""
                                                 If TypeName(cellValue) = CStr(GetResourceString(10292)) AndAlso cellValue = "" Then
-                                                    newFormula = newFormula & refText
+                                                    newFormula = newFormula & cutText & refText
                                                 Else
                                                     newFormula = newFormula & quote & CStr(cellValue) & quote
                                                     changed = True
                                                 End If
+                                            Else
+                                                newFormula = newFormula & cutText & refText
                                             End If
                                         End If
                                     Catch ex As Exception
                                     End Try
                                 Else
+                                    If sheetName <> "" Then newFormula = newFormula & cutText
                                     newFormula = newFormula & refText
                                 End If
                                 ' The sheet name is cleared after each reference so a later

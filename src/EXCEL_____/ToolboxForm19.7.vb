@@ -18,6 +18,8 @@ Partial Public Class ToolboxForm19
                 Validation.ExcelHelper.RestoreFormState(frm)
             Catch ex As Exception
                 ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                Me.Show()
             End Try
         Else
             Dim helpForm As New ToolboxForm2
@@ -48,6 +50,7 @@ Partial Public Class ToolboxForm19
                         ' yet.
                         If selRange Is Nothing Then
                             MsgBox(ResourceStrings.StringTable.GetString(72790), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                            Me.Show()
                             Exit Sub
                         End If
                         ' The backup is taken before the fill writes to the range.
@@ -65,7 +68,7 @@ Partial Public Class ToolboxForm19
                         SheetExport.ExcelSheetExporter.BackupWorkbook(app.ActiveWorkbook, 1)
                         ' This reuses the sheet variable, so after the loop it no longer points to
                         ' the active sheet.
-                        For Each sheet In app.ActiveWorkbook.Sheets
+                        For Each sheet In app.ActiveWorkbook.Worksheets
                             count += 向下填充(sheet.UsedRange)
                         Next
                     End If
@@ -77,6 +80,7 @@ Partial Public Class ToolboxForm19
                         selRange = Validation.ExcelHelper.GetSelectedRange(True)
                         If selRange Is Nothing Then
                             MsgBox(ResourceStrings.StringTable.GetString(72790), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                            Me.Show()
                             Exit Sub
                         End If
                         SheetExport.ExcelSheetExporter.BackupRange(selRange, 0)
@@ -88,7 +92,7 @@ Partial Public Class ToolboxForm19
                     End If
                     If WorkbookScopeOption.Checked Then
                         SheetExport.ExcelSheetExporter.BackupWorkbook(app.ActiveWorkbook, 1)
-                        For Each sheet In app.ActiveWorkbook.Sheets
+                        For Each sheet In app.ActiveWorkbook.Worksheets
                             count += 向上填充(sheet.UsedRange)
                         Next
                     End If
@@ -115,6 +119,8 @@ Partial Public Class ToolboxForm19
                 End If
             Catch ex As Exception
                 ReleaseResources()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                Me.Show()
             End Try
         Else
             Dim helpForm As New ToolboxForm2

@@ -20,6 +20,7 @@ Namespace EXCEL必备工具箱
             Dim sbfw As Excel.Range, tqrg As Excel.Range, rngx As Excel.Range
             Dim vl As Object, texts As String, tgr As String, kzt As String
             Dim ls As List(Of String), chcsl As Boolean
+            Dim backedUp As Boolean = False
             Try
                 If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
                     MsgBox(GetLookupItem(434386), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
@@ -80,6 +81,7 @@ Namespace EXCEL必备工具箱
                 kzt = kzt.Replace(ResourceStrings.StringTable.GetString(441584), ResourceStrings.StringTable.GetString(79756))
                 ' Clears earlier coloring across the whole used range on every run, in every mode.
                 ExcelSheetExporter.ResetFontColor(sht.UsedRange, 0)
+                backedUp = True
                 AddinGlobals.ExcelApp.ScreenUpdating = False
                 For Each rngx In rng
                     ' sbfw holds the output cells already written. Skipping them stops results
@@ -144,7 +146,7 @@ Namespace EXCEL必备工具箱
                                         rngx.Characters(M.Index + 1, M.Length).Font.ColorIndex = wz
                                     Next
                             End Select
-                            If tgr <> "" Then
+                            If tgr <> "" And yxhs = 1 Then
                                 ' An empty kzt also passes EndsWith, but then nothing is cut.
                                 If tgr.EndsWith(kzt) Then
                                     tgr = Strings.Left(tgr, Len(tgr) - Len(kzt))
@@ -202,7 +204,7 @@ Namespace EXCEL必备工具箱
                                         Next
                                     End If
                                 Else
-                                    rngx.Value = tgr
+                                    If yxhs = 1 Or rege.IsMatch(texts) Then rngx.Value = tgr
                                 End If
                             Else
                                 ' nn comes from the column-offset control. The target cell is
@@ -214,6 +216,7 @@ Namespace EXCEL必备工具箱
                                 Else
                                     sbfw = tqrg
                                 End If
+                                If yxhs = 1 And chcsl And ls.Count > 1 Then sbfw = AddinGlobals.ExcelApp.Union(sbfw, tqrg.Resize(1, ls.Count))
                                 If yxhs = 1 And chcsl Then
                                     tqrg.Value = Nothing
                                     If ls.Count > 0 Then
@@ -246,6 +249,7 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.ScreenUpdating = True
                 OpenFile(ResourceStrings.StringTable.GetString(448096))
             Catch ex As Exception
+                If backedUp Then OpenFile(ResourceStrings.StringTable.GetString(448096))
                 AddinGlobals.HandleError()
             End Try
         End Sub

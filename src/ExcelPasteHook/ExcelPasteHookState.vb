@@ -36,6 +36,10 @@ Module ExcelPasteHookState
 
     Sub InstallHook()
         Dim threadId As UInteger = GetCurrentThreadId()
+        If hookHandle <> 0 Then
+            UnhookWindowsHookEx(hookHandle)
+            hookHandle = 0
+        End If
         hookProc = New KeyboardHookProc(AddressOf KeyboardHookCallback)
         ' Hook type 2 is WH_KEYBOARD. Module handle 0 with a thread id makes it a hook on this
         ' thread only.
@@ -116,8 +120,8 @@ Module ExcelPasteHookState
                 End If
             End If
         Catch ex As Exception
-            ' Errors 0 and 5 let the key pass on to the next hook. Other errors reset the guard
-            ' and swallow the key.
+            ' Every error resets the guard. Errors 0 and 5 let the key pass on to the next hook.
+            ' Other errors swallow the key.
             isPasting = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
                 ExcelHost.RecoverFromError()

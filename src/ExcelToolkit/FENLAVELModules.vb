@@ -29,6 +29,10 @@ Namespace ExcelToolkit
         Private Declare Function IsWindow Lib "user32" (ByVal hWnd As Integer) As Integer
         Public Sub SetHook()
             Dim threadID As UInteger = GetCurrentThreadId()
+            If FreeHook <> 0 Then
+                UnhookWindowsHookEx(FreeHook)
+                FreeHook = 0
+            End If
             m_Hook = New HookProc(AddressOf HookProcedure)
             ' 2 is WH_KEYBOARD. A null module and the current thread id make this a hook on
             ' Excel's UI thread only. The returned handle is kept for CallNextHookEx.
@@ -126,8 +130,8 @@ Namespace ExcelToolkit
                     End If
                 End If
             Catch ex As Exception
-                ' Error numbers 0 and 5 fall through and the key is passed on. Any other error
-                ' releases the Excel objects, clears the flag and consumes the key.
+                ' The flag is cleared for every error. Error numbers 0 and 5 fall through and the
+                ' key is passed on. Any other error releases the Excel objects and consumes the key.
                 isPasting = False
                 If Not (Err.Number = 0 Or Err.Number = 5) Then
                     ReleaseExcelObjects()

@@ -222,6 +222,7 @@ Friend Module HookModule
             Catch ex As Exception
                 Debug.Print(Err.Description)
             End Try
+            result = CallNextHookEx(_callWndRetHook, nCode, wParam, lParam)
         End If
         Return result
     End Function
@@ -242,6 +243,7 @@ Friend Module HookModule
                 Debug.Print(Err.Description)
             End Try
         End If
+        If nCode >= 0 Then result = CallNextHookEx(_cbtHook, nCode, wParam, lParam)
         Return result
     End Function
 

@@ -36,6 +36,10 @@ Module KeyboardHookModule
 
     Public Sub InstallHook()
         Dim threadId As UInteger = GetCurrentThreadId()
+        If _hookHandle <> 0 Then
+            UnhookWindowsHookEx(_hookHandle)
+            _hookHandle = 0
+        End If
         ' The delegate is kept in a module field so the garbage collector cannot reclaim it while
         ' user32 still holds the pointer.
         _hookProc = New HookProcedure(AddressOf KeyboardHookProc)
@@ -115,7 +119,7 @@ Module KeyboardHookModule
 
                 ' A key name matching no case leaves keyCode at 0, which no virtual-key code uses.
                 If wParam <> keyCode Then
-                    Return 0
+                    Return CallNextHookEx(_hookHandle, nCode, wParam, lParam)
                 End If
 
                 Dim modifierPressed As Boolean
@@ -137,7 +141,7 @@ Module KeyboardHookModule
                         End If
                     End If
                     If Not modifierPressed Then
-                        Return 0
+                        Return CallNextHookEx(_hookHandle, nCode, wParam, lParam)
                     End If
                 End If
 

@@ -149,6 +149,7 @@ Namespace OfficeDocumentTools
                 finder.ClearFormatting()
                 finder.Text = ResourceStrings.StringTable.GetString(503580)
                 finder.MatchWildcards = True
+                finder.Wrap = Word.WdFindWrap.wdFindStop
                 ' Each successful Execute selects the next match, so every read and write below
                 ' acts on WD.Selection.
                 Do While finder.Execute()
@@ -426,7 +427,7 @@ Namespace OfficeDocumentTools
                                         floatingPicture = inlinePicture.ConvertToShape()
                                         floatingPicture.WrapFormat.Type = Word.WdWrapType.wdWrapNone
                                         floatingPicture.Left = horizontalPosition - floatingPicture.Width / 2 + 20
-                                        floatingPicture.Top = horizontalPosition - floatingPicture.Height - 10
+                                        floatingPicture.Top = verticalPosition - floatingPicture.Height - 10
                                     End If
                                 Else
                                     ' With TextANDPic set, the tag is erased silently. Otherwise a
