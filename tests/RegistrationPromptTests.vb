@@ -73,7 +73,7 @@ Public Class RegistrationPromptTests
         Dim reg As New RegistrationForm
         reg.Show()
         ' The check reads the licence library's folder from the settings (a hidden registry key here): the read
-        ' fails, and the add-in's error box (titled with its assembly's name) shows, not the check's message (#380).
+        ' fails, and the add-in's error box (titled with its assembly's name) shows, not the check's message (titled "#380").
         Assert.Equal({"MessageBoxForm App"}, Dismissing(Sub() Click(reg.Button4)))
         reg.Close()
     End Sub

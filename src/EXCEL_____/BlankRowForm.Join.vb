@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins BlankRowForm's pieces. The controls its code uses that no piece declares (their types as
+    ' The controls its code uses that no piece declares (their types as
     ' BlankRowForm.vb's second list of the same controls gives them), the names its code reads under
     ' other spellings, and a plain layout: no piece holds InitializeComponent, which the constructor calls.
     Partial Public Class BlankRowForm

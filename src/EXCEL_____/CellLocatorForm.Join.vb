@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the layout's container, the accessors and other names the code uses for its own
+    ' The layout's container, the accessors and other names the code uses for its own
     ' controls, and the three locate routines of tabs 2-4 that no piece holds (written from the
     ' tabs' controls: range combo, colour kind, pattern, jump address).
     Partial Public Class CellLocatorForm

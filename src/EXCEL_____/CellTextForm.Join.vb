@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls the layout creates and no piece declares, the accessors the code uses
+    ' The controls the layout creates and no piece declares, the accessors the code uses
     ' for its own controls, and the helpers it calls.
     Partial Public Class CellTextForm
 

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Joins CsvConverterForm's pieces: the separator box, the busy state and the text-to-sheet step
+    ' The separator box, the busy state and the text-to-sheet step
     ' its TXT tab calls.
     Partial Public Class CsvConverterForm
         Private Function GetTxtComFgf(f As CsvConverterForm) As ComboBox

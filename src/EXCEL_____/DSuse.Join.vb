@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the accessors the code uses for its controls, and the helpers it calls.
+    ' The accessors the code uses for its controls, and the helpers it calls.
     Partial Public Class DSuse
 
         Private Shared Function GetLeftPanel(f As DSuse) As Panel

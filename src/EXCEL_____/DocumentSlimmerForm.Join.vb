@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins DocumentSlimmerForm's pieces: the controls its layout creates, and the names its code reads under other spellings.
+    ' The controls its layout creates, and the names its code reads under other spellings.
     Partial Public Class DocumentSlimmerForm
         Friend WithEvents ZC_BKJ As System.Windows.Forms.CheckBox
         Friend WithEvents Button1 As System.Windows.Forms.Button

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls the code uses and no piece declares, and the setting helpers it calls.
+    ' The controls the code uses and no piece declares, and the setting helpers it calls.
     Partial Public Class ExcelReportForm2
 
         Friend WithEvents Button1 As Button

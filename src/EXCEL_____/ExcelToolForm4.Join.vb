@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls the layout creates but no piece declares, the accessors the code uses
+    ' The controls the layout creates but no piece declares, the accessors the code uses
     ' for its controls, and the few helpers it calls.
     Partial Public Class ExcelToolForm4
 

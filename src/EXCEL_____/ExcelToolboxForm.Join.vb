@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the accessors the code uses for its own controls, the merge tab's first row count
+    ' The accessors the code uses for its own controls, the merge tab's first row count
     ' under the name CG_N1, the second merge-mode combo no piece declares, and the licence loader
     ' under this form's name.
     Partial Public Class ExcelToolboxForm

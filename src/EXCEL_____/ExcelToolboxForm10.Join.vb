@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the join's inputs that 按共同列合并两表 reads and no piece declares (the two
+    ' The join's inputs that 按共同列合并两表 reads and no piece declares (the two
     ' sheets, their key columns, the result sheet and the mode: 1 matched rows, 2 + unmatched first,
     ' 3 + unmatched second, 4 both), and the helper it calls.
     Partial Public Class ExcelToolboxForm10

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls that the layout creates and no piece declares; the accessors and
+    ' The controls that the layout creates and no piece declares; the accessors and
     ' helpers the other pieces call under names no piece holds, each standing for the plain member.
     Partial Public Class ExcelToolboxForm18
 

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Joins ExcelToolboxForm4's pieces: the accessors its pieces call for its controls and for Excel
+    ' The accessors its pieces call for its controls and for Excel
     ' properties, the settings store, the error handler and the help window under the names they call.
     Partial Public Class ExcelToolboxForm4
         Private Shared Function ReadFoldRadio(ByVal F As ExcelToolboxForm4) As RadioButton

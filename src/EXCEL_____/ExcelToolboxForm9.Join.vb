@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls the layout creates and no piece declares, the names the code gives some
+    ' The controls the layout creates and no piece declares, the names the code gives some
     ' of them, the run's sheets and rows, and the helpers it calls.
     Partial Public Class ExcelToolboxForm9
 

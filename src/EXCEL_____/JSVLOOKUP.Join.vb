@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the names the code gives the column pickers N1/N2, and the helpers it calls.
+    ' The names the code gives the column pickers N1/N2, and the helpers it calls.
     Partial Public Class JSVLOOKUP
 
         Friend ReadOnly Property NumericUpDown1 As NumericUpDown

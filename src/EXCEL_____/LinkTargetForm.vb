@@ -1,6 +1,6 @@
 Namespace EXCEL必备工具箱
     ' The window that the dependent drop-down tool opens from its link (`New LinkTargetForm`, Text,
-    ' Show). The first commit holds no such form; written from its caller, with nothing it doesn't use.
+    ' Show). It holds nothing its caller doesn't use.
     Public Class LinkTargetForm
         Inherits Form
     End Class

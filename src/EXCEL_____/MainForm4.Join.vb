@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins MainForm4's pieces: the text box whose text the path handler stores (the one Load fills
+    ' The text box whose text the path handler stores (the one Load fills
     ' from the same setting).
     Partial Public Class MainForm4
         Private Function GetTFN(ByVal F As MainForm4) As TextBox

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls and accessors the other pieces use under names no piece declares,
+    ' The controls and accessors the other pieces use under names no piece declares,
     ' each standing for the plain member it reads, and the few helpers they call.
     Partial Public Class MainForm5
 

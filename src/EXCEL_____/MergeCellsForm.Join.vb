@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls, accessors, flags and helpers the other pieces use and no piece holds.
+    ' The controls, accessors, flags and helpers the other pieces use and no piece holds.
     Partial Public Class MergeCellsForm
 
         Friend WithEvents CZ_chkBS As CheckBox
@@ -84,8 +84,8 @@ Namespace EXCEL必备工具箱
             rng.Cells(1, 1).Value = String.Join(vbLf, parts)
         End Sub
 
-        ' The actions of tabs 1-3 (带条件合并 and the next two): the first commit holds none of their
-        ' code, so these tabs do nothing.
+        ' The actions of tabs 1-3 (带条件合并 and the next two): none of their
+        ' code survives, so these tabs do nothing.
         Private Sub RunSecondTabAction()
         End Sub
         Private Sub RunThirdTabAction()

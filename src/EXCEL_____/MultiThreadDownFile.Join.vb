@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the completion handler Down attaches.
+    ' The completion handler Down attaches.
     Partial Public Class MultiThreadDownFile
         ' A failed or cancelled download records its address in ErrUri; either way the file is finished.
         Private Sub myWebclient_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)

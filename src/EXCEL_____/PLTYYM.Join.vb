@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins PLTYYM's pieces: the controls its layout creates, and the names its code reads under other spellings.
+    ' The controls its layout creates, and the names its code reads under other spellings.
     Partial Public Class PLTYYM
         Private components As System.ComponentModel.IContainer
         Friend WithEvents Button1 As System.Windows.Forms.Button

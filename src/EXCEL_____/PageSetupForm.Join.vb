@@ -2,7 +2,7 @@ Imports System.Text.RegularExpressions
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls the page-setup code reads under its own names (declared by the
+    ' The controls the page-setup code reads under its own names (declared by the
     ' designer pieces under others), the accessors, the helpers no piece holds, and the layout the
     ' constructor calls (each declared control created, named and placed; texts stay as the code
     ' sets them).

@@ -1,7 +1,7 @@
 Imports System.Drawing.Drawing2D
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the layout no piece holds (each declared control created, named and placed on its
+    ' The layout no piece holds (each declared control created, named and placed on its
     ' tab: QR code, barcode (txm*), recognition, batch (PL*); texts stay as the code sets them), the
     ' accessors the code uses for its own controls, and the image helpers it calls.
     Partial Public Class QrBarcodeForm

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Joins SheetExportForm's pieces: the names its code uses for its own controls, members and the
+    ' The names its code uses for its own controls, members and the
     ' add-in's helpers, each standing for the plain member.
     Partial Class SheetExportForm
         ' The keys to split by, and whether the key dialog (KeyListForm) was left without choosing.

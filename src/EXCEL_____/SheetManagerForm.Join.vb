@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the accessors the code uses for its controls, the range the range mode reads, and
+    ' The accessors the code uses for its controls, the range the range mode reads, and
     ' the helpers it calls.
     Partial Public Class SheetManagerForm
 

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the accessors and helpers the other pieces call under names no piece holds,
+    ' The accessors and helpers the other pieces call under names no piece holds,
     ' each standing for the plain member.
     Partial Public Class ToolboxForm
 

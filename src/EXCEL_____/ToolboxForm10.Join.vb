@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls the split code reads under its own names, the accessors, the helpers
+    ' The controls the split code reads under its own names, the accessors, the helpers
     ' no piece holds, and the layout the constructor calls (one tab per split tool: normal, quick
     ' KS_, page breaks DY_; texts stay as the code sets them). The second designer piece's copies of
     ' the designer's controls under other names (OptionTabs, QuickSplitTab, KsProgressBar, ...) that

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm11's pieces: the members its jobs call under names no piece holds.
+    ' The members its jobs call under names no piece holds.
     Partial Public Class ToolboxForm11
 
         ' The error handler, as the jobs' Catch blocks call it.

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm12's pieces (FL.__.vb and __6.___.vb among them): the controls the layout
+    ' The controls the layout
     ' code reads under its own names, the designer creating them under others (the header band's two
     ' row boxes in Group2Box, the columns-per-block box in Group3Box, the page options in Frame1/Frame2);
     ' the cut/copy choice no designer piece creates; and the helpers called under other names.

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the accessors the code uses for its own controls, the two option buttons of the
+    ' The accessors the code uses for its own controls, the two option buttons of the
     ' annual-bonus tab under their designer names, and the helpers it calls.
     Partial Public Class ToolboxForm13
 

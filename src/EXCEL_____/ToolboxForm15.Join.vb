@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm15's pieces (the info page the ribbon's InfoDialog opens): its layout, which no
+    ' The info page the ribbon's InfoDialog opens: its layout, which no
     ' piece holds (the designer pieces only declare the controls), placed plainly with the controls'
     ' names as texts; and the check its Load runs before laying out the controls.
     Partial Public Class ToolboxForm15

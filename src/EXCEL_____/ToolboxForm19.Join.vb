@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the layout the constructor calls and no piece holds (each declared control created,
+    ' The layout the constructor calls and no piece holds (each declared control created,
     ' named and placed; FW3 is the workbook-scope option under its other name; the texts stay as the
     ' code sets them), the accessors the code uses for its own controls and for its sub-dialogs',
     ' and the small sheet and cell helpers it calls.

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the accessors the code uses for its own controls, the helpers it calls and no piece
+    ' The accessors the code uses for its own controls, the helpers it calls and no piece
     ' holds, and the layout the constructor calls (each declared control created, named and placed:
     ' workbook scope, sheet scope, one tab per renaming mode, as the code reads them).
     Partial Public Class ToolboxForm20

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the blank-line test the delete loops call.
+    ' The blank-line test the delete loops call.
     Partial Public Class ToolboxForm21
 
         ''' <summary>

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the layout the constructor calls and no piece holds (each declared control created,
+    ' The layout the constructor calls and no piece holds (each declared control created,
     ' named and placed; one tab per tool by the controls' prefixes: resize TZ_, rotate XZ_,
     ' transparency TM_, format ZH_, resolution FBL_; the texts stay as the code sets them), the
     ' accessors the code uses for its own controls.

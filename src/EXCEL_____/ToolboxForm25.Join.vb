@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls and accessors the other pieces use under names no piece declares, each
+    ' The controls and accessors the other pieces use under names no piece declares, each
     ' standing for the plain member it reads; and the few helpers they call.
     Partial Public Class ToolboxForm25
 
@@ -228,8 +228,8 @@ Namespace EXCEL必备工具箱
             Return ch
         End Function
 
-        ' The delimiter tab's procedure, which the tab dispatch calls: the first commit holds none of it
-        ' (no piece reads the tab's Option4-8 controls), so the tab does nothing.
+        ' The delimiter tab's procedure, which the tab dispatch calls: none of it survives
+        ' (no code reads the tab's Option4-8 controls), so the tab does nothing.
         Public Sub 定界符()
         End Sub
 

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm26's pieces: the names its code reads under other spellings, and the
+    ' The names its code reads under other spellings, and the
     ' random-number tab's generator, which no piece holds.
     Partial Public Class ToolboxForm26
 

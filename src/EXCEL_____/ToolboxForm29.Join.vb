@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm29's pieces: the labels and the sub-folder box under the names the code uses.
+    ' The labels and the sub-folder box under the names the code uses.
     Partial Public Class ToolboxForm29
         Private ReadOnly Property StatusLabel As Label
             Get

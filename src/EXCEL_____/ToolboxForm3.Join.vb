@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm3's pieces: the controls its layout creates, and the names its code reads under other spellings.
+    ' The controls its layout creates, and the names its code reads under other spellings.
     Partial Public Class ToolboxForm3
         Private components As System.ComponentModel.IContainer
         Friend WithEvents CheckZX As System.Windows.Forms.CheckBox

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the name the amount parser uses for the unit-number reader of this form.
+    ' The name the amount parser uses for the unit-number reader of this form.
     Partial Public Class ToolboxForm33
 
         ' The integer part's text (digits and unit characters) read as a number.

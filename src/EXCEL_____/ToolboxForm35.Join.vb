@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the controls the custom-order tab uses and no piece declares, and the helpers the
+    ' The controls the custom-order tab uses and no piece declares, and the helpers the
     ' code calls.
     Partial Public Class ToolboxForm35
 
@@ -14,8 +14,8 @@ Namespace EXCEL必备工具箱
             ExcelExport.AddinGlobals.ReportError()
         End Sub
 
-        ' The list refresh and the per-sheet reordering that the handlers call: the first commit holds
-        ' neither body, so both do nothing.
+        ' The list refresh and the per-sheet reordering that the handlers call: neither body
+        ' survives, so both do nothing.
         Private Sub RefreshLBT()
         End Sub
 

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the constructor, the names the layout and the code use for controls other pieces
+    ' The constructor, the names the layout and the code use for controls other pieces
     ' declare, the accessors, the flag ExcelToolboxForm19 sets, and the small helpers the code calls.
     Partial Public Class ToolboxForm39
 

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm4's pieces: names the code reads under other spellings, the start button, and
+    ' Names the code reads under other spellings, the start button, and
     ' the two T4 controls that no layout piece creates.
     Partial Public Class ToolboxForm4
 

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the names the other pieces use for members that stand under other names here,
+    ' The names the other pieces use for members that stand under other names here,
     ' each returning the plain member it stands for, and the few helpers they call.
     Partial Public Class ToolboxForm40
 

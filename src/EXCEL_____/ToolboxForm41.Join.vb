@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm41's pieces: controls the code reads under other names, and the message helper.
+    ' Controls the code reads under other names, and the message helper.
     Partial Public Class ToolboxForm41
         Private ReadOnly Property EW_R1 As RadioButton
             Get

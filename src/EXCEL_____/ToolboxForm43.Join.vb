@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins ToolboxForm43's pieces (the ribbon's SettingsDialog: which ribbon tab, groups and controls stay
+    ' The ribbon's SettingsDialog (which ribbon tab, groups and controls stay
     ' usable): its layout, which no piece holds (the designer pieces only declare the controls), placed
     ' plainly with the controls' names as texts; the check boxes for the ribbon's groups in one group box,
     ' those for GRP_HUI's controls in OtherOptionsGroup (usable while that group is); and the split-button

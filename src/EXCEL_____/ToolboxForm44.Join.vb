@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' Join piece: the names the preset editor (ToolboxForm45) and the other pieces use for this
+    ' The names the preset editor (ToolboxForm45) and the other pieces use for this
     ' form's members, each standing for the plain member, and the few helpers they call.
     Partial Public Class ToolboxForm44
 

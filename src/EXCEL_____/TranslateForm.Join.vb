@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Joins TranslateForm's pieces: the names its code reads under other spellings.
+    ' The names its code reads under other spellings.
     Partial Public Class TranslateForm
 
         ' The "write in place" option, paired with RadioEngineTwo (write to the right).

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' Join piece: the MeasureItem handler the constructor attaches.
+    ' The MeasureItem handler the constructor attaches.
     Partial Public Class dsFavorite
         ' Each entry is as high as its text wrapped to the list's width, as DShistory measures its list.
         Private Sub ListBox1_MeasureItem(sender As Object, e As MeasureItemEventArgs)

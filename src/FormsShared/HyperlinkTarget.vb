@@ -1,6 +1,6 @@
 Namespace EXCEL必备工具箱
-    ' The window MergeCellsForm opens for a link, handing it the link's argument. The first commit holds
-    ' no such form; written from its caller, with only the members it uses.
+    ' The window MergeCellsForm opens for a link, handing it the link's argument. It
+    ' holds only the members its caller uses.
     Public Class HyperlinkTarget
         Inherits Form
 

@@ -1,7 +1,7 @@
 Namespace EXCEL必备工具箱
     ' The file-choice dialog that the merge and batch tools open modally (`New OptionSelectionState`,
-    ' set its folder / sub-folder boxes and two option flags, ShowDialog, read SelectedCount). The
-    ' first commit holds no such form; written from its callers. OK lets the user pick a folder (with
+    ' set its folder / sub-folder boxes and two option flags, ShowDialog, read SelectedCount).
+    ' OK lets the user pick a folder (with
     ' or without sub-folders) or files; the chosen paths go to AddinGlobals.SelectionCache and
     ' SheetNames from index 1, as the callers read them.
     Public Class OptionSelectionState

@@ -1,6 +1,6 @@
 Namespace EXCEL必备工具箱
-    ' The text window that ToolboxForm25 fills through tbDuzhe and shows. The first commit holds no
-    ' such form; written from its caller, with only the member it uses.
+    ' The text window that ToolboxForm25 fills through tbDuzhe and shows. It holds only
+    ' the member its caller uses.
     Public Class SummaryForm
         Inherits Form
 

@@ -70,8 +70,8 @@ Public Module ScriptEngine
     End Sub
 
     ''' <summary>
-    ''' The update download (AddInState.DownloadUpdate) stays out with its repeat: it needs the
-    ''' Download form and NetworkTools, which the tree lacks. Until they land nothing is fetched.
+    ''' The update download (AddInState.DownloadUpdate) is not called: it needs the
+    ''' Download form and NetworkTools, which are missing, so nothing is fetched.
     ''' </summary>
     Public Sub ApplyUpdate()
     End Sub
