@@ -48,7 +48,7 @@ Partial Public Class ExcelToolboxForm19
 
             ' Selections with several areas are rejected before trimming.
             If rng.Areas.Count > 1 Then
-                MsgBox("区域包含合并单元格，请改正再进行排序！", 64 + 0, "可拖动修改，获取区域")
+                MsgBox("区域包含合并单元格，请改正再进行排序！", MsgBoxStyle.Information, "可拖动修改，获取区域")
                 _selectedRange = Nothing
                 SZ_tQY.Text = ""
                 Return
@@ -58,7 +58,7 @@ Partial Public Class ExcelToolboxForm19
             ' them.
             rng = AddinGlobals.ExcelApp.Intersect(rng, ExcelHelper.GetUsedCellRange(rngws, True))
             If rng Is Nothing Then
-                MsgBox("你没有选择区域？重新选择吧!", 64 + 0, "可拖动修改，获取区域")
+                MsgBox("你没有选择区域？重新选择吧!", MsgBoxStyle.Information, "可拖动修改，获取区域")
                 _selectedRange = Nothing
                 SZ_tQY.Text = ""
                 Return
@@ -89,7 +89,7 @@ Partial Public Class ExcelToolboxForm19
                 rngws.Activate()
                 _selectedRange.Select()
             Else
-                MsgBox("请选择多行，但只有一行！", 64 + 0, "可拖动修改，获取区域")
+                MsgBox("请选择多行，但只有一行！", MsgBoxStyle.Information, "可拖动修改，获取区域")
                 _selectedRange = Nothing
                 SZ_tQY.Text = ""
                 Return

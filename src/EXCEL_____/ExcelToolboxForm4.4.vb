@@ -41,7 +41,7 @@ Namespace EXCEL必备工具箱
             Dim lockedFound As Boolean, saveOnClose As Boolean
             ' This value stays in place until the live mode is read further down, so the outer
             ' Catch restores calculation to it if a failure comes before that read.
-            Dim calcMode As Integer = -4105
+            Dim calcMode As Integer = Excel.XlCalculation.xlCalculationAutomatic
 
             Try
                 ' ActiveSheet is Nothing when no workbook is open, so an empty one is added before

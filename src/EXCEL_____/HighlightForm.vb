@@ -108,9 +108,8 @@ Public Class HighlightForm
             myApp.Dialogs(XlBuiltInDialog.xlDialogPatterns).Show() ' 单元格格式-图案
             Me.Show()
             myicolor = CInt(crg.Interior.ColorIndex)
-            ' -4142 is xlColorIndexNone and -4105 is xlColorIndexAutomatic; the fill was cleared
-            ' first, so either one means no colour was picked.
-            If Not (myicolor = -4142 Or myicolor = -4105) Then
+            ' The fill was cleared first, so either one means no colour was picked.
+            If Not (myicolor = XlColorIndex.xlColorIndexNone Or myicolor = XlColorIndex.xlColorIndexAutomatic) Then
                 AddinGlobals.DockWidth = CInt(crg.Interior.Color)
                 AddinGlobals.SaveSetting("背景色", CStr(AddinGlobals.DockWidth))
                 NoticeLabel.BackColor = ColorTranslator.FromOle(CInt(crg.Interior.Color))

@@ -41,14 +41,13 @@ Namespace EXCEL必备工具箱
                     .Dialogs(XlBuiltInDialog.xlDialogPatterns).Show()
 
                     Dim tpc1 As Integer = CInt(c1.Interior.ColorIndex)
-                    ' -4142 is xlColorIndexNone and -4105 is xlColorIndexAutomatic; neither is a
-                    ' real colour.
-                    If Not (tpc1 = -4142 Or tpc1 = -4105) Then
+                    ' Neither is a real colour.
+                    If Not (tpc1 = XlColorIndex.xlColorIndexNone Or tpc1 = XlColorIndex.xlColorIndexAutomatic) Then
                         AddinGlobals.SaveSetting(BoxIndex(638988), CStr(c1.Interior.Color))
                         LogoPictureBox.BackColor = ColorTranslator.FromOle(CInt(c1.Interior.Color))
                     End If
 
-                    If c = -4142 Or c = -4105 Then
+                    If c = XlColorIndex.xlColorIndexNone Or c = XlColorIndex.xlColorIndexAutomatic Then
                         c1.Interior.ColorIndex = c
                     Else
                         c1.Interior.Color = cc
@@ -65,7 +64,7 @@ Namespace EXCEL必备工具箱
             Try
                 Dim c1 As Range = AddinGlobals.ExcelApp.ActiveCell
                 Dim tpc2 As Integer = CInt(c1.Interior.ColorIndex)
-                If (tpc2 = -4142 Or tpc2 = -4105) Then
+                If (tpc2 = XlColorIndex.xlColorIndexNone Or tpc2 = XlColorIndex.xlColorIndexAutomatic) Then
                     MsgBox(ResourceStrings.StringTable.GetString(364214), MsgBoxStyle.Information, "提示")
                 Else
                     AddinGlobals.SaveSetting(BoxIndex(638988), CStr(c1.Interior.Color))

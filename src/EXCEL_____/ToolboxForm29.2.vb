@@ -51,9 +51,9 @@ Namespace EXCEL必备工具箱
                 End If
 
                 targetColor = CInt(AddinGlobals.ExcelApp.ActiveCell.Interior.Color)
-                ' -4142 is Excel's xlNone and 16777215 is &HFFFFFF (white). Either would match
+                ' 16777215 is &HFFFFFF (white). Either would match
                 ' almost every cell in each UsedRange, so only a real fill colour is accepted.
-                If targetColor = -4142 OrElse targetColor = 16777215 Then
+                If targetColor = Excel.Constants.xlNone OrElse targetColor = 16777215 Then
                     MsgBox(ResourceStrings.StringTable.GetString(630362), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(248062))
                     Me.Close()
                     Exit Sub

@@ -204,8 +204,8 @@ Namespace ExcelExport
                 ExcelApp.DisplayAlerts = False
 
                 If ErrorCode >= 12 And (GetFileFormat(NSD) = XlFileFormat.xlOpenXMLWorkbook Or NSD.FileFormat = XlFileFormat.xlOpenXMLWorkbookMacroEnabled) And 文件类型 = 2 Then
-                    ' Format 56 saves as an Excel 97-2003 .xls file.
-                    NSD.SaveAs(dlbz, 56)
+                    ' xlExcel8 saves as an Excel 97-2003 .xls file.
+                    NSD.SaveAs(dlbz, XlFileFormat.xlExcel8)
                 Else
                     NSD.SaveAs(dlbz)
                 End If
