@@ -68,7 +68,7 @@ Partial Public Class DependentDropdownForm
             ' side in one row.
             If chkVertical.Checked Then
                 If _selectedRange.Cells.Count < 2 Then
-                    MsgBox(ResourceStrings.StringTable.GetString(44268) & CStr(EJ_MB.Text) & ResourceStrings.StringTable.GetString(44304), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                    MsgBox(ResourceStrings.StringTable.GetString(44268) & EJ_MB.Text & ResourceStrings.StringTable.GetString(44304), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                     Exit Sub
                 ElseIf _selectedRange.Cells.Count > 2 Then
                     MsgBox(ResourceStrings.StringTable.GetString(44364), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))

@@ -26,7 +26,7 @@ Partial Public Class DependentDropdownForm
             Dim WS2 As Worksheet = _firstRange.Parent
             WB1 = WS1.Parent
             WB2 = WS2.Parent
-            M2 = CStr(SS_MB.Text)
+            M2 = SS_MB.Text
             M4 = ""
             M5 = ""
             v2 = False

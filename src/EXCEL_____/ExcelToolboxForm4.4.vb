@@ -315,7 +315,7 @@ Namespace EXCEL必备工具箱
                                     Do
                                         sourceCell = originalSheet.Range(foundCell.Address)
                                         foundCell.Value = sourceCell.Value
-                                        If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55478)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
+                                        If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), ResourceStrings.StringTable.GetString(55478), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                         foundCell = copiedSheet.Cells.FindNext(foundCell)
                                     Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                                 End If
@@ -331,7 +331,7 @@ Namespace EXCEL必备工具箱
                     ' left unchanged.
                     targetPath = sourcePath.Replace(sourceRoot, savePath)
                     If Not Directory.Exists(ExcelExport.AddinGlobals.GetParentPath(targetPath)) Then
-                        Directory.CreateDirectory(DirectCast(LookupSettingValue(targetPath), String))
+                        Directory.CreateDirectory(LookupSettingValue(targetPath))
                     End If
                     ' The book is saved under a name carrying an extra marker. Once it is closed,
                     ' the marker is removed by renaming. RenameFile throws if a file with the

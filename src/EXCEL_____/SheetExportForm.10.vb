@@ -305,7 +305,7 @@ Namespace EXCEL必备工具箱
                                 Do
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
-                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55460)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), ResourceStrings.StringTable.GetString(55460), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
@@ -316,7 +316,7 @@ Namespace EXCEL必备工具箱
                                 Do
                                     sourceCell = sourceSheet.Range(foundCell.Address)
                                     foundCell.Value = sourceCell.Value
-                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), CStr(ResourceStrings.StringTable.GetString(55478)), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
+                                    If firstAddress = "" AndAlso StrComp(CStr(foundCell.Value), ResourceStrings.StringTable.GetString(55478), CompareMethod.Text) = 0 Then firstAddress = foundCell.Address
                                     foundCell = newSheet.Cells.FindNext(foundCell)
                                 Loop While foundCell IsNot Nothing AndAlso foundCell.Address <> firstAddress
                             End If
