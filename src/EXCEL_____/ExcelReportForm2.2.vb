@@ -43,8 +43,7 @@ Partial Public Class ExcelReportForm2
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs)
-        Dim frm As System.Windows.Forms.Form = Me
-        ControlBinder.Bind(Me, AppContext.ErrorReporter.GetFormSetting(frm), ControlBinder.FormSetter)
+        ControlBinder.Bind(Me, AppContext.ErrorReporter.GetFormSetting(Me), ControlBinder.FormSetter)
         ' Cleared only after the saved settings are bound, so the combination check applies from
         ' here on.
         _suppressUpdates = False

@@ -36,8 +36,7 @@ Partial Public Class ExcelToolboxForm20
     ''' with AddHandler, and renaming the controls will not detach them.
     ''' </summary>
     Private Sub ShowOwnerDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim ownerForm As System.Windows.Forms.Form = Me
-        EventBinder2.AohbRk80U(Me, ExcelExport.AddinGlobals.rSjBcEjdkHY(ownerForm), EventBinder2.ohjbzU2uED)
+        EventBinder2.AohbRk80U(Me, ExcelExport.AddinGlobals.rSjBcEjdkHY(Me), EventBinder2.ohjbzU2uED)
     End Sub
 
     Private Sub CloseDialogOnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -13,8 +13,7 @@ Partial Public Class ExcelToolboxForm5
     Private Sub OnDrawTabItem(ByVal a As Object, ByVal b As System.Windows.Forms.DrawItemEventArgs)
         ' While _isClosingAllowed is set, headers are not custom-drawn.
         If _isClosingAllowed Then Return
-        Dim th As Form = Me
-        ExcelExport.AddinGlobals.DrawTabHeader(th, TabControl1, b)
+        ExcelExport.AddinGlobals.DrawTabHeader(Me, TabControl1, b)
     End Sub
 
     Private Sub OnFormLoad(ByVal a As Object, ByVal e As System.EventArgs)

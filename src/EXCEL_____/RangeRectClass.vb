@@ -33,8 +33,7 @@ Public Class RangeRectClass
                 rngRect.Add(rectTemp)
             Next
         Catch ex As System.Exception
-            Dim e As System.Exception = ex
-            System.Windows.Forms.MessageBox.Show(e.Message)
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
         ' On error, the areas read before it are still returned.
         Return rngRect

@@ -12,9 +12,7 @@ Partial Public Class ToolboxForm
     ''' hand.
     ''' </summary>
     Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim owner As ToolboxForm = Me
-        Dim form As Form = Me
-        ControlBinder.Bind(owner, AppContext.ErrorReporter.Resolve(form), ControlBinder.Target)
+        ControlBinder.Bind(Me, AppContext.ErrorReporter.Resolve(Me), ControlBinder.Target)
         ' The flag is reset on every load, so a pending action left from an earlier showing of
         ' this form does not carry over.
         _actionPending = False

@@ -8,8 +8,7 @@ Partial Public Class ToolboxForm22
 
     Private Sub ToolboxForm22_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim MSForm As Form = Me
-            Me.Icon = AddinGlobals.GetFormIcon(MSForm)
+            Me.Icon = AddinGlobals.GetFormIcon(Me)
 
             ' A saved path is used only if it still exists. Otherwise the text box falls back to
             ' the Desktop.

@@ -9,8 +9,7 @@ Partial Public Class ToolboxForm32
     ''' </summary>
     Private Function ClassifyFileType(a As String) As Integer
         Dim b As Int32
-        Dim str As String = a
-        Select Case str
+        Select Case a
             Case StringResources.StringResources.GetString(211104)
                 b = 1
             Case StringResources.StringResources.GetString(211096)

@@ -8,8 +8,7 @@ Partial Public Class ToolboxForm4
     Private Function GetWorksheet(ByRef WorkC As Excel.Workbook, ByVal SheetName As String) As Excel.Worksheet
 
         Try
-            Dim tmpSheet = CType(WorkC.Sheets(SheetName), Excel.Worksheet)
-            Return tmpSheet
+            Return CType(WorkC.Sheets(SheetName), Excel.Worksheet)
         Catch ex As Exception
             Return Nothing
         End Try

@@ -6,9 +6,8 @@ Public Class Veldalia_Style_Form
     End Sub
 
     Private Sub Veldalia_Style_Form_Load(sender As Object, e As System.EventArgs) Handles Me.Load
-        Dim form As System.Windows.Forms.Form = Me
         ' Base handler runs first, so derived Load handlers can replace this icon.
-        Me.Icon = AddInContext.WorkbookUtilities.GetIcon(form)
+        Me.Icon = AddInContext.WorkbookUtilities.GetIcon(Me)
     End Sub
 End Class
 End Namespace

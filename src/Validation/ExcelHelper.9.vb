@@ -7,14 +7,13 @@ Partial Module ExcelHelper
     ''' Nothing for a Nothing input or after any error.
     ''' </summary>
     Public Function UnionUniqueAreas(ByRef a As Excel.Range) As Excel.Range
-        Dim b, g, x As Excel.Range
+        Dim g, x As Excel.Range
         Dim m As List(Of String)
         x = Nothing
         Try
             If Not a Is Nothing Then
                 If Not AddinGlobals.IsDocked Then
-                    b = a
-                    Return b
+                    Return a
                 End If
                 ' Only selections with more than 20 areas are rebuilt. Each A1 address is kept
                 ' once, at its first occurrence, and areas are unioned in their original order.
@@ -38,16 +37,14 @@ Partial Module ExcelHelper
                     x = a
                 End If
             Else
-                b = x
-                Return b
+                Return x
             End If
         Catch ex As Exception
             ' x is still Nothing if the rebuild failed, so the caller gets Nothing rather than a
             ' partial union.
             ReportError()
         End Try
-        b = x
-        Return b
+        Return x
     End Function
     ''' <summary>
     ''' A code outside every listed range, such as 5590 to 5600, gives an empty string.

@@ -229,8 +229,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If TypeOf v Is Date Then Return CDate(v).ToString("yyyy/M/d" & If(CDate(v).TimeOfDay.Ticks = 0, "", " H:mm"))
                 Dim d = CDbl(v)
                 If d = Math.Floor(d) AndAlso Math.Abs(d) < 100000000000.0 Then Return d.ToString("0", CultureInfo.InvariantCulture)
-                Dim g = d.ToString("G10", CultureInfo.InvariantCulture)
-                Return g
+                Return d.ToString("G10", CultureInfo.InvariantCulture)
             End If
             Dim f = Regex.Replace(fmt, "\[[^\]]*\]|_.|\*.|\\|""", "")
             Try
