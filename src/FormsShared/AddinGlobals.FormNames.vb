@@ -19,7 +19,7 @@ Partial Module AddinGlobals
 
     ''' <summary>
     ''' ZCTIP's text decoder (the obfuscator's, not rebuilt): like ResolveText it decodes nothing and
-    ''' returns the text as given. The string table's bare GetText(id) moved here from
+    ''' returns the text as given. The string table's bare GetText(id) is here, not in
     ''' ResourceStrings.StringWrappers: a GetText in both modules would make each bare call ambiguous.
     ''' </summary>
     Public Function GetText(ByVal text As String) As String
