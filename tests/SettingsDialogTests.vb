@@ -52,7 +52,7 @@ Public Class SettingsDialogTests
         Dim labels = ribbon.Tab1.Groups.SelectMany(Function(g) g.Items).SelectMany(
             Function(c) If(TypeOf c Is RibbonGallery, {c.Label}.Concat(CType(c, RibbonGallery).Buttons.Select(Function(b) b.Label)), {c.Label})).ToList()
         Assert.Equal(labels, Enumerable.Range(2, labels.Count).Select(Function(r) CStr(ws.Cells(r, 1).Value)).ToList())
-        Assert.Equal(labels.Count + 1, CInt(ws.Application.ActiveCell.Row))
+        Assert.Equal(labels.Count + 1, ws.Application.ActiveCell.Row)
         form.Dispose()
     End Sub
 End Class
