@@ -25,10 +25,9 @@ Namespace EXCEL必备工具箱
                 WSh = CType(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, Excel.Worksheet)
                 Set_Shap = True
                 Instr = MsgBox("警告：此操作会覆盖原内容、请先备份所有文件！" + vbCrLf + "是-连同图片b操作   否-仅复制选区   取消-退出", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
-                ' MsgBox returns 2 for Cancel and 7 for No. Cancel stops before anything changes,
-                ' No clears Set_Shap, and Yes keeps it True.
-                If Instr = 2 Then Exit Sub
-                If Instr = 7 Then Set_Shap = False
+                ' Cancel stops before anything changes, No clears Set_Shap, and Yes keeps it True.
+                If Instr = MsgBoxResult.Cancel Then Exit Sub
+                If Instr = MsgBoxResult.No Then Set_Shap = False
                 ' Protection is checked only on the active sheet, and only for the selection and
                 ' sheet scopes. The workbook scope skips protected sheets one by one instead.
                 If FirstRadioButton.Checked OrElse SheetScopeOption.Checked Then
