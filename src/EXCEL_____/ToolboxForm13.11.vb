@@ -166,8 +166,8 @@ Partial Public Class ToolboxForm13
     End Sub
 
     Private Sub OnEnterKeyPress(sender As Object, e As KeyPressEventArgs)
-        ' Enter (character 13) starts the calculation.
-        If e.KeyChar = ChrW(13) Then
+        ' Enter starts the calculation.
+        If e.KeyChar = ChrW(Keys.Enter) Then
             OnComputeClick(sender, e)
         End If
     End Sub
