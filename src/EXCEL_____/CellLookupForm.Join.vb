@@ -9,37 +9,37 @@ Partial Public Class CellLookupForm
     ''' Each time the popup comes forward it moves under the active cell and the search box takes
     ''' the keys.
     ''' </summary>
-    Private Sub gk4nr7Lj1Tm(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CellLookupForm_Activated(ByVal sender As Object, ByVal e As EventArgs)
         MoveNearActiveCell()
         TextBox1.Focus()
     End Sub
 
-    Private Sub oIZnr0vOiKd(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As EventArgs)
         TextBox1.SelectAll()
     End Sub
 
-    Private Sub ip2nrHFwkDk(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ListBox1_Click(ByVal sender As Object, ByVal e As EventArgs)
         If ListBox1.SelectedIndex >= 0 Then
-            lGHnrhSMGwn(AddinGlobals.ExcelApp.ActiveCell)
+            WriteSelectedItem(AddinGlobals.ExcelApp.ActiveCell)
         End If
     End Sub
 
-    Private Sub oeynrcET4Rp(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub ListBox1_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         ElseIf e.KeyCode = Keys.Return AndAlso ListBox1.SelectedIndex >= 0 Then
-            lGHnrhSMGwn(AddinGlobals.ExcelApp.ActiveCell)
+            WriteSelectedItem(AddinGlobals.ExcelApp.ActiveCell)
         End If
     End Sub
 
-    Private Sub uS8nrIxt9iW(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs)
         Me.Close()
     End Sub
 
     ''' <summary>
     ''' Return with no match: the typed text itself goes into the active cell.
     ''' </summary>
-    Private Sub JMMnrLrSQ0n()
+    Private Sub WriteTypedText()
         If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
         AddinGlobals.ExcelApp.ActiveCell.Value = TextBox1.Text
         Me.Close()
@@ -48,7 +48,7 @@ Partial Public Class CellLookupForm
     ''' <summary>
     ''' Writes the chosen list entry into the cell and closes the popup.
     ''' </summary>
-    Private Sub lGHnrhSMGwn(ByVal cell As Microsoft.Office.Interop.Excel.Range)
+    Private Sub WriteSelectedItem(ByVal cell As Microsoft.Office.Interop.Excel.Range)
         If cell Is Nothing OrElse ListBox1.SelectedItem Is Nothing Then Exit Sub
         cell.Value = CStr(ListBox1.SelectedItem)
         Me.Close()

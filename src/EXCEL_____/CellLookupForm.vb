@@ -20,11 +20,11 @@ Public Class CellLookupForm
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Me.Activated, AddressOf gk4nr7Lj1Tm
-        AddHandler TextBox1.Click, AddressOf oIZnr0vOiKd
-        AddHandler ListBox1.Click, AddressOf ip2nrHFwkDk
-        AddHandler ListBox1.KeyDown, AddressOf oeynrcET4Rp
-        AddHandler Button1.Click, AddressOf uS8nrIxt9iW
+        AddHandler Me.Activated, AddressOf CellLookupForm_Activated
+        AddHandler TextBox1.Click, AddressOf TextBox1_Click
+        AddHandler ListBox1.Click, AddressOf ListBox1_Click
+        AddHandler ListBox1.KeyDown, AddressOf ListBox1_KeyDown
+        AddHandler Button1.Click, AddressOf Button1_Click
     End Sub
 
     '窗体移到活动单元格下方
@@ -75,9 +75,9 @@ Public Class CellLookupForm
             Me.Top = y Mod screenHeight
             application = Nothing
         Catch ex As Exception
-            ' Errors numbered 0 or 5 are ignored. Any other error is passed to rnhBcg8OkB4.
+            ' Errors numbered 0 or 5 are ignored. Any other error is passed to ReportCaughtError.
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.rnhBcg8OkB4()
+                AddinGlobals.ReportCaughtError()
             End If
         End Try
     End Sub
@@ -88,7 +88,7 @@ Public Class CellLookupForm
 
     Private Sub CellLookupForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
-            Me.Icon = AddinGlobals.rSjBcEjdkHY(Me)
+            Me.Icon = AddinGlobals.GetWindowIcon(Me)
             If AddinGlobals.PaneWidth > 0 Then
                 number = AddinGlobals.PaneWidth
             End If
@@ -101,7 +101,7 @@ Public Class CellLookupForm
             ' percentage.
             Me.Height = CInt(position + (labelTS.Location.Y - 5 * number / 100) + coordinate1 * 2)
         Catch ex As Exception
-            AddinGlobals.rnhBcg8OkB4()
+            AddinGlobals.ReportCaughtError()
         End Try
     End Sub
 
@@ -120,15 +120,15 @@ Public Class CellLookupForm
             End If
 
             If ListBox1.Items.Count = 0 And e.KeyCode = Keys.Return Then
-                JMMnrLrSQ0n()
+                WriteTypedText()
             End If
 
             If ListBox1.Items.Count > 0 And e.KeyCode = Keys.Return Then
-                lGHnrhSMGwn(AddinGlobals.ExcelApp.ActiveCell)
+                WriteSelectedItem(AddinGlobals.ExcelApp.ActiveCell)
             End If
         Catch ex As Exception
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.rnhBcg8OkB4()
+                AddinGlobals.ReportCaughtError()
             End If
         End Try
     End Sub
@@ -210,7 +210,7 @@ Public Class CellLookupForm
             End If
         Catch ex As Exception
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.rnhBcg8OkB4()
+                AddinGlobals.ReportCaughtError()
             End If
         End Try
     End Sub
@@ -256,7 +256,7 @@ Public Class CellLookupForm
             End If
         Catch ex As Exception
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.rnhBcg8OkB4()
+                AddinGlobals.ReportCaughtError()
             End If
         End Try
     End Sub

@@ -36,7 +36,7 @@ Partial Public Class ExcelToolboxForm20
     ''' with AddHandler, and renaming the controls will not detach them.
     ''' </summary>
     Private Sub ShowOwnerDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        EventBinder2.AohbRk80U(Me, ExcelExport.AddinGlobals.rSjBcEjdkHY(Me), EventBinder2.ohjbzU2uED)
+        EventBinder2.InvokeSlot(Me, ExcelExport.AddinGlobals.GetWindowIcon(Me), EventBinder2.OwnerSetter)
     End Sub
 
     Private Sub CloseDialogOnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -52,7 +52,7 @@ Partial Public Class ExcelToolboxForm20
     ''' same name. Toggling the local checkbox alone does not change which path runs.
     ''' </summary>
     Private Sub ApplyParentClosingState(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If ObjectComparer.AohbRk80U(_parentForm.chk_PLnotClosing, ObjectComparer.DocumentGlyph) Then
+        If ObjectComparer.InvokeSlot(_parentForm.chk_PLnotClosing, ObjectComparer.DocumentGlyph) Then
             FormHelper.Bind(_parentForm, FormHelper.RefreshShortcut)
         Else
             FormHelper.Bind(_parentForm, FormHelper.HelpShortcut)
@@ -367,7 +367,7 @@ Partial Public Class ExcelToolboxForm20
     ''' CloseDialogOnClick passes Me.
     ''' </summary>
     Friend Shared Sub CloseWindow(ByVal target As Object)
-        ExcelExport.AddinGlobals.O1JBhmu0MCK(target)
+        ExcelExport.AddinGlobals.CloseToolForm(target)
     End Sub
 
     ''' <summary>
@@ -379,7 +379,7 @@ Partial Public Class ExcelToolboxForm20
     End Function
 
     Friend Shared Sub ReleaseHelperState()
-        ExcelExport.AddinGlobals.rnhBcg8OkB4()
+        ExcelExport.AddinGlobals.ReportCaughtError()
     End Sub
 End Class
 End Namespace

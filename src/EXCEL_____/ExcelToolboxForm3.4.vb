@@ -71,7 +71,7 @@ Partial Class ExcelToolboxForm3
             Next
             grid = Nothing
         Catch ex As Exception
-            AddinGlobals.rnhBcg8OkB4()
+            AddinGlobals.ReportCaughtError()
         End Try
     End Sub
 
@@ -109,7 +109,7 @@ Partial Class ExcelToolboxForm3
             g.DrawRectangle(Pens.Red, rect)
             g.Dispose()
         Catch ex As Exception
-            AddinGlobals.rnhBcg8OkB4()
+            AddinGlobals.ReportCaughtError()
         End Try
     End Sub
 
@@ -137,7 +137,7 @@ Partial Class ExcelToolboxForm3
             g.Dispose()
             borderPen.Dispose()
         Catch ex As Exception
-            AddinGlobals.rnhBcg8OkB4()
+            AddinGlobals.ReportCaughtError()
         End Try
     End Sub
 End Class

@@ -3,7 +3,7 @@ Namespace EXCEL必备工具箱
         Inherits Form
 
         Private Sub OnCancelClick(ByVal sender As Object, ByVal e As EventArgs)
-            AppContext.ErrorReporter.O1JBhmu0MCK(Me)
+            AppContext.ErrorReporter.CloseToolForm(Me)
         End Sub
 
         Private Sub OnApplyClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -18,7 +18,7 @@ Namespace EXCEL必备工具箱
                     ' Reached when the check box is ticked but the range option is not. The user
                     ' is warned before the other control is disabled.
                     MsgBox("请选择工作表!", MsgBoxStyle.Information, "")
-                    QoePipBlmJrIPE7EDVOC(Me).Enabled = False
+                    GetYI_Text2(Me).Enabled = False
                 End If
             Else
                 YI_Text2.Enabled = True

@@ -575,7 +575,7 @@ Partial Public Class ExcelToolboxForm5
         Return DirectCast(form, ExcelToolboxForm5).DataGridView1
     End Function
 
-    Friend Shared Function QoePipBlmJrIPE7EDVOC(ByVal form As Object) As Object
+    Friend Shared Function GetYI_Text2(ByVal form As Object) As Object
         Return DirectCast(form, ExcelToolboxForm5).YI_Text2
     End Function
 

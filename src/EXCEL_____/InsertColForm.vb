@@ -13,7 +13,7 @@ Public Class InsertColForm
 
     Private Sub InsertColForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Me.Icon = AddinGlobals.rSjBcEjdkHY(Me)
+            Me.Icon = AddinGlobals.GetWindowIcon(Me)
             ' An empty stored value means checked and any stored value means unchecked.
             ' CheckBox1_CheckedChanged saves in the same form.
             If AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(8840)) = "" Then
@@ -29,7 +29,7 @@ Public Class InsertColForm
             End If
             shouldExit = False
         Catch ex As Exception
-            AddinGlobals.rnhBcg8OkB4()
+            AddinGlobals.ReportCaughtError()
         End Try
     End Sub
 
@@ -41,7 +41,7 @@ Public Class InsertColForm
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        AddinGlobals.O1JBhmu0MCK(Me)
+        AddinGlobals.CloseToolForm(Me)
     End Sub
 
     Private Sub bComfirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bComfirm.Click
@@ -98,7 +98,7 @@ Public Class InsertColForm
                 Erase ExcelSheetExporter.Jobs
                 ' Only index 1 of Jobs is filled.
                 ReDim ExcelSheetExporter.Jobs(1)
-                ExcelSheetExporter.Jobs(1).Layout = ExcelSheetExporter.swa74JNZu75kqq9Ykt2.InsertColumns
+                ExcelSheetExporter.Jobs(1).Layout = ExcelSheetExporter.ColumnLayoutKind.InsertColumns
                 ExcelSheetExporter.Jobs(1).SheetName = ws.Name
                 footerIndex = 0
                 If footerIndex = 0 Then
@@ -117,7 +117,7 @@ Public Class InsertColForm
                 Me.Close()
             End If
         Catch ex As Exception
-            AddinGlobals.rnhBcg8OkB4()
+            AddinGlobals.ReportCaughtError()
         End Try
     End Sub
 

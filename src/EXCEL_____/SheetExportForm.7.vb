@@ -32,16 +32,16 @@ Namespace EXCEL必备工具箱
         Private Sub PrepareWorkbook(ByRef book As Workbook)
             Try
                 If book Is Nothing Then
-                    CheckedSetter.ApplyFormState(Me, True, CheckedSetter.fPjiAlh82s)
+                    CheckedSetter.ApplyFormState(Me, True, CheckedSetter.TopMostSetter)
                     book = ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add
-                    CheckedSetter.ApplyFormState(Me, False, CheckedSetter.fPjiAlh82s)
+                    CheckedSetter.ApplyFormState(Me, False, CheckedSetter.TopMostSetter)
                     ' Calculation is switched to manual only when docked.
                     If ExcelExport.AddinGlobals.IsDocked Then
                         ExcelExport.AddinGlobals.ExcelApp.Calculation = XlCalculation.xlCalculationManual
                     End If
                 End If
             Catch ex As Exception
-                ExcelExport.AddinGlobals.rnhBcg8OkB4()
+                ExcelExport.AddinGlobals.ReportCaughtError()
             End Try
         End Sub
 
@@ -58,7 +58,7 @@ Namespace EXCEL必备工具箱
                     ' Only a sheet whose name still matches its default position, such as "Sheet2"
                     ' at index 2, is removed.
                     If series.Name = "Sheet" & k Then
-                        If Validation.ExcelHelper.EolhJIrCAs(series, False) Then
+                        If Validation.ExcelHelper.IsWorksheetBlank(series, False) Then
                             ' A workbook must keep at least one sheet, so the last one is never
                             ' deleted.
                             If book.Sheets.Count > 1 Then
@@ -68,7 +68,7 @@ Namespace EXCEL必备工具箱
                     End If
                 Next
             Catch ex As Exception
-                ExcelExport.AddinGlobals.rnhBcg8OkB4()
+                ExcelExport.AddinGlobals.ReportCaughtError()
             End Try
         End Sub
 

@@ -36,12 +36,12 @@ Namespace EXCEL必备工具箱
                 Next
             Catch ex As Exception
                 ' Areas already written keep their new values.
-                AppContext.ErrorReporter.rnhBcg8OkB4()
+                AppContext.ErrorReporter.ReportCaughtError()
             End Try
         End Sub
 
         Private Sub OnFormLoad(sender As Object, e As EventArgs)
-            AppContext.ErrorReporter.O1JBhmu0MCK(Me)
+            AppContext.ErrorReporter.CloseToolForm(Me)
         End Sub
 
         Private Sub OnCancelClick(sender As Object, e As EventArgs)

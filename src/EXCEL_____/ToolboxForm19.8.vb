@@ -23,7 +23,7 @@ Partial Public Class ToolboxForm19
                         S = B.Offset(-1, 0)
                         C = S.Value
                         ' Sources that are Nothing or fail this check are skipped and not counted.
-                        If C Is Nothing OrElse Global.Validation.ExcelHelper.WQ5hLIUD0O(C) Then Continue For
+                        If C Is Nothing OrElse Global.Validation.ExcelHelper.IsErrorCellValue(C) Then Continue For
                         B.Value = Global.Validation.ExcelHelper.ReadCellValue(C, True, False)
                         If S.HorizontalAlignment IsNot Nothing Then
                             B.HorizontalAlignment = S.HorizontalAlignment
@@ -40,7 +40,7 @@ Partial Public Class ToolboxForm19
 
             ' The result is never assigned on this path, so the function returns 0 even if some
             ' cells were already written.
-            AppContext.ErrorReporter.rnhBcg8OkB4()
+            AppContext.ErrorReporter.ReportCaughtError()
 
         End Try
 
@@ -89,7 +89,7 @@ Partial Public Class ToolboxForm19
             向上填充 = Num
         Catch ex As Exception
 
-            AppContext.ErrorReporter.rnhBcg8OkB4()
+            AppContext.ErrorReporter.ReportCaughtError()
 
         End Try
 

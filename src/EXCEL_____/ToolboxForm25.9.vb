@@ -21,7 +21,7 @@ Namespace EXCEL必备工具箱
                     MsgBox(ResourceStrings.StringTable.GetString(448168), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                     Exit Sub
                 End If
-                cel = Validation.ExcelHelper.TyFhyQnWSs(cel, 7)
+                cel = Validation.ExcelHelper.ClipToUsedRange(cel, 7)
                 If cel Is Nothing Then Exit Sub
 
                 If ColorRadioYes.Checked Then
@@ -39,7 +39,7 @@ Namespace EXCEL必备工具箱
                 Dim si As Boolean = ColorRadioNo.Checked
                 Dim hq As Boolean = YsRhqRadio.Checked
 
-                SheetExport.ExcelSheetExporter.WWtn9k4wCob(sht.UsedRange, 0)
+                SheetExport.ExcelSheetExporter.BackupRangeForUndo(sht.UsedRange, 0)
                 backedUp = True
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
 
@@ -161,12 +161,12 @@ Namespace EXCEL必备工具箱
                 OpenFile(ResourceStrings.StringTable.GetString(448204))
             Catch ex As Exception
                 If backedUp Then OpenFile(ResourceStrings.StringTable.GetString(448204))
-                ExcelExport.AddinGlobals.rnhBcg8OkB4()
+                ExcelExport.AddinGlobals.ReportCaughtError()
             End Try
         End Sub
 
         Private Sub HandleButtonClick(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.O1JBhmu0MCK(Me)
+            ExcelExport.AddinGlobals.CloseToolForm(Me)
         End Sub
 
         Private Sub UpdateCheckBoxStates(sender As Object, e As EventArgs)

@@ -105,7 +105,7 @@ Namespace EXCEL必备工具箱
                     result = CStr(rounded)
                 End If
             Catch ex As Exception
-                AppContext.ErrorReporter.rnhBcg8OkB4()
+                AppContext.ErrorReporter.ReportCaughtError()
             End Try
             Return result
         End Function
@@ -157,7 +157,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnCloseClick(sender As Object, e As EventArgs)
-            AppContext.ErrorReporter.O1JBhmu0MCK(Me)
+            AppContext.ErrorReporter.CloseToolForm(Me)
         End Sub
     End Class
 End Namespace

@@ -156,7 +156,7 @@ Partial Class ToolboxForm28
     ''' It takes no form or workbook argument, so it can be called without a form instance.
     ''' </summary>
     Friend Shared Sub ResetWorkbookState()
-        Global.ExcelExport.AddinGlobals.rnhBcg8OkB4()
+        Global.ExcelExport.AddinGlobals.ReportCaughtError()
     End Sub
 
     ''' <summary>
@@ -164,7 +164,7 @@ Partial Class ToolboxForm28
     ''' to the helper.
     ''' </summary>
     Friend Shared Function IsValidValue(value As Object) As Boolean
-        Return Global.Validation.ExcelHelper.WQ5hLIUD0O(value)
+        Return Global.Validation.ExcelHelper.IsErrorCellValue(value)
     End Function
 End Class
 End Namespace

@@ -53,7 +53,7 @@ Partial Public Class ToolboxForm29
     End Sub
 
     Private Sub HandleRunClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        AppContext.ErrorReporter.O1JBhmu0MCK(Me)
+        AppContext.ErrorReporter.CloseToolForm(Me)
     End Sub
 
     ''' <summary>

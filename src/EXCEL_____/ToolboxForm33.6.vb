@@ -17,7 +17,7 @@ Partial Public Class ToolboxForm33
     Inherits Form
 
     Friend Shared Sub InvokeSharedInit()
-        Global.ExcelExport.AddinGlobals.rnhBcg8OkB4()
+        Global.ExcelExport.AddinGlobals.ReportCaughtError()
     End Sub
 
     Friend Shared Function GetWorkbookCount(a As Object) As Integer
@@ -36,7 +36,7 @@ Partial Public Class ToolboxForm33
     End Function
 
     Friend Shared Function IsSupportedObject(a As Object) As Boolean
-        Return Global.Validation.ExcelHelper.WQ5hLIUD0O(a)
+        Return Global.Validation.ExcelHelper.IsErrorCellValue(a)
     End Function
 
     Friend Shared Function ComputeHashCode(a As Object) As UInteger

@@ -126,7 +126,7 @@ Namespace EXCEL必备工具箱
                     If Not Columns.Contains(HEADER) Then HEADERs.Add(HEADER)
                 Next
 
-                SheetExport.ExcelSheetExporter.WWtn9k4wCob(FirstCell, 0)
+                SheetExport.ExcelSheetExporter.BackupRangeForUndo(FirstCell, 0)
 
                 FirstCell.Offset(1, 0).Value = ""
                 FirstCell.Offset(1, 1).Value = ""
@@ -156,7 +156,7 @@ Namespace EXCEL必备工具箱
                 Me.Show()
                 ' Error 424 is passed over silently. Any other error goes to the shared handler.
                 If Err.Number <> 424 Then
-                    ExcelExport.AddinGlobals.rnhBcg8OkB4()
+                    ExcelExport.AddinGlobals.ReportCaughtError()
                 End If
             End Try
         End Sub

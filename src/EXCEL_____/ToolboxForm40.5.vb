@@ -24,7 +24,7 @@ Partial Public Class ToolboxForm40
     ''' Click handler that builds the settings template in a fresh workbook. The sender and event
     ''' arguments are never read, so any control event with this signature can be wired to it.
     ''' </summary>
-    Private Sub UuS4ogeSsya(ByVal a As System.Object, ByVal b As System.EventArgs)
+    Private Sub BuildSettingsTemplate(ByVal a As System.Object, ByVal b As System.EventArgs)
         Try
             ' Repainting is switched off before the hundreds of single-cell writes below, so Excel
             ' redraws once at the end instead of after every assignment.

@@ -210,7 +210,7 @@ Partial Class ToolboxForm7
     End Sub
 
     Friend Shared Sub ResetWorkbookState()
-        ExcelExport.AddinGlobals.rnhBcg8OkB4()
+        ExcelExport.AddinGlobals.ReportCaughtError()
     End Sub
 
     Friend Shared Sub SetSplitColumn(ByVal window As Object, ByVal column As Integer)

@@ -73,7 +73,7 @@ Namespace ExcelExport
                 AddinGlobals.IsInitialized = value
             End Set
         End Property
-        Public Shared Sub rnhBcg8OkB4()
+        Public Shared Sub ReportCaughtError()
             AddinGlobals.ReportError()
         End Sub
         Public Shared Sub Report()
@@ -100,7 +100,7 @@ Namespace ExcelExport
         Public Shared Sub RefreshForm(ByVal F As Form)
             AddinGlobals.RefreshForm(F)
         End Sub
-        Public Shared Sub O1JBhmu0MCK(ByVal F As Form)
+        Public Shared Sub CloseToolForm(ByVal F As Form)
             AddinGlobals.CloseForm(F)
         End Sub
         Public Shared Sub 关闭窗体并清除内存(ByVal F As Form)
@@ -113,7 +113,7 @@ Namespace ExcelExport
 
     Public NotInheritable Class AppContext
         Inherits GlobalsAlias
-        Public Shared Property Jd4pwt8JQx0 As Excel.Application
+        Public Shared Property ExcelHostApp As Excel.Application
             Get
                 Return AddinGlobals.ExcelApp
             End Get
@@ -142,7 +142,7 @@ Namespace ExcelExport
 
     Public NotInheritable Class ApplicationState
         Inherits GlobalsAlias
-        Public Shared Property rsKlixEyjJB As Excel.Application
+        Public Shared Property ExcelHostApp As Excel.Application
             Get
                 Return AddinGlobals.ExcelApp
             End Get
@@ -182,7 +182,7 @@ Namespace ExcelExport
                 AddinGlobals.IsBusy = value
             End Set
         End Property
-        Public Shared Property VRQlitrOrRw As Integer
+        Public Shared Property RetryCount As Integer
             Get
                 Return AddinGlobals.RetryCount
             End Get
@@ -190,7 +190,7 @@ Namespace ExcelExport
                 AddinGlobals.RetryCount = value
             End Set
         End Property
-        Public Shared Sub B2vl598f2DS()
+        Public Shared Sub ReportHostError()
             AddinGlobals.ReportError()
         End Sub
         Public Shared Sub ResetState()
@@ -211,7 +211,7 @@ Namespace ExcelExport
         Public Shared Sub ReleaseApplication()
             AddinGlobals.RestoreExcelState()
         End Sub
-        Public Shared Function Syyl5mAxm7V(ByVal a As String) As String
+        Public Shared Function GetSetting(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
         Public Shared Sub WriteSetting(ByVal a As String, ByVal b As String)
@@ -221,7 +221,7 @@ Namespace ExcelExport
 
     Public NotInheritable Class ExcelHost
         Inherits GlobalsAlias
-        Public Shared Property iMWTJY9mPg1 As Excel.Application
+        Public Shared Property ExcelHostApp As Excel.Application
             Get
                 Return AddinGlobals.ExcelApp
             End Get
@@ -229,7 +229,7 @@ Namespace ExcelExport
                 AddinGlobals.ExcelApp = value
             End Set
         End Property
-        Public Shared Property D1cTMADVNMA As Object
+        Public Shared Property SelectionCache As Object
             Get
                 Return AddinGlobals.SelectionCache
             End Get

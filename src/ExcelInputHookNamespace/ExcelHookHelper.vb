@@ -37,7 +37,7 @@ Namespace ExcelInputHookNamespace
         Private Declare Function IsWindow Lib "user32" (ByVal hwnd As Integer) As Integer
 
         Sub New()
-            Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.FX1UhSjC5tU()
+            StringDecoding.StringTableDecoder.Initialize()
             YBG33KFZsPG6pYJPjKn.gdT0f0Fby6YUMVwVwys.kLjw4iIsCLsZtxc4lksN0j()
             dZtp23F8KiCg07fPRXE.HYC2o9FnwceaC7OVG5s.umnG07TzEW6Rq()
         End Sub
@@ -61,35 +61,35 @@ Namespace ExcelInputHookNamespace
                     Return CallNextHookEx(hookHandle, nCode, wParam, lParam)
                 End If
 
-                Dim hotKey As String = QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.BE7UaiLEgjH(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(395278))
+                Dim hotKey As String = QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.ReadSetting(StringDecoding.StringTableDecoder.GetString(395278))
                 Dim keyCode As Integer = 0
 
                 '判断当前窗口是否是主窗口
-                If lParam > 0 AndAlso zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.VDGDdQMTMq IsNot Nothing Then
-                    If cFCZlhm42d4mRKfIljh.JuPP83G7P(YHCMqNoIoV1JWV08P5l.JuPP83G7P(GetActiveWindow(), YHCMqNoIoV1JWV08P5l.dsMowfRfXG), TaskPriority.JuPP83G7P(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.VDGDdQMTMq, TaskPriority.AucoY8S5Fu), cFCZlhm42d4mRKfIljh.rKjmMAt6Yy) Then
+                If lParam > 0 AndAlso zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.ActiveTabForm IsNot Nothing Then
+                    If cFCZlhm42d4mRKfIljh.InvokeSlot(YHCMqNoIoV1JWV08P5l.InvokeSlot(GetActiveWindow(), YHCMqNoIoV1JWV08P5l.dsMowfRfXG), TaskPriority.InvokeSlot(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.ActiveTabForm, TaskPriority.AucoY8S5Fu), cFCZlhm42d4mRKfIljh.rKjmMAt6Yy) Then
                         ' IsWindow guards against a parent handle that has already been destroyed.
-                        If IsWindow(CType(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.VDGDdQMTMq, EXCEL必备工具箱.MultiTabForm).ParentHandle) <> 0 Then
-                            SetActiveWindow(CType(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.VDGDdQMTMq, EXCEL必备工具箱.MultiTabForm).ParentHandle)
+                        If IsWindow(CType(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.ActiveTabForm, EXCEL必备工具箱.MultiTabForm).ParentHandle) <> 0 Then
+                            SetActiveWindow(CType(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.ActiveTabForm, EXCEL必备工具箱.MultiTabForm).ParentHandle)
                         End If
                     End If
                 End If
 
-                If hotKey <> Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(10188) Then
-                    hotKey = QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.BE7UaiLEgjH(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(382630))
+                If hotKey <> StringDecoding.StringTableDecoder.GetString(10188) Then
+                    hotKey = QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.ReadSetting(StringDecoding.StringTableDecoder.GetString(382630))
                     If hotKey = "" Then
-                        hotKey = Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(10452)
+                        hotKey = StringDecoding.StringTableDecoder.GetString(10452)
                     End If
-                    hotKey = I4ud0pS0gLJGgXULGIk.JuPP83G7P(hotKey, ScreenRegion.JuPP83G7P(hotKey, ScreenRegion.Top) - 1, I4ud0pS0gLJGgXULGIk.QtvS77REts)
+                    hotKey = I4ud0pS0gLJGgXULGIk.InvokeSlot(hotKey, ScreenRegion.InvokeSlot(hotKey, ScreenRegion.Top) - 1, I4ud0pS0gLJGgXULGIk.QtvS77REts)
                     ' Function keys F1 to F12 have virtual-key codes 112 to 123, so adding 111 to
                     ' the key number gives the code; 5 gives 116, which is F5.
-                    keyCode = 111 + ScreenRegion.JuPP83G7P(hotKey, ScreenRegion.Bottom)
+                    keyCode = 111 + ScreenRegion.InvokeSlot(hotKey, ScreenRegion.Bottom)
 
                     ' For a keyboard hook, wParam is the virtual-key code, and lParam > 0 means
                     ' bit 31 is clear, which marks a key press. The action therefore runs once per
                     ' press and not again on release.
                     If wParam = keyCode And lParam > 0 Then
                         If Not isBusy Then
-                            If PaymentStatus.JuPP83G7P(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.xBuD7tmNgl(0), PaymentStatus.Refunded) Then
+                            If PaymentStatus.InvokeSlot(zEPicx2oO25JPOtdt4.xYo1mwQYw1NLNVXL58.xBuD7tmNgl(0), PaymentStatus.Refunded) Then
                                 ' Returning 0 without calling the next hook skips the action but
                                 ' still lets the key reach Excel.
                                 Return 0
@@ -97,36 +97,36 @@ Namespace ExcelInputHookNamespace
 
                             ' Set before acting and cleared on both normal exits below.
                             isBusy = True
-                            If ScreenRegion.JuPP83G7P(LcDUh0ErMJQkH9dHJCj.JuPP83G7P(LcDUh0ErMJQkH9dHJCj.KrB7Jcs872), ScreenRegion.Top) <> 0 Then
-                                Dim app As Excel.Application = QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.U62UMWkda4c
+                            If ScreenRegion.InvokeSlot(LcDUh0ErMJQkH9dHJCj.InvokeSlot(LcDUh0ErMJQkH9dHJCj.KrB7Jcs872), ScreenRegion.Top) <> 0 Then
+                                Dim app As Excel.Application = QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.ExcelApp
                                 If app.Workbooks.Count > 0 Then
-                                    If ruuD3mbXT2VFam8wrgZ.JuPP83G7P(J7XYsJo7uo1YiclZDt.JuPP83G7P(app.Selection, J7XYsJo7uo1YiclZDt.dx1deilTD), ruuD3mbXT2VFam8wrgZ.Lf9bpMjYvK) = Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(3324) Then
-                                        Dim target As Excel.Range = CType(CallByName(QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.U62UMWkda4c.Selection, Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(102422), CallType.Get, 1), Excel.Range)
-                                        Dim worksheet As Excel.Worksheet = CType(QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.U62UMWkda4c.ActiveSheet, Excel.Worksheet)
+                                    If ruuD3mbXT2VFam8wrgZ.InvokeSlot(J7XYsJo7uo1YiclZDt.InvokeSlot(app.Selection, J7XYsJo7uo1YiclZDt.dx1deilTD), ruuD3mbXT2VFam8wrgZ.Lf9bpMjYvK) = StringDecoding.StringTableDecoder.GetString(3324) Then
+                                        Dim target As Excel.Range = CType(CallByName(QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.ExcelApp.Selection, StringDecoding.StringTableDecoder.GetString(102422), CallType.Get, 1), Excel.Range)
+                                        Dim worksheet As Excel.Worksheet = CType(QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.ExcelApp.ActiveSheet, Excel.Worksheet)
                                         ' Extends the range from the selection's first cell to the
                                         ' sheet's last row and column. On a 1,048,576-row sheet, a
                                         ' start at row 10 gives 1,048,567 rows.
                                         target = target.Resize(worksheet.Rows.Count - target.Row + 1, worksheet.Columns.Count - target.Column + 1)
                                         FNxuGc0JSVdJrIUPO9.xegQlgDOn7RTUGdNb8.NbM4WfOkKSc(target)
 
-                                        Dim items As String() = d8pNEE3pC2YHfnu3Kcp.JuPP83G7P(TLEVbw7KWygcLjUUZsX.JuPP83G7P(TLEVbw7KWygcLjUUZsX.QcP783MXNP), d8pNEE3pC2YHfnu3Kcp.S4m7OaDNpr)
+                                        Dim items As String() = d8pNEE3pC2YHfnu3Kcp.InvokeSlot(TLEVbw7KWygcLjUUZsX.InvokeSlot(TLEVbw7KWygcLjUUZsX.QcP783MXNP), d8pNEE3pC2YHfnu3Kcp.S4m7OaDNpr)
                                         If items.Length > 0 Then
-                                            If items.Contains(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(395326)) OrElse items.Contains(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(395340)) OrElse items.Contains(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(395354)) Then
+                                            If items.Contains(StringDecoding.StringTableDecoder.GetString(395326)) OrElse items.Contains(StringDecoding.StringTableDecoder.GetString(395340)) OrElse items.Contains(StringDecoding.StringTableDecoder.GetString(395354)) Then
                                                 ' Late-bound call with xlPasteValues, so only values
                                                 ' are pasted; the argument is passed by name.
-                                                NewLateBinding.LateCall(QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.U62UMWkda4c.Selection, Nothing, Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(16738), New Object() {Excel.XlPasteType.xlPasteValues}, New String() {Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(16766)}, Nothing, Nothing, True)
-                                            ElseIf items.Contains(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(395370)) Then
-                                                NewLateBinding.LateCall(app.ActiveSheet, Nothing, Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(16738), New Object() {Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(58514), True}, New String() {Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(395396), Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(395412)}, Nothing, Nothing, True)
+                                                NewLateBinding.LateCall(QuGILf6VGlHCrd0oC3.RlyWDkSZJ6Tv8LXPMD.ExcelApp.Selection, Nothing, StringDecoding.StringTableDecoder.GetString(16738), New Object() {Excel.XlPasteType.xlPasteValues}, New String() {StringDecoding.StringTableDecoder.GetString(16766)}, Nothing, Nothing, True)
+                                            ElseIf items.Contains(StringDecoding.StringTableDecoder.GetString(395370)) Then
+                                                NewLateBinding.LateCall(app.ActiveSheet, Nothing, StringDecoding.StringTableDecoder.GetString(16738), New Object() {StringDecoding.StringTableDecoder.GetString(58514), True}, New String() {StringDecoding.StringTableDecoder.GetString(395396), StringDecoding.StringTableDecoder.GetString(395412)}, Nothing, Nothing, True)
                                             Else
-                                                CallByName(app.ActiveSheet, Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(16766), CallType.Method)
+                                                CallByName(app.ActiveSheet, StringDecoding.StringTableDecoder.GetString(16766), CallType.Method)
                                             End If
                                         End If
-                                        FNxuGc0JSVdJrIUPO9.xegQlgDOn7RTUGdNb8.ECv4WKfsG4a(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(382684))
+                                        FNxuGc0JSVdJrIUPO9.xegQlgDOn7RTUGdNb8.ECv4WKfsG4a(StringDecoding.StringTableDecoder.GetString(382684))
                                     End If
                                 End If
                                 app = Nothing
                             Else
-                                MsgBox(Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(382716), MsgBoxStyle.Information, Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.zLJUhY1fV9M(1614))
+                                MsgBox(StringDecoding.StringTableDecoder.GetString(382716), MsgBoxStyle.Information, StringDecoding.StringTableDecoder.GetString(1614))
                             End If
                             isBusy = False
                             ' A non-zero return discards the key, so Excel does not also act on

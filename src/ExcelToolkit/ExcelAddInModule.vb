@@ -745,7 +745,7 @@ Namespace ExcelToolkit
         Public Function GetDpiScale() As Integer
             GetDpiScale = 100
             Try
-                GetDpiScale = cZWpse33DWW(False)
+                GetDpiScale = GetScreenDpi(False)
                 If GetDpiScale <= 96 Then
                     GetDpiScale = 100
                 Else
@@ -760,7 +760,7 @@ Namespace ExcelToolkit
         ''' All message, key and query text passes through this integer lookup.
         ''' </summary>
         Friend Function GetResourceString(ByVal a As Integer) As Object
-            Return roQSwZJU1thpLlVm0RZ.e3ZHjEJod2ab9eZpWYs.u0AplbRQCt6(a)
+            Return TextDecoding.TextDecoder.GetString(a)
         End Function
 
         Friend Function ToDisplayText(ByVal a As Object) As Object

@@ -6,7 +6,7 @@ Partial Module MultiTabWindowHelper
     ''' <summary>
     ''' Read once when the module starts and not refreshed afterwards.
     ''' </summary>
-    Private WinCHK As Integer = ExcelHost.ApplicationState.VRQlitrOrRw
+    Private WinCHK As Integer = ExcelHost.ApplicationState.RetryCount
     Public MultiTabFormsByHandle As New Dictionary(Of Integer, EXCEL必备工具箱.MultiTabForm)
     '用于储存主窗体
     Public CurrentTabForm As EXCEL必备工具箱.MultiTabForm
@@ -20,7 +20,7 @@ Partial Module MultiTabWindowHelper
     ''' <summary>
     ''' True unless the stored setting equals the compared string.
     ''' </summary>
-    Public HasFloatingWindow As Boolean = CBool(IIf(ExcelHost.ApplicationState.Syyl5mAxm7V(StringResources.ComponentInitializer.kUTlEKQntub(188276)) = StringResources.ComponentInitializer.kUTlEKQntub(2444), False, True))
+    Public HasFloatingWindow As Boolean = CBool(IIf(ExcelHost.ApplicationState.GetSetting(StringResources.ComponentInitializer.GetComponentString(188276)) = StringResources.ComponentInitializer.GetComponentString(2444), False, True))
 
     Dim timer As Boolean = False
 
@@ -145,7 +145,7 @@ Partial Module MultiTabWindowHelper
                     If Not isActiveWindow Then
                         If lp.Flags = CType(3, IntPtr) Or lp.Flags = CType(5, IntPtr) Then
                             ' The bar handle is looked up on every call, not cached.
-                            Dim tabBarHwnd As Integer = FindWindowEx(ExcelHost.ApplicationState.rsKlixEyjJB.Hwnd, 0, StringResources.ComponentInitializer.kUTlEKQntub(53742), Nothing)
+                            Dim tabBarHwnd As Integer = FindWindowEx(ExcelHost.ApplicationState.ExcelHostApp.Hwnd, 0, StringResources.ComponentInitializer.GetComponentString(53742), Nothing)
                             If lp.Code = tabBarHwnd Then
                                 ProcessTabMessage(0)
                             End If
@@ -178,11 +178,11 @@ Partial Module MultiTabWindowHelper
             ' Cleared first so RefreshTabs will not run this again, even if a later step throws.
             HookInstalled = False
 
-            excelHwnd = ExcelHost.ApplicationState.rsKlixEyjJB.Hwnd
+            excelHwnd = ExcelHost.ApplicationState.ExcelHostApp.Hwnd
 
             ' Below 15 there is only the single CurrentTabForm to release. Otherwise each Excel
             ' window may have its own form in MultiTabFormsByHandle.
-            If ExcelHost.ApplicationState.VRQlitrOrRw < 15 Then
+            If ExcelHost.ApplicationState.RetryCount < 15 Then
 
                 If Not CurrentTabForm Is Nothing Then
                     ' The form is detached while its Handle can still be read; reading Handle
@@ -193,7 +193,7 @@ Partial Module MultiTabWindowHelper
                     Dim defaultWindow As WindowRect
                     Dim defaultWindowPOS As Point
 
-                    Dim excelWindowHwnd As Integer = FindWindowEx(excelHwnd, 0, StringResources.ComponentInitializer.kUTlEKQntub(53742), Nothing)
+                    Dim excelWindowHwnd As Integer = FindWindowEx(excelHwnd, 0, StringResources.ComponentInitializer.GetComponentString(53742), Nothing)
 
                     GetWindowRect(excelWindowHwnd, defaultWindow)
 
@@ -203,7 +203,7 @@ Partial Module MultiTabWindowHelper
 
                     ' Scales the 26-pixel bar offset by a percentage; 0 and 101 both count as
                     ' 100%. For example, 150 gives 26 * 1.5 = 39 pixels.
-                    Dim offset As Integer = 26 * IIf(ExcelHost.ApplicationState.AP2liJMWyWx = 0 Or ExcelHost.ApplicationState.AP2liJMWyWx = 101, 1, ExcelHost.ApplicationState.AP2liJMWyWx / 100)
+                    Dim offset As Integer = 26 * IIf(ExcelHost.ApplicationState.DpiScalePercent = 0 Or ExcelHost.ApplicationState.DpiScalePercent = 101, 1, ExcelHost.ApplicationState.DpiScalePercent / 100)
 
                     ' Moves the bar up by the offset and adds the same amount to its height, so
                     ' its bottom edge stays where it was.
@@ -213,9 +213,9 @@ Partial Module MultiTabWindowHelper
             Else
 
                 ' Excel's Windows collection is 1-based.
-                For i = 1 To ExcelHost.ApplicationState.rsKlixEyjJB.Windows.Count
+                For i = 1 To ExcelHost.ApplicationState.ExcelHostApp.Windows.Count
 
-                    excelHwnd = ExcelHost.ApplicationState.rsKlixEyjJB.Windows(i).Hwnd
+                    excelHwnd = ExcelHost.ApplicationState.ExcelHostApp.Windows(i).Hwnd
                     If MultiTabFormsByHandle.Keys.Contains(excelHwnd) Then
 
                         ' The form is kept in CurrentTabForm until the end of this method, where
@@ -231,10 +231,10 @@ Partial Module MultiTabWindowHelper
                     ' still disposed.
                     If excelHwnd = 0 Then Continue For
 
-                    barHwnd = FindWindowEx(excelHwnd, 0, StringResources.ComponentInitializer.kUTlEKQntub(53742), Nothing)
+                    barHwnd = FindWindowEx(excelHwnd, 0, StringResources.ComponentInitializer.GetComponentString(53742), Nothing)
                     If barHwnd = 0 Then Continue For
 
-                    tabHwnd = FindWindowEx(barHwnd, 0, StringResources.ComponentInitializer.kUTlEKQntub(53758), Nothing)
+                    tabHwnd = FindWindowEx(barHwnd, 0, StringResources.ComponentInitializer.GetComponentString(53758), Nothing)
                     If tabHwnd = 0 Then Continue For
 
                     GetWindowRect(barHwnd, barRect)
@@ -258,8 +258,8 @@ Partial Module MultiTabWindowHelper
                 ' reachable by handle.
                 MultiTabFormsByHandle.Clear()
 
-                If ExcelHost.ApplicationState.Syyl5mAxm7V(StringResources.ComponentInitializer.kUTlEKQntub(184388)) = StringResources.ComponentInitializer.kUTlEKQntub(10152) Then
-                    For Each WINTEMP In ExcelHost.ApplicationState.rsKlixEyjJB.Windows
+                If ExcelHost.ApplicationState.GetSetting(StringResources.ComponentInitializer.GetComponentString(184388)) = StringResources.ComponentInitializer.GetComponentString(10152) Then
+                    For Each WINTEMP In ExcelHost.ApplicationState.ExcelHostApp.Windows
                         ' Listeners are attached again only for windows that have a form and are
                         ' not excluded by YjKli6VYGDb.
                         If FindWindowForm(WINTEMP) Is Nothing Then Continue For
@@ -289,7 +289,7 @@ Partial Module MultiTabWindowHelper
             End Try
 
         Catch ex As Exception
-            ExcelHost.ApplicationState.B2vl598f2DS()
+            ExcelHost.ApplicationState.ReportHostError()
         End Try
 
     End Sub

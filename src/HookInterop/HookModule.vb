@@ -109,7 +109,7 @@ Friend Module HookModule
             If _mouseHook = 0 Or _callWndRetHook = 0 Or _cbtHook = 0 Then
                 ' The cast inside throws if the host is not an Excel application, which stops
                 ' installation before any hook is set.
-                GetExcelWindowHandle(ExcelHost.XHlntg4BIMd)
+                GetExcelWindowHandle(ExcelHost.ExcelApp)
                 ' The hooks are set with no module and this thread's id, so they only see Excel
                 ' messages if this runs on Excel's UI thread.
                 Dim ThreadId As Integer = GetCurrentThreadId()
@@ -167,11 +167,11 @@ Friend Module HookModule
                     ' press.
                     If _lastMousePos.X <> 0 AndAlso _lastMousePos.Y <> 0 Then
                         If _lastMousePos.X <> info.Position.X OrElse _lastMousePos.Y <> info.Position.Y Then
-                            Dim childHandle As Integer = FindWindowEx(ExcelHost.XHlntg4BIMd.Hwnd, 0, CStr(GetStringResource(26672)), Nothing)
+                            Dim childHandle As Integer = FindWindowEx(ExcelHost.ExcelApp.Hwnd, 0, CStr(GetStringResource(26672)), Nothing)
                             If childHandle <> 0 Then
                                 Dim innerHandle As Integer = FindWindowEx(childHandle, 0, CStr(GetStringResource(26688)), Nothing)
                                 If innerHandle <> 0 AndAlso info.Flags = innerHandle Then
-                                    If TypeName(ExcelHost.XHlntg4BIMd.ActiveWindow.Selection) = CStr(GetStringResource(790)) Then
+                                    If TypeName(ExcelHost.ExcelApp.ActiveWindow.Selection) = CStr(GetStringResource(790)) Then
                                         _needRedraw = True
                                     End If
                                 End If
@@ -189,7 +189,7 @@ Friend Module HookModule
                 ' The wheel only asks for a redraw when no cut or copy is pending; the polling
                 ' thread checks this again.
                 Try
-                If ExcelHost.XHlntg4BIMd.CutCopyMode = 0 Then
+                If ExcelHost.ExcelApp.CutCopyMode = 0 Then
                     _needRedraw = True
                 End If
                 Catch ex As Exception
@@ -231,11 +231,11 @@ Friend Module HookModule
         Dim result As Integer = 0
         If nCode < 0 Then
             result = CallNextHookEx(_cbtHook, nCode, wParam, lParam)
-        ElseIf nCode = HCBT_MOVESIZE OrElse (ExcelHost.CLantBDWxKC <= 14 AndAlso nCode = HCBT_MINMAX) Then
+        ElseIf nCode = HCBT_MOVESIZE OrElse (ExcelHost.ExcelVersion <= 14 AndAlso nCode = HCBT_MINMAX) Then
             Try
                 ' Other windows on this thread are ignored; only Excel's main window triggers a
                 ' redraw.
-                If wParam = GetExcelWindowHandle(ExcelHost.XHlntg4BIMd) Then
+                If wParam = GetExcelWindowHandle(ExcelHost.ExcelApp) Then
                     _needRedraw = True
                     result = 0
                 End If
@@ -267,7 +267,7 @@ Friend Module HookModule
 
             StopPolling()
         Catch ex As Exception
-            ExcelHost.Detnk6n4cgB()
+            ExcelHost.ReportError()
             Debug.Print(Err.Description)
         End Try
     End Sub
@@ -285,7 +285,7 @@ Friend Module HookModule
                 _pollThread.Start()
             End If
         Catch ex As Exception
-            ExcelHost.Detnk6n4cgB()
+            ExcelHost.ReportError()
             Debug.Print(Err.Description)
         End Try
 
@@ -300,7 +300,7 @@ Friend Module HookModule
                     ' The flag is cleared even if the redraw is skipped, so a request made while
                     ' a cut or copy is pending is dropped, not postponed.
                     _needRedraw = False
-                    If ExcelHost.XHlntg4BIMd.CutCopyMode = 0 Then
+                    If ExcelHost.ExcelApp.CutCopyMode = 0 Then
                         EXCEL必备工具箱.KCH.DrawJGD()
                     End If
                 End If
@@ -334,7 +334,7 @@ Friend Module HookModule
     End Sub
 
     Friend Function GetStringResource(ByVal id As Integer) As Object
-        Return StringResources.ResourceLookup.uXfU4KFb6Vt(id)
+        Return StringResources.ResourceLookup.LookupResourceString(id)
     End Function
 
     Friend Sub StopPolling()

@@ -16,7 +16,7 @@ Friend NotInheritable Class ResourceStringLookup
         Return slot()
     End Function
 
-    Friend Shared Function AohbRk80U(ByVal slot As Func(Of Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal slot As Func(Of Object)) As Object
         Return slot()
     End Function
 
@@ -34,7 +34,7 @@ Friend NotInheritable Class SharedHolder103
         Return slot()
     End Function
 
-    Friend Shared Function AohbRk80U(ByVal slot As Func(Of Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal slot As Func(Of Object)) As Object
         Return slot()
     End Function
 End Class
@@ -85,14 +85,14 @@ Friend NotInheritable Class StringResourceLookup
     Friend Shared ReadOnly LabelForeColor As Func(Of Object) = Function() SystemColors.ControlText
     Friend Shared ReadOnly HintForeColor As Func(Of Object) = Function() SystemColors.GrayText
     Friend Shared ReadOnly AlertForeColor As Func(Of Object) = Function() Color.Red
-    Friend Shared ReadOnly DOV6q2bdyT As Func(Of Object) = Function() SystemColors.Control
-    Friend Shared ReadOnly JE16D0EMje As Func(Of Object) = Function() SystemColors.ControlText
-    Friend Shared ReadOnly sdvivWwgVl As Func(Of Object) = Function() SystemColors.Window
-    Friend Shared ReadOnly AGtiBmF0Qd As Func(Of Object) = Function() SystemColors.WindowText
-    Friend Shared ReadOnly WRgi65cSgp As Func(Of Object) = Function() SystemColors.Control
-    Friend Shared ReadOnly dYC1xKeiN2 As Func(Of Object) = Function() SystemColors.ControlText
-    Friend Shared ReadOnly Fu2lKt6oHU As Func(Of Object) = Function() SystemColors.Window
-    Friend Shared ReadOnly NEy1zgFdAU As Func(Of Object) = Function() SystemColors.ControlText
+    Friend Shared ReadOnly ButtonBackColor As Func(Of Object) = Function() SystemColors.Control
+    Friend Shared ReadOnly ButtonForeColor As Func(Of Object) = Function() SystemColors.ControlText
+    Friend Shared ReadOnly InputBackColor As Func(Of Object) = Function() SystemColors.Window
+    Friend Shared ReadOnly InputForeColor As Func(Of Object) = Function() SystemColors.WindowText
+    Friend Shared ReadOnly TabPageColor As Func(Of Object) = Function() SystemColors.Control
+    Friend Shared ReadOnly LabelTextColor As Func(Of Object) = Function() SystemColors.ControlText
+    Friend Shared ReadOnly TextBackColor As Func(Of Object) = Function() SystemColors.Window
+    Friend Shared ReadOnly CaptionForeColor As Func(Of Object) = Function() SystemColors.ControlText
 
     Friend Shared Function Bind(ByVal slot As Func(Of Object)) As Object
         Return slot()
@@ -102,7 +102,7 @@ Friend NotInheritable Class StringResourceLookup
         Return slot()
     End Function
 
-    Friend Shared Function AohbRk80U(ByVal slot As Func(Of Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal slot As Func(Of Object)) As Object
         Return slot()
     End Function
 
@@ -121,13 +121,13 @@ Friend NotInheritable Class ResourceLookup
 
     Friend Shared ReadOnly HintColor As Func(Of Object) = Function() SystemColors.GrayText
     Friend Shared ReadOnly NoteColor As Func(Of Object) = Function() SystemColors.GrayText
-    Friend Shared ReadOnly B15Gvgmh8u As Func(Of Object) = Function() SystemColors.ControlText
+    Friend Shared ReadOnly NoteForeColor As Func(Of Object) = Function() SystemColors.ControlText
 
     Friend Shared Function Bind(ByVal slot As Func(Of Object)) As Object
         Return slot()
     End Function
 
-    Friend Shared Function AohbRk80U(ByVal slot As Func(Of Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal slot As Func(Of Object)) As Object
         Return slot()
     End Function
 

@@ -210,7 +210,7 @@ Friend NotInheritable Class StaticHolder212
 
     Friend Shared ReadOnly Instance01 As Action(Of Object, Object) = Sub(t, v) t.Cursor = v
 
-    Friend Shared Sub AohbRk80U(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
+    Friend Shared Sub InvokeSlot(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
         slot(t, v)
     End Sub
 End Class
@@ -322,7 +322,7 @@ Friend NotInheritable Class CheckedSetter
     Friend Shared ReadOnly StateTarget As Action(Of Object, Object) = Sub(t, v) t.TopMost = v
     Friend Shared ReadOnly StateSlot As Action(Of Object, Object) = Sub(t, v) t.TopMost = v
     Friend Shared ReadOnly FormStateTarget As Action(Of Object, Object) = Sub(t, v) t.TopMost = v
-    Friend Shared ReadOnly fPjiAlh82s As Action(Of Object, Object) = Sub(t, v) t.TopMost = v
+    Friend Shared ReadOnly TopMostSetter As Action(Of Object, Object) = Sub(t, v) t.TopMost = v
     Friend Shared ReadOnly Instance01 As Action(Of Object, Object) = Sub(t, v) t.Enabled = v
     Friend Shared ReadOnly Instance03 As Action(Of Object, Object) = Sub(t, v) t.Enabled = v
 
@@ -350,7 +350,7 @@ Friend NotInheritable Class EventBinder2
     Friend Shared ReadOnly FormTarget As Action(Of Object, Object) = Sub(t, v) t.Icon = v
     Friend Shared ReadOnly Slot As Action(Of Object, Object) = Sub(t, v) t.Icon = v
     Friend Shared ReadOnly Instance01 As Action(Of Object, Object) = Sub(t, v) t.Icon = v
-    Friend Shared ReadOnly ohjbzU2uED As Action(Of Object, Object) = Sub(t, v) t.Owner = v
+    Friend Shared ReadOnly OwnerSetter As Action(Of Object, Object) = Sub(t, v) t.Owner = v
 
     Friend Shared Sub Bind(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
         slot(t, v)
@@ -360,7 +360,7 @@ Friend NotInheritable Class EventBinder2
         slot(t, v)
     End Sub
 
-    Friend Shared Sub AohbRk80U(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
+    Friend Shared Sub InvokeSlot(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
         slot(t, v)
     End Sub
 End Class

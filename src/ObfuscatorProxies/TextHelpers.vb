@@ -3,9 +3,9 @@
 ' String comparison, as `a = b` compiles.
 Friend NotInheritable Class TextComparer
 
-    Friend Shared ReadOnly fgGn5iMSH9 As Func(Of Object, Object, Object, Integer) = Function(t, v, w) Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(t), CStr(v), CBool(w))
+    Friend Shared ReadOnly CompareStringOp As Func(Of Object, Object, Object, Integer) = Function(t, v, w) Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(t), CStr(v), CBool(w))
 
-    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Integer)) As Integer
+    Friend Shared Function InvokeSlot(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Integer)) As Integer
         Return slot(t, v, w)
     End Function
 End Class
@@ -13,9 +13,9 @@ End Class
 ' Replace.
 Friend NotInheritable Class TextReplacer
 
-    Friend Shared ReadOnly FryTA7nxY9 As Func(Of Object, Object, Object, Object) = Function(t, v, w) Replace(CStr(t), CStr(v), CStr(w))
+    Friend Shared ReadOnly ReplaceOp As Func(Of Object, Object, Object, Object) = Function(t, v, w) Replace(CStr(t), CStr(v), CStr(w))
 
-    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
         Return slot(t, v, w)
     End Function
 End Class
@@ -23,9 +23,9 @@ End Class
 ' Mid.
 Friend NotInheritable Class StringOps
 
-    Friend Shared ReadOnly oVIrFAHMTi As Func(Of Object, Object, Object, Object) = Function(t, v, w) Mid(CStr(t), CInt(v), CInt(w))
+    Friend Shared ReadOnly MidOp As Func(Of Object, Object, Object, Object) = Function(t, v, w) Mid(CStr(t), CInt(v), CInt(w))
 
-    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
         Return slot(t, v, w)
     End Function
 End Class
@@ -33,9 +33,9 @@ End Class
 ' InStr.
 Friend NotInheritable Class TextSearch
 
-    Friend Shared ReadOnly IxYTeG83bF As Func(Of Object, Object, Object, Object) = Function(t, v, w) InStr(CStr(t), CStr(v), CType(w, CompareMethod))
+    Friend Shared ReadOnly InStrOp As Func(Of Object, Object, Object, Object) = Function(t, v, w) InStr(CStr(t), CStr(v), CType(w, CompareMethod))
 
-    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Func(Of Object, Object, Object, Object)) As Object
         Return slot(t, v, w)
     End Function
 End Class
@@ -43,9 +43,9 @@ End Class
 ' Trim.
 Friend NotInheritable Class StringTrimHelper
 
-    Friend Shared ReadOnly YFlQHt29HZ As Func(Of Object, Object) = Function(t) Trim(CStr(t))
+    Friend Shared ReadOnly TrimOp As Func(Of Object, Object) = Function(t) Trim(CStr(t))
 
-    Friend Shared Function ClocaCtJ8(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
         Return slot(t)
     End Function
 End Class

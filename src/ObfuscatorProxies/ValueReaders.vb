@@ -23,7 +23,7 @@ Friend NotInheritable Class ObjectComparer
         Return slot(t)
     End Function
 
-    Friend Shared Function AohbRk80U(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+    Friend Shared Function InvokeSlot(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
         Return slot(t)
     End Function
 

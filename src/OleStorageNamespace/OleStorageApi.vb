@@ -34,7 +34,7 @@ Namespace OleStorageNamespace
         End Function
 
         Sub New()
-            Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.FX1UhSjC5tU()
+            StringDecoding.StringTableDecoder.Initialize()
             YBG33KFZsPG6pYJPjKn.gdT0f0Fby6YUMVwVwys.kLjw4iIsCLsZtxc4lksN0j()
         End Sub
 

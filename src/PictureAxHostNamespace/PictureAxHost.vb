@@ -23,7 +23,7 @@ Namespace PictureAxHostNamespace
         End Function
 
         Shared Sub New()
-            Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.FX1UhSjC5tU()
+            StringDecoding.StringTableDecoder.Initialize()
             YBG33KFZsPG6pYJPjKn.gdT0f0Fby6YUMVwVwys.kLjw4iIsCLsZtxc4lksN0j()
         End Sub
     End Class

@@ -85,7 +85,7 @@ Namespace ResourceProvider
             Return ResourceStrings.StringTable.GetString(id)
         End Function
 
-        Public Shared Function EFXp7hVamBp(ByVal id As Long) As String
+        Public Shared Function GetMessageString(ByVal id As Long) As String
             Return ResourceStrings.StringTable.GetString(id)
         End Function
     End Class
@@ -113,7 +113,7 @@ Namespace StringResources
             Return ResourceStrings.StringTable.GetString(id)
         End Function
 
-        Public Shared Function kUTlEKQntub(ByVal id As Long) As String
+        Public Shared Function GetComponentString(ByVal id As Long) As String
             Return ResourceStrings.StringTable.GetString(id)
         End Function
     End Class
@@ -127,7 +127,7 @@ Namespace StringResources
             Return ResourceStrings.StringTable.GetString(id)
         End Function
 
-        Public Shared Function FylkB5CEEaq(ByVal id As Long) As String
+        Public Shared Function GetLiteralString(ByVal id As Long) As String
             Return ResourceStrings.StringTable.GetString(id)
         End Function
     End Class
@@ -137,27 +137,27 @@ Namespace StringResources
             Return ResourceStrings.StringTable.GetString(id)
         End Function
 
-        Public Shared Function uXfU4KFb6Vt(ByVal id As Long) As String
+        Public Shared Function LookupResourceString(ByVal id As Long) As String
             Return ResourceStrings.StringTable.GetString(id)
         End Function
     End Class
 End Namespace
 
-Namespace roQSwZJU1thpLlVm0RZ
-    Public NotInheritable Class e3ZHjEJod2ab9eZpWYs
-        Public Shared Function u0AplbRQCt6(ByVal id As Long) As String
+Namespace TextDecoding
+    Public NotInheritable Class TextDecoder
+        Public Shared Function GetString(ByVal id As Long) As String
             Return ResourceStrings.StringTable.GetString(id)
         End Function
     End Class
 End Namespace
 
-Namespace Lv14hKFWInoLQx113cU
-    Public NotInheritable Class R2BRD6FIHI9IT3PMsZj
-        Public Shared Sub FX1UhSjC5tU()
+Namespace StringDecoding
+    Public NotInheritable Class StringTableDecoder
+        Public Shared Sub Initialize()
             ResourceStrings.StringTable.Initialize()
         End Sub
 
-        Public Shared Function zLJUhY1fV9M(ByVal id As Long) As String
+        Public Shared Function GetString(ByVal id As Long) As String
             Return ResourceStrings.StringTable.GetString(id)
         End Function
     End Class

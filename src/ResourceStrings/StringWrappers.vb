@@ -21,7 +21,7 @@ Namespace ResourceStrings
             Return StringTable.GetString(id)
         End Function
 
-        Public Function ExZ1pnbWkFK(ByVal id As Integer) As Object
+        Public Function GetWrappedString(ByVal id As Integer) As Object
             Return StringTable.GetString(id)
         End Function
 

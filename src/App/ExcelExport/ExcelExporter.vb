@@ -68,10 +68,10 @@ Partial Module ExcelExporter
 
         Try
             With ExportJobs(index)
-                ErrorReporter.ClocaCtJ8(ErrorReporter.CZ5hOXLVP5)
+                ErrorReporter.InvokeSlot(ErrorReporter.CZ5hOXLVP5)
 
                 ' Sheets() throws when no sheet has this name, and the outer handler runs.
-                sheet = CType(ExcelHost.ApplicationState.rsKlixEyjJB.Sheets(.SheetName), Excel.Worksheet)
+                sheet = CType(ExcelHost.ApplicationState.ExcelHostApp.Sheets(.SheetName), Excel.Worksheet)
                 tempBook = Nothing
                 tempFile = ""
 
@@ -88,10 +88,10 @@ Partial Module ExcelExporter
                     ' Nothing.
                     If xmlText <> "" Then
                         Try
-                            tempFile = PathOps.ClocaCtJ8(PathOps.EWsg4FMB2l) & StringResources.ComponentInitializer.kUTlEKQntub(433598)
+                            tempFile = PathOps.InvokeSlot(PathOps.EWsg4FMB2l) & StringResources.ComponentInitializer.GetComponentString(433598)
                             If IO.File.Exists(tempFile) Then IO.File.Delete(tempFile)
-                            IO.File.WriteAllText(tempFile, xmlText, EncodingFactory.ClocaCtJ8(EncodingFactory.WEHkXKjEGU))
-                            tempBook = ExcelHost.ApplicationState.rsKlixEyjJB.Workbooks.OpenXML(tempFile)
+                            IO.File.WriteAllText(tempFile, xmlText, EncodingFactory.InvokeSlot(EncodingFactory.WEHkXKjEGU))
+                            tempBook = ExcelHost.ApplicationState.ExcelHostApp.Workbooks.OpenXML(tempFile)
                             ' Only the first worksheet's used range goes to the clipboard. It is
                             ' pasted later, after rows and columns are inserted and the target
                             ' area is cleared.
@@ -105,7 +105,7 @@ Partial Module ExcelExporter
                 Else
                     ' No temp workbook is opened in this branch, so the paste below uses whatever
                     ' the clipboard already holds.
-                    StatusLogger.ClocaCtJ8(StringResources.ComponentInitializer.kUTlEKQntub(433138), .SourceStream, StatusLogger.UyVgwO3Nvn)
+                    StatusLogger.InvokeSlot(StringResources.ComponentInitializer.GetComponentString(433138), .SourceStream, StatusLogger.UyVgwO3Nvn)
                 End If
 
                 '插入整行
@@ -170,16 +170,16 @@ Partial Module ExcelExporter
                     Try
                         ' The temp workbook is closed without saving and with alerts off, so no
                         ' save prompt appears. It must be closed before its file can be deleted.
-                        ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = False
+                        ExcelHost.ApplicationState.ExcelHostApp.DisplayAlerts = False
                         If tempBook IsNot Nothing Then tempBook.Close(False)
                         tempBook = Nothing
-                        ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = True
+                        ExcelHost.ApplicationState.ExcelHostApp.DisplayAlerts = True
                         IO.File.Delete(tempFile)
                     Catch ex As Exception
                     End Try
                 End If
 
-                ErrorReporter.ClocaCtJ8(ErrorReporter.CZ5hOXLVP5)
+                ErrorReporter.InvokeSlot(ErrorReporter.CZ5hOXLVP5)
 
                 '设置公式
                 If .CellFormulas IsNot Nothing Then
@@ -219,12 +219,12 @@ Partial Module ExcelExporter
             ' Any failure stops the remaining steps. Insertions, hides and clears already done are
             ' not undone.
             Try
-                ExcelHost.ApplicationState.rsKlixEyjJB.DisplayAlerts = False
+                ExcelHost.ApplicationState.ExcelHostApp.DisplayAlerts = False
                 If tempBook IsNot Nothing Then tempBook.Close(False)
                 If tempFile <> "" AndAlso IO.File.Exists(tempFile) Then IO.File.Delete(tempFile)
             Catch
             End Try
-            ExcelHost.ApplicationState.B2vl598f2DS()
+            ExcelHost.ApplicationState.ReportHostError()
         End Try
     End Sub
 
@@ -241,19 +241,19 @@ Partial Module ExcelExporter
         ' Only the last character is checked, and text 382 is added only when it is missing, so it
         ' is never doubled before text 66252 is appended.
         If Right(settingPath, 1) <> CStr(LookupText(382)) Then
-            settingPath = settingPath & StringResources.ComponentInitializer.kUTlEKQntub(382)
+            settingPath = settingPath & StringResources.ComponentInitializer.GetComponentString(382)
         End If
-        If EqualityHelper.ClocaCtJ8(PropertyAccess.ClocaCtJ8(AppConfig.SettingsStore.WHBS4eb5o, PropertyAccess.o8xyUUMvsM), settingPath & CStr(LookupText(66252)), EqualityHelper.ms6NTg0U5Z) Then
+        If EqualityHelper.InvokeSlot(PropertyAccess.InvokeSlot(AppConfig.SettingsStore.WHBS4eb5o, PropertyAccess.o8xyUUMvsM), settingPath & CStr(LookupText(66252)), EqualityHelper.ms6NTg0U5Z) Then
             HasMatchingPath = True
         End If
     End Function
 
     Friend Function ReadSetting(ByVal key As Object) As Object
-        Return ExcelHost.ApplicationState.Syyl5mAxm7V(CStr(key))
+        Return ExcelHost.ApplicationState.GetSetting(CStr(key))
     End Function
 
     Friend Function LookupText(ByVal id As Integer) As Object
-        Return StringResources.ComponentInitializer.kUTlEKQntub(id)
+        Return StringResources.ComponentInitializer.GetComponentString(id)
     End Function
 
     Friend Function IsScreenUpdating(ByVal app As Object) As Boolean
@@ -269,7 +269,7 @@ Partial Module ExcelExporter
     End Function
 
     Friend Sub QuitExcel()
-        ExcelHost.ApplicationState.B2vl598f2DS()
+        ExcelHost.ApplicationState.ReportHostError()
     End Sub
 
     Friend Sub ApplyRangeStyle(ByVal target As Object, ByVal style As RangeStyle)

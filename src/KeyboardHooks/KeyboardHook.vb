@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Microsoft.VisualBasic.CompilerServices
 Imports Excel = Microsoft.Office.Interop.Excel
 
-Namespace AOO6mpFhhG6tBjmtOq
+Namespace KeyboardHooks
     Module KeyboardHook
 
         ''' <summary>
@@ -70,10 +70,10 @@ Namespace AOO6mpFhhG6tBjmtOq
                 If lParam > 0 Then
                     ' On any key-down while the toolbox form is active, focus goes back to its
                     ' parent window, as long as that window still exists.
-                    If OlGewqN5HsrK3DGJKj.TabFormManager._activeTabForm IsNot Nothing Then
-                        If New IntPtr(GetActiveWindow()) = OlGewqN5HsrK3DGJKj.TabFormManager._activeTabForm.Handle Then
-                            If IsWindow(OlGewqN5HsrK3DGJKj.TabFormManager._activeTabForm.ParentHandle) <> 0 Then
-                                SetActiveWindow(OlGewqN5HsrK3DGJKj.TabFormManager._activeTabForm.ParentHandle)
+                    If WorkbookTabs.TabFormManager._activeTabForm IsNot Nothing Then
+                        If New IntPtr(GetActiveWindow()) = WorkbookTabs.TabFormManager._activeTabForm.Handle Then
+                            If IsWindow(WorkbookTabs.TabFormManager._activeTabForm.ParentHandle) <> 0 Then
+                                SetActiveWindow(WorkbookTabs.TabFormManager._activeTabForm.ParentHandle)
                             End If
                         End If
                     End If
@@ -91,7 +91,7 @@ Namespace AOO6mpFhhG6tBjmtOq
                         ' Guards against re-entry while the message box or the paste is pumping
                         ' messages.
                         If Not isRunning Then
-                            If CBool(OlGewqN5HsrK3DGJKj.TabFormManager.GetFlag(0)) Then
+                            If CBool(WorkbookTabs.TabFormManager.GetFlag(0)) Then
                                 Return 0
                             End If
                             isRunning = True

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Interop.Word
-Namespace URP5ssWgEXJfEcZKCP
+Namespace WordTemplates
 Partial Module Word模板填充
 
 

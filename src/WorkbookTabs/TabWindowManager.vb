@@ -4,7 +4,7 @@ Imports EXCEL必备工具箱
 Imports AddinCore
 Imports AddinText
 
-Namespace OlGewqN5HsrK3DGJKj
+Namespace WorkbookTabs
 Partial Module TabWindowManager
 
     Private _stopMonitoring As Boolean = False

@@ -85,7 +85,7 @@ Partial Module ExcelHelpers
             Next
 
         Catch ex As Exception
-            ExcelHost.UuQTJBO2t3N()
+            ExcelHost.ReportError()
         End Try
 
     End Sub
@@ -122,10 +122,10 @@ Partial Module ExcelHelpers
             width = Math.Max(countA, countB)
 
             If countA < countB Then
-                a = StrDup(countB - countA, StringResources.LiteralTable.FylkB5CEEaq(27436)) & a
+                a = StrDup(countB - countA, StringResources.LiteralTable.GetLiteralString(27436)) & a
             End If
             If countA > countB Then
-                b = StrDup(countA - countB, StringResources.LiteralTable.FylkB5CEEaq(27436)) & b
+                b = StrDup(countA - countB, StringResources.LiteralTable.GetLiteralString(27436)) & b
             End If
 
             headA = Mid(a, 1, width)
@@ -136,16 +136,16 @@ Partial Module ExcelHelpers
 
             ' Equal heads get no prefix, so the caller goes on to compare the text that follows.
             If headA > headB Then
-                a = StringResources.LiteralTable.FylkB5CEEaq(20776) & a
-                b = StringResources.LiteralTable.FylkB5CEEaq(28288) & b
+                a = StringResources.LiteralTable.GetLiteralString(20776) & a
+                b = StringResources.LiteralTable.GetLiteralString(28288) & b
             End If
 
             If headA < headB Then
-                a = StringResources.LiteralTable.FylkB5CEEaq(28288) & a
+                a = StringResources.LiteralTable.GetLiteralString(28288) & a
                 b = CStr(GetStringResource(20776)) & b
             End If
         Catch ex As Exception
-            ExcelHost.UuQTJBO2t3N()
+            ExcelHost.ReportError()
         End Try
     End Sub
 
@@ -185,7 +185,7 @@ Partial Module ExcelHelpers
                 Next
             End If
         Catch ex As Exception
-            ExcelHost.UuQTJBO2t3N()
+            ExcelHost.ReportError()
         End Try
         ' Empty when selection is Nothing. If an exception occurs, only the areas added so far are
         ' returned.
@@ -209,7 +209,7 @@ Partial Module ExcelHelpers
                 End If
             Next
         Catch ex As Exception
-            ExcelHost.UuQTJBO2t3N()
+            ExcelHost.ReportError()
         End Try
         Return found
     End Function

@@ -1,5 +1,5 @@
-Namespace GOMLCFF5QYtwNyHHl7R
-    Friend Class mfak7QF217NthnDbkwm
+Namespace ObfuscatorRuntime
+    Friend Class TypeMemberBinder
 
         Friend Shared TargetModule As System.Reflection.Module
 
@@ -8,10 +8,10 @@ Namespace GOMLCFF5QYtwNyHHl7R
         End Sub
 
         Shared Sub New()
-            Lv14hKFWInoLQx113cU.R2BRD6FIHI9IT3PMsZj.FX1UhSjC5tU()
+            StringDecoding.StringTableDecoder.Initialize()
             YBG33KFZsPG6pYJPjKn.gdT0f0Fby6YUMVwVwys.kLjw4iIsCLsZtxc4lksN0j()
             dZtp23F8KiCg07fPRXE.HYC2o9FnwceaC7OVG5s.umnG07TzEW6Rq()
-            TargetModule = GetType(mfak7QF217NthnDbkwm).Assembly.ManifestModule
+            TargetModule = GetType(TypeMemberBinder).Assembly.ManifestModule
         End Sub
 
         ''' <summary>

@@ -86,7 +86,7 @@ Partial Module DigitChecker
                 Next TmpStep
             Next lnF
         Catch ex As Exception
-            Global.AppContext.AppContext.KhEpInZepyJ()
+            Global.AppContext.AppContext.ReportError()
         End Try
     End Sub
 
@@ -133,15 +133,15 @@ Partial Module DigitChecker
             Bottomstr = Right(Bottomstr, Len(Bottomstr) - Difference)
 
             If TopPart > BottomPart Then
-                Topstr = ResourceProvider.MessageTable.EFXp7hVamBp(22210) & Topstr
+                Topstr = ResourceProvider.MessageTable.GetMessageString(22210) & Topstr
                 Bottomstr = DirectCast(GetString(22204), String) & Bottomstr
             End If
             If TopPart < BottomPart Then
-                Topstr = ResourceProvider.MessageTable.EFXp7hVamBp(22204) & Topstr
-                Bottomstr = ResourceProvider.MessageTable.EFXp7hVamBp(22210) & Bottomstr
+                Topstr = ResourceProvider.MessageTable.GetMessageString(22204) & Topstr
+                Bottomstr = ResourceProvider.MessageTable.GetMessageString(22210) & Bottomstr
             End If
         Catch ex As Exception
-            Global.AppContext.AppContext.KhEpInZepyJ()
+            Global.AppContext.AppContext.ReportError()
         End Try
     End Sub
 
@@ -149,7 +149,7 @@ Partial Module DigitChecker
         Dim allowed As String
 
         IsKnownName = False
-        allowed = ResourceProvider.MessageTable.EFXp7hVamBp(64190)
+        allowed = ResourceProvider.MessageTable.GetMessageString(64190)
 
         Try
             If allowed.Contains(a) Then
@@ -169,20 +169,20 @@ Partial Module DigitChecker
 
             For Each rng1 As Excel.Range In sel.Areas
 
-                Q.Left = CInt(CallByName(rng1.Cells(1), ResourceProvider.MessageTable.EFXp7hVamBp(43732), CallType.Get))
+                Q.Left = CInt(CallByName(rng1.Cells(1), ResourceProvider.MessageTable.GetMessageString(43732), CallType.Get))
 
-                Q.Top = CInt(CallByName(rng1.Cells(1), ResourceProvider.MessageTable.EFXp7hVamBp(8954), CallType.Get))
+                Q.Top = CInt(CallByName(rng1.Cells(1), ResourceProvider.MessageTable.GetMessageString(8954), CallType.Get))
 
-                Q.Right = CInt(CallByName(rng1.Rows(rng1.Rows.Count), ResourceProvider.MessageTable.EFXp7hVamBp(43732), CallType.Get))
+                Q.Right = CInt(CallByName(rng1.Rows(rng1.Rows.Count), ResourceProvider.MessageTable.GetMessageString(43732), CallType.Get))
 
-                Q.Bottom = CInt(CallByName(rng1.Columns(rng1.Columns.Count), ResourceProvider.MessageTable.EFXp7hVamBp(8954), CallType.Get))
+                Q.Bottom = CInt(CallByName(rng1.Columns(rng1.Columns.Count), ResourceProvider.MessageTable.GetMessageString(8954), CallType.Get))
 
                 SelectRanges.Add(Q)
 
             Next
 
         Catch ex As Exception
-            Global.AppContext.AppContext.KhEpInZepyJ()
+            Global.AppContext.AppContext.ReportError()
         End Try
 
         Return SelectRanges
@@ -206,7 +206,7 @@ Partial Module DigitChecker
                 End If
             Next
         Catch ex As Exception
-            Global.AppContext.AppContext.KhEpInZepyJ()
+            Global.AppContext.AppContext.ReportError()
         End Try
     End Function
 

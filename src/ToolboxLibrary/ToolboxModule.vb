@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Microsoft.Win32
 Imports Microsoft.Office.Interop.Excel
-Namespace xonJv44IFoTWPNU4gr
+Namespace ToolboxLibrary
 Partial Module ToolboxModule
 
 End Module

@@ -138,7 +138,7 @@ Partial Module ExcelHelper
         Return IsSheetBlank(ws, ignoreTitle)
     End Function
 
-    Public Function EolhJIrCAs(ByRef ws As Excel.Worksheet, ignoreTitle As Boolean) As Boolean
+    Public Function IsWorksheetBlank(ByRef ws As Excel.Worksheet, ignoreTitle As Boolean) As Boolean
         Return IsSheetBlank(ws, ignoreTitle)
     End Function
 
@@ -257,7 +257,7 @@ Partial Module ExcelHelper
         Return LimitToUsedRange(rng, valueTypes)
     End Function
 
-    Public Function TyFhyQnWSs(ByVal rng As Excel.Range, ByVal valueTypes As Integer) As Excel.Range
+    Public Function ClipToUsedRange(ByVal rng As Excel.Range, ByVal valueTypes As Integer) As Excel.Range
         Return LimitToUsedRange(rng, valueTypes)
     End Function
 
@@ -321,7 +321,7 @@ Partial Module ExcelHelper
         Return IsErrorValue(value)
     End Function
 
-    Public Function WQ5hLIUD0O(ByVal value As Object) As Boolean
+    Public Function IsErrorCellValue(ByVal value As Object) As Boolean
         Return IsErrorValue(value)
     End Function
 

@@ -17,7 +17,7 @@ Partial Module DigitChecker
         Try
             目录 = IO.Path.GetDirectoryName(文件路径)
             If Right(目录, 1) <> GetString(400) Then
-                目录 = 目录 & ResourceProvider.MessageTable.EFXp7hVamBp(400)
+                目录 = 目录 & ResourceProvider.MessageTable.GetMessageString(400)
             End If
             主名 = IO.Path.GetFileNameWithoutExtension(文件路径)
             扩展名 = IO.Path.GetExtension(文件路径)
@@ -49,7 +49,7 @@ Partial Module DigitChecker
                     ' In this mode, only text after the last delimiter counts as a number. Without
                     ' a delimiter, the suffix is added instead.
                     If 按分隔符编号 Then
-                        分隔位置 = InStrRev(名称, ResourceProvider.MessageTable.EFXp7hVamBp(26536))
+                        分隔位置 = InStrRev(名称, ResourceProvider.MessageTable.GetMessageString(26536))
                         If 分隔位置 = 0 Then 有编号 = False
                         If 分隔位置 > 0 AndAlso 分隔位置 < Len(名称) Then
                             编号 = Right(名称, Len(名称) - 分隔位置)
@@ -72,18 +72,18 @@ Partial Module DigitChecker
                         ' The new number is padded back to the old width, so "009" becomes "010".
                         ' "9" becomes "10" because the width may grow.
                         If Len(编号) > Len(新编号) Then
-                            新编号 = StrDup(Len(编号) - Len(新编号), ResourceProvider.MessageTable.EFXp7hVamBp(21820)) & 新编号
+                            新编号 = StrDup(Len(编号) - Len(新编号), ResourceProvider.MessageTable.GetMessageString(21820)) & 新编号
                         End If
                         主名 = 前缀 & 新编号
                     Else
-                        主名 = 主名 & ResourceProvider.MessageTable.EFXp7hVamBp(55748)
+                        主名 = 主名 & ResourceProvider.MessageTable.GetMessageString(55748)
                     End If
                 End If
                 文件路径 = 目录 & 主名 & 扩展名
             Loop
             结果 = 文件路径
         Catch ex As Exception
-            AppContext.AppContext.KhEpInZepyJ()
+            AppContext.AppContext.ReportError()
         End Try
         ' "" is returned after any failure.
         Return 结果
@@ -93,7 +93,7 @@ Partial Module DigitChecker
         Dim temp As String = ""
         Try
             Using client As New Net.WebClient
-            client.Headers.Add(GetString(55756), ResourceProvider.MessageTable.EFXp7hVamBp(55780))
+            client.Headers.Add(GetString(55756), ResourceProvider.MessageTable.GetMessageString(55780))
             Dim wtf As IO.Stream = client.OpenRead(url)
             Using reader As New IO.StreamReader(wtf)
                 temp = reader.ReadToEnd()
@@ -111,7 +111,7 @@ Partial Module DigitChecker
     Public Function ApplyWorksheetReplacements(ByRef sheet As Microsoft.Office.Interop.Excel.Worksheet) As Boolean
         Try
             Dim oldScreenUpdating As Boolean
-            With AppContext.AppContext.Jd4pwt8JQx0
+            With AppContext.AppContext.ExcelHostApp
                 oldScreenUpdating = .ScreenUpdating
             End With
             Dim b As Excel.Worksheet = sheet
@@ -121,16 +121,16 @@ Partial Module DigitChecker
                 Dim f As Excel.Range = Nothing
                 Dim firstAddress As String = ""
                 If oldScreenUpdating Then
-                    AppContext.AppContext.Jd4pwt8JQx0.ScreenUpdating = False
+                    AppContext.AppContext.ExcelHostApp.ScreenUpdating = False
                 End If
                 Dim r As New Dictionary(Of String, String)
-                r(GetString(55972)) = ResourceProvider.MessageTable.EFXp7hVamBp(55442)
-                r(ResourceProvider.MessageTable.EFXp7hVamBp(55998)) = GetString(55522)
-                r(GetString(56024)) = ResourceProvider.MessageTable.EFXp7hVamBp(55492)
-                r(ResourceProvider.MessageTable.EFXp7hVamBp(56050)) = ResourceProvider.MessageTable.EFXp7hVamBp(55428)
-                r(ResourceProvider.MessageTable.EFXp7hVamBp(56076)) = GetString(55508)
-                r(ResourceProvider.MessageTable.EFXp7hVamBp(56102)) = GetString(55478)
-                r(ResourceProvider.MessageTable.EFXp7hVamBp(56128)) = ResourceProvider.MessageTable.EFXp7hVamBp(55460)
+                r(GetString(55972)) = ResourceProvider.MessageTable.GetMessageString(55442)
+                r(ResourceProvider.MessageTable.GetMessageString(55998)) = GetString(55522)
+                r(GetString(56024)) = ResourceProvider.MessageTable.GetMessageString(55492)
+                r(ResourceProvider.MessageTable.GetMessageString(56050)) = ResourceProvider.MessageTable.GetMessageString(55428)
+                r(ResourceProvider.MessageTable.GetMessageString(56076)) = GetString(55508)
+                r(ResourceProvider.MessageTable.GetMessageString(56102)) = GetString(55478)
+                r(ResourceProvider.MessageTable.GetMessageString(56128)) = ResourceProvider.MessageTable.GetMessageString(55460)
                 For Each dd As String In r.Keys
                     f = .Cells.Find(dd, , , Microsoft.Office.Interop.Excel.XlLookAt.xlPart, , Microsoft.Office.Interop.Excel.XlSearchDirection.xlNext)
                     If f IsNot Nothing Then
@@ -146,12 +146,12 @@ Partial Module DigitChecker
                     End If
                 Next
             End With
-            With AppContext.AppContext.Jd4pwt8JQx0
+            With AppContext.AppContext.ExcelHostApp
                 .ScreenUpdating = oldScreenUpdating
             End With
             b = Nothing
         Catch Ex As Exception
-            AppContext.AppContext.KhEpInZepyJ()
+            AppContext.AppContext.ReportError()
             Return False
         End Try
         Return True
@@ -170,7 +170,7 @@ Partial Module DigitChecker
                 Next
             End If
         Catch Ex As Exception
-            AppContext.AppContext.KhEpInZepyJ()
+            AppContext.AppContext.ReportError()
         End Try
         Return b
     End Function
@@ -201,7 +201,7 @@ Partial Module DigitChecker
             Loop
 100:
         Catch Ex As Exception
-            AppContext.AppContext.KhEpInZepyJ()
+            AppContext.AppContext.ReportError()
         End Try
         Return ssarr.ToArray
     End Function

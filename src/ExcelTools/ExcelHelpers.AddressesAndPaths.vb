@@ -22,11 +22,11 @@ Partial Module ExcelHelpers
             If ExcelHost.ExcelHost.pR5TJmOimAR Then
                 ' The ending matches either at the very end or with one more character after it,
                 ' since Left(Right(ds, 5), 4) reads the four characters before the last one.
-                If Right(ds, 3) = StringResources.LiteralTable.FylkB5CEEaq(12732) Or Right(ds, 4) = StringResources.LiteralTable.FylkB5CEEaq(12742) Or Left(Right(ds, 5), 4) = StringResources.LiteralTable.FylkB5CEEaq(12742) Then
+                If Right(ds, 3) = StringResources.LiteralTable.GetLiteralString(12732) Or Right(ds, 4) = StringResources.LiteralTable.GetLiteralString(12742) Or Left(Right(ds, 5), 4) = StringResources.LiteralTable.GetLiteralString(12742) Then
                     p = a
                 End If
             Else
-                If Right(ds, 4) = StringResources.LiteralTable.FylkB5CEEaq(12742) Or Left(Right(ds, 5), 4) = StringResources.LiteralTable.FylkB5CEEaq(12742) Then
+                If Right(ds, 4) = StringResources.LiteralTable.GetLiteralString(12742) Or Left(Right(ds, 5), 4) = StringResources.LiteralTable.GetLiteralString(12742) Then
                     p = a
                 End If
             End If
@@ -57,13 +57,13 @@ Partial Module ExcelHelpers
             ' A separator is appended so every address, the last included, ends with one. For
             ' "A1<sep>B2" the first pass reads "A1" and leaves "B2<sep>", and the loop stops once
             ' nothing is left.
-            tmpString = stringRange & StringResources.LiteralTable.FylkB5CEEaq(15874)
+            tmpString = stringRange & StringResources.LiteralTable.GetLiteralString(15874)
             result = selfSheet.Range(Left(tmpString, InStr(tmpString, CStr(GetStringResource(15874))) - 1))
             tmpString = Right(tmpString, Len(tmpString) - InStr(tmpString, CStr(GetStringResource(15874))))
 
             Do While Len(tmpString) > 0
-                result = ExcelHost.ExcelHost.iMWTJY9mPg1.Union(result, selfSheet.Range(Left(tmpString, InStr(tmpString, StringResources.LiteralTable.FylkB5CEEaq(15874)) - 1)))
-                tmpString = Right(tmpString, Len(tmpString) - InStr(tmpString, StringResources.LiteralTable.FylkB5CEEaq(15874)))
+                result = ExcelHost.ExcelHost.ExcelHostApp.Union(result, selfSheet.Range(Left(tmpString, InStr(tmpString, StringResources.LiteralTable.GetLiteralString(15874)) - 1)))
+                tmpString = Right(tmpString, Len(tmpString) - InStr(tmpString, StringResources.LiteralTable.GetLiteralString(15874)))
             Loop
             GetCellRange = result
         Catch ex As Exception
@@ -89,7 +89,7 @@ Partial Module ExcelHelpers
             For tmpLen As Integer = 1 To operatedRange.Areas.Count
                 ' Addresses are relative A1 text without $, so the result can be passed back to
                 ' GetCellRange.
-                tmpRes = tmpRes & operatedRange.Areas(tmpLen).Address(False, False, Excel.XlReferenceStyle.xlA1) & StringResources.LiteralTable.FylkB5CEEaq(15874)
+                tmpRes = tmpRes & operatedRange.Areas(tmpLen).Address(False, False, Excel.XlReferenceStyle.xlA1) & StringResources.LiteralTable.GetLiteralString(15874)
             Next
             ' Drops the one character appended after the last area.
             GetAreaAddresses = Left(tmpRes, Len(tmpRes) - 1)
@@ -115,31 +115,31 @@ Partial Module ExcelHelpers
         Try
 
             '为防止对话框连续弹出时保留旧值，先将其清空
-            ExcelHost.ExcelHost.D1cTMADVNMA = Nothing
+            ExcelHost.ExcelHost.SelectionCache = Nothing
 
             CNkZcyRA59(FolderTrue, MultiDocumentTrue, False, DefaultFloder, FolderSelectTitle, MultiDocumentSelect)
 
             ' Cancel yields Nothing, while an empty pick yields an empty list, so callers must
             ' check for Nothing first.
-            If TypeName(ExcelHost.ExcelHost.D1cTMADVNMA) = StringResources.LiteralTable.FylkB5CEEaq(10690) AndAlso ExcelHost.ExcelHost.D1cTMADVNMA = False Then
+            If TypeName(ExcelHost.ExcelHost.SelectionCache) = StringResources.LiteralTable.GetLiteralString(10690) AndAlso ExcelHost.ExcelHost.SelectionCache = False Then
                 '如果没有选择，则可直接退出操作
                 rtnStringCollection = Nothing
 
-            ElseIf ExcelHost.ExcelHost.D1cTMADVNMA Is Nothing OrElse CallByName(ExcelHost.ExcelHost.D1cTMADVNMA, StringResources.LiteralTable.FylkB5CEEaq(10708), CallType.Get) = 0 Then
+            ElseIf ExcelHost.ExcelHost.SelectionCache Is Nothing OrElse CallByName(ExcelHost.ExcelHost.SelectionCache, StringResources.LiteralTable.GetLiteralString(10708), CallType.Get) = 0 Then
                 '返回一空列表，而一空列表又可以当一空文件夹处理
 
                 rtnStringCollection = New List(Of String)
             Else
                 ' The cast throws if the result is not a string sequence; the catch then returns
                 ' the list as built so far.
-                rtnStringCollection.AddRange(CType(ExcelHost.ExcelHost.D1cTMADVNMA, IEnumerable(Of String)))
+                rtnStringCollection.AddRange(CType(ExcelHost.ExcelHost.SelectionCache, IEnumerable(Of String)))
             End If
 
             ' Cleared again so a later call cannot read this result.
-            ExcelHost.ExcelHost.D1cTMADVNMA = Nothing
+            ExcelHost.ExcelHost.SelectionCache = Nothing
 
         Catch ex As Exception
-            ExcelHost.ExcelHost.UuQTJBO2t3N()
+            ExcelHost.ExcelHost.ReportError()
         End Try
         PickFilePaths = rtnStringCollection
     End Function

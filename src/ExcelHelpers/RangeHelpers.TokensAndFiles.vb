@@ -21,7 +21,7 @@ Partial Module RangeHelpers
             End With
             ScaleGridColumns = True
         Catch ex As Exception
-            ExcelHost.ApplicationState.B2vl598f2DS()
+            ExcelHost.ApplicationState.ReportHostError()
         End Try
     End Function
 
@@ -63,7 +63,7 @@ Partial Module RangeHelpers
                     If inRowPart Then
                         Exit Function
                     End If
-                ElseIf currentChar = StringResources.ComponentInitializer.kUTlEKQntub(50716) Then
+                ElseIf currentChar = StringResources.ComponentInitializer.GetComponentString(50716) Then
                     If inRowPart Then
                         Exit Function
                     End If
@@ -75,7 +75,7 @@ Partial Module RangeHelpers
                     End If
                     ' The row part starts early when the character after the marker is in this
                     ' set, so later letters or markers are rejected.
-                    If StringResources.ComponentInitializer.kUTlEKQntub(64822).Contains(Mid(address, position + 1, 1)) Then
+                    If StringResources.ComponentInitializer.GetComponentString(64822).Contains(Mid(address, position + 1, 1)) Then
                         inRowPart = True
                     End If
                 ElseIf Asc(currentChar) < 48 OrElse Asc(currentChar) > 57 Then
@@ -97,7 +97,7 @@ Partial Module RangeHelpers
             ' the column is "AB" and Right takes 4 - 3 + 1 = 2 characters, giving row 12.
             currentChar = Mid(address, 1, rowStart - 1)
             ' Drop the marker that may sit between the column letters and the row.
-            If currentChar.EndsWith(StringResources.ComponentInitializer.kUTlEKQntub(50716)) Then
+            If currentChar.EndsWith(StringResources.ComponentInitializer.GetComponentString(50716)) Then
                 currentChar = Left(currentChar, Len(currentChar) - 1)
             End If
             Dim columnNumber As Integer = ColumnLettersToNumber(currentChar)
@@ -124,14 +124,14 @@ Partial Module RangeHelpers
         DeleteFileWithConfirmation = True
         Try
             If File.Exists(filePath) Then
-                If MsgBox(DirectCast(LookupString(64844), String) & filePath & StringResources.ComponentInitializer.kUTlEKQntub(64858), vbYesNo + vbQuestion, StringResources.ComponentInitializer.kUTlEKQntub(362)) <> vbYes Then
+                If MsgBox(DirectCast(LookupString(64844), String) & filePath & StringResources.ComponentInitializer.GetComponentString(64858), vbYesNo + vbQuestion, StringResources.ComponentInitializer.GetComponentString(362)) <> vbYes Then
                     DeleteFileWithConfirmation = False
                     Exit Function
                 End If
                 Try
                     File.Delete(filePath)
                 Catch ex As Exception
-                    MsgBox(StringResources.ComponentInitializer.kUTlEKQntub(64876) & filePath & DirectCast(LookupString(64896), String), vbInformation, StringResources.ComponentInitializer.kUTlEKQntub(362))
+                    MsgBox(StringResources.ComponentInitializer.GetComponentString(64876) & filePath & DirectCast(LookupString(64896), String), vbInformation, StringResources.ComponentInitializer.GetComponentString(362))
                     DeleteFileWithConfirmation = False
                 End Try
             End If
@@ -144,11 +144,11 @@ Partial Module RangeHelpers
         Dim result As String = ""
         Try
             ' This is a case-sensitive check. Text without the marker is returned as is.
-            If InStr(Text, StringResources.ComponentInitializer.kUTlEKQntub(64946), CompareMethod.Binary) <= 0 Then
+            If InStr(Text, StringResources.ComponentInitializer.GetComponentString(64946), CompareMethod.Binary) <= 0 Then
                 ReplacePattern = Text
                 Exit Function
             End If
-            result = Regex.Replace(Text, StringResources.ComponentInitializer.kUTlEKQntub(64954), Function(m As Match) m.Value.ToLower)
+            result = Regex.Replace(Text, StringResources.ComponentInitializer.GetComponentString(64954), Function(m As Match) m.Value.ToLower)
         Catch ex As Exception
             ReleaseApplication()
         End Try

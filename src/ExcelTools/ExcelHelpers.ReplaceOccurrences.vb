@@ -35,7 +35,7 @@ Partial Module ExcelHelpers
             m1 = m2
 
         Catch ex As Exception
-            ExcelHost.ExcelHost.UuQTJBO2t3N()
+            ExcelHost.ExcelHost.ReportError()
         End Try
 
         Return m1

@@ -1,6 +1,6 @@
-Imports xonJv44IFoTWPNU4gr.ToolboxModule
+Imports ToolboxLibrary.ToolboxModule
 Imports Newtonsoft.Json.Linq
-Namespace xonJv44IFoTWPNU4gr
+Namespace ToolboxLibrary
 Module ToolboxModule
     Public OsVersion As String = ""
     Public StartTime As Date

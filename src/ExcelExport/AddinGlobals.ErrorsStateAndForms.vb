@@ -161,7 +161,7 @@ Partial Module AddinGlobals
     Public Sub ShowError()
         ReportError()
     End Sub
-    Public Sub rnhBcg8OkB4()
+    Public Sub ReportCaughtError()
         ReportError()
     End Sub
     Public Sub ShowErr()
@@ -331,7 +331,7 @@ Partial Module AddinGlobals
     Public Function GetFormIcon(ByVal F As Form) As Icon
         Return My.Resources.AppIcon
     End Function
-    Public Function rSjBcEjdkHY(ByVal F As Form) As Icon
+    Public Function GetWindowIcon(ByVal F As Form) As Icon
         Return GetFormIcon(F)
     End Function
     Public Function GetIcon(ByVal F As Form) As Icon
@@ -437,7 +437,7 @@ Partial Module AddinGlobals
     Public Sub Formclose(ByVal F As Form)
         CloseForm(F)
     End Sub
-    Public Sub O1JBhmu0MCK(ByVal F As Form)
+    Public Sub CloseToolForm(ByVal F As Form)
         CloseForm(F)
     End Sub
 

@@ -17,7 +17,7 @@ Partial Module ExcelSheetExporter
     Public Enum LayoutMode
         BlockRows = LayoutKind.BlockRows
     End Enum
-    Public Enum swa74JNZu75kqq9Ykt2
+    Public Enum ColumnLayoutKind
         InsertColumns = LayoutKind.InsertColumns
     End Enum
 
@@ -248,7 +248,7 @@ Partial Module ExcelSheetExporter
     Public Sub SaveRangeState(ByVal rng As Excel.Range, ByVal kind As Integer)
         BackupRange(rng, kind)
     End Sub
-    Public Sub WWtn9k4wCob(ByVal rng As Excel.Range, ByVal kind As Integer)
+    Public Sub BackupRangeForUndo(ByVal rng As Excel.Range, ByVal kind As Integer)
         BackupRange(rng, kind)
     End Sub
     Public Sub PrepareTargetRange(ByVal rng As Excel.Range, ByVal kind As Integer)

@@ -41,7 +41,7 @@ Partial Module AddinGlobals
             End If
 
         Catch ex As Exception
-            rnhBcg8OkB4()
+            ReportCaughtError()
 
         End Try
 
