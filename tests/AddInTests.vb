@@ -35,7 +35,7 @@ Public Class AddInTests
     Private Shared Sub MenuHelp()
         StartExcel()
         MenuButton(4).Execute()
-        Assert.Single(Application.OpenForms.OfType(Of EXCEL必备工具箱.ToolboxForm2)())
+        Assert.Single(Application.OpenForms.OfType(Of EXCEL必备工具箱.HelpForm)())
     End Sub
 
     <Fact>

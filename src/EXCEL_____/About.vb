@@ -127,7 +127,7 @@ Partial Public Class About
     End Sub
 
     Private Sub ShowHelpAndClose(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
-        Dim HelpForm As New ToolboxForm2
+        Dim HelpForm As New HelpForm
         HelpForm.Show()
         Me.Close()
     End Sub

@@ -83,7 +83,7 @@ Partial Class ExcelToolboxForm13
     Private Sub OnDctpLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
         Me.TopMost = False
         ' Same as above: each click opens another independent window.
-        Call New ToolboxForm6().Show()
+        Call New ExportPicturesForm().Show()
     End Sub
 
     Private Sub OnNoticeLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)

@@ -2,7 +2,7 @@ Imports ResourceStrings
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-Partial Public Class ToolboxForm12
+Partial Public Class ColumnLayoutForm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

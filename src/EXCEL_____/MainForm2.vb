@@ -40,7 +40,7 @@ Public Class MainForm2
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
-            Dim PLCLYOP As New ToolboxForm4
+            Dim PLCLYOP As New CzDialog
             ' Index 2 opens the toolbox on its third tab.
             PLCLYOP.TabControl1.SelectedIndex = 2
             PLCLYOP.Show()

@@ -17,10 +17,10 @@ Public Class ShapeCounterForm
         Dim Msha As Excel.Application
         Dim tem As Excel.Shape
 
-        ' When GetKeyState(17) is negative, ToolboxForm2 opens tagged with the clicked button's
+        ' When GetKeyState(17) is negative, HelpForm opens tagged with the clicked button's
         ' name and nothing is counted.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim frm As New ToolboxForm2
+            Dim frm As New HelpForm
             frm.Tag = sender.Name
             frm.Show()
             Exit Sub

@@ -102,7 +102,7 @@ namespace EXCEL必备工具箱
         }
 
         // The add-in's menu: undo, export data, hide sheets, help and export table, on the command
-        // bar the undo settings (ToolboxForm3) look in.
+        // bar the undo settings (UndoSettingsForm) look in.
         private void 添加菜单()
         {
             Office.CommandBar bar = Application.CommandBars[ResourceStrings.StringTable.GetString(578692)];

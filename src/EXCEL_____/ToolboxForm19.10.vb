@@ -9,7 +9,7 @@ Partial Public Class ToolboxForm19
         ' 17 is the Ctrl virtual-key code, and a negative state means it is held down. A
         ' Ctrl-click opens help for the clicked button instead of running it.
         If AddinGlobals.GetKeyState(17) < 0 Then
-            Dim s As New ToolboxForm2
+            Dim s As New HelpForm
             s.Tag = sender.Name
             s.Show()
             Exit Sub
@@ -36,7 +36,7 @@ Partial Public Class ToolboxForm19
     '字符统计
     Private Sub CountSheetCharacters(sender As Object, e As EventArgs)
         If AddinGlobals.GetKeyState(17) < 0 Then
-            Dim s As New ToolboxForm2
+            Dim s As New HelpForm
             s.Tag = sender.Name
             s.Show()
             Exit Sub

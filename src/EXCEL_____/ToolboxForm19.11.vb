@@ -6,7 +6,7 @@ Namespace EXCEL必备工具箱
             ' GetKeyState returns a negative value while the key is held; 17 is the Ctrl key code,
             ' so a Ctrl+click opens the alternate window instead.
             If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-                Dim s As New ToolboxForm2
+                Dim s As New HelpForm
                 ' The title is read late-bound by property name, so this handler does not depend
                 ' on the sender's type.
                 s.Text = CStr(CallByName(sender, Global.ResourceStrings.StringTable.GetString(107170), CallType.Get))

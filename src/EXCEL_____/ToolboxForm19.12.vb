@@ -19,7 +19,7 @@ Namespace EXCEL必备工具箱
             ' 17 is the Windows virtual-key code for Ctrl. A negative GetKeyState result means the
             ' key is held down.
             If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-                Dim helpForm As New ToolboxForm2()
+                Dim helpForm As New HelpForm()
                 helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
                 helpForm.Show()
                 Exit Sub

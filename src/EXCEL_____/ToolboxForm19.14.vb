@@ -22,7 +22,7 @@ Namespace EXCEL必备工具箱
             ' A negative GetKeyState(17) means Ctrl is held down; the help window opens instead
             ' and nothing is converted.
             If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-                Dim helpForm As New ToolboxForm2
+                Dim helpForm As New HelpForm
                 helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
                 helpForm.Show()
                 Exit Sub

@@ -6,7 +6,7 @@ Partial Public Class ToolboxForm19
 
     Private Sub OnReplaceClick(sender As Object, e As EventArgs)
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
             helpForm.Show()
         Else

@@ -14,7 +14,7 @@ Partial Public Class ToolboxForm19
         ' Key code 17 is Ctrl, and a negative state means it is held down. Ctrl-click opens help
         ' for the clicked control instead of padding anything.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2()
+            Dim helpForm As New HelpForm()
             helpForm.Tag = CallByName(sender, CStr(GetResourceString(107170)), CallType.Get)
             helpForm.Show()
             Exit Sub

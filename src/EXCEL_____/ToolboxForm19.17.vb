@@ -13,7 +13,7 @@ Namespace EXCEL必备工具箱
             Dim WSh As Excel.Worksheet
             ' A Ctrl+click shows help and returns before anything in the workbook is touched.
             If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-                Dim HelpFm As New ToolboxForm2
+                Dim HelpFm As New HelpForm
                 HelpFm.Text = CStr(CallByName(i, ResourceStrings.StringTable.GetString(107170), CallType.Get))
                 HelpFm.Show()
                 Exit Sub

@@ -15,7 +15,7 @@ Partial Public Class ToolboxForm19
 		Dim sheet As Excel.Worksheet
 		Try
 			If AddinGlobals.GetKeyState(17) < 0 Then
-				Dim helpForm As New ToolboxForm2
+				Dim helpForm As New HelpForm
 				helpForm.Tag = CallByName(sender, "", CallType.Get)
 				helpForm.Show()
 				Exit Sub

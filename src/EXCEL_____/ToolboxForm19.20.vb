@@ -54,7 +54,7 @@ Partial Public Class ToolboxForm19
         ' Virtual-key 17 is Ctrl, and a negative state means it is held down. Ctrl+click opens the
         ' other form instead of converting anything.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim frm As New ToolboxForm2
+            Dim frm As New HelpForm
             SharedHolder94.InsertItem(frm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), SharedHolder94.Instance03)
             Global.FormHelper.Bind(frm, Global.FormHelper.RefreshShortcut)
             Exit Sub

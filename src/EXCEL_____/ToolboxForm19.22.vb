@@ -11,7 +11,7 @@ Partial Public Class ToolboxForm19
         ' Virtual key 17 is Ctrl, and GetKeyState returns a negative value while it is held down,
         ' so a Ctrl+click opens help instead of running the replacement.
         If AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2()
+            Dim helpForm As New HelpForm()
             SharedHolder94.InsertItem(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), SharedHolder94.Instance03)
             Global.FormHelper.Bind(helpForm, Global.FormHelper.RefreshShortcut)
             Exit Sub
@@ -111,7 +111,7 @@ Partial Public Class ToolboxForm19
     Private Sub BindOptionControls(ByVal sender As Object, ByVal e As System.EventArgs)
 
         If AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2()
+            Dim helpForm As New HelpForm()
             SharedHolder94.InsertItem(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), SharedHolder94.Instance03)
             Global.FormHelper.Bind(helpForm, Global.FormHelper.RefreshShortcut)
             Exit Sub

@@ -14,7 +14,7 @@ Partial Public Class ToolboxForm19
             ' Virtual-key 17 is Ctrl; GetKeyState returns a negative value while the key is held,
             ' so a Ctrl+click opens the help window and removes nothing.
             If AddinGlobals.GetKeyState(17) < 0 Then
-                Dim frm As New ToolboxForm2()
+                Dim frm As New HelpForm()
                 frm.InsertItem(sender.Name)
                 frm.Show()
                 Exit Sub

@@ -13,7 +13,7 @@ Partial Public Class ToolboxForm19
         ' GetKeyState returns a negative value while the key is held, so Ctrl+click opens the help
         ' form and converts nothing.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim T As New ToolboxForm2
+            Dim T As New HelpForm
             T.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
             T.Show()
             Exit Sub

@@ -15,7 +15,7 @@ Partial Public Class ToolboxForm19
         ' Virtual key 17 is Ctrl; a negative state means it is held down, so Ctrl-click opens the
         ' other window instead.
         If AddinGlobals.GetKeyState(17) < 0 Then
-            Dim f As New ToolboxForm2
+            Dim f As New HelpForm
             f.Text = sender.Text
             f.Show()
             Exit Sub

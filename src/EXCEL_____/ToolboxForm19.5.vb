@@ -12,7 +12,7 @@ Partial Public Class ToolboxForm19
         ' Virtual key 17 is Ctrl; a negative state means it is held, so the click opens help and
         ' clears nothing.
         If AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2()
+            Dim helpForm As New HelpForm()
             helpForm.ShowTopic(CallByName(sender, GetResourceString(107170), CallType.Get))
             helpForm.Show()
             Exit Sub

@@ -6,10 +6,10 @@ Namespace EXCEL必备工具箱
 
         '批量引用同列或行或区域
         Private Sub 版块批量引用_Click(sender As Object, e As EventArgs)
-            ' A negative result means the key is held down, so the click opens ToolboxForm2 titled
+            ' A negative result means the key is held down, so the click opens HelpForm titled
             ' after the clicked control instead of copying anything.
             If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-                Dim helpForm As New ToolboxForm2
+                Dim helpForm As New HelpForm
                 helpForm.Text = sender.Text
                 helpForm.Show()
                 Exit Sub

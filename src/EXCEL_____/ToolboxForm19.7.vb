@@ -22,7 +22,7 @@ Partial Public Class ToolboxForm19
                 Me.Show()
             End Try
         Else
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
             helpForm.Show()
         End If
@@ -123,7 +123,7 @@ Partial Public Class ToolboxForm19
                 Me.Show()
             End Try
         Else
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
             helpForm.Show()
         End If

@@ -7,7 +7,7 @@ Partial Public Class ToolboxForm19
 
     Private Sub HideBlankRowsAndColumns(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Tag = CallByName(sender, GetResourceString(107170), CallType.Get)
             helpForm.Show()
             Exit Sub

@@ -37,7 +37,7 @@ Partial Public Class ToolboxForm19
                 ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
             End Try
         Else
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
             helpForm.Show()
         End If
@@ -59,7 +59,7 @@ Partial Public Class ToolboxForm19
                 ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
             End Try
         Else
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Text = CStr(CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get))
             helpForm.Show()
         End If
@@ -70,7 +70,7 @@ Partial Public Class ToolboxForm19
         ' A negative key state means Ctrl is held, which opens the help window instead of the
         ' options dialog.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             ' The caption is read late-bound from a property of sender named by resource 107170,
             ' so every control wired to this handler must have that property.
             helpForm.Text = CStr(CallByName(sender, CStr(GetResourceString(107170)), CallType.Get))
@@ -98,7 +98,7 @@ Partial Public Class ToolboxForm19
 
     Private Sub OpenAlternateDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Text = CStr(CallByName(sender, CStr(GetResourceString(107170)), CallType.Get))
             helpForm.Show()
         Else
@@ -122,7 +122,7 @@ Partial Public Class ToolboxForm19
         ' Virtual key 17 is Ctrl, and a negative GetKeyState result means it is held down; in that
         ' case a help window opens instead of the tool.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             ' CallByName reads the sender's property named by the resource string at run time, so
             ' a sender without that property throws here, and nothing in this handler catches it.
             helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
@@ -167,7 +167,7 @@ Partial Public Class ToolboxForm19
 
     Private Sub OnOptionsClick(sender As Object, e As EventArgs)
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2
+            Dim helpForm As New HelpForm
             helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
             helpForm.Show()
         Else
@@ -190,7 +190,7 @@ Partial Public Class ToolboxForm19
     Private Sub FormLoad(sender As Object, e As EventArgs)
 
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-            Dim helpForm As New ToolboxForm2()
+            Dim helpForm As New HelpForm()
             helpForm.Tag = CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get)
             helpForm.Show()
             Exit Sub
@@ -218,7 +218,7 @@ Partial Public Class ToolboxForm19
             ' GetKeyState(17) is negative while Ctrl is held down, so a Ctrl+click opens the help
             ' window instead of the options dialog.
             If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
-                Dim HelpFm As New ToolboxForm2
+                Dim HelpFm As New HelpForm
                 HelpFm.Text = CStr(CallByName(BtnSend, ResourceStrings.StringTable.GetString(107170), CallType.Get))
                 HelpFm.Show()
                 Exit Sub
@@ -244,7 +244,7 @@ Partial Public Class ToolboxForm19
 		' A negative GetKeyState for key 17 means Ctrl is held, so the help window opens instead
 		' of the feature.
 		If AddinGlobals.GetKeyState(17) < 0 Then
-			Dim helpForm As New ToolboxForm2
+			Dim helpForm As New HelpForm
 			helpForm.Tag = CallByName(sender, "", CallType.Get)
 			helpForm.Show()
 			Exit Sub
@@ -272,7 +272,7 @@ Partial Public Class ToolboxForm19
 
 	Private Sub OnPasteOptionsClick(sender As Object, e As EventArgs)
 		If AddinGlobals.GetKeyState(17) < 0 Then
-			Dim helpForm As New ToolboxForm2
+			Dim helpForm As New HelpForm
 			helpForm.Tag = CallByName(sender, "", CallType.Get)
 			helpForm.Show()
 			Exit Sub

@@ -1,7 +1,7 @@
 Imports EXCEL必备工具箱.Global_VBA
 
 Namespace EXCEL必备工具箱
-Partial Public Class ToolboxForm12
+Partial Public Class ColumnLayoutForm
       Inherits System.Windows.Forms.Form
 
       Public WithEvents YL_新增工作表 As CheckBox

@@ -5,7 +5,7 @@ Imports ResourceStrings
 Imports SheetExport
 
 Namespace EXCEL必备工具箱
-    Partial Public Class ToolboxForm
+    Partial Public Class BomConverterForm
         Inherits System.Windows.Forms.Form
 
         Private _dataRange As Microsoft.Office.Interop.Excel.Range

@@ -414,7 +414,7 @@ Partial Module AddinGlobals
     ''' Opens the help window for the form, as a Ctrl+click on a tool button does.
     ''' </summary>
     Public Sub ShowHelp(ByVal F As Form)
-        Dim helpForm As New EXCEL必备工具箱.ToolboxForm2
+        Dim helpForm As New EXCEL必备工具箱.HelpForm
         helpForm.Tag = F.Name
         helpForm.Show()
     End Sub

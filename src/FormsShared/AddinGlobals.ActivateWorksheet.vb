@@ -13,7 +13,7 @@ End Namespace
 
 Namespace ExcelExport
     ' ActivateSheet(sheet) and SetWindowOption(window, show), as ExcelToolboxForm10, ToolboxForm39 and
-    ' ToolboxForm12 call them (the globals' repeat in ExcelToolkit has ActivateSheet): SetWindowOption
+    ' ColumnLayoutForm call them (the globals' repeat in ExcelToolkit has ActivateSheet): SetWindowOption
     ' is the window's gridlines (SetDisplayGridlines).
     Partial Module AddinGlobals
         Public Sub ActivateSheet(ByVal ws As Object)

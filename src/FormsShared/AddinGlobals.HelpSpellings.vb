@@ -1,9 +1,9 @@
 Namespace ExcelExport
     ' The help window (ShowHelp) and the registered-name loader (RefreshLastSheetName) under the
-    ' names further forms call them by. ToolboxForm13 and ToolboxForm11 call ApplySettings(Me) and
+    ' names further forms call them by. TaxCalculatorForm and ExtraToolsForm call ApplySettings(Me) and
     ' ShowMainForm(Me), ToolboxForm23 ApplyOption(Me), from their tabs' help buttons (each tab
     ' pairs one with a close button);
-    ' ToolboxForm13's licence gate calls ZCRoleChangeModule and ToolboxForm19's ResetSession
+    ' TaxCalculatorForm's licence gate calls ZCRoleChangeModule and ToolboxForm19's ResetSession
     ' where the other gates call RefreshLastSheetName.
     Partial Module AddinGlobals
         Public Sub ApplySettings(ByVal F As Form)

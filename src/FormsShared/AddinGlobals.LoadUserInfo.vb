@@ -1,6 +1,6 @@
 Namespace ExcelExport
-    ' The licence gate's loader under the names PageSetupForm and ToolboxForm6 (LoadUserInfo) and
-    ' ToolboxForm10 (InitializeState) call: RefreshLastSheetName (the gate stays closed without a
+    ' The licence gate's loader under the names PageSetupForm and ExportPicturesForm (LoadUserInfo) and
+    ' SplitSheetForm (InitializeState) call: RefreshLastSheetName (the gate stays closed without a
     ' registration).
     Partial Module AddinGlobals
         Public Sub LoadUserInfo()

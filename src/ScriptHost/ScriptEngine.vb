@@ -77,10 +77,10 @@ Public Module ScriptEngine
     End Sub
 
     ''' <summary>
-    ''' Opens the batch tool whose hide tab runs 隐藏工作表 (ToolboxForm4).
+    ''' Opens the batch tool whose hide tab runs 隐藏工作表 (CzDialog).
     ''' </summary>
     Public Sub 隐藏工作表()
-        Call New EXCEL必备工具箱.ToolboxForm4().Show()
+        Call New EXCEL必备工具箱.CzDialog().Show()
     End Sub
 
     Public Sub MenuCommand2()
@@ -95,7 +95,7 @@ Public Module ScriptEngine
     ''' Opens the help window.
     ''' </summary>
     Public Sub MenuCommand4()
-        Call New EXCEL必备工具箱.ToolboxForm2().Show()
+        Call New EXCEL必备工具箱.HelpForm().Show()
     End Sub
 End Module
 End Namespace

@@ -1,0 +1,118 @@
+Namespace EXCEL必备工具箱
+Partial Public Class UndoSettingsForm
+	Inherits Form
+
+	Public WithEvents List1 As ListBox
+
+	Public WithEvents Option2 As RadioButton
+
+	Public WithEvents Check1 As CheckBox
+
+#Region "属性、方法"
+	'生成窗体实例
+	Friend Function Instance(RB1 As ExcelToolsRibbon) As Object
+		_boundHost = RB1
+	End Function
+#End Region
+#Region "全局变量"
+	  '公共部分
+	Private _boundHost As ExcelToolsRibbon
+	Private _isBusy As Boolean = True
+#End Region
+
+	'加载
+	Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
+		Try
+			EventBinder2.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), EventBinder2.Slot)
+			' Protected-view documents are not in the Workbooks collection, so the active one is
+			' switched to editing before the workbook count is checked.
+			If GetProtectedViewCount(ExcelExport.AddinGlobals.ExcelApp.ProtectedViewWindows) > 0 Then '如果有文档处于保护视图，就点击启用编辑按钮
+				If ExcelExport.AddinGlobals.ExcelApp.ActiveProtectedViewWindow IsNot Nothing Then
+					ExcelExport.AddinGlobals.ExcelApp.ActiveProtectedViewWindow.Edit()
+				End If
+			End If
+			' A workbook is added when none is open, so ActiveWorkbook in the loop below is never
+			' Nothing.
+			If GetWorkbookCount(ExcelExport.AddinGlobals.ExcelApp.Workbooks) = 0 Then
+				ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add()
+			End If
+
+			Dim letters As String() = Validation.ExcelHelper.GetLastColumnLetter(True).Split(New Char() {","c})
+			SharedHolder68.Bind(GetComboItems(GetStatusCombo(Me)), letters, SharedHolder68.Instance02)
+			StaticHolder992.Bind(cCOL, 0, StaticHolder992.Instance10)
+			CheckedSetter.ApplyFormState(cCOL, False, CheckedSetter.Instance03)
+			StaticHolder992.Bind(cCOL, 12, StaticHolder992.Instance12)
+			StaticHolder672.Bind(GetFrame1(Me), False, StaticHolder672.Instance20)
+
+			Dim x As Microsoft.Office.Interop.Excel.Application = ExcelExport.AddinGlobals.ExcelApp
+			' A custom property is listed only when the first three characters of the value read
+			' by the first name match the resource prefix.
+			For Each g As Object In x.ActiveWorkbook.CustomDocumentProperties
+				If Strings.Left(CStr(CallByName(g, CStr(GetResourceString(8238)), CallType.Get)), 3) = ResourceStrings.StringTable.GetString(49314) Then
+					ComboBoxHelper.AddItem(GetListItems(List1), CallByName(g, ResourceStrings.StringTable.GetString(21678), CallType.Get), ComboBoxHelper.AddItemMode)
+				End If
+			Next
+			' When the check on the list is positive, Option1 is selected; otherwise Option1 is
+			' cleared and Option2 is selected.
+			If ControlPropertyHelper.Bind(GetListItems(List1), ControlPropertyHelper.Slot) > 0 Then
+				StaticHolder672.Bind(GetOption1(Me), True, StaticHolder672.Instance14)
+			Else
+				StaticHolder672.Bind(GetOption1(Me), False, StaticHolder672.Instance16)
+				StaticHolder672.Bind(Option2, True, StaticHolder672.Instance14)
+			End If
+			' The local reference to the Excel application is released once the property scan is
+			' done.
+			x = Nothing
+
+			' An empty saved value selects Option5, and any other value selects Option6.
+			If CStr(GetSetting(ResourceStrings.StringTable.GetString(628514))) = "" Then
+				StaticHolder672.Bind(GetOption5(Me), True, StaticHolder672.Instance14)
+			Else
+				StaticHolder672.Bind(GetOption6(Me), True, StaticHolder672.Instance14)
+			End If
+			If CStr(GetSetting(GetResourceString(628832))) = "" Then
+				StaticHolder672.Bind(Check1, True, StaticHolder672.Instance17)
+			Else
+				StaticHolder672.Bind(GetCheck1(Me), False, StaticHolder672.Instance17)
+			End If
+			If ObjectComparer.Bind(GetOption5(Me), ObjectComparer.VideoGlyph) Then
+				StaticHolder672.Bind(GetCheck1(Me), False, StaticHolder672.Instance20)
+				StaticHolder672.Bind(GetPanel1(Me), False, StaticHolder672.Instance20)
+			Else
+				StaticHolder672.Bind(GetCheck1(Me), True, StaticHolder672.Instance20)
+				StaticHolder672.Bind(GetPanel1(Me), True, StaticHolder672.Instance20)
+			End If
+			If CStr(GetSetting(ResourceStrings.StringTable.GetString(628856))) = ResourceStrings.StringTable.GetString(10170) Then
+				StaticHolder672.Bind(GetHeaderLabel(Me), True, StaticHolder672.Instance17)
+			Else
+				StaticHolder672.Bind(GetHeaderLabel(Me), False, StaticHolder672.Instance17)
+			End If
+			If CStr(GetSetting(GetResourceString(628878))) = CStr(GetResourceString(10170)) Then
+				StaticHolder672.Bind(cLBT, True, StaticHolder672.Instance17)
+			Else
+				StaticHolder672.Bind(cLBT, False, StaticHolder672.Instance17)
+			End If
+			If ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628900)) = CStr(GetResourceString(10170)) Then
+				StaticHolder672.Bind(GetCheckZX(Me), True, StaticHolder672.Instance17)
+			Else
+				StaticHolder672.Bind(GetCheckZX(Me), False, StaticHolder672.Instance17)
+			End If
+			' Saved text and numbers are applied only when the setting is non-empty, so blank
+			' settings leave the control defaults.
+			If ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628920)) <> "" Then
+				TextSetter.Bind(GetStatusCombo(Me), CStr(GetSetting(ResourceStrings.StringTable.GetString(628920))), TextSetter.Slot)
+			End If
+			If ExcelExport.AddinGlobals.ReadSetting(CStr(GetResourceString(628938))) <> "" Then
+				StaticHolder113.Bind(GetRowValue(Me), New Decimal(StaticHolder722.Bind(ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628938)), StaticHolder722.Instance01)), StaticHolder113.Slot3)
+			End If
+
+			ExcelExport.AddinGlobals.LayoutFormControls(Me)
+			' This is reached only when every step above succeeds; an exception goes to ResetState
+			' instead.
+			_isBusy = False
+		Catch ex As Exception
+			ExcelExport.AddinGlobals.ResetState()
+		End Try
+	End Sub
+End Class
+End Namespace
