@@ -36,7 +36,7 @@ Public Class RibbonFormsTests
     Private Shared Sub InfoPage()
         Dim r = Ribbon()
         ' The warning (its text and title are hidden strings), then the page itself, a dialog.
-        Assert.Equal({"#380", "ToolboxForm15"}, FormDialogs.ClosingModals(Sub() r.Button21.PerformClick()))
+        Assert.Equal({"#380", "InfoDialog"}, FormDialogs.ClosingModals(Sub() r.Button21.PerformClick()))
     End Sub
 
     <Fact>

@@ -6,7 +6,7 @@ Imports iTextSharp.text.pdf
 Imports Newtonsoft.Json
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Namespace EXCEL必备工具箱
-Partial Public Class ToolboxForm21
+Partial Public Class DeleteBlankLinesForm
     Inherits System.Windows.Forms.Form
 
     Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
@@ -21,7 +21,7 @@ Partial Public Class ToolboxForm21
     Public WithEvents Option2 As System.Windows.Forms.RadioButton
     Public WithEvents FW4 As System.Windows.Forms.RadioButton
 
-    Private _plForm As ToolboxForm19
+    Private _plForm As BatchCellToolsForm
     Private _suppressCheck As Boolean
     Private _isClosing As Boolean
 
@@ -46,7 +46,7 @@ Partial Public Class ToolboxForm21
     ''' This must be called before the OK handler runs, because that handler reads _plForm without a
     ''' null check.
     ''' </summary>
-    Public Function Instance(ByRef Frm As ToolboxForm19)
+    Public Function Instance(ByRef Frm As BatchCellToolsForm)
         _plForm = Frm
 
     End Function

@@ -18,7 +18,7 @@ Namespace EXCEL必备工具箱
         Friend WithEvents N1 As NumericUpDown
         Friend WithEvents N2 As NumericUpDown
         Friend WithEvents SameWorksheetCells As CheckBox
-        ' The text box that ToolboxForm25's detail link fills before showing this form.
+        ' The text box that TextExtractForm's detail link fills before showing this form.
         Friend WithEvents tbDuzhe As TextBox
 
         Friend ReadOnly Property NotClosing As CheckBox

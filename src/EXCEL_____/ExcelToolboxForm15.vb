@@ -4,7 +4,7 @@ Imports SheetExport
 Imports Validation
 Namespace EXCEL必备工具箱
 Public Class ExcelToolboxForm15
-    Private LZ As ToolboxForm19
+    Private LZ As BatchCellToolsForm
     Private C As Object = True
     Dim FormClosing3 As Boolean = False
     Dim i88 As Integer = 0
@@ -31,7 +31,7 @@ Public Class ExcelToolboxForm15
             LZ.Close()
         End If
     End Sub
-    Public Function Instance(ByRef Frm As ToolboxForm19) As Object
+    Public Function Instance(ByRef Frm As BatchCellToolsForm) As Object
         Me.LZ = Frm
         Return Nothing
     End Function

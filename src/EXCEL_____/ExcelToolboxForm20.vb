@@ -17,7 +17,7 @@ Partial Public Class ExcelToolboxForm20
     ''' Not ReadOnly because Instance assigns it after construction, which is why IDE0044 is
     ''' silenced around it. It stays Nothing until Instance is called.
     ''' </summary>
-    Private _parentForm As ToolboxForm19
+    Private _parentForm As BatchCellToolsForm
 
 #Enable Warning IDE0044 ' 添加只读修饰符
 
@@ -27,7 +27,7 @@ Partial Public Class ExcelToolboxForm20
     ''' Return, so it always returns Nothing as Object. ByRef changes nothing here because Frm is
     ''' never reassigned.
     ''' </summary>
-    Public Function Instance(ByRef Frm As ToolboxForm19)
+    Public Function Instance(ByRef Frm As BatchCellToolsForm)
         _parentForm = Frm
     End Function
 

@@ -20,11 +20,11 @@ Partial Public Class OptionsForm
         ' Button1_Click), so Button1 stays unattached.
     End Sub
 
-    Private ownerToolbox As ToolboxForm19
+    Private ownerToolbox As BatchCellToolsForm
     ''' <summary>
     ''' Stores the launching toolbox for the Load handler; it always returns Nothing.
     ''' </summary>
-    Public Function Instance(ByRef Frm As ToolboxForm19) As Object
+    Public Function Instance(ByRef Frm As BatchCellToolsForm) As Object
         ownerToolbox = Frm
         Return Nothing
     End Function

@@ -1,9 +1,9 @@
 Namespace ExcelExport
     ' The help window (ShowHelp) and the registered-name loader (RefreshLastSheetName) under the
     ' names further forms call them by. TaxCalculatorForm and ExtraToolsForm call ApplySettings(Me) and
-    ' ShowMainForm(Me), ToolboxForm23 ApplyOption(Me), from their tabs' help buttons (each tab
+    ' ShowMainForm(Me), ImageFileToolsForm ApplyOption(Me), from their tabs' help buttons (each tab
     ' pairs one with a close button);
-    ' TaxCalculatorForm's licence gate calls ZCRoleChangeModule and ToolboxForm19's ResetSession
+    ' TaxCalculatorForm's licence gate calls ZCRoleChangeModule and BatchCellToolsForm's ResetSession
     ' where the other gates call RefreshLastSheetName.
     Partial Module AddinGlobals
         Public Sub ApplySettings(ByVal F As Form)
@@ -12,7 +12,7 @@ Namespace ExcelExport
         Public Sub ShowMainForm(ByVal F As Form)
             ShowHelp(F)
         End Sub
-        ' ToolboxForm23's help buttons hand the form as Object.
+        ' ImageFileToolsForm's help buttons hand the form as Object.
         Public Sub ApplyOption(ByVal F As Object)
             ShowHelp(CType(F, Form))
         End Sub

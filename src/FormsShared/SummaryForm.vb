@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' The text window that ToolboxForm25 fills through tbDuzhe and shows. It holds only
+    ' The text window that TextExtractForm fills through tbDuzhe and shows. It holds only
     ' the member its caller uses.
     Public Class SummaryForm
         Inherits Form

@@ -1,5 +1,5 @@
 Namespace EXCEL必备工具箱
-    ' The screenshot window that ToolboxForm25 opens with the captured bitmap as its background.
+    ' The screenshot window that TextExtractForm opens with the captured bitmap as its background.
     Public Class 截图窗体
         Inherits Form
     End Class

@@ -1,6 +1,6 @@
 Namespace EXCEL必备工具箱
     ' The progress window's two text lines under the names its callers use (ExcelToolboxForm9,
-    ' PageSetupForm, MergeForm, ToolboxForm27): TitleLabel is JD1, beside the caption; StatusLabel is JD2.
+    ' PageSetupForm, MergeForm, ConsolidateWorkbooksForm): TitleLabel is JD1, beside the caption; StatusLabel is JD2.
     Partial Public Class 进度
         Friend ReadOnly Property TitleLabel As Label
             Get

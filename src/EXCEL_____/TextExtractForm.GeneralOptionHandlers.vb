@@ -1,0 +1,139 @@
+Namespace EXCEL必备工具箱
+    Partial Public Class TextExtractForm
+        Inherits Form
+
+        ''' <summary>
+        ''' Runs only while _isInitialized is False. Both bindings are inverted: when the comparison
+        ''' on Jg3Radio is True, GetCgChkFgf gets False, and likewise FgfCombo follows GetCgJg3.
+        ''' </summary>
+        Private Sub RefreshOptionStates(sender As Object, e As EventArgs)
+            If Not _isInitialized Then
+                Call StaticHolder672.Bind(GetCgChkFgf(Me), Not ObjectComparer.Invoke(Jg3Radio, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+                Call StaticHolder672.Bind(FgfCombo, Not ObjectComparer.Invoke(GetCgJg3(Me), ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Unlike RefreshOptionStates, these bindings take the comparison result directly, so all
+        ''' three controls follow DxRadio7 and GetCgDx7 rather than their opposite.
+        ''' </summary>
+        Private Sub UpdateSheetLabels(sender As Object, e As EventArgs)
+            If Not _isInitialized Then
+                Call StaticHolder672.Bind(GetCgSzChkst(Me), ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+                Call StaticHolder672.Bind(CG_SZ_text, ObjectComparer.Invoke(GetCgDx7(Me), ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+                Call StaticHolder672.Bind(WbgsCheck, ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+            End If
+        End Sub
+
+        Private Sub ConfirmCloseForm(sender As Object, e As EventArgs)
+            If Not _isInitialized Then
+                ' The stored value depends on chk_closeForm: it is either an empty string or the
+                ' resource text, converted to text before it is saved.
+                Call ExcelHost.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(447234), ValueConverter.ToText(StaticHolder11.Invoke(ObjectComparer.Invoke(chk_closeForm, ObjectComparer.DocumentGlyph), "", ResourceStrings.StringTable.GetString(2462), StaticHolder11.Slot1), ValueConverter.KeyBinding))
+            End If
+        End Sub
+
+        Private Sub CloseFormOnClick(sender As Object, e As EventArgs)
+            Call ProcessInput(Me)
+        End Sub
+
+        Private Sub OpenHelp(sender As Object, e As EventArgs)
+            Call FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        End Sub
+
+        Private Sub EnableRadio2(sender As Object, e As EventArgs)
+            Call StaticHolder672.Bind(Rule2Option, True, StaticHolder672.Instance14)
+        End Sub
+
+        Private Sub EnableRadio4(sender As Object, e As EventArgs)
+            Call StaticHolder672.Bind(ModeRadio, True, StaticHolder672.Instance14)
+        End Sub
+
+        Private Sub EnableGroupPanel(sender As Object, e As EventArgs)
+            Call StaticHolder672.Bind(GetRadioOption5(Me), True, StaticHolder672.Instance14)
+        End Sub
+
+        Private Sub EnableFooterButton(sender As Object, e As EventArgs)
+            Call StaticHolder672.Bind(GetR6(Me), True, StaticHolder672.Instance14)
+        End Sub
+
+        Private Sub EnableTargetBox(sender As Object, e As EventArgs)
+            Call StaticHolder672.Bind(GetR7(Me), True, StaticHolder672.Instance14)
+        End Sub
+
+        Private Sub EnableRadio8(sender As Object, e As EventArgs)
+            Call StaticHolder672.Bind(Option8RadioButton, True, StaticHolder672.Instance14)
+        End Sub
+
+        Private Sub OnPlaceholderClick(sender As Object, e As EventArgs)
+
+        End Sub
+
+        Private Sub CloseFormOnEscape(sender As Object, e As EventArgs)
+            Call ProcessInput(Me)
+        End Sub
+
+        Private Sub OpenHelpTopic(sender As Object, e As EventArgs)
+            Call FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        End Sub
+
+        Private Sub CaptureScreenRegion(sender As Object, e As EventArgs)
+            ' Width and height both come from the first entry of the array returned by
+            ' StaticHolder97.
+            Dim bitmap As New Bitmap(RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.Slot8), RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.UtcZone)) '整个截图
+            Dim g As Graphics = SharedHolder72.Invoke(bitmap, SharedHolder72.Instance01)
+            ' Source and destination both start at (0,0) and the size equals the bitmap's, so the
+            ' copy fills the bitmap with no offset.
+            Call StaticHolder912.Invoke(g, New Point(0, 0), New Point(0, 0), New Size(RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.Slot8), RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.UtcZone)), StaticHolder912.Instance01)
+            Dim jt As New 截图窗体() '定义一个截图窗体
+            Call SharedHolder077.Invoke(jt, bitmap, SharedHolder077.Instance04)
+            Call GetScreenshotForm(jt, Me)
+            Call FormHelper.Bind(jt, FormHelper.RefreshShortcut)
+            ' This comes only after jt has been given the bitmap and shown; g is not used after
+            ' it.
+            Call StaticHolder35.ApplyAction(g, StaticHolder35.Slot17)
+        End Sub
+
+        Private Sub ApplyChangesOnce(sender As Object, e As EventArgs)
+            If Not _isInitialized Then
+                Call RunFormatting()
+            End If
+        End Sub
+
+        Private Sub ApplyChangesWhenReady(sender As Object, e As EventArgs)
+            If Not _isInitialized Then
+                ' The option is set before RunFormatting so the run sees the new selection.
+                ' Swapping the two lines would format with the previous one. The next two handlers
+                ' follow the same order.
+                Call StaticHolder672.Bind(DC_R1, True, StaticHolder672.Instance14)
+                Call RunFormatting()
+            End If
+        End Sub
+
+        Private Sub ProcessSelectedRanges(sender As Object, e As EventArgs)
+            If Not _isInitialized Then
+                Call StaticHolder672.Bind(DC_R2, True, StaticHolder672.Instance14)
+                Call RunFormatting()
+            End If
+        End Sub
+
+        Private Sub RunFinalAction(sender As Object, e As EventArgs)
+            If Not _isInitialized Then
+                Call StaticHolder672.Bind(GetDcR3(Me), True, StaticHolder672.Instance14)
+                Call RunFormatting()
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' There is no _isInitialized check here, so formatting runs in every state.
+        ''' </summary>
+        Private Sub ApplyChanges(sender As Object, e As EventArgs)
+            Call RunFormatting()
+        End Sub
+
+        Private Sub OpenManual(sender As Object, e As EventArgs)
+            Call FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        End Sub
+
+    End Class
+End Namespace
