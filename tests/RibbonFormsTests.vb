@@ -46,7 +46,7 @@ Public Class RibbonFormsTests
     Private Shared Sub HelpAbout()
         Dim r = Ribbon()
         r.Button41.PerformClick()
-        Dim help = Application.OpenForms.OfType(Of ToolboxForm36)().Single()
+        Dim help = Application.OpenForms.OfType(Of AboutForm)().Single()
         FormDialogs.ClosingModals(Sub() help.Button2.PerformClick())
         Assert.True(Application.OpenForms.OfType(Of About)().Single().Visible)
     End Sub

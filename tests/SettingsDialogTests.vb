@@ -4,7 +4,7 @@ Imports Microsoft.Office.Tools
 Imports Microsoft.Office.Tools.Ribbon
 Imports Excel = Microsoft.Office.Interop.Excel
 
-' The ribbon's SettingsDialog (ToolboxForm43), opened by a click on the started add-in's ribbon button, each
+' The ribbon's SettingsDialog, opened by a click on the started add-in's ribbon button, each
 ' test in a new Excel as AddInTests does.
 Public Class SettingsDialogTests
     Private Shared Function Started(ByRef ribbon As EXCEL必备工具箱.ExcelToolsRibbon) As Excel.Worksheet
@@ -13,9 +13,9 @@ Public Class SettingsDialogTests
         Return ws
     End Function
 
-    Private Shared Function Opened(ribbon As EXCEL必备工具箱.ExcelToolsRibbon) As EXCEL必备工具箱.ToolboxForm43
+    Private Shared Function Opened(ribbon As EXCEL必备工具箱.ExcelToolsRibbon) As EXCEL必备工具箱.SettingsDialog
         ribbon.Button39.PerformClick()
-        Return Application.OpenForms.OfType(Of EXCEL必备工具箱.ToolboxForm43)().Single()
+        Return Application.OpenForms.OfType(Of EXCEL必备工具箱.SettingsDialog)().Single()
     End Function
 
     <Fact>

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 ' The tests drive one stand-in Excel and WinForms windows: they run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' The ribbon's ZhwyDialog (ToolboxForm44): a bank statement on the active sheet, read with a saved preset, each
+' The ribbon's ZhwyDialog: a bank statement on the active sheet, read with a saved preset, each
 ' test in a new Excel as AddInTests does.
 Public Class StatementImportTests
 
@@ -20,7 +20,7 @@ Public Class StatementImportTests
 
         ' Message boxes (the hidden settings key at Load, the hidden result address) are closed as a user would.
         Dim closer As New Timer With {.Interval = 200}
-        Dim form As New EXCEL必备工具箱.ToolboxForm44
+        Dim form As New EXCEL必备工具箱.ZhwyDialog
         AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(o) o IsNot form).ToList().ForEach(Sub(o) o.Close())
         closer.Start()
         form.Show()
@@ -46,7 +46,7 @@ Public Class StatementImportTests
         ws.Range("A2").Value = "20240105" : ws.Range("B2").Value = "rent" : ws.Range("C2").Value = 100
 
         Dim closer As New Timer With {.Interval = 200}
-        Dim form As New EXCEL必备工具箱.ToolboxForm44
+        Dim form As New EXCEL必备工具箱.ZhwyDialog
         AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(o) o IsNot form).ToList().ForEach(Sub(o) o.Close())
         closer.Start()
         form.Show()

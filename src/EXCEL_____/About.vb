@@ -137,7 +137,7 @@ Partial Public Class About
     End Sub
 
     Private Sub ShowAuthorDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        Dim NewForm As New ToolboxForm36
+        Dim NewForm As New AboutForm
         Me.Close()
         Validation.ExcelHelper.RestoreFormState(NewForm)
     End Sub

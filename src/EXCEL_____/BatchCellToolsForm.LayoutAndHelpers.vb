@@ -44,9 +44,9 @@ Namespace EXCEL必备工具箱
             ExcelExport.AddinGlobals.ShowHelp(f)
         End Sub
 
-        ' One numeral character's value and whether it is a unit: ToolboxForm33's classifier.
+        ' One numeral character's value and whether it is a unit: AmountTextToNumberForm's classifier.
         Private Shared Function ClassifyInput(ByVal ch As String, ByRef isUnit As Boolean) As String
-            Return ToolboxForm33.ReadWorkbookValue(ch, isUnit)
+            Return AmountTextToNumberForm.ReadWorkbookValue(ch, isUnit)
         End Function
 
         ' An Excel error value counts as empty (as CheckValue tests it).

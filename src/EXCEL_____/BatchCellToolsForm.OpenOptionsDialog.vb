@@ -14,7 +14,7 @@ Namespace EXCEL必备工具箱
                 Return
             End If
             Try
-                Dim x As New ExcelToolForm4
+                Dim x As New AddTextToCellsForm
                 x.Text = CStr(CallByName(sender, Global.ResourceStrings.StringTable.GetString(107170), CallType.Get))
                 ' The choices are copied before Me.Close() runs, while this form's controls still
                 ' hold them.

@@ -8,7 +8,7 @@ Imports Validation
 ' sub-dialog no class of the tree holds (DuplexOptionsForm, OptionsDialog, OptionsDialog2,
 ' OptionsForm2, HeaderFooterForm, ExportForm, ExportOptionsForm, ScwbyygsOptionsForm,
 ' PositionDialog, PLpicComment, FillRowsForm), or hand an existing one a member it lacks
-' (ExcelToolForm4.Instance; a third scope option on OptionsForm). Kept out of the build
+' (AddTextToCellsForm.Instance; a third scope option on OptionsForm). Kept out of the build
 ' (App.vbproj).
 Namespace EXCEL必备工具箱
 Partial Public Class BatchCellToolsForm

@@ -134,7 +134,7 @@ Namespace EXCEL必备工具箱
                             End Try
                             If MsgBox(ResourceStrings.StringTable.GetString(184174) & CallByName(sourceRange.Cells(sourceIndex, 1), GetMessageText(44612), CallType.Get, False, False) & GetMessageText(184232) & CStr(cellValue) & ResourceStrings.StringTable.GetString(184250) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetMessageText(184284), vbYesNo + vbQuestion, GetMessageText(380)) = vbYes Then
                                 sourceRange.Select()
-                                Dim duplicateForm As New ToolboxForm39()
+                                Dim duplicateForm As New DuplicateValuesForm()
                                 duplicateForm.Text = ResourceStrings.StringTable.GetString(184338)
                                 duplicateForm.IsHLJY = True
                                 GetSecondOption(duplicateForm).Checked = True
@@ -199,7 +199,7 @@ Namespace EXCEL必备工具箱
                                 End Try
                                 If MsgBox(ResourceStrings.StringTable.GetString(184414) & CallByName(columnKeys.Cells(columnIndex, 1), GetMessageText(44612), CallType.Get, False, False) & ResourceStrings.StringTable.GetString(184232) & CStr(cellValue) & ResourceStrings.StringTable.GetString(184250) & ResourceStrings.StringTable.GetString(28186) & GetMessageText(28186) & ResourceStrings.StringTable.GetString(184284), vbYesNo + vbQuestion, ResourceStrings.StringTable.GetString(380)) = vbYes Then
                                     columnKeys.Select()
-                                    Dim duplicateForm As New ToolboxForm39()
+                                    Dim duplicateForm As New DuplicateValuesForm()
                                     duplicateForm.Text = ResourceStrings.StringTable.GetString(184338)
                                     duplicateForm.IsHLJY = True
                                     duplicateForm.Option2.Checked = True

@@ -1,6 +1,6 @@
 Namespace EXCEL必备工具箱
     ' The controls the layout creates and no piece declares, the accessors the code uses
-    ' for its own controls and for ToolboxForm39's, and the helpers it calls.
+    ' for its own controls and for DuplicateValuesForm's, and the helpers it calls.
     Partial Public Class ExcelToolboxForm19
 
         Friend WithEvents CG_tQY As TextBox
@@ -54,12 +54,12 @@ Namespace EXCEL必备工具箱
         Private Shared Function GetShowHeaderCheckBox(f As ExcelToolboxForm19) As CheckBox
             Return f.SZ_CheckBox2
         End Function
-        ' ToolboxForm39, opened to show a repeated reference value: its clear option and its
+        ' DuplicateValuesForm, opened to show a repeated reference value: its clear option and its
         ' repeated-values list box.
-        Private Shared Function GetSecondOption(f As ToolboxForm39) As RadioButton
+        Private Shared Function GetSecondOption(f As DuplicateValuesForm) As RadioButton
             Return f.Option2
         End Function
-        Private Shared Function GetSecondCheck(f As ToolboxForm39) As CheckBox
+        Private Shared Function GetSecondCheck(f As DuplicateValuesForm) As CheckBox
             Return f.Check2
         End Function
 

@@ -82,7 +82,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub AboutLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AboutLink.LinkClicked
-            Dim 视图 As New ToolboxForm36
+            Dim 视图 As New AboutForm
             ' The form hides rather than closes, so it stays loaded while the about window shows.
             Me.Hide()
             视图.Show()

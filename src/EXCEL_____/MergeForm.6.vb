@@ -108,7 +108,7 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
 
-                Call New ToolboxForm37().ShowDialog()
+                Call New FileOrderForm().ShowDialog()
 
                 ' SelectionCache is checked again after the dialog, and an empty list returns to
                 ' the form.

@@ -132,8 +132,8 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
 
-                Call New ToolboxForm37().ShowDialog()
-                ' ToolboxForm37 can rewrite SelectionCache. An upper bound of 0 means no file is
+                Call New FileOrderForm().ShowDialog()
+                ' FileOrderForm can rewrite SelectionCache. An upper bound of 0 means no file is
                 ' left.
                 If AddinGlobals.SelectionCache Is Nothing OrElse UBound(AddinGlobals.SelectionCache) = 0 Then
                     Me.Show()

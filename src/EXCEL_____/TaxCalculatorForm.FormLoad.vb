@@ -58,7 +58,7 @@ Partial Class TaxCalculatorForm
             Me.Close()
         Else
             Me.Close()
-            Dim toolForm As New ExcelToolForm2()
+            Dim toolForm As New IncomeTaxForm()
             toolForm.Show()
         End If
     End Sub

@@ -84,7 +84,7 @@ Partial Public Class TextExtractForm
     End Sub
 
     Private Sub OnDetailLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        Dim newform As New ExcelToolForm4
+        Dim newform As New AddTextToCellsForm
         ' Reads a property of the clicked link by name through late binding, so the sender must
         ' expose that property or CallByName throws.
         newform.tbDuzhe.Text = CStr(CallByName(sender, CStr(GetLookupItem(107170)), CallType.Get))

@@ -5,7 +5,7 @@ Imports Validation
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    Partial Public Class ToolboxForm44
+    Partial Public Class ZhwyDialog
         Inherits Form
 
         '数据归集

@@ -7,7 +7,7 @@ Namespace ExcelExport
             Return AddinGlobals.GetFormFont(F)
         End Function
 
-        ' The form's help window: ToolboxForm32.
+        ' The form's help window: PictureSelectionForm.
         Public Shared Sub ShowForm(ByVal F As Form)
             AddinGlobals.ShowHelp(F)
         End Sub

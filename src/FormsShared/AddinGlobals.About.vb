@@ -1,4 +1,4 @@
-' The about box under the name ToolboxForm36's "about" button calls it by.
+' The about box under the name AboutForm's "about" button calls it by.
 Namespace ExcelExport
 Partial Module AddinGlobals
     Public Sub ShowAboutBox(ByVal F As Form)

@@ -12,7 +12,7 @@ Namespace ExcelExport
 End Namespace
 
 Namespace ExcelExport
-    ' ActivateSheet(sheet) and SetWindowOption(window, show), as ExcelToolboxForm10, ToolboxForm39 and
+    ' ActivateSheet(sheet) and SetWindowOption(window, show), as ExcelToolboxForm10, DuplicateValuesForm and
     ' ColumnLayoutForm call them (the globals' repeat in ExcelToolkit has ActivateSheet): SetWindowOption
     ' is the window's gridlines (SetDisplayGridlines).
     Partial Module AddinGlobals

@@ -2,7 +2,7 @@ Namespace ExcelExport
     ' Form helpers of the add-in globals under the names some forms call them by; each forwards to the
     ' helper it stands for.
     Partial Module AddinGlobals
-        ' The form's font (GetFormFont): ExcelReportForm2, InfoDialog.
+        ' The form's font (GetFormFont): SumCombinationForm, InfoDialog.
         Public Function GetFormSetting(ByVal F As Form) As Font
             Return GetFormFont(F)
         End Function

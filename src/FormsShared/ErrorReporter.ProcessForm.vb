@@ -1,7 +1,7 @@
 Namespace ExcelExport
     Partial Public NotInheritable Class ErrorReporter
         ''' <summary>
-        ''' ProcessForm(form), ToolboxForm39's help handler: the form's help window (as Process).
+        ''' ProcessForm(form), DuplicateValuesForm's help handler: the form's help window (as Process).
         ''' </summary>
         Public Shared Sub ProcessForm(ByVal F As Form)
             AddinGlobals.ShowHelp(F)

@@ -1,9 +1,0 @@
-Namespace EXCEL必备工具箱
-    ' The text box whose text the path handler stores (the one Load fills
-    ' from the same setting).
-    Partial Public Class MainForm4
-        Private Function GetTFN(ByVal F As MainForm4) As TextBox
-            Return F.PathTextBox
-        End Function
-    End Class
-End Namespace

@@ -1,0 +1,34 @@
+Imports System.Text
+Imports System.Windows.Forms
+
+Namespace EXCEL必备工具箱
+Partial Public Class WordTableImportForm
+    Inherits System.Windows.Forms.Form
+
+#Region "吸收主程序"
+
+    Private Sub ShowMessageLoop(sender As Object, e As System.EventArgs)
+        Dim settingValue As String = Nothing
+        Try
+            ' Once _isInitialized is set, the handler returns without reading or saving anything.
+            If _isInitialized Then Return
+
+            settingValue = SharedHolder14.GetMessageText(SharedHolder13.Invoke(GetTFN(Me), SharedHolder13.Instance05), SharedHolder14.Target)
+
+            ' The setting is written only when this check passes; otherwise the stored value stays
+            ' unchanged.
+            If SharedHolder08.Invoke(settingValue, SharedHolder08.Instance01) Then
+                ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(67064), settingValue)
+            End If
+
+        Catch ex As Exception
+            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            SharedHolder096.Handle(SharedHolder096.Instance01)
+        End Try
+    End Sub
+
+
+#End Region
+
+End Class
+End Namespace
