@@ -28,7 +28,7 @@ Namespace EXCEL必备工具箱
         Private Shared Function GetFormatOptionTwoAlt(f As DeleteBlankLinesForm) As RadioButton
             Return f.FW2
         End Function
-        Private Shared Function GetZfcOptionOne(f As ExcelToolboxForm20) As RadioButton
+        Private Shared Function GetZfcOptionOne(f As CellReplaceDialog) As RadioButton
             Return f.FW1
         End Function
 

@@ -11,7 +11,7 @@ Partial Public Class BatchCellToolsForm
             helpForm.Show()
         Else
             Try
-                Dim GGG As New ExcelToolboxForm20
+                Dim GGG As New CellReplaceDialog
                 GGG.Tag = CallByName(sender, CStr(GetResourceString(107170)), CallType.Get)
                 GetZfcOptionOne(GGG).Checked = GetFormatOptionOne(Me).Checked
                 GGG.FW2.Checked = SheetScopeOption.Checked

@@ -118,7 +118,7 @@ Partial Public Class BatchCellToolsForm
         End If
 
         Try
-            Dim ss As New ExcelToolboxForm15
+            Dim ss As New SuperscriptForm
             SharedHolder94.InsertItem(ss, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), SharedHolder94.Instance03)
             ' Copy the current scope and not-closing choices into the options form.
             ss.Format1Radio.Checked = GetFormatOptionOne(Me).Checked

@@ -1,6 +1,6 @@
 Namespace EXCEL必备工具箱
     ''' <summary>
-    ''' The batch-generation window that the batch hub (ExcelToolboxForm12) opens with one of its
+    ''' The batch-generation window that the batch hub (BatchTemplateFillForm) opens with one of its
     ''' modes preselected: labels, form filling, analysis documents or Word documents. No form of
     ''' this name is in the tree; it holds the four mode choices its caller sets.
     ''' </summary>

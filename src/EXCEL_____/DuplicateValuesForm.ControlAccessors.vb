@@ -2,12 +2,12 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
     ' The constructor, the names the layout and the code use for controls other pieces
-    ' declare, the accessors, the flag ExcelToolboxForm19 sets, and the small helpers the code calls.
+    ' declare, the accessors, the flag CustomSortForm sets, and the small helpers the code calls.
     Partial Public Class DuplicateValuesForm
 
         Private components As System.ComponentModel.IContainer
 
-        ' Set by ExcelToolboxForm19 before Show: the option boxes then keep the state it gave them.
+        ' Set by CustomSortForm before Show: the option boxes then keep the state it gave them.
         Friend IsHLJY As Boolean
 
         Public Sub New()

@@ -1,6 +1,6 @@
 Namespace ExcelExport
     ' ActivateWorksheet under the two shapes forms call it by: with a form, the form is centred
-    ' (CenterForm; CellLocatorForm); with a sheet, the sheet is activated (ExcelToolboxForm19).
+    ' (CenterForm; CellLocatorForm); with a sheet, the sheet is activated (CustomSortForm).
     Partial Module AddinGlobals
         Public Sub ActivateWorksheet(ByVal F As Form)
             CenterForm(F)
@@ -12,7 +12,7 @@ Namespace ExcelExport
 End Namespace
 
 Namespace ExcelExport
-    ' ActivateSheet(sheet) and SetWindowOption(window, show), as ExcelToolboxForm10, DuplicateValuesForm and
+    ' ActivateSheet(sheet) and SetWindowOption(window, show), as JoinTwoSheetsForm, DuplicateValuesForm and
     ' ColumnLayoutForm call them (the globals' repeat in ExcelToolkit has ActivateSheet): SetWindowOption
     ' is the window's gridlines (SetDisplayGridlines).
     Partial Module AddinGlobals

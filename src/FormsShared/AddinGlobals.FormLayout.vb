@@ -1,5 +1,5 @@
 Namespace ExcelExport
-    ' Spellings ExcelToolboxForm19 calls: ApplyFormLayout(form) at Load is the form's set-up
+    ' Spellings CustomSortForm calls: ApplyFormLayout(form) at Load is the form's set-up
     ' (InitializeForm: icon and layout); RestoreFromTray(form), the button beside its close button,
     ' is the form's help (ShowHelp).
     Partial Module AddinGlobals

@@ -7,7 +7,7 @@ Namespace ExcelExport
             Return GetFormFont(F)
         End Function
 
-        ' The form's icon (GetFormIcon): DSuse, ExcelToolboxForm11.
+        ' The form's icon (GetFormIcon): DSuse, KeyColumnMergeForm.
         Public Function GetFormValue(ByVal F As Form) As Icon
             Return GetFormIcon(F)
         End Function

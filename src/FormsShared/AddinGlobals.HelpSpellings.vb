@@ -16,14 +16,14 @@ Namespace ExcelExport
         Public Sub ApplyOption(ByVal F As Object)
             ShowHelp(CType(F, Form))
         End Sub
-        ' ExcelToolboxForm's two help buttons (each tab pairs one with a close button).
+        ' TableMergeForm's two help buttons (each tab pairs one with a close button).
         Public Sub ShowToolForm(ByVal F As Form)
             ShowHelp(F)
         End Sub
         Public Sub RestoreForm(ByVal F As Form)
             ShowHelp(F)
         End Sub
-        ' The error handler, as ExcelToolboxForm's summary Catch calls it.
+        ' The error handler, as TableMergeForm's summary Catch calls it.
         Public Sub ClearAppStatus()
             ReportError()
         End Sub

@@ -1,5 +1,5 @@
 Namespace ExcelExport
-    ' LogMessage(caption), as TaxCalculatorForm, BatchCellToolsForm, ExcelToolboxForm19 and QrBarcodeForm call it
+    ' LogMessage(caption), as TaxCalculatorForm, BatchCellToolsForm, CustomSortForm and QrBarcodeForm call it
     ' after a job: names the job's undo step (the hook module's copy records it so); forwards to the
     ' undo API's CommitBackup.
     Partial Module AddinGlobals

@@ -1,7 +1,0 @@
-Namespace EXCEL必备工具箱
-Partial Class ExcelToolboxForm14
-    Inherits System.Windows.Forms.Form
-
-    Friend WithEvents Label76 As Label
-End Class
-End Namespace

@@ -1,0 +1,69 @@
+Namespace EXCEL必备工具箱
+    Partial Public Class KeyColumnMergeForm
+        Inherits Form
+
+        Private WithEvents refreshTimer As Timer
+
+        Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+            ' Records that the form is closing.
+            _isClosing = True
+        End Sub
+
+        Private Sub OnTabDrawItem(ByVal sender As Object, ByVal e As DrawItemEventArgs)
+            Dim tabs As TabControl = CType(GetMainTabControl(Me), TabControl)
+            ExcelExport.AddinGlobals.DrawTabHeader(Me, tabs, e)
+            SetMainTabControl(Me, tabs)
+        End Sub
+
+        Private Sub OnStatusCheck(ByVal sender As Object, ByVal e As EventArgs)
+            ' Saves the main tab's state only when the _formLoaded check passes.
+            If SharedHolder108.Bind(_formLoaded, False, False, SharedHolder108.Instance01) Then
+                ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(11878), IntegerMath.Bind(MessageSender.Bind(GetMainTabControl(Me), MessageSender.Instance01), IntegerMath.Instance01))
+            End If
+        End Sub
+
+        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs)
+            Try
+                ControlBinder.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), ControlBinder.Instance01)
+                ' Reopens on the last-used tab from the saved setting. Fix truncates toward zero
+                ' before CInt, so a stored 2.7 gives 2, not 3.
+                StaticHolder992.Bind(GetMainTabControl(Me), CInt(Fix(IntConverter.Bind(NumberConverter.Bind(ExcelExport.AddinGlobals.ReadSetting(CStr(GetBoxedInt(11878))), NumberConverter.Instance01), IntConverter.PenTool))), StaticHolder992.Instance09)
+                ' Columns are read from the active sheet, so a blank workbook is added when none
+                ' is open. Otherwise the column lookup has no sheet to read.
+                If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
+                    ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add(ComHelper.Bind(System.Reflection.Missing.Value, ComHelper.Instance01))
+                End If
+                ' One comma-separated column list is split once, and the same array fills all
+                ' three drop-down lists.
+                Dim items As String() = StaticHolder782.Bind(Validation.ExcelHelper.GetLastColumnLetter(True), New Char() {","c}, StaticHolder782.Instance01)
+                SharedHolder68.Bind(CType(GetSourceComboBox(Me), ComboBox).Items, items, SharedHolder68.Instance02)
+                StaticHolder992.Bind(GetSourceComboBox(Me), 0, StaticHolder992.Instance03)
+                CheckedSetter.ApplyFormState(GetSourceComboBox(Me), False, CheckedSetter.Instance01)
+                StaticHolder992.Bind(GetSourceComboBox(Me), 12, StaticHolder992.Instance12)
+                SharedHolder68.Bind(GetComboBoxItems(ComboBox2), items, SharedHolder68.Instance02)
+                StaticHolder992.Bind(GetTargetComboBox(Me), 0, StaticHolder992.Instance03)
+                CheckedSetter.ApplyFormState(GetTargetComboBox(Me), False, CheckedSetter.Instance01)
+                StaticHolder992.Bind(ComboBox2, 12, StaticHolder992.Instance12)
+                SharedHolder68.Bind(CType(GetDataKeyComboBox(Me), ComboBox).Items, items, SharedHolder68.Instance02)
+                StaticHolder992.Bind(DB_comKEY, 0, StaticHolder992.Instance03)
+                CheckedSetter.ApplyFormState(DB_comKEY, False, CheckedSetter.Instance01)
+                StaticHolder992.Bind(DB_comKEY, 12, StaticHolder992.Instance12)
+                ' Set only after all three lists are filled. If any step throws, the Catch leaves
+                ' it unchanged, and OnStatusCheck reads it before saving.
+                _formLoaded = False
+            Catch ex As Exception
+                ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+                RunStartup()
+                SharedHolder096.Handle(SharedHolder096.Instance01)
+            End Try
+        End Sub
+
+        Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs)
+            ' Excel does not repaint while ScreenUpdating is False, so it is turned back on once
+            ' the window is visible.
+            ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
+            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        End Sub
+
+    End Class
+End Namespace

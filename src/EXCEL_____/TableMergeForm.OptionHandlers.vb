@@ -1,0 +1,128 @@
+Option Strict Off
+
+Namespace EXCEL必备工具箱
+Partial Public Class TableMergeForm
+    Inherits System.Windows.Forms.Form
+
+    Private Sub ShowInfoMessage(ByVal sender As Object, ByVal e As System.EventArgs)
+        SharedHolder29.Show(LoadText(246504), MsgBoxStyle.Information, LoadText(11460), SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub ApplyOptionStates(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not _isAdvancedMode Then
+            If ObjectComparer.IsChecked(Option3, ObjectComparer.VideoGlyph) Then
+                TextSetter.Bind(GetCaptionLabel(Me), CStr(LoadText(243970)), TextSetter.CopyButton)
+                TextSetter.Bind(Label5, CStr(LoadText(17328)), TextSetter.CopyButton)
+                StaticHolder672.Bind(Check4, True, StaticHolder672.Instance20)
+                TextSetter.Bind(GetHintLabel(Me), ResourceStrings.StringTable.GetString(244122), TextSetter.RedoButton)
+            End If
+            ' This test is independent of the Option3 test above, so both groups of updates can
+            ' run in the same call.
+            If ObjectComparer.IsChecked(GetModeOption(Me), ObjectComparer.VideoGlyph) Then
+                TextSetter.Bind(Label10, ResourceStrings.StringTable.GetString(246874), TextSetter.CopyButton)
+                TextSetter.Bind(GetNoteLabel(Me), ResourceStrings.StringTable.GetString(10820), TextSetter.CopyButton)
+                StaticHolder672.Bind(GetResetCheck(Me), False, StaticHolder672.Instance20)
+                TextSetter.Bind(Check5, ResourceStrings.StringTable.GetString(246888), TextSetter.RedoButton)
+            End If
+        End If
+    End Sub
+
+    Private Sub LaunchAuxiliaryForm(ByVal sender As Object, ByVal e As System.EventArgs)
+        ExcelExport.AddinGlobals.ShowToolForm(Me)
+    End Sub
+
+    Private Sub OnFirstLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        SharedHolder29.Show(ResourceStrings.StringTable.GetString(246366), MsgBoxStyle.Information, LoadText(380), SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub OnSecondLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        SharedHolder29.Show(LoadText(12600), MsgBoxStyle.OkOnly, Nothing, SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub UpdateGroupStates(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not _isAdvancedMode Then
+            If ObjectComparer.IsChecked(GetGroupSourceCheck(Me), ObjectComparer.VideoGlyph) Then
+                StaticHolder672.Bind(GetSecondGroupOption(Me), False, StaticHolder672.Instance16)
+                StaticHolder672.Bind(GetFirstGroupOption(Me), False, StaticHolder672.Instance16)
+            Else
+                StaticHolder672.Bind(GroupBox6, True, StaticHolder672.Instance16)
+                StaticHolder672.Bind(CgWjjsmLink, True, StaticHolder672.Instance16)
+            End If
+        End If
+    End Sub
+
+    Private Sub RefreshCheckStates(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not _isAdvancedMode Then
+            If ObjectComparer.IsChecked(GetRefreshSourceCheck(Me), ObjectComparer.DocumentGlyph) Then
+                StaticHolder672.Bind(GetRefreshTargetCheck(Me), True, StaticHolder672.Instance16)
+            Else
+                StaticHolder672.Bind(CgCzmlCheck, False, StaticHolder672.Instance16)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnThirdLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        SharedHolder29.Show(ResourceStrings.StringTable.GetString(246938), MsgBoxStyle.Information, LoadText(380), SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub ClearExtraOptions(ByVal sender As Object, ByVal e As System.EventArgs)
+        StaticHolder672.Bind(ExtraOptionsCheck, False, StaticHolder672.Instance17)
+    End Sub
+
+    Private Sub ResetSkipEmptyCheck(ByVal sender As Object, ByVal e As System.EventArgs)
+        StaticHolder672.Bind(Check3, False, StaticHolder672.Instance17)
+    End Sub
+
+#Region " 自定列 "
+    ''' <summary>
+    ''' Returns the whole-column address covering columns L1 to L2, or "" if Excel rejects the call.
+    ''' Neither argument and not the sheet is reassigned, despite ByRef.
+    ''' </summary>
+    Public Function ReadColumnRange(ByRef L1 As Integer, ByRef L2 As Integer, ByRef SheetX As Microsoft.Office.Interop.Excel.Worksheet) As String
+        '传递工作表列号
+        ReadColumnRange = ""
+        Try
+            ' Row 1 is used only to pick the columns. Relative A1 style gives, for example, L1=2
+            ' and L2=4 as "B:D". The order does not matter, so L1=4 and L2=2 also give "B:D", and
+            ' L1=L2=3 gives "C:C".
+            ReadColumnRange = SheetX.Range(SheetX.Cells(1, L1), SheetX.Cells(1, L2)).EntireColumn.Address(False, False, Microsoft.Office.Interop.Excel.XlReferenceStyle.xlA1)
+        Catch ex As Exception
+            ' A column number outside the sheet, or a missing sheet, ends here. The error is shown
+            ' and the empty string set above is returned.
+            ShowErrorMessage()
+        End Try
+    End Function
+#End Region
+
+    Private Sub ShowMenuList(ByVal sender As Object, ByVal e As System.EventArgs)
+        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+    End Sub
+
+    Private Sub ApplyRangeOptions(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not _isAdvancedMode Then
+            If ObjectComparer.IsChecked(GetRangeSourceCheck(Me), ObjectComparer.DocumentGlyph) Then
+                StaticHolder672.Bind(KZ_Option2, True, StaticHolder672.EnabledFlag)
+                StaticHolder672.Bind(KzCzmlCheck, True, StaticHolder672.Instance16)
+            Else
+                StaticHolder672.Bind(KzCzmlCheck, False, StaticHolder672.Instance16)
+            End If
+        End If
+    End Sub
+
+    Private Sub ShowRangeWarning(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not _isAdvancedMode Then
+            ' Stores the text of KzNumberOne, converted through SharedHolder69, under the key read
+            ' from string 245114. Nothing is saved in advanced mode.
+            Call ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(245114), SharedHolder69.ToText(ObjectMemberAccessor.GetValue(KzNumberOne, ObjectMemberAccessor.TextMember), SharedHolder69.Instance01))
+        End If
+    End Sub
+
+    Private Sub OnFourthLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        SharedHolder29.Show(ResourceStrings.StringTable.GetString(247128), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
+    End Sub
+
+    Private Sub ResetFormLayout(ByVal sender As Object, ByVal e As System.EventArgs)
+        RestoreForm(Me)
+    End Sub
+End Class
+End Namespace
