@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace EXCEL必备工具箱
-    ' For WDJF.vb, the batch part of DocumentSlimmerForm (its designer's title is "WDJF"):
+    ' For the batch part of DocumentSlimmerForm (DocumentSlimmerForm.BatchSlimming.vb; its designer's title is "WDJF"):
     ' the names the batch code reads for the form's own controls and flags.
     Partial Public Class DocumentSlimmerForm
 

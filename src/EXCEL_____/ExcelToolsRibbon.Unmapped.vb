@@ -12,7 +12,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ExcelToolsRibbon
     Inherits RibbonBase
 
-    ' from ExcelToolsRibbon.2.vb
+    ' from ExcelToolsRibbon.DialogOpeners.vb
     Private Sub OpenGridForm(sender As Object, e As RibbonControlEventArgs) Handles Button9.Click
         If GetKeyState(17) < 0 Then
             Dim baoxiao7 As New OutputForm
@@ -50,7 +50,7 @@ Partial Public Class ExcelToolsRibbon
     End Sub
 
 
-    ' from ExcelToolsRibbon.3.vb
+    ' from ExcelToolsRibbon.ApplyMergedAreaFormulas.vb
     Private Sub ReadSenderTag(sender As Object, e As RibbonControlEventArgs) Handles Button16.Click
         ' GetKeyState is negative while the key is held; 17 is Ctrl, so Ctrl+click opens
         ' OutputForm with this button's Tag.
@@ -62,7 +62,7 @@ Partial Public Class ExcelToolsRibbon
     End Sub
 
 
-    ' from ExcelToolsRibbon.4.vb
+    ' from ExcelToolsRibbon.MergeSameValueCells.vb
         Private Sub OpenMainDialog(ByVal e As Object, ByVal m As RibbonControlEventArgs) Handles Button17.Click
             Dim o As MainDialog
             Dim x As OutputForm
@@ -110,7 +110,7 @@ Partial Public Class ExcelToolsRibbon
         End Sub
 
 
-    ' from ExcelToolsRibbon.5.vb
+    ' from ExcelToolsRibbon.RoundSelectedRange.vb
     ''' <summary>
     ''' Unlike the workbook-dependent buttons, this one opens DataForm even when no workbook is
     ''' open.
@@ -230,7 +230,7 @@ Partial Public Class ExcelToolsRibbon
     End Sub
 
 
-    ' from ExcelToolsRibbon.6.vb
+    ' from ExcelToolsRibbon.CleanSelectionText.vb
     Private Sub OpenSettingsPanel(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles Button28.Click
         ' A negative key state means Ctrl is held. In that case the button's Tag goes to
         ' OutputForm so it can show that button's help text instead of running the tool.

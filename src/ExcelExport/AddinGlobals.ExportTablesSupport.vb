@@ -4,7 +4,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Namespace ExcelExport
 Partial Module AddinGlobals
     ''' <summary>
-    ''' The spellings 导出表格 (AddinGlobals.6.vb) uses for what the globals hold.
+    ''' The spellings 导出表格 (AddinGlobals.ExportTables.vb) uses for what the globals hold.
     ''' </summary>
     Public ReadOnly Property ErrorCode As Integer
         Get
