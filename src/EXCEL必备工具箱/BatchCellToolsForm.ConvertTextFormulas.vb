@@ -55,7 +55,7 @@ Partial Public Class BatchCellToolsForm
         ' other form instead of converting anything.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
             Dim frm As New HelpForm
-            SharedHolder94.InsertItem(frm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), SharedHolder94.Instance03)
+            NameTextSetter.InsertItem(frm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
             Global.FormHelper.Bind(frm, Global.FormHelper.RefreshShortcut)
             Exit Sub
         End If

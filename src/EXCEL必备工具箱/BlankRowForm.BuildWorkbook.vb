@@ -62,7 +62,7 @@ Partial Public Class BlankRowForm
     Private Sub ToggleEnabled(ByVal a As Object, ByVal b As EventArgs)
         ' The group is switched on only when the cached state compares equal to False.
         If _cachedState = False Then
-            ControlEnabler.Bind(GetJghCTc(Me), True, ControlEnabler.Instance17)
+            BooleanSetter.Bind(GetJghCTc(Me), True, BooleanSetter.Checked)
         End If
     End Sub
 
@@ -70,9 +70,9 @@ Partial Public Class BlankRowForm
         ' A checked box enables the group and an unchecked box disables it, so the controls follow
         ' the checkbox on every change.
         If CheckedStateHelper.GetChecked(GetJghCTc(Me), CheckedStateHelper.DocumentGlyph) Then
-            ControlEnabler.Bind(JGH_Grp1, True, ControlEnabler.Instance16)
+            BooleanSetter.Bind(JGH_Grp1, True, BooleanSetter.Enabled)
         Else
-            ControlEnabler.Bind(GetJghGrp1(Me), False, ControlEnabler.Instance16)
+            BooleanSetter.Bind(GetJghGrp1(Me), False, BooleanSetter.Enabled)
         End If
     End Sub
 

@@ -12,7 +12,7 @@ Partial Public Class BomConverterForm
     ''' hand.
     ''' </summary>
     Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ControlBinder.Bind(Me, AppContext.ErrorReporter.Resolve(Me), ControlBinder.Target)
+        FormPropertySetter.Bind(Me, AppContext.ErrorReporter.Resolve(Me), FormPropertySetter.Owner)
         ' The flag is reset on every load, so a pending action left from an earlier showing of
         ' this form does not carry over.
         _actionPending = False

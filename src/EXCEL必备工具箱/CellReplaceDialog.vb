@@ -36,7 +36,7 @@ Partial Public Class CellReplaceDialog
     ''' with AddHandler, and renaming the controls will not detach them.
     ''' </summary>
     Private Sub ShowOwnerDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        EventBinder2.InvokeSlot(Me, ExcelExport.AddinGlobals.GetWindowIcon(Me), EventBinder2.OwnerSetter)
+        FormPropertySetter.InvokeSlot(Me, ExcelExport.AddinGlobals.GetWindowIcon(Me), FormPropertySetter.Owner)
     End Sub
 
     Private Sub CloseDialogOnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -60,19 +60,19 @@ Partial Public Class CellReplaceDialog
     End Sub
 
     Private Sub SelectRadio2OnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        StaticHolder672.Bind(R2, True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(R2, True, BooleanSetter.Checked)
     End Sub
 
     Private Sub SelectRadio4OnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        StaticHolder672.Bind(R4, True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(R4, True, BooleanSetter.Checked)
     End Sub
 
     Private Sub SelectRadio5OnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        StaticHolder672.Bind(GetR5(Me), True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(GetR5(Me), True, BooleanSetter.Checked)
     End Sub
 
     Private Sub SelectRadio6OnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        StaticHolder672.Bind(R6, True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(R6, True, BooleanSetter.Checked)
     End Sub
 
     ''' <summary>
@@ -80,7 +80,7 @@ Partial Public Class CellReplaceDialog
     ''' the text from code or clearing the box also runs it.
     ''' </summary>
     Private Sub SelectRadio7OnClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R7S1.TextChanged
-        StaticHolder672.Bind(R7, True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(R7, True, BooleanSetter.Checked)
     End Sub
 
     ''' <summary>
@@ -88,7 +88,7 @@ Partial Public Class CellReplaceDialog
     ''' directly as R7.
     ''' </summary>
     Private Sub SelectRadio8OnClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R8S1.TextChanged
-        StaticHolder672.Bind(GetR8(Me), True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(GetR8(Me), True, BooleanSetter.Checked)
     End Sub
 
     ''' <summary>

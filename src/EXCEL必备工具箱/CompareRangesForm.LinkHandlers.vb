@@ -18,7 +18,7 @@ Namespace EXCEL必备工具箱
                 ' The steps run in a fixed order: create the form, pass it to InsertItem, then
                 ' Bind. A failure at any step skips the later ones.
                 Dim detailsForm As New PairValuesForm()
-                SharedHolder94.InsertItem(detailsForm, "", SharedHolder94.Instance03)
+                NameTextSetter.InsertItem(detailsForm, "", NameTextSetter.Text)
                 FormHelper.Bind(detailsForm, FormHelper.RefreshShortcut)
             Catch ex As Exception
                 ' Any exception while creating or showing the window is logged and passed to
@@ -31,7 +31,7 @@ Namespace EXCEL必备工具箱
         Private Sub HandleFeedbackLinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
             Try
                 Dim compareForm As New ExcelCompareForm()
-                SharedHolder94.InsertItem(compareForm, "", SharedHolder94.Instance03)
+                NameTextSetter.InsertItem(compareForm, "", NameTextSetter.Text)
                 FormHelper.Bind(compareForm, FormHelper.RefreshShortcut)
             Catch ex As Exception
                 ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)

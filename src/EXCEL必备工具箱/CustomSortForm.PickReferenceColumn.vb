@@ -31,7 +31,7 @@ Partial Public Class CustomSortForm
             If selres Is Nothing Then
                 MsgBox(StringResources.StringResources.GetString(183644), MsgBoxStyle.Information, GetMessageText(380))
                 _pendingRange = Nothing
-                ItemsAdder.Bind(GetFirstSeriesBox(Me), "", ItemsAdder.PasteButton)
+                NameTextSetter.Bind(GetFirstSeriesBox(Me), "", NameTextSetter.Text)
                 Exit Sub
             End If
 
@@ -39,7 +39,7 @@ Partial Public Class CustomSortForm
             If GetRangeCount(selres.Rows) <= 1 Then
                 MsgBox(StringResources.StringResources.GetString(183702), MsgBoxStyle.Information, StringResources.StringResources.GetString(380))
                 _pendingRange = Nothing
-                ItemsAdder.Bind(GetFirstSeriesBox(Me), "", ItemsAdder.PasteButton)
+                NameTextSetter.Bind(GetFirstSeriesBox(Me), "", NameTextSetter.Text)
                 Exit Sub
             End If
 
@@ -48,7 +48,7 @@ Partial Public Class CustomSortForm
             _columnRange = objRange
             _columnRange = _columnRange.Areas(1)
             _columnRange = _columnRange.Columns(1)
-            ItemsAdder.Bind(CG_Tseries2, _columnRange.Address(False, False, XlReferenceStyle.xlA1), ItemsAdder.PasteButton)
+            NameTextSetter.Bind(CG_Tseries2, _columnRange.Address(False, False, XlReferenceStyle.xlA1), NameTextSetter.Text)
         Catch ex As Exception
             ReleaseComObjects()
         End Try

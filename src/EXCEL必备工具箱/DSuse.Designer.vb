@@ -381,7 +381,7 @@ Partial Class DSuse
         Me.Controls.Add(Me.LinkLabel1)
         Me.Controls.Add(Me.btnStart)
         Me.Controls.Add(Me.Label1)
-        StaticHolder212.InvokeSlot(Me, SharedHolder103.InvokeSlot(SharedHolder103.Instance01), StaticHolder212.Instance01)
+        CursorSetter.InvokeSlot(Me, SharedHolder103.InvokeSlot(SharedHolder103.Instance01), CursorSetter.Cursor)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.MaximizeBox = False
         Me.MinimizeBox = False

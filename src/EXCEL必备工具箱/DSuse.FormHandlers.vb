@@ -16,20 +16,20 @@ Partial Public Class DSuse
         Dim savedCompany As String
         Dim wzList As Dictionary(Of String, String)
         Try
-            IntPropertySetter.Bind(GetLeftPanel(Me), 0, IntPropertySetter.Instance07)
-            ControlBinder.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), ControlBinder.FormTarget)
+            NumberSetter.Bind(GetLeftPanel(Me), 0, NumberSetter.TabIndex)
+            FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), FormPropertySetter.Icon)
             savedKey = ExcelExport.AddinGlobals.ReadSetting(DirectCast(GetObjectFromIndex(6928), String))
             ' An empty stored key leaves the input box unchanged.
             If savedKey <> "" Then
-                ItemsAdder.Bind(GetInputTextBox(Me), savedKey, ItemsAdder.UndoButton)
+                NameTextSetter.Bind(GetInputTextBox(Me), savedKey, NameTextSetter.Text)
             End If
-            ControlsAdder.Add(Me, RichTextBox1, ControlsAdder.Slot2)
+            ControlsAdder.Add(Me, RichTextBox1, ControlsAdder.AddToControls)
             CheckedStateHelper.Bind(RichTextBox1, CheckedStateHelper.AudioGlyph)
             ' The checkbox is enabled only while this setting is empty.
             If ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(6960)) = "" Then
-                ControlEnabler.Bind(GetUseVbaCheckBox(Me), True, ControlEnabler.Instance17)
+                BooleanSetter.Bind(GetUseVbaCheckBox(Me), True, BooleanSetter.Checked)
             Else
-                ControlEnabler.Bind(chkUseVBA, False, ControlEnabler.Instance17)
+                BooleanSetter.Bind(chkUseVBA, False, BooleanSetter.Checked)
             End If
             wzList = DSsetup.GetWZlist()
             ' With an empty list the combo box stays empty and no provider is selected.
@@ -41,13 +41,13 @@ Partial Public Class DSuse
                 Next
                 savedCompany = ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(5220))
                 If savedCompany <> "" AndAlso StaticHolder05.ContainsItem(GetComboBoxItems(DScompany), savedCompany, StaticHolder05.Instance02) Then
-                    ItemsAdder.Bind(GetCompanyComboBox(Me), savedCompany, ItemsAdder.TextTarget)
+                    NameTextSetter.Bind(GetCompanyComboBox(Me), savedCompany, NameTextSetter.Text)
                 End If
                 ' With no saved provider, or one no longer in the list, the first entry is
                 ' selected and its text becomes the current provider. The list is non-empty here,
                 ' so index 0 exists.
                 If savedCompany = "" OrElse Not StaticHolder05.ContainsItem(GetComboBoxItems(DScompany), savedCompany, StaticHolder05.Instance02) Then
-                    IntPropertySetter.Bind(GetCompanyComboBox(Me), 0, IntPropertySetter.IndexTarget)
+                    NumberSetter.Bind(GetCompanyComboBox(Me), 0, NumberSetter.SelectedIndex)
                     savedCompany = StringOperations.Bind(GetCompanyComboBox(Me), StringOperations.Instance07)
                 End If
             End If
@@ -111,7 +111,7 @@ Partial Public Class DSuse
             ' The window opens against this form's right edge, at the same top. A form at (100,
             ' 50) and 400 wide puts it at (500, 50).
             LocationSetter.Bind(DShistoryForm, New Point(StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot1) + MessageSender.Bind(Me, MessageSender.WidthTarget), _
-                StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Instance02)
+                StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Location)
             DShistoryForm.Instance(Me)
             ComponentDisposer.Bind(DShistoryForm, ComponentDisposer.SettingsShortcut)
             ComponentDisposer.Bind(DShistoryForm, ComponentDisposer.RefreshShortcut)
@@ -136,7 +136,7 @@ Partial Public Class DSuse
                 DSFavoriteForm = New dsFavorite()
             End If
             LocationSetter.Bind(DSFavoriteForm, New Point(StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot1) + MessageSender.Bind(Me, MessageSender.WidthTarget), _
-                StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Instance02)
+                StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Location)
             GetFavoriteFormInstance(DSFavoriteForm, Me)
             ComponentDisposer.Bind(DSFavoriteForm, ComponentDisposer.SettingsShortcut)
             ComponentDisposer.Bind(DSFavoriteForm, ComponentDisposer.RefreshShortcut)

@@ -6,10 +6,10 @@ Namespace EXCEL必备工具箱
             ' Choosing to delete all pictures sets the dependent option False through both
             ' accessors, so it cannot conflict with full deletion.
             If CheckedStateHelper.Evaluate(ZH_DelAllPic, CheckedStateHelper.PrimaryAccessor) Then
-                ControlEnabler.Apply(GetFirstDependentControl(Me), False, ControlEnabler.SecondaryAccessor)
-                ControlEnabler.Apply(GetFirstDependentControl(Me), False, ControlEnabler.PrimaryAccessor)
+                BooleanSetter.Apply(GetFirstDependentControl(Me), False, BooleanSetter.Checked)
+                BooleanSetter.Apply(GetFirstDependentControl(Me), False, BooleanSetter.Enabled)
             Else
-                ControlEnabler.Apply(ZC_BKJ, True, ControlEnabler.PrimaryAccessor)
+                BooleanSetter.Apply(ZC_BKJ, True, BooleanSetter.Enabled)
             End If
         End Sub
 
@@ -17,10 +17,10 @@ Namespace EXCEL必备工具箱
             ' This mirrors the handler above. Checking this option sets delete-all False through
             ' both accessors.
             If Not CheckedStateHelper.Evaluate(GetFirstDependentControl(Me), CheckedStateHelper.PrimaryAccessor) Then
-                ControlEnabler.Apply(GetSecondDependentControl(Me), True, ControlEnabler.PrimaryAccessor)
+                BooleanSetter.Apply(GetSecondDependentControl(Me), True, BooleanSetter.Enabled)
             Else
-                ControlEnabler.Apply(ZH_DelAllPic, False, ControlEnabler.SecondaryAccessor)
-                ControlEnabler.Apply(ZH_DelAllPic, False, ControlEnabler.PrimaryAccessor)
+                BooleanSetter.Apply(ZH_DelAllPic, False, BooleanSetter.Checked)
+                BooleanSetter.Apply(ZH_DelAllPic, False, BooleanSetter.Enabled)
             End If
         End Sub
 
@@ -29,9 +29,9 @@ Namespace EXCEL必备工具箱
         ''' </summary>
         Private Sub OnToolboxLoad(a As Object, b As EventArgs)
             If CheckedStateHelper.Evaluate(GetThirdDependentControl(Me), CheckedStateHelper.SecondaryAccessor) Then
-                ControlEnabler.Apply(GetFourthDependentControl(Me), True, ControlEnabler.PrimaryAccessor)
+                BooleanSetter.Apply(GetFourthDependentControl(Me), True, BooleanSetter.Enabled)
             Else
-                ControlEnabler.Apply(Czml, False, ControlEnabler.PrimaryAccessor)
+                BooleanSetter.Apply(Czml, False, BooleanSetter.Enabled)
             End If
         End Sub
     End Class

@@ -32,14 +32,14 @@ Partial Public Class ExcelReportForm
     ''' the progress bar is enabled. The default False restores the input state.
     ''' </summary>
     Private Sub SetFrameEnabled(Optional ByVal sw As Boolean = False)
-        StaticHolder672.Bind(GroupBox1, Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(Frame1, Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(GetFwGroupBox(Me), Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(Frame3, Not sw, StaticHolder672.Instance16)
+        BooleanSetter.Bind(GroupBox1, Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(Frame1, Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(GetFwGroupBox(Me), Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(Frame3, Not sw, BooleanSetter.Enabled)
         ' The progress bar always gets the opposite flag from the inputs, so only one of them is
         ' usable at a time.
-        StaticHolder672.Bind(GetFirstProgressBar(Me), sw, StaticHolder672.Instance20)
-        StaticHolder672.Bind(ALL_Edit, Not sw, StaticHolder672.Instance16)
+        BooleanSetter.Bind(GetFirstProgressBar(Me), sw, BooleanSetter.Visible)
+        BooleanSetter.Bind(ALL_Edit, Not sw, BooleanSetter.Enabled)
     End Sub
 
     ''' <summary>
@@ -47,9 +47,9 @@ Partial Public Class ExcelReportForm
     ''' ProgressBar2.
     ''' </summary>
     Private Sub SetProgressEnabled(Optional ByVal sw As Boolean = False)
-        StaticHolder672.Bind(GetGroupButton(Me), Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(ProgressBar2, sw, StaticHolder672.Instance20)
-        StaticHolder672.Bind(GetEditButton(Me), Not sw, StaticHolder672.Instance16)
+        BooleanSetter.Bind(GetGroupButton(Me), Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(ProgressBar2, sw, BooleanSetter.Visible)
+        BooleanSetter.Bind(GetEditButton(Me), Not sw, BooleanSetter.Enabled)
     End Sub
 
     ''' <summary>
@@ -57,12 +57,12 @@ Partial Public Class ExcelReportForm
     ''' enables its progress bar.
     ''' </summary>
     Private Sub SetMlControlsEnabled(Optional ByVal sw As Boolean = False)
-        StaticHolder672.Bind(GetMlGroupBox1(Me), Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(ML_GroupBox2, Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(GetMlGroupBox3(Me), Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(GetMlOptionControl(Me), Not sw, StaticHolder672.Instance16)
-        StaticHolder672.Bind(GetThirdProgressBar(Me), sw, StaticHolder672.Instance20)
-        StaticHolder672.Bind(ML_edit, Not sw, StaticHolder672.Instance16)
+        BooleanSetter.Bind(GetMlGroupBox1(Me), Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(ML_GroupBox2, Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(GetMlGroupBox3(Me), Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(GetMlOptionControl(Me), Not sw, BooleanSetter.Enabled)
+        BooleanSetter.Bind(GetThirdProgressBar(Me), sw, BooleanSetter.Visible)
+        BooleanSetter.Bind(ML_edit, Not sw, BooleanSetter.Enabled)
     End Sub
 
     Private Sub ShowStartupMessage(sender As Object, e As EventArgs)

@@ -22,20 +22,20 @@ Partial Public Class GSTY
         ' Both branches pass opposite flags for the same three controls, so chkXS is always
         ' switched opposite to cLWZF and cSJ.
         If CheckedStateHelper.Bind(RQ, CheckedStateHelper.VideoGlyph) Then
-            ControlEnabler.Bind(chkXS, True, ControlEnabler.Instance17)
-            ControlEnabler.Bind(cLWZF, False, ControlEnabler.Instance16)
-            ControlEnabler.Bind(cSJ, False, ControlEnabler.Instance16)
+            BooleanSetter.Bind(chkXS, True, BooleanSetter.Checked)
+            BooleanSetter.Bind(cLWZF, False, BooleanSetter.Enabled)
+            BooleanSetter.Bind(cSJ, False, BooleanSetter.Enabled)
         Else
-            ControlEnabler.Bind(cLWZF, True, ControlEnabler.Instance16)
-            ControlEnabler.Bind(chkXS, False, ControlEnabler.Instance17)
-            ControlEnabler.Bind(cSJ, True, ControlEnabler.Instance16)
+            BooleanSetter.Bind(cLWZF, True, BooleanSetter.Enabled)
+            BooleanSetter.Bind(chkXS, False, BooleanSetter.Checked)
+            BooleanSetter.Bind(cSJ, True, BooleanSetter.Enabled)
         End If
     End Sub
 
     Private Sub OnXsCheckChanged(sender As Object, e As EventArgs) Handles chkXS.CheckedChanged
         ' Only the checked case acts; unchecking chkXS leaves RQ as it was.
         If CheckedStateHelper.Bind(chkXS, CheckedStateHelper.DocumentGlyph) Then
-            ControlEnabler.Bind(RQ, True, ControlEnabler.Instance14)
+            BooleanSetter.Bind(RQ, True, BooleanSetter.Checked)
         End If
     End Sub
 
@@ -43,7 +43,7 @@ Partial Public Class GSTY
         ' On load, WB follows cLWZF only when it is checked; otherwise WB keeps its designer
         ' state.
         If CheckedStateHelper.Bind(cLWZF, CheckedStateHelper.DocumentGlyph) Then
-            ControlEnabler.Bind(WB, True, ControlEnabler.Instance14)
+            BooleanSetter.Bind(WB, True, BooleanSetter.Checked)
         End If
     End Sub
 
@@ -54,9 +54,9 @@ Partial Public Class GSTY
         End If
         ' GroupBox3 always follows chkYS's state.
         If CheckedStateHelper.Bind(chkYS, CheckedStateHelper.DocumentGlyph) Then
-            ControlEnabler.Bind(GroupBox3, True, ControlEnabler.Instance16)
+            BooleanSetter.Bind(GroupBox3, True, BooleanSetter.Enabled)
         Else
-            ControlEnabler.Bind(GroupBox3, False, ControlEnabler.Instance16)
+            BooleanSetter.Bind(GroupBox3, False, BooleanSetter.Enabled)
         End If
     End Sub
 End Class

@@ -6,7 +6,7 @@ Partial Public Class ImageFileToolsForm
 
     Private Sub HandleStartup(sender As Object, e As EventArgs)
         If Not _cancelRequested Then
-            StaticHolder672.Bind(GetTmXq1(Me), True, StaticHolder672.Instance14)
+            BooleanSetter.Bind(GetTmXq1(Me), True, BooleanSetter.Checked)
             If ObjectComparer.Evaluate(GetTmChkZml(Me), ObjectComparer.DocumentGlyph) Then
                 ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(221072), ResourceStrings.StringTable.GetString(10170))
             Else
@@ -60,19 +60,19 @@ Partial Public Class ImageFileToolsForm
             Dim count As Integer = 0
             ' The bar's maximum equals the number of selected files and its value restarts at 0,
             ' so the bar fills fully even when files are skipped.
-            StaticHolder992.Bind(ZH_ProgressBar1, files.Count, StaticHolder992.Instance11)
-            StaticHolder672.Bind(GetZhProgressBar1(Me), True, StaticHolder672.Instance20)
-            StaticHolder992.Bind(ZH_ProgressBar1, 0, StaticHolder992.Instance10)
+            NumberSetter.Bind(ZH_ProgressBar1, files.Count, NumberSetter.Maximum)
+            BooleanSetter.Bind(GetZhProgressBar1(Me), True, BooleanSetter.Visible)
+            NumberSetter.Bind(ZH_ProgressBar1, 0, NumberSetter.Value)
             ' The loop below stops at the start of any file once _isBusy is true; clearing it here
             ' keeps an earlier stop from ending this run before it starts.
             _isBusy = False
-            TextSetter.Bind(GetZhChange(Me), CStr(GetText(221202)), TextSetter.RedoButton)
+            NameTextSetter.Bind(GetZhChange(Me), CStr(GetText(221202)), NameTextSetter.Text)
             StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
 
             For Each filePath As String In files
                 Dim bar As ProgressBar = ZH_ProgressBar1
                 ' Advanced before the skip checks, so skipped files still move the bar.
-                StaticHolder992.Bind(bar, ControlPropertyHelper.Invoke(bar, ControlPropertyHelper.Instance01) + 1, StaticHolder992.Instance10)
+                NumberSetter.Bind(bar, ControlPropertyHelper.Invoke(bar, ControlPropertyHelper.Instance01) + 1, NumberSetter.Value)
                 SharedHolder096.Handle(SharedHolder096.Instance02)
                 If _isBusy Then
                     Exit Sub
@@ -126,8 +126,8 @@ Partial Public Class ImageFileToolsForm
                 StaticHolder35.ApplyAction(img, StaticHolder35.Slot18)
             Next
 
-            TextSetter.Bind(GetZhChange(Me), ResourceStrings.StringTable.GetString(216986), TextSetter.RedoButton)
-            StaticHolder672.Bind(ZH_ProgressBar1, False, StaticHolder672.Instance20)
+            NameTextSetter.Bind(GetZhChange(Me), ResourceStrings.StringTable.GetString(216986), NameTextSetter.Text)
+            BooleanSetter.Bind(ZH_ProgressBar1, False, BooleanSetter.Visible)
             SharedHolder29.Invoke(StringFormatter.Invoke(ResourceStrings.StringTable.GetString(222092), count, StringFormatter.Instance01), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
             If count > 0 Then
                 ' This uses the first selected file even if that file was skipped, and runs only
@@ -149,13 +149,13 @@ Partial Public Class ImageFileToolsForm
 
     Private Sub OnFormShown(sender As Object, e As EventArgs)
         If Not _cancelRequested Then
-            StaticHolder672.Bind(GetZhXq1(Me), True, StaticHolder672.Instance14)
+            BooleanSetter.Bind(GetZhXq1(Me), True, BooleanSetter.Checked)
         End If
     End Sub
 
     Private Sub OnFormClosing(sender As Object, e As EventArgs)
         If Not _cancelRequested Then
-            StaticHolder672.Bind(GetFblXq1(Me), True, StaticHolder672.Instance14)
+            BooleanSetter.Bind(GetFblXq1(Me), True, BooleanSetter.Checked)
         End If
     End Sub
 

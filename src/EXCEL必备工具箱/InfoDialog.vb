@@ -9,7 +9,7 @@ Partial Public Class InfoDialog
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            EventBinder2.Invoke(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), EventBinder2.Instance01)
+            FormPropertySetter.Invoke(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), FormPropertySetter.Icon)
             ' Failures in this check are swallowed, so a problem here never stops the rest of the
             ' load.
             Try

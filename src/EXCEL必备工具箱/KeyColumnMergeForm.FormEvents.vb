@@ -24,10 +24,10 @@ Namespace EXCEL必备工具箱
 
         Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs)
             Try
-                ControlBinder.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), ControlBinder.Instance01)
+                FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), FormPropertySetter.Icon)
                 ' Reopens on the last-used tab from the saved setting. Fix truncates toward zero
                 ' before CInt, so a stored 2.7 gives 2, not 3.
-                StaticHolder992.Bind(GetMainTabControl(Me), CInt(Fix(IntConverter.Bind(NumberConverter.Bind(ExcelExport.AddinGlobals.ReadSetting(CStr(GetBoxedInt(11878))), NumberConverter.Instance01), IntConverter.PenTool))), StaticHolder992.Instance09)
+                NumberSetter.Bind(GetMainTabControl(Me), CInt(Fix(IntConverter.Bind(NumberConverter.Bind(ExcelExport.AddinGlobals.ReadSetting(CStr(GetBoxedInt(11878))), NumberConverter.Instance01), IntConverter.PenTool))), NumberSetter.SelectedIndex)
                 ' Columns are read from the active sheet, so a blank workbook is added when none
                 ' is open. Otherwise the column lookup has no sheet to read.
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
@@ -36,18 +36,18 @@ Namespace EXCEL必备工具箱
                 ' One comma-separated column list is split once, and the same array fills all
                 ' three drop-down lists.
                 Dim items As String() = StaticHolder782.Bind(Validation.ExcelHelper.GetLastColumnLetter(True), New Char() {","c}, StaticHolder782.Instance01)
-                SharedHolder68.Bind(CType(GetSourceComboBox(Me), ComboBox).Items, items, SharedHolder68.Instance02)
-                StaticHolder992.Bind(GetSourceComboBox(Me), 0, StaticHolder992.Instance03)
-                CheckedSetter.ApplyFormState(GetSourceComboBox(Me), False, CheckedSetter.Instance01)
-                StaticHolder992.Bind(GetSourceComboBox(Me), 12, StaticHolder992.Instance12)
-                SharedHolder68.Bind(GetComboBoxItems(ComboBox2), items, SharedHolder68.Instance02)
-                StaticHolder992.Bind(GetTargetComboBox(Me), 0, StaticHolder992.Instance03)
-                CheckedSetter.ApplyFormState(GetTargetComboBox(Me), False, CheckedSetter.Instance01)
-                StaticHolder992.Bind(ComboBox2, 12, StaticHolder992.Instance12)
-                SharedHolder68.Bind(CType(GetDataKeyComboBox(Me), ComboBox).Items, items, SharedHolder68.Instance02)
-                StaticHolder992.Bind(DB_comKEY, 0, StaticHolder992.Instance03)
-                CheckedSetter.ApplyFormState(DB_comKEY, False, CheckedSetter.Instance01)
-                StaticHolder992.Bind(DB_comKEY, 12, StaticHolder992.Instance12)
+                ItemRangeAdder.Bind(CType(GetSourceComboBox(Me), ComboBox).Items, items, ItemRangeAdder.AddRange)
+                NumberSetter.Bind(GetSourceComboBox(Me), 0, NumberSetter.SelectedIndex)
+                BooleanSetter.ApplyFormState(GetSourceComboBox(Me), False, BooleanSetter.Enabled)
+                NumberSetter.Bind(GetSourceComboBox(Me), 12, NumberSetter.MaxDropDownItems)
+                ItemRangeAdder.Bind(GetComboBoxItems(ComboBox2), items, ItemRangeAdder.AddRange)
+                NumberSetter.Bind(GetTargetComboBox(Me), 0, NumberSetter.SelectedIndex)
+                BooleanSetter.ApplyFormState(GetTargetComboBox(Me), False, BooleanSetter.Enabled)
+                NumberSetter.Bind(ComboBox2, 12, NumberSetter.MaxDropDownItems)
+                ItemRangeAdder.Bind(CType(GetDataKeyComboBox(Me), ComboBox).Items, items, ItemRangeAdder.AddRange)
+                NumberSetter.Bind(DB_comKEY, 0, NumberSetter.SelectedIndex)
+                BooleanSetter.ApplyFormState(DB_comKEY, False, BooleanSetter.Enabled)
+                NumberSetter.Bind(DB_comKEY, 12, NumberSetter.MaxDropDownItems)
                 ' Set only after all three lists are filled. If any step throws, the Catch leaves
                 ' it unchanged, and OnStatusCheck reads it before saving.
                 _formLoaded = False

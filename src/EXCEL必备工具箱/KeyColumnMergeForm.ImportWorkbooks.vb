@@ -89,7 +89,7 @@ Namespace EXCEL必备工具箱
                         GetToolTip(Me).SetToolTip(SecondColumnBox, filePath)
                         ' A workbook always has at least one sheet, so index 0 exists.
                         SecondColumnBox.SelectedIndex = 0
-                        CheckedSetter.ApplyFormState(Me, True, CheckedSetter.StateSlot)
+                        BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
                         StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
                         ' The timer interval is in milliseconds, so this is 1.5 seconds.
                         GetTimer().Interval = 1500
@@ -103,7 +103,7 @@ Namespace EXCEL必备工具箱
 
         Private Sub RefreshControlStates(sender As Object, e As EventArgs)
             StaticHolder35.ApplyAction(GetCurrentWorkbookName(Me), StaticHolder35.Slot3)
-            CheckedSetter.ApplyFormState(Me, False, CheckedSetter.StateSlot)
+            BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
         End Sub
 
         ''' <summary>

@@ -38,18 +38,18 @@ Partial Public Class MainForm
     Private Sub OnOption2Click(sender As System.Object, e As System.EventArgs)
         ' Option2 and Option3 make the same call with the same flag and Instance14, differing only
         ' in the control passed. A change to one handler should be mirrored in the other.
-        StaticHolder672.Bind(Me.Option2, True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(Me.Option2, True, BooleanSetter.Checked)
     End Sub
 
     Private Sub OnOption3Click(sender As System.Object, e As System.EventArgs)
-        StaticHolder672.Bind(Me.Option3, True, StaticHolder672.Instance14)
+        BooleanSetter.Bind(Me.Option3, True, BooleanSetter.Checked)
     End Sub
 
     Private Sub OnCloseButtonClick(sender As System.Object, e As System.EventArgs)
         ' This runs before CloseForm so the form still receives the value while open. The text is
         ' looked up by its numeric key in the resource table, so changing the key changes what is
         ' passed.
-        SharedHolder94.InsertItem(Me, ResourceStrings.StringTable.GetString(472686), SharedHolder94.Instance01)
+        NameTextSetter.InsertItem(Me, ResourceStrings.StringTable.GetString(472686), NameTextSetter.Text)
         ExcelExport.AddinGlobals.CloseForm(Me)
     End Sub
 End Class

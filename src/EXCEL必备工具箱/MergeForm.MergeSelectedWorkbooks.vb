@@ -38,8 +38,8 @@ Namespace EXCEL必备工具箱
                 Validation.ExcelHelper.CheckSheet(theSht, True)
 
                 Dim state As New OptionSelectionState
-                StaticHolder672.Bind(state.cWJJ, ObjectComparer.GetValue(CwjjCheckBox, ObjectComparer.DocumentGlyph), StaticHolder672.Instance17)
-                StaticHolder672.Bind(state.Czml, ObjectComparer.GetValue(CzmlCheckBox, ObjectComparer.DocumentGlyph), StaticHolder672.Instance17)
+                BooleanSetter.Bind(state.cWJJ, ObjectComparer.GetValue(CwjjCheckBox, ObjectComparer.DocumentGlyph), BooleanSetter.Checked)
+                BooleanSetter.Bind(state.Czml, ObjectComparer.GetValue(CzmlCheckBox, ObjectComparer.DocumentGlyph), BooleanSetter.Checked)
                 state.Option1_Checked = False
                 state.Option2_Checked = True
                 SharedHolder067.ShowDialog(state, SharedHolder067.Instance01)
@@ -88,7 +88,7 @@ Namespace EXCEL必备工具箱
 
                 n = UBound(ExcelExport.AddinGlobals.TargetSheets, 1)
                 For I = 1 To n
-                    TextSetter.Bind(tt12.TitleLabel, ExcelExport.AddinGlobals.TargetSheets(I), TextSetter.CopyButton)
+                    NameTextSetter.Bind(tt12.TitleLabel, ExcelExport.AddinGlobals.TargetSheets(I), NameTextSetter.Text)
                     SharedHolder096.Handle(SharedHolder096.Instance02)
 
                     ' SheetNames holds full paths and TargetSheets holds sheet names in step with

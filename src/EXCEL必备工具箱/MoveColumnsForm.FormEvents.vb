@@ -15,7 +15,7 @@ Partial Public Class MoveColumnsForm
     Dim _dataRange As Excel.Range
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
-        SharedHolder94.InsertItem(Me, ResourceStrings.StringTable.GetString(472804), SharedHolder94.Instance01)
+        NameTextSetter.InsertItem(Me, ResourceStrings.StringTable.GetString(472804), NameTextSetter.Text)
         ExcelExport.AddinGlobals.UpdateForm(Me)
     End Sub
 
@@ -58,12 +58,12 @@ Partial Public Class MoveColumnsForm
                     MsgBox(ResourceStrings.StringTable.GetString(540500), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                     ' Clear the stored range and the text so an earlier pick does not stay.
                     _dataRange = Nothing
-                    TextSetter.Bind(ZDY_Tseries, "", TextSetter.PasteButton)
+                    NameTextSetter.Bind(ZDY_Tseries, "", NameTextSetter.Text)
                     Exit Sub
                 End If
                 ' The checked first area, clipped to the used area, is stored.
                 _dataRange = rng
-                TextSetter.Bind(ZDY_Tseries, _dataRange.Address(False, False, Excel.XlReferenceStyle.xlA1), TextSetter.PasteButton)
+                NameTextSetter.Bind(ZDY_Tseries, _dataRange.Address(False, False, Excel.XlReferenceStyle.xlA1), NameTextSetter.Text)
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.RestoreApplication()

@@ -268,9 +268,9 @@ Namespace EXCEL必备工具箱
                         Validation.ExcelHelper.PrepareSheet(AddinGlobals.ExcelApp.ActiveSheet, True)
                         currentBook = AddinGlobals.ExcelApp.Workbooks.Open(CStr(AddinGlobals.SelectionCache), False)
                     End If
-                    CheckedSetter.ApplyFormState(Me, True, CheckedSetter.FormStateTarget)
+                    BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
                     FormHelper.ApplyAction(Me, FormHelper.ResetAction)
-                    CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormStateTarget)
+                    BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                     bookPath = currentBook.Path
                     DUO_ProgressBar1.Value += 1
                     DuoTimestampLabel.Text = StringTable.GetString(174468) & currentBook.Name

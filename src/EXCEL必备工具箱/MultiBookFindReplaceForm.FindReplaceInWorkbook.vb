@@ -140,7 +140,7 @@ Namespace EXCEL必备工具箱
                     ' off and the run stops.
                     If Not YI_RangeR2.Checked Then
                         MsgBox(StringResources.StringResources.GetString(586374), MsgBoxStyle.Information, DecodeText(380))
-                        ControlEnabler.Bind(YI_CheckBox4, False, ControlEnabler.Instance17)
+                        BooleanSetter.Bind(YI_CheckBox4, False, BooleanSetter.Checked)
                         Exit Sub
                     End If
                     ' For the count only, the fill range is resolved on the active sheet of the
@@ -272,9 +272,9 @@ Namespace EXCEL必备工具箱
                         book = AddinGlobals.ExcelApp.Workbooks.Open(filePath, False)
                     End If
 
-                    CheckedSetter.ApplyFormState(Me, True, CheckedSetter.StateSlot)
+                    BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
                     FormHelper.ApplyAction(Me, FormHelper.ResetAction)
-                    CheckedSetter.ApplyFormState(Me, False, CheckedSetter.StateSlot)
+                    BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                     folderPath = book.Path
                     YI_ProgressBar1.Value += 1
                     YI_Ts1.Text = StringResources.StringResources.GetString(174468) & book.Name

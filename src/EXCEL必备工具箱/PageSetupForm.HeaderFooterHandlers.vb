@@ -18,31 +18,31 @@ Partial Class PageSetupForm
     End Sub
 
     Private Sub ResetSecondText(sender As Object, e As EventArgs)
-        TextSetter.Bind(GetYMmiddle(Me), ResourceStrings.StringTable.GetString(273684), TextSetter.PasteButton)
+        NameTextSetter.Bind(GetYMmiddle(Me), ResourceStrings.StringTable.GetString(273684), NameTextSetter.Text)
     End Sub
 
     Private Sub SetYmMiddleDefault(sender As Object, e As EventArgs)
-        TextSetter.Bind(YMmiddle, ResourceStrings.StringTable.GetString(273706), TextSetter.PasteButton)
+        NameTextSetter.Bind(YMmiddle, ResourceStrings.StringTable.GetString(273706), NameTextSetter.Text)
     End Sub
 
     Private Sub SetYmMiddleAlternate(sender As Object, e As EventArgs)
-        TextSetter.Bind(YMmiddle, CStr(WrapIndex(273750)), TextSetter.PasteButton)
+        NameTextSetter.Bind(YMmiddle, CStr(WrapIndex(273750)), NameTextSetter.Text)
     End Sub
 
     Private Sub ResetYjMiddle(sender As Object, e As EventArgs)
-        TextSetter.Bind(YJmiddle, CStr(WrapIndex(273684)), TextSetter.PasteButton)
+        NameTextSetter.Bind(YJmiddle, CStr(WrapIndex(273684)), NameTextSetter.Text)
     End Sub
 
     Private Sub SetYjMiddleDefault(sender As Object, e As EventArgs)
-        TextSetter.Bind(YJmiddle, ResourceStrings.StringTable.GetString(273706), TextSetter.PasteButton)
+        NameTextSetter.Bind(YJmiddle, ResourceStrings.StringTable.GetString(273706), NameTextSetter.Text)
     End Sub
 
     Private Sub SetYjMiddleAlternate(sender As Object, e As EventArgs)
-        TextSetter.Bind(YJmiddle, ResourceStrings.StringTable.GetString(273816), TextSetter.PasteButton)
+        NameTextSetter.Bind(YJmiddle, ResourceStrings.StringTable.GetString(273816), NameTextSetter.Text)
     End Sub
 
     Private Sub ShowSecondTextHint(sender As Object, e As EventArgs)
-        TextSetter.Bind(GetYJmiddle(Me), ResourceStrings.StringTable.GetString(273880), TextSetter.PasteButton)
+        NameTextSetter.Bind(GetYJmiddle(Me), ResourceStrings.StringTable.GetString(273880), NameTextSetter.Text)
     End Sub
 
     ''' <summary>
@@ -50,17 +50,17 @@ Partial Class PageSetupForm
     ''' the message appears.
     ''' </summary>
     Private Sub RunReplaceWithPrompt(sender As Object, e As EventArgs)
-        TextSetter.Bind(GetYJmiddle(Me), ResourceStrings.StringTable.GetString(273982), TextSetter.PasteButton)
+        NameTextSetter.Bind(GetYJmiddle(Me), ResourceStrings.StringTable.GetString(273982), NameTextSetter.Text)
         SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274028), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
     End Sub
 
     Private Sub ApplyYjReplace(sender As Object, e As EventArgs)
-        TextSetter.Bind(YJmiddle, CStr(WrapIndex(274204)), TextSetter.PasteButton)
+        NameTextSetter.Bind(YJmiddle, CStr(WrapIndex(274204)), NameTextSetter.Text)
         SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274238), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
     End Sub
 
     Private Sub ApplyYjPrompt(sender As Object, e As EventArgs)
-        TextSetter.Bind(YJmiddle, CStr(WrapIndex(274566)), TextSetter.PasteButton)
+        NameTextSetter.Bind(YJmiddle, CStr(WrapIndex(274566)), NameTextSetter.Text)
         SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274606), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
     End Sub
 
@@ -115,7 +115,7 @@ Partial Class PageSetupForm
     ''' </summary>
     Private Sub ShowRequiredMessage(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(CzmlCheckBox, ObjectComparer.Invoke(ScaleOptionThree, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+            BooleanSetter.Bind(CzmlCheckBox, ObjectComparer.Invoke(ScaleOptionThree, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
         End If
     End Sub
 
@@ -131,10 +131,10 @@ Partial Class PageSetupForm
             ' passes. Otherwise the dialog opens at its own default.
             Dim lastPath As String = CStr(ReadSetting(ResourceStrings.StringTable.GetString(17186)))
             If SharedHolder80.HasFormat(SharedHolder39.GetResource(GetDefaultValue(), SharedHolder39.Instance01), lastPath, SharedHolder80.Instance05) Then
-                SharedHolder087.ShowMessage(dialog, lastPath, SharedHolder087.Instance05)
+                DialogRequestSetter.ShowMessage(dialog, lastPath, DialogRequestSetter.InitialDirectory)
             End If
-            SharedHolder087.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275014), SharedHolder087.Instance06)
-            SharedHolder087.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275128), SharedHolder087.Instance07)
+            DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275014), DialogRequestSetter.Title)
+            DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275128), DialogRequestSetter.Filter)
             ' Slot1 applied here is matched by Slot2 on both the cancel path and the OK path. Any
             ' new exit added between them must apply Slot2 too.
             StaticHolder35.ApplyAction(Me, StaticHolder35.Slot1)
@@ -146,8 +146,8 @@ Partial Class PageSetupForm
             End If
             ' Reached only after OK, so the text and the check box change only when a file was
             ' actually chosen.
-            TextSetter.Bind(GetBlankSheetText(Me), ControlAccessor.Invoke(dialog, ControlAccessor.EsEsCode), TextSetter.PasteButton)
-            StaticHolder672.Bind(BjtpCheckBox, True, StaticHolder672.Instance17)
+            NameTextSetter.Bind(GetBlankSheetText(Me), ControlAccessor.Invoke(dialog, ControlAccessor.EsEsCode), NameTextSetter.Text)
+            BooleanSetter.Bind(BjtpCheckBox, True, BooleanSetter.Checked)
             ' Written only on the OK path, from BjtpTextBox, so a cancelled browse keeps the
             ' previous folder.
             WriteSetting(WrapIndex(17186), SharedHolder14.GetMessageText(SharedHolder13.Invoke(BjtpTextBox, SharedHolder13.Instance05), SharedHolder14.Instance06))
@@ -169,7 +169,7 @@ Partial Class PageSetupForm
     ''' </summary>
     Private Sub EnableIfAllowed(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(GetBlankSheetCheck(Me), True, StaticHolder672.Instance17)
+            BooleanSetter.Bind(GetBlankSheetCheck(Me), True, BooleanSetter.Checked)
         End If
     End Sub
 
@@ -178,37 +178,37 @@ Partial Class PageSetupForm
 
     Private Sub EnableOnLoad(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(GetZoomLabelZ(Me), True, StaticHolder672.Instance17)
+            BooleanSetter.Bind(GetZoomLabelZ(Me), True, BooleanSetter.Checked)
         End If
     End Sub
 
     Private Sub EnableSecondaryControl(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(PrintArea, True, StaticHolder672.Instance17)
+            BooleanSetter.Bind(PrintArea, True, BooleanSetter.Checked)
         End If
     End Sub
 
     Private Sub EnableMainControl(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(GetClearHeaderRight(Me), True, StaticHolder672.Instance17)
+            BooleanSetter.Bind(GetClearHeaderRight(Me), True, BooleanSetter.Checked)
         End If
     End Sub
 
     Private Sub EnableClearCheck(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(AutoScaleCheckBox, True, StaticHolder672.Instance17)
+            BooleanSetter.Bind(AutoScaleCheckBox, True, BooleanSetter.Checked)
         End If
     End Sub
 
     Private Sub EnableImageScaleCheck(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(ImageScaleCheckBox, True, StaticHolder672.Instance17)
+            BooleanSetter.Bind(ImageScaleCheckBox, True, BooleanSetter.Checked)
         End If
     End Sub
 
     Private Sub EnableReplaceCheck(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            StaticHolder672.Bind(YMYJreplaceCheck, True, StaticHolder672.Instance17)
+            BooleanSetter.Bind(YMYJreplaceCheck, True, BooleanSetter.Checked)
         End If
     End Sub
 

@@ -14,8 +14,8 @@ Partial Public Class PageSetupForm
 
         ' Only enables; unchecking Option3 leaves both boxes unchanged.
         If CheckedStateHelper.IsChecked(Option3, CheckedStateHelper.VideoGlyph) Then
-            ControlEnabler.Bind(Text2, True, ControlEnabler.Instance20)
-            ControlEnabler.Bind(GetHeaderBox(Me), True, ControlEnabler.Instance20)
+            BooleanSetter.Bind(Text2, True, BooleanSetter.Visible)
+            BooleanSetter.Bind(GetHeaderBox(Me), True, BooleanSetter.Visible)
         End If
     End Sub
 End Class

@@ -23,7 +23,7 @@ Partial Public Class PairValuesForm
             If SharedHolder067.ShowDialog(GetColorDialog1(), SharedHolder067.Instance02) = DialogResult.OK Then
                 ' The colour is read from the dialog twice: once for the label and once for the
                 ' saved setting.
-                ResourceTextSetter.Invoke(ResultLabel, ColorFactory2.Invoke(GetColorDialog1(), ColorFactory2.BarIndicator), ResourceTextSetter.Instance04)
+                ColourSetter.Invoke(ResultLabel, ColorFactory2.Invoke(GetColorDialog1(), ColorFactory2.BarIndicator), ColourSetter.BackColor)
                 AppContext.ErrorReporter.SaveSetting(StringResources.StringResources.GetString(529664), ReferenceHelper.Invoke(SharedHolder082.Invoke(ColorFactory2.Invoke(GetColorDialog1(), ColorFactory2.BarIndicator), SharedHolder082.Instance01), ReferenceHelper.WorkerPool))
             End If
         Catch ex As Exception
@@ -75,8 +75,8 @@ Partial Public Class PairValuesForm
                     Return
                 End If
             End If
-            ItemsAdder.Bind(Label1, _selectedRange2.Address(False, False, Excel.XlReferenceStyle.xlA1), ItemsAdder.CopyButton)
-            ItemsAdder.Bind(Label2, StringResources.StringResources.GetString(672590), ItemsAdder.CopyButton)
+            NameTextSetter.Bind(Label1, _selectedRange2.Address(False, False, Excel.XlReferenceStyle.xlA1), NameTextSetter.Text)
+            NameTextSetter.Bind(Label2, StringResources.StringResources.GetString(672590), NameTextSetter.Text)
             ComponentDisposer.Bind(GetListItems(GetSourceList(Me)), ComponentDisposer.BoldShortcut)
             ' The variable cell is reused as the loop variable, so its earlier value is discarded.
             For Each cell In _selectedRange2
@@ -102,7 +102,7 @@ Partial Public Class PairValuesForm
     Private Sub OnAuthorLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
             Dim compareForm As New ExcelCompareForm
-            SharedHolder94.InsertItem(compareForm, GetLocalizedText(438242), SharedHolder94.Instance03)
+            NameTextSetter.InsertItem(compareForm, GetLocalizedText(438242), NameTextSetter.Text)
             ComponentDisposer.Bind(compareForm, ComponentDisposer.RefreshShortcut)
         Catch ex As Exception
             AppContext.ErrorReporter.ReportError()
@@ -112,7 +112,7 @@ Partial Public Class PairValuesForm
     Private Sub OnToolboxLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
             Dim toolboxForm As New CompareRangesForm
-            SharedHolder94.InsertItem(toolboxForm, StringResources.StringResources.GetString(472534), SharedHolder94.Instance03)
+            NameTextSetter.InsertItem(toolboxForm, StringResources.StringResources.GetString(472534), NameTextSetter.Text)
             ComponentDisposer.Bind(toolboxForm, ComponentDisposer.RefreshShortcut)
 
         Catch ex As Exception

@@ -19,12 +19,12 @@ Partial Public Class PictureMatchForm
                 FirstRange = CallByName(selection, ResourceStrings.StringTable.GetString(50160), CallType.Get, 1)
                 ' Only the first column is kept, so a selection of B2:D10 becomes B2:B10.
                 FirstRange = FirstRange.Columns(1)
-                ItemsAdder.Bind(DT_tMB, FirstRange.Address, ItemsAdder.PasteButton)
+                NameTextSetter.Bind(DT_tMB, FirstRange.Address, NameTextSetter.Text)
                 ' The state is set to True only around the second ResetAction and cleared right
                 ' after; keep that order.
-                CheckedSetter.ApplyFormState(Me, True, CheckedSetter.StateTarget)
+                BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
                 FormHelper.ApplyAction(Me, FormHelper.ResetAction)
-                CheckedSetter.ApplyFormState(Me, False, CheckedSetter.StateTarget)
+                BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
             Else
                 FormHelper.ApplyAction(Me, FormHelper.ResetAction)
             End If
@@ -44,10 +44,10 @@ Partial Public Class PictureMatchForm
                 SecondRange = SecondRange.Columns(1)
                 ' Unlike the first range, this text puts a name read from the range's parent sheet
                 ' and a separator before the address.
-                ItemsAdder.Bind(GetDtTSJY(Me), CStr(CallByName(SecondRange.Parent, ResourceStrings.StringTable.GetString(43576), CallType.Get) & ResourceStrings.StringTable.GetString(50220) & SecondRange.Address), ItemsAdder.PasteButton)
-                CheckedSetter.ApplyFormState(Me, True, CheckedSetter.StateTarget)
+                NameTextSetter.Bind(GetDtTSJY(Me), CStr(CallByName(SecondRange.Parent, ResourceStrings.StringTable.GetString(43576), CallType.Get) & ResourceStrings.StringTable.GetString(50220) & SecondRange.Address), NameTextSetter.Text)
+                BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
                 FormHelper.ApplyAction(Me, FormHelper.ResetAction)
-                CheckedSetter.ApplyFormState(Me, False, CheckedSetter.StateTarget)
+                BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
             Else
                 FormHelper.ApplyAction(Me, FormHelper.ResetAction)
             End If

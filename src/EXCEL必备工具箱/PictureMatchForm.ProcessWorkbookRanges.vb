@@ -151,7 +151,7 @@ Namespace EXCEL必备工具箱
                     nameText = CStr(GetResourceString(50802)) & columnText & rowNum
                     refersTo = ResourceStrings.StringTable.GetString(50814) & quote & bookPrefix & secondSheetName & quote & ResourceStrings.StringTable.GetString(50220) & refColumn & ResourceStrings.StringTable.GetString(50840) & firstSheetName & ResourceStrings.StringTable.GetString(50864) & columnText & CStr(GetResourceString(50872)) & rowNum & ResourceStrings.StringTable.GetString(12048) & quote & bookPrefix & secondSheetName & quote & ResourceStrings.StringTable.GetString(50220) & SecondRange.Address(, , Excel.XlReferenceStyle.xlA1) & ResourceStrings.StringTable.GetString(50878) & startRow & CStr(GetResourceString(7412))
                     firstSheet.Names.Add(nameText, refersTo)
-                    CheckedSetter.ApplyFormState(Me, True, CheckedSetter.FormState)
+                    BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
                     StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
                     ' A failure on one row is swallowed and that row is skipped. pictureCount
                     ' counts only pictures placed, so the closing message can be lower than
@@ -176,10 +176,10 @@ Namespace EXCEL必备工具箱
                         picture = Nothing
                     Catch ex As Exception
                     End Try
-                    CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormState)
+                    BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                 Next
                 Try
-                    CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormState)
+                    BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                     ' The list formula built below has no workbook prefix, so the drop-down is
                     ' only added when both ranges are in one workbook.
                     If firstBook.Equals(secondBook) Then
@@ -208,7 +208,7 @@ Namespace EXCEL必备工具箱
                 End If
                 MsgBox(String.Format(CStr(GetResourceString(50942)), pictureCount), MsgBoxStyle.Information, "提示")
             Catch ex As Exception
-                CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormState)
+                BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                 ExcelExport.AddinGlobals.ExcelApp.CutCopyMode = False
                 SetControlsEnabled(False)
                 DT_TS.Text = ""

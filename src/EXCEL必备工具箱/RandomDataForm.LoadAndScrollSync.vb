@@ -37,7 +37,7 @@ Partial Public Class RandomDataForm
     ''' </summary>
     Private Sub SyncTextScroll(sender As Object, e As ScrollEventArgs)
         Try
-            TextSetter.Bind(GetInputTextOne(Me), NumberFormatter3.Invoke(StaticHolder1042.Invoke(GetInputScrollOne(Me), StaticHolder1042.Instance03), NumberFormatter3.Instance), TextSetter.PasteButton)
+            NameTextSetter.Bind(GetInputTextOne(Me), NumberFormatter3.Invoke(StaticHolder1042.Invoke(GetInputScrollOne(Me), StaticHolder1042.Instance03), NumberFormatter3.Instance), NameTextSetter.Text)
         Catch ex As Exception
         End Try
 
@@ -48,7 +48,7 @@ Partial Public Class RandomDataForm
     ''' </summary>
     Private Sub SyncVerticalScroll(sender As Object, e As ScrollEventArgs)
         Try
-            TextSetter.Bind(SJS_Text2, NumberFormatter3.Invoke(StaticHolder1042.Invoke(VScroll2, StaticHolder1042.Instance03), NumberFormatter3.Instance), TextSetter.PasteButton)
+            NameTextSetter.Bind(SJS_Text2, NumberFormatter3.Invoke(StaticHolder1042.Invoke(VScroll2, StaticHolder1042.Instance03), NumberFormatter3.Instance), NameTextSetter.Text)
         Catch ex As Exception
         End Try
     End Sub
@@ -58,7 +58,7 @@ Partial Public Class RandomDataForm
     ''' </summary>
     Private Sub EnableCheckedBox(sender As Object, e As EventArgs)
         If huaji Then Exit Sub
-        StaticHolder672.Bind(EnableCheckBox, True, StaticHolder672.Instance17)
+        BooleanSetter.Bind(EnableCheckBox, True, BooleanSetter.Checked)
     End Sub
 
     ''' <summary>

@@ -301,7 +301,7 @@ Partial Class RegistrationForm
         Me.TabControl1.Controls.Add(Me.与电脑绑定注册方式)
         Me.TabControl1.Controls.Add(Me.与U盘绑定注册方式)
         Me.TabControl1.Controls.Add(Me.TabPage1)
-        ItemTextSetter.Bind(Me.TabControl1, ResourceStringLookup.Lookup(ResourceStringLookup.Instance01), ItemTextSetter.Instance01)
+        CursorSetter.Bind(Me.TabControl1, ResourceStringLookup.Lookup(ResourceStringLookup.Instance01), CursorSetter.Cursor)
         Me.TabControl1.Location = New System.Drawing.Point(2, 190)
         Me.TabControl1.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TabControl1.Name = CStr(GetResourceString(11088))
@@ -920,7 +920,7 @@ Partial Class RegistrationForm
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Button2)
-        ItemTextSetter.Bind(Me, ResourceStringLookup.Lookup(ResourceStringLookup.Instance01), ItemTextSetter.Instance01)
+        CursorSetter.Bind(Me, ResourceStringLookup.Lookup(ResourceStringLookup.Instance01), CursorSetter.Cursor)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = StringResources.StringResources.GetString(510360)

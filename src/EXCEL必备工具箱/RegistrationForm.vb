@@ -54,7 +54,7 @@ Partial Class RegistrationForm
                 Case 0
                     ' The machine code is written into TextBox13 only when the first tab is
                     ' active, so switching to this tab alone does not fill it.
-                    TextSetter.Bind(TextBox13, ExcelExport.AddinGlobals.GetMachineCode(False), TextSetter.PasteButton)
+                    NameTextSetter.Bind(TextBox13, ExcelExport.AddinGlobals.GetMachineCode(False), NameTextSetter.Text)
                 Case 1
                     VerifyRegistration()
                 Case 2
@@ -70,7 +70,7 @@ Partial Class RegistrationForm
     Private Sub OnCloseClick(sender As Object, e As System.EventArgs) Handles Button5.Click
         ' This call receives Me while the form is still whole. Keep it ahead of DisposeTarget(Me),
         ' which is the last step.
-        SharedHolder94.InsertItem(Me, GetResourceString(363376), SharedHolder94.Instance01)
+        NameTextSetter.InsertItem(Me, GetResourceString(363376), NameTextSetter.Text)
         DisposeTarget(Me)
     End Sub
 

@@ -32,9 +32,9 @@ Namespace EXCEL必备工具箱
         Private Sub PrepareWorkbook(ByRef book As Workbook)
             Try
                 If book Is Nothing Then
-                    CheckedSetter.ApplyFormState(Me, True, CheckedSetter.TopMostSetter)
+                    BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
                     book = ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add
-                    CheckedSetter.ApplyFormState(Me, False, CheckedSetter.TopMostSetter)
+                    BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                     ' Calculation is switched to manual only when docked.
                     If ExcelExport.AddinGlobals.IsDocked Then
                         ExcelExport.AddinGlobals.ExcelApp.Calculation = XlCalculation.xlCalculationManual

@@ -23,9 +23,9 @@ Namespace EXCEL必备工具箱
         Private Sub OnFormLoad(sender As Object, e As EventArgs)
             If CBool(CallByName(sender, ResourceStrings.StringTable.GetString(10196), CallType.Get)) Then
                 If CheckedStateHelper.Evaluate(GetModeOption(Me), CheckedStateHelper.VideoGlyph) Then
-                    ControlEnabler.Bind(GetDefaultControl(Me), True, ControlEnabler.Instance16)
+                    BooleanSetter.Bind(GetDefaultControl(Me), True, BooleanSetter.Enabled)
                 Else
-                    ControlEnabler.Bind(Text1, False, ControlEnabler.Instance16)
+                    BooleanSetter.Bind(Text1, False, BooleanSetter.Enabled)
                 End If
             End If
         End Sub
@@ -38,7 +38,7 @@ Namespace EXCEL必备工具箱
             Dim sheetName As String
 
             Try
-                CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormState)
+                BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
 
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
 
@@ -87,11 +87,11 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnOption1Check(sender As Object, e As EventArgs)
-            ControlEnabler.Bind(Option1, True, ControlEnabler.Instance14)
+            BooleanSetter.Bind(Option1, True, BooleanSetter.Checked)
         End Sub
 
         Private Sub OnOption4Check(sender As Object, e As EventArgs)
-            ControlEnabler.Bind(option4, True, ControlEnabler.Instance14)
+            BooleanSetter.Bind(option4, True, BooleanSetter.Checked)
         End Sub
 
         Private Sub OnAboutClick(sender As Object, e As EventArgs)
@@ -99,7 +99,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnRefreshNavigationClick(sender As Object, e As EventArgs)
-            SharedHolder94.InsertItem(Me, GetResourceString(472786), SharedHolder94.Instance01)
+            NameTextSetter.InsertItem(Me, GetResourceString(472786), NameTextSetter.Text)
             ExcelExport.AddinGlobals.ApplyFormSettings(Me)
         End Sub
 
@@ -111,7 +111,7 @@ Namespace EXCEL必备工具箱
             Dim selectedName As String
 
             Try
-                CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormState)
+                BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
 
                 If GetWorkbookCount(ExcelExport.AddinGlobals.ExcelApp.Workbooks) = 0 Then Exit Sub
 

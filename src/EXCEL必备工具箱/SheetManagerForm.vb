@@ -80,7 +80,7 @@ Partial Public Class SheetManagerForm
     End Function
 
     Private Sub LoadSheetsIntoList()
-        CheckedSetter.ApplyFormState(Me, False)
+        BooleanSetter.ApplyFormState(Me, False)
         Try
             ' Cleared first so a reload does not add the names twice.
             List1.Items.Clear()

@@ -196,7 +196,7 @@ Namespace EXCEL必备工具箱
                     If Strings.Right(folder, 1) <> CStr(GetLocalizedText(400)) Then
                         folder = folder & CStr(GetLocalizedText(400))
                     End If
-                    SharedHolder087.ShowMessage(SharedHolder39.GetResource(Defaults.MyContainer.Computer, SharedHolder39.Instance01), folder, SharedHolder087.Instance04)
+                    DialogRequestSetter.ShowMessage(SharedHolder39.GetResource(Defaults.MyContainer.Computer, SharedHolder39.Instance01), folder, DialogRequestSetter.CreateDirectory)
                     Me.Show()
                 End If
                 ' With a single column, a one-row range would be a single cell, whose Value is a

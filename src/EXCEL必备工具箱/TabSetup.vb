@@ -117,7 +117,7 @@ Partial Class TabSetup
     End Sub
 
     Private Sub OpenLinkFromLabel(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        SharedHolder21.Invoke(GetTabBackColor(Me), SharedHolder91.Invoke(SharedHolder91.Instance08), SharedHolder21.Instance04)
+        ColourSetter.Invoke(GetTabBackColor(Me), SharedHolder91.Invoke(SharedHolder91.Instance08), ColourSetter.BackColor)
     End Sub
 
     Private Sub ToggleFirstOption(sender As Object, e As EventArgs)

@@ -11,18 +11,18 @@ Partial Public Class TableMergeForm
     Private Sub ApplyOptionStates(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
             If ObjectComparer.IsChecked(Option3, ObjectComparer.VideoGlyph) Then
-                TextSetter.Bind(GetCaptionLabel(Me), CStr(LoadText(243970)), TextSetter.CopyButton)
-                TextSetter.Bind(Label5, CStr(LoadText(17328)), TextSetter.CopyButton)
-                StaticHolder672.Bind(Check4, True, StaticHolder672.Instance20)
-                TextSetter.Bind(GetHintLabel(Me), ResourceStrings.StringTable.GetString(244122), TextSetter.RedoButton)
+                NameTextSetter.Bind(GetCaptionLabel(Me), CStr(LoadText(243970)), NameTextSetter.Text)
+                NameTextSetter.Bind(Label5, CStr(LoadText(17328)), NameTextSetter.Text)
+                BooleanSetter.Bind(Check4, True, BooleanSetter.Visible)
+                NameTextSetter.Bind(GetHintLabel(Me), ResourceStrings.StringTable.GetString(244122), NameTextSetter.Text)
             End If
             ' This test is independent of the Option3 test above, so both groups of updates can
             ' run in the same call.
             If ObjectComparer.IsChecked(GetModeOption(Me), ObjectComparer.VideoGlyph) Then
-                TextSetter.Bind(Label10, ResourceStrings.StringTable.GetString(246874), TextSetter.CopyButton)
-                TextSetter.Bind(GetNoteLabel(Me), ResourceStrings.StringTable.GetString(10820), TextSetter.CopyButton)
-                StaticHolder672.Bind(GetResetCheck(Me), False, StaticHolder672.Instance20)
-                TextSetter.Bind(Check5, ResourceStrings.StringTable.GetString(246888), TextSetter.RedoButton)
+                NameTextSetter.Bind(Label10, ResourceStrings.StringTable.GetString(246874), NameTextSetter.Text)
+                NameTextSetter.Bind(GetNoteLabel(Me), ResourceStrings.StringTable.GetString(10820), NameTextSetter.Text)
+                BooleanSetter.Bind(GetResetCheck(Me), False, BooleanSetter.Visible)
+                NameTextSetter.Bind(Check5, ResourceStrings.StringTable.GetString(246888), NameTextSetter.Text)
             End If
         End If
     End Sub
@@ -42,11 +42,11 @@ Partial Public Class TableMergeForm
     Private Sub UpdateGroupStates(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
             If ObjectComparer.IsChecked(GetGroupSourceCheck(Me), ObjectComparer.VideoGlyph) Then
-                StaticHolder672.Bind(GetSecondGroupOption(Me), False, StaticHolder672.Instance16)
-                StaticHolder672.Bind(GetFirstGroupOption(Me), False, StaticHolder672.Instance16)
+                BooleanSetter.Bind(GetSecondGroupOption(Me), False, BooleanSetter.Enabled)
+                BooleanSetter.Bind(GetFirstGroupOption(Me), False, BooleanSetter.Enabled)
             Else
-                StaticHolder672.Bind(GroupBox6, True, StaticHolder672.Instance16)
-                StaticHolder672.Bind(CgWjjsmLink, True, StaticHolder672.Instance16)
+                BooleanSetter.Bind(GroupBox6, True, BooleanSetter.Enabled)
+                BooleanSetter.Bind(CgWjjsmLink, True, BooleanSetter.Enabled)
             End If
         End If
     End Sub
@@ -54,9 +54,9 @@ Partial Public Class TableMergeForm
     Private Sub RefreshCheckStates(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
             If ObjectComparer.IsChecked(GetRefreshSourceCheck(Me), ObjectComparer.DocumentGlyph) Then
-                StaticHolder672.Bind(GetRefreshTargetCheck(Me), True, StaticHolder672.Instance16)
+                BooleanSetter.Bind(GetRefreshTargetCheck(Me), True, BooleanSetter.Enabled)
             Else
-                StaticHolder672.Bind(CgCzmlCheck, False, StaticHolder672.Instance16)
+                BooleanSetter.Bind(CgCzmlCheck, False, BooleanSetter.Enabled)
             End If
         End If
     End Sub
@@ -66,11 +66,11 @@ Partial Public Class TableMergeForm
     End Sub
 
     Private Sub ClearExtraOptions(ByVal sender As Object, ByVal e As System.EventArgs)
-        StaticHolder672.Bind(ExtraOptionsCheck, False, StaticHolder672.Instance17)
+        BooleanSetter.Bind(ExtraOptionsCheck, False, BooleanSetter.Checked)
     End Sub
 
     Private Sub ResetSkipEmptyCheck(ByVal sender As Object, ByVal e As System.EventArgs)
-        StaticHolder672.Bind(Check3, False, StaticHolder672.Instance17)
+        BooleanSetter.Bind(Check3, False, BooleanSetter.Checked)
     End Sub
 
 #Region " 自定列 "
@@ -101,10 +101,10 @@ Partial Public Class TableMergeForm
     Private Sub ApplyRangeOptions(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
             If ObjectComparer.IsChecked(GetRangeSourceCheck(Me), ObjectComparer.DocumentGlyph) Then
-                StaticHolder672.Bind(KZ_Option2, True, StaticHolder672.EnabledFlag)
-                StaticHolder672.Bind(KzCzmlCheck, True, StaticHolder672.Instance16)
+                BooleanSetter.Bind(KZ_Option2, True, BooleanSetter.Enabled)
+                BooleanSetter.Bind(KzCzmlCheck, True, BooleanSetter.Enabled)
             Else
-                StaticHolder672.Bind(KzCzmlCheck, False, StaticHolder672.Instance16)
+                BooleanSetter.Bind(KzCzmlCheck, False, BooleanSetter.Enabled)
             End If
         End If
     End Sub

@@ -8,8 +8,8 @@ Namespace EXCEL必备工具箱
         ''' </summary>
         Private Sub RefreshOptionStates(sender As Object, e As EventArgs)
             If Not _isInitialized Then
-                Call StaticHolder672.Bind(GetCgChkFgf(Me), Not ObjectComparer.Invoke(Jg3Radio, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
-                Call StaticHolder672.Bind(FgfCombo, Not ObjectComparer.Invoke(GetCgJg3(Me), ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+                Call BooleanSetter.Bind(GetCgChkFgf(Me), Not ObjectComparer.Invoke(Jg3Radio, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(FgfCombo, Not ObjectComparer.Invoke(GetCgJg3(Me), ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
             End If
         End Sub
 
@@ -19,9 +19,9 @@ Namespace EXCEL必备工具箱
         ''' </summary>
         Private Sub UpdateSheetLabels(sender As Object, e As EventArgs)
             If Not _isInitialized Then
-                Call StaticHolder672.Bind(GetCgSzChkst(Me), ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
-                Call StaticHolder672.Bind(CG_SZ_text, ObjectComparer.Invoke(GetCgDx7(Me), ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
-                Call StaticHolder672.Bind(WbgsCheck, ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), StaticHolder672.Instance16)
+                Call BooleanSetter.Bind(GetCgSzChkst(Me), ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(CG_SZ_text, ObjectComparer.Invoke(GetCgDx7(Me), ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(WbgsCheck, ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
             End If
         End Sub
 
@@ -42,27 +42,27 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub EnableRadio2(sender As Object, e As EventArgs)
-            Call StaticHolder672.Bind(Rule2Option, True, StaticHolder672.Instance14)
+            Call BooleanSetter.Bind(Rule2Option, True, BooleanSetter.Checked)
         End Sub
 
         Private Sub EnableRadio4(sender As Object, e As EventArgs)
-            Call StaticHolder672.Bind(ModeRadio, True, StaticHolder672.Instance14)
+            Call BooleanSetter.Bind(ModeRadio, True, BooleanSetter.Checked)
         End Sub
 
         Private Sub EnableGroupPanel(sender As Object, e As EventArgs)
-            Call StaticHolder672.Bind(GetRadioOption5(Me), True, StaticHolder672.Instance14)
+            Call BooleanSetter.Bind(GetRadioOption5(Me), True, BooleanSetter.Checked)
         End Sub
 
         Private Sub EnableFooterButton(sender As Object, e As EventArgs)
-            Call StaticHolder672.Bind(GetR6(Me), True, StaticHolder672.Instance14)
+            Call BooleanSetter.Bind(GetR6(Me), True, BooleanSetter.Checked)
         End Sub
 
         Private Sub EnableTargetBox(sender As Object, e As EventArgs)
-            Call StaticHolder672.Bind(GetR7(Me), True, StaticHolder672.Instance14)
+            Call BooleanSetter.Bind(GetR7(Me), True, BooleanSetter.Checked)
         End Sub
 
         Private Sub EnableRadio8(sender As Object, e As EventArgs)
-            Call StaticHolder672.Bind(Option8RadioButton, True, StaticHolder672.Instance14)
+            Call BooleanSetter.Bind(Option8RadioButton, True, BooleanSetter.Checked)
         End Sub
 
         Private Sub OnPlaceholderClick(sender As Object, e As EventArgs)
@@ -86,7 +86,7 @@ Namespace EXCEL必备工具箱
             ' copy fills the bitmap with no offset.
             Call StaticHolder912.Invoke(g, New Point(0, 0), New Point(0, 0), New Size(RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.Slot8), RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.UtcZone)), StaticHolder912.Instance01)
             Dim jt As New 截图窗体() '定义一个截图窗体
-            Call SharedHolder077.Invoke(jt, bitmap, SharedHolder077.Instance04)
+            Call BackgroundImageSetter.Invoke(jt, bitmap, BackgroundImageSetter.BackgroundImage)
             Call GetScreenshotForm(jt, Me)
             Call FormHelper.Bind(jt, FormHelper.RefreshShortcut)
             ' This comes only after jt has been given the bitmap and shown; g is not used after
@@ -105,21 +105,21 @@ Namespace EXCEL必备工具箱
                 ' The option is set before RunFormatting so the run sees the new selection.
                 ' Swapping the two lines would format with the previous one. The next two handlers
                 ' follow the same order.
-                Call StaticHolder672.Bind(DC_R1, True, StaticHolder672.Instance14)
+                Call BooleanSetter.Bind(DC_R1, True, BooleanSetter.Checked)
                 Call RunFormatting()
             End If
         End Sub
 
         Private Sub ProcessSelectedRanges(sender As Object, e As EventArgs)
             If Not _isInitialized Then
-                Call StaticHolder672.Bind(DC_R2, True, StaticHolder672.Instance14)
+                Call BooleanSetter.Bind(DC_R2, True, BooleanSetter.Checked)
                 Call RunFormatting()
             End If
         End Sub
 
         Private Sub RunFinalAction(sender As Object, e As EventArgs)
             If Not _isInitialized Then
-                Call StaticHolder672.Bind(GetDcR3(Me), True, StaticHolder672.Instance14)
+                Call BooleanSetter.Bind(GetDcR3(Me), True, BooleanSetter.Checked)
                 Call RunFormatting()
             End If
         End Sub

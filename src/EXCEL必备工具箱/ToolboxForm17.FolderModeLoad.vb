@@ -9,15 +9,15 @@ Partial Public Class ToolboxForm17
             ' Czml is enabled only while RadioFold is checked, so it follows the folder mode
             ' choice.
             If CheckedStateHelper.Bind(RadioFold, CheckedStateHelper.VideoGlyph) Then
-                ControlEnabler.Bind(Czml, True, ControlEnabler.Instance16)
+                BooleanSetter.Bind(Czml, True, BooleanSetter.Enabled)
             Else
-                ControlEnabler.Bind(Czml, False, ControlEnabler.Instance16)
+                BooleanSetter.Bind(Czml, False, BooleanSetter.Enabled)
             End If
             ' RadioThis picks which of the two stored caption texts is shown.
             If CheckedStateHelper.Bind(RadioThis, CheckedStateHelper.VideoGlyph) Then
-                ItemsAdder.Bind(GetOption2(Me), CStr(GetFromIndex(601420)), ItemsAdder.RedoButton)
+                NameTextSetter.Bind(GetOption2(Me), CStr(GetFromIndex(601420)), NameTextSetter.Text)
             Else
-                ItemsAdder.Bind(GetOption2(Me), CStr(GetFromIndex(602030)), ItemsAdder.RedoButton)
+                NameTextSetter.Bind(GetOption2(Me), CStr(GetFromIndex(602030)), NameTextSetter.Text)
             End If
         End If
     End Sub

@@ -16,11 +16,11 @@ Partial Public Class TranslateForm
 
             request = WebRequest.Create(ResourceStrings.StringTable.GetString(75460) & SrcLang & DirectCast(GetResourceString(75538), String) & DstLang & ResourceStrings.StringTable.GetString(75564) & text)
 
-            SharedHolder087.ShowMessage(request, ResourceStrings.StringTable.GetString(75608), SharedHolder087.Instance12)
-            SharedHolder087.ShowMessage(request, ResourceStrings.StringTable.GetString(73606), SharedHolder087.Instance09)
-            SharedHolder087.ShowMessage(request, DirectCast(GetResourceString(75674), String), SharedHolder087.Instance13)
-            SharedHolder087.ShowMessage(request, ResourceStrings.StringTable.GetString(75726), SharedHolder087.Instance10)
-            SharedHolder087.ShowMessage(request, ResourceStrings.StringTable.GetString(73596), SharedHolder087.Instance11)
+            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(75608), DialogRequestSetter.Method)
+            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(73606), DialogRequestSetter.ContentType)
+            DialogRequestSetter.ShowMessage(request, DirectCast(GetResourceString(75674), String), DialogRequestSetter.UserAgent)
+            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(75726), DialogRequestSetter.Accept)
+            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(73596), DialogRequestSetter.Referer)
 
             Try
                 Using response As HttpWebResponse = request.GetResponse()

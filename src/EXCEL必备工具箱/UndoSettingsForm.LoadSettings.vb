@@ -23,7 +23,7 @@ Partial Public Class UndoSettingsForm
 	'加载
 	Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
 		Try
-			EventBinder2.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), EventBinder2.Slot)
+			FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), FormPropertySetter.Icon)
 			' Protected-view documents are not in the Workbooks collection, so the active one is
 			' switched to editing before the workbook count is checked.
 			If GetProtectedViewCount(ExcelExport.AddinGlobals.ExcelApp.ProtectedViewWindows) > 0 Then '如果有文档处于保护视图，就点击启用编辑按钮
@@ -38,11 +38,11 @@ Partial Public Class UndoSettingsForm
 			End If
 
 			Dim letters As String() = Validation.ExcelHelper.GetLastColumnLetter(True).Split(New Char() {","c})
-			SharedHolder68.Bind(GetComboItems(GetStatusCombo(Me)), letters, SharedHolder68.Instance02)
-			StaticHolder992.Bind(cCOL, 0, StaticHolder992.Instance10)
-			CheckedSetter.ApplyFormState(cCOL, False, CheckedSetter.Instance03)
-			StaticHolder992.Bind(cCOL, 12, StaticHolder992.Instance12)
-			StaticHolder672.Bind(GetFrame1(Me), False, StaticHolder672.Instance20)
+			ItemRangeAdder.Bind(GetComboItems(GetStatusCombo(Me)), letters, ItemRangeAdder.AddRange)
+			NumberSetter.Bind(cCOL, 0, NumberSetter.Value)
+			BooleanSetter.ApplyFormState(cCOL, False, BooleanSetter.Enabled)
+			NumberSetter.Bind(cCOL, 12, NumberSetter.MaxDropDownItems)
+			BooleanSetter.Bind(GetFrame1(Me), False, BooleanSetter.Visible)
 
 			Dim x As Microsoft.Office.Interop.Excel.Application = ExcelExport.AddinGlobals.ExcelApp
 			' A custom property is listed only when the first three characters of the value read
@@ -55,10 +55,10 @@ Partial Public Class UndoSettingsForm
 			' When the check on the list is positive, Option1 is selected; otherwise Option1 is
 			' cleared and Option2 is selected.
 			If ControlPropertyHelper.Bind(GetListItems(List1), ControlPropertyHelper.Slot) > 0 Then
-				StaticHolder672.Bind(GetOption1(Me), True, StaticHolder672.Instance14)
+				BooleanSetter.Bind(GetOption1(Me), True, BooleanSetter.Checked)
 			Else
-				StaticHolder672.Bind(GetOption1(Me), False, StaticHolder672.Instance16)
-				StaticHolder672.Bind(Option2, True, StaticHolder672.Instance14)
+				BooleanSetter.Bind(GetOption1(Me), False, BooleanSetter.Enabled)
+				BooleanSetter.Bind(Option2, True, BooleanSetter.Checked)
 			End If
 			' The local reference to the Excel application is released once the property scan is
 			' done.
@@ -66,44 +66,44 @@ Partial Public Class UndoSettingsForm
 
 			' An empty saved value selects Option5, and any other value selects Option6.
 			If CStr(GetSetting(ResourceStrings.StringTable.GetString(628514))) = "" Then
-				StaticHolder672.Bind(GetOption5(Me), True, StaticHolder672.Instance14)
+				BooleanSetter.Bind(GetOption5(Me), True, BooleanSetter.Checked)
 			Else
-				StaticHolder672.Bind(GetOption6(Me), True, StaticHolder672.Instance14)
+				BooleanSetter.Bind(GetOption6(Me), True, BooleanSetter.Checked)
 			End If
 			If CStr(GetSetting(GetResourceString(628832))) = "" Then
-				StaticHolder672.Bind(Check1, True, StaticHolder672.Instance17)
+				BooleanSetter.Bind(Check1, True, BooleanSetter.Checked)
 			Else
-				StaticHolder672.Bind(GetCheck1(Me), False, StaticHolder672.Instance17)
+				BooleanSetter.Bind(GetCheck1(Me), False, BooleanSetter.Checked)
 			End If
 			If ObjectComparer.Bind(GetOption5(Me), ObjectComparer.VideoGlyph) Then
-				StaticHolder672.Bind(GetCheck1(Me), False, StaticHolder672.Instance20)
-				StaticHolder672.Bind(GetPanel1(Me), False, StaticHolder672.Instance20)
+				BooleanSetter.Bind(GetCheck1(Me), False, BooleanSetter.Visible)
+				BooleanSetter.Bind(GetPanel1(Me), False, BooleanSetter.Visible)
 			Else
-				StaticHolder672.Bind(GetCheck1(Me), True, StaticHolder672.Instance20)
-				StaticHolder672.Bind(GetPanel1(Me), True, StaticHolder672.Instance20)
+				BooleanSetter.Bind(GetCheck1(Me), True, BooleanSetter.Visible)
+				BooleanSetter.Bind(GetPanel1(Me), True, BooleanSetter.Visible)
 			End If
 			If CStr(GetSetting(ResourceStrings.StringTable.GetString(628856))) = ResourceStrings.StringTable.GetString(10170) Then
-				StaticHolder672.Bind(GetHeaderLabel(Me), True, StaticHolder672.Instance17)
+				BooleanSetter.Bind(GetHeaderLabel(Me), True, BooleanSetter.Checked)
 			Else
-				StaticHolder672.Bind(GetHeaderLabel(Me), False, StaticHolder672.Instance17)
+				BooleanSetter.Bind(GetHeaderLabel(Me), False, BooleanSetter.Checked)
 			End If
 			If CStr(GetSetting(GetResourceString(628878))) = CStr(GetResourceString(10170)) Then
-				StaticHolder672.Bind(cLBT, True, StaticHolder672.Instance17)
+				BooleanSetter.Bind(cLBT, True, BooleanSetter.Checked)
 			Else
-				StaticHolder672.Bind(cLBT, False, StaticHolder672.Instance17)
+				BooleanSetter.Bind(cLBT, False, BooleanSetter.Checked)
 			End If
 			If ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628900)) = CStr(GetResourceString(10170)) Then
-				StaticHolder672.Bind(GetCheckZX(Me), True, StaticHolder672.Instance17)
+				BooleanSetter.Bind(GetCheckZX(Me), True, BooleanSetter.Checked)
 			Else
-				StaticHolder672.Bind(GetCheckZX(Me), False, StaticHolder672.Instance17)
+				BooleanSetter.Bind(GetCheckZX(Me), False, BooleanSetter.Checked)
 			End If
 			' Saved text and numbers are applied only when the setting is non-empty, so blank
 			' settings leave the control defaults.
 			If ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628920)) <> "" Then
-				TextSetter.Bind(GetStatusCombo(Me), CStr(GetSetting(ResourceStrings.StringTable.GetString(628920))), TextSetter.Slot)
+				NameTextSetter.Bind(GetStatusCombo(Me), CStr(GetSetting(ResourceStrings.StringTable.GetString(628920))), NameTextSetter.Text)
 			End If
 			If ExcelExport.AddinGlobals.ReadSetting(CStr(GetResourceString(628938))) <> "" Then
-				StaticHolder113.Bind(GetRowValue(Me), New Decimal(StaticHolder722.Bind(ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628938)), StaticHolder722.Instance01)), StaticHolder113.Slot3)
+				NumberSetter.Bind(GetRowValue(Me), New Decimal(StaticHolder722.Bind(ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628938)), StaticHolder722.Instance01)), NumberSetter.Value)
 			End If
 
 			ExcelExport.AddinGlobals.LayoutFormControls(Me)

@@ -56,9 +56,9 @@ Partial Public Class ZhwyDialog
             Else
                 ExcelExport.AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
             End If
-            CheckedSetter.ApplyFormState(Me, True, CheckedSetter.FormState)
+            BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
             FormHelper.ApplyAction(Me, FormHelper.Slot2)
-            CheckedSetter.ApplyFormState(Me, False, CheckedSetter.FormState)
+            BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
             ' Compact mode hides both group boxes and keeps this form on top while Excel is
             ' minimised.
             GroupBox1.Visible = Not CheckBox1.Checked

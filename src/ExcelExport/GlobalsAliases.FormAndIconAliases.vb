@@ -2,7 +2,7 @@
 ' add-in globals' member it stands for.
 Namespace ExcelExport
     Partial Public NotInheritable Class ErrorReporter
-        ' The form's font (ControlBinder.FormSetter sets Font): ExcelToolboxForm16's Load.
+        ' The form's font (FormPropertySetter.Font sets Font): ExcelToolboxForm16's Load.
         Public Shared Function ResolveFormValue(ByVal F As Form) As Font
             Return AddinGlobals.GetFormFont(F)
         End Function

@@ -3,7 +3,7 @@
 Namespace ExcelExport
 Partial Module AddinGlobals
     ''' <summary>
-    ''' About's Load sets the form's font from this (ControlBinder.FormSetter).
+    ''' About's Load sets the form's font from this (FormPropertySetter.Font).
     ''' </summary>
     Public Function GetFormStyle(ByVal F As Form) As Font
         Return GetFormFont(F)
