@@ -56,7 +56,7 @@ Partial Public Class BatchCellToolsForm
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
             Dim frm As New HelpForm
             NameTextSetter.InsertItem(frm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
-            Global.FormHelper.Bind(frm, Global.FormHelper.RefreshShortcut)
+            Global.MethodCaller.Bind(frm, Global.MethodCaller.Show)
             Exit Sub
         End If
         Try
@@ -116,9 +116,9 @@ Partial Public Class BatchCellToolsForm
             LogMessage(ResourceStrings.StringTable.GetString(671652))
             MsgBox(String.Format(CStr(GetResourceString(671672)), total), MsgBoxStyle.Information, GetResourceString(380))
             If chk_PLnotClosing.Checked Then
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
             Else
-                Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.错误处理方法()

@@ -13,7 +13,7 @@ Partial Public Class BatchCellToolsForm
         If AddinGlobals.GetKeyState(17) < 0 Then
             Dim helpForm As New HelpForm()
             NameTextSetter.InsertItem(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
-            Global.FormHelper.Bind(helpForm, Global.FormHelper.RefreshShortcut)
+            Global.MethodCaller.Bind(helpForm, Global.MethodCaller.Show)
             Exit Sub
         End If
 
@@ -99,9 +99,9 @@ Partial Public Class BatchCellToolsForm
             MsgBox(String.Format(ResourceStrings.StringTable.GetString(671870), CC), MsgBoxStyle.Information, GetResourceString(380))
 
             If GetNotClosingCheckBox(Me).Checked Then
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
             Else
-                Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
             End If
         Catch ex As Exception
             AddinGlobals.HandleError()
@@ -113,7 +113,7 @@ Partial Public Class BatchCellToolsForm
         If AddinGlobals.GetKeyState(17) < 0 Then
             Dim helpForm As New HelpForm()
             NameTextSetter.InsertItem(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
-            Global.FormHelper.Bind(helpForm, Global.FormHelper.RefreshShortcut)
+            Global.MethodCaller.Bind(helpForm, Global.MethodCaller.Show)
             Exit Sub
         End If
 
@@ -125,7 +125,7 @@ Partial Public Class BatchCellToolsForm
             ss.Format2Radio.Checked = SheetScopeOption.Checked
             ss.Format3Radio.Checked = WorkbookScopeOption.Checked
             ss.chk_PLnotClosing.Checked = GetNotClosingCheckBox(Me).Checked
-            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot1)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             ss.Instance(Me)
             ' RestoreFormState takes a Form, so the options form is passed through a Form variable
             ' and assigned back.

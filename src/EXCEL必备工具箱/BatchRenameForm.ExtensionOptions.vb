@@ -209,7 +209,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormShownCenter(sender As Object, e As EventArgs)
-            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub OnFormLoadedInit(sender As Object, e As EventArgs)

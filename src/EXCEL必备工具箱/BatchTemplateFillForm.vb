@@ -20,12 +20,12 @@ Namespace EXCEL必备工具箱
                 Dim lastColumn As Integer
                 Dim column As Integer
 
-                FormHelper.ApplyAction(Me, FormHelper.Slot1)
+                MethodCaller.ApplyAction(Me, MethodCaller.Hide)
                 inputValue = AppContext.ErrorReporter.ExcelApp.InputBox("请选择要引用的单元格，如果是其他表格，请在设置好单元格后再点击其它表，然后再次调用我", "提示", address, Type:=8)
                 ' Anything other than the expected range result, such as a cancelled box, restores
                 ' the form and leaves.
-                If FormulaWriter.ToText(inputValue, FormulaWriter.MouseBinding) <> StringResources.StringResources.GetString(8906) Then
-                    FormHelper.ApplyAction(Me, FormHelper.Slot2)
+                If ValueConverter.ToText(inputValue, ValueConverter.TypeNameOp) <> StringResources.StringResources.GetString(8906) Then
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     Exit Sub
                 End If
 
@@ -41,7 +41,7 @@ Namespace EXCEL必备工具箱
                 ' A duplicate address is not added again, but its format is still copied and the
                 ' list refreshed.
                 If Not ListBox1.Items.Contains(address) Then
-                    ListItemAdder.AddItem(GetListBoxItems(ListBox1), address, ListItemAdder.AddItemMode)
+                    ListItemAdder.AddItem(GetListBoxItems(ListBox1), address, ListItemAdder.Add)
                 End If
 
                 ' Errors while copying the format are swallowed so the list still updates.
@@ -64,12 +64,12 @@ Namespace EXCEL必备工具箱
                 End Try
 
                 UpdateList()
-                FormHelper.ApplyAction(Me, FormHelper.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
 
             Catch ex As Exception
                 ' Error 424 (Object required) restores the form but is not reported.
                 If Err.Number <> 0 Then
-                    FormHelper.ApplyAction(Me, FormHelper.Slot2)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     If Err.Number <> 424 Then
                         AppContext.ErrorReporter.ReportError()
                     End If

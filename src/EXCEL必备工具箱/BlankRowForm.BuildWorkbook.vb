@@ -56,7 +56,7 @@ Partial Public Class BlankRowForm
     End Sub
 
     Private Sub ApplyLayout(ByVal a As Object, ByVal b As EventArgs)
-        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub ToggleEnabled(ByVal a As Object, ByVal b As EventArgs)
@@ -85,7 +85,7 @@ Partial Public Class BlankRowForm
     End Sub
 
     Private Sub ResetLayout(ByVal a As Object, ByVal b As EventArgs)
-        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 End Class
 End Namespace

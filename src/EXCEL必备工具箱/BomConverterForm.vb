@@ -19,7 +19,7 @@ Partial Public Class BomConverterForm
     End Sub
 
     Private Sub HandleButtonFiveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub HandleButtonFourClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click

@@ -75,7 +75,7 @@ Partial Public Class CellLocatorForm
         '
         'Button2
         '
-        Me.Button2.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.Button2.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.Button2.Location = New System.Drawing.Point(668, 24)
         Me.Button2.Margin = New System.Windows.Forms.Padding(4)
         Me.Button2.Name = "Button2"
@@ -87,10 +87,10 @@ Partial Public Class CellLocatorForm
         '
         'Button3
         '
-        Me.Button3.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Button3.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.Button3.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Button3.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.Button3.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Button3.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Button3.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Button3.Location = New System.Drawing.Point(440, 408)
         Me.Button3.Margin = New System.Windows.Forms.Padding(4)
         Me.Button3.Name = "Button3"
@@ -103,10 +103,10 @@ Partial Public Class CellLocatorForm
         '
         'Command3
         '
-        Me.Command3.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Command3.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.Command3.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Command3.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.Command3.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Command3.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Command3.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Command3.Location = New System.Drawing.Point(668, 408)
         Me.Command3.Margin = New System.Windows.Forms.Padding(4)
         Me.Command3.Name = "Command3"
@@ -118,9 +118,9 @@ Partial Public Class CellLocatorForm
         '
         'Command1
         '
-        Me.Command1.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Command1.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
-        Me.Command1.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Command1.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Command1.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
+        Me.Command1.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Command1.Location = New System.Drawing.Point(242, 408)
         Me.Command1.Margin = New System.Windows.Forms.Padding(4)
         Me.Command1.Name = "Command1"
@@ -148,7 +148,7 @@ Partial Public Class CellLocatorForm
         '
         'TabPage1
         '
-        Me.TabPage1.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.TabPageColor)
+        Me.TabPage1.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
         Me.TabPage1.Controls.Add(Me.ModeCombo)
         Me.TabPage1.Controls.Add(Me.ExtendCheck)
         Me.TabPage1.Controls.Add(Me.TJ_GroupBox1)
@@ -243,10 +243,10 @@ Partial Public Class CellLocatorForm
         '
         'QY
         '
-        Me.QyCombo.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputBackColor)
-        Me.QyCombo.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.QyCombo.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
+        Me.QyCombo.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.QyCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.QyCombo.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputForeColor)
+        Me.QyCombo.ForeColor = ColourTable.InvokeSlot(ColourTable.WindowTextColor)
         Me.QyCombo.Items.AddRange(New Object() {StringResources.StringResources.GetString(16058), GetText(537202), StringResources.StringResources.GetString(537214)})
         Me.QyCombo.Location = New System.Drawing.Point(204, 94)
         Me.QyCombo.Margin = New System.Windows.Forms.Padding(4)
@@ -257,10 +257,10 @@ Partial Public Class CellLocatorForm
         '
         'TJ
         '
-        Me.StatisticsCombo.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputBackColor)
-        Me.StatisticsCombo.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.StatisticsCombo.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
+        Me.StatisticsCombo.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.StatisticsCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.StatisticsCombo.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputForeColor)
+        Me.StatisticsCombo.ForeColor = ColourTable.InvokeSlot(ColourTable.WindowTextColor)
         Me.StatisticsCombo.Items.AddRange(New Object() {StringResources.StringResources.GetString(26838), StringResources.StringResources.GetString(26832), StringResources.StringResources.GetString(43628), StringResources.StringResources.GetString(376960), GetText(376968), StringResources.StringResources.GetString(537236), StringResources.StringResources.GetString(122316)})
         Me.StatisticsCombo.Location = New System.Drawing.Point(176, 24)
         Me.StatisticsCombo.Margin = New System.Windows.Forms.Padding(4)
@@ -272,9 +272,9 @@ Partial Public Class CellLocatorForm
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Label2.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance02)
-        Me.Label2.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Label2.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Label2.Cursor = CursorLookup.InvokeSlot(CursorLookup.DefaultCursor)
+        Me.Label2.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label2.Location = New System.Drawing.Point(46, 100)
         Me.Label2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label2.Name = "Label2"
@@ -285,9 +285,9 @@ Partial Public Class CellLocatorForm
         '
         'Command2
         '
-        Me.Command2.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Command2.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
-        Me.Command2.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Command2.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Command2.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
+        Me.Command2.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Command2.Location = New System.Drawing.Point(564, 86)
         Me.Command2.Margin = New System.Windows.Forms.Padding(4)
         Me.Command2.Name = "Command2"
@@ -300,9 +300,9 @@ Partial Public Class CellLocatorForm
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Label1.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance02)
-        Me.Label1.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Label1.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Label1.Cursor = CursorLookup.InvokeSlot(CursorLookup.DefaultCursor)
+        Me.Label1.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label1.Location = New System.Drawing.Point(46, 32)
         Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label1.Name = "Label1"
@@ -314,9 +314,9 @@ Partial Public Class CellLocatorForm
         'Text1
         '
         Me.Text1.ReadOnly = True
-        Me.Text1.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputBackColor)
-        Me.Text1.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance03)
-        Me.Text1.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputForeColor)
+        Me.Text1.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
+        Me.Text1.Cursor = CursorLookup.InvokeSlot(CursorLookup.IBeamCursor)
+        Me.Text1.ForeColor = ColourTable.InvokeSlot(ColourTable.WindowTextColor)
         Me.Text1.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.Text1.Location = New System.Drawing.Point(340, 24)
         Me.Text1.Margin = New System.Windows.Forms.Padding(4)
@@ -328,7 +328,7 @@ Partial Public Class CellLocatorForm
         '
         'TabPage2
         '
-        Me.TabPage2.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.TabPageColor)
+        Me.TabPage2.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
         Me.TabPage2.Controls.Add(Me.Label9)
         Me.TabPage2.Controls.Add(Me.Label8)
         Me.TabPage2.Controls.Add(Me.ColorCheck)
@@ -350,7 +350,7 @@ Partial Public Class CellLocatorForm
         '
         Me.Label9.AutoSize = True
         Me.Label9.Font = New System.Drawing.Font("仿宋", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label9.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.LabelTextColor)
+        Me.Label9.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label9.Location = New System.Drawing.Point(22, 274)
         Me.Label9.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
         Me.Label9.Name = "Label9"
@@ -362,7 +362,7 @@ Partial Public Class CellLocatorForm
         '
         Me.Label8.AutoSize = True
         Me.Label8.Font = New System.Drawing.Font("仿宋", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label8.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.LabelTextColor)
+        Me.Label8.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label8.Location = New System.Drawing.Point(18, 218)
         Me.Label8.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
         Me.Label8.Name = "Label8"
@@ -385,7 +385,7 @@ Partial Public Class CellLocatorForm
         '
         Me.YsBjsRadio.AutoSize = True
         Me.YsBjsRadio.Checked = True
-        Me.YsBjsRadio.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.YsBjsRadio.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.YsBjsRadio.Location = New System.Drawing.Point(458, 28)
         Me.YsBjsRadio.Margin = New System.Windows.Forms.Padding(4)
         Me.YsBjsRadio.Name = "YSbjs"
@@ -398,7 +398,7 @@ Partial Public Class CellLocatorForm
         'YSqjs
         '
         Me.YsQjsRadio.AutoSize = True
-        Me.YsQjsRadio.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.YsQjsRadio.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.YsQjsRadio.Location = New System.Drawing.Point(164, 28)
         Me.YsQjsRadio.Margin = New System.Windows.Forms.Padding(4)
         Me.YsQjsRadio.Name = "YSqjs"
@@ -410,9 +410,9 @@ Partial Public Class CellLocatorForm
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Label4.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance02)
-        Me.Label4.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Label4.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Label4.Cursor = CursorLookup.InvokeSlot(CursorLookup.DefaultCursor)
+        Me.Label4.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label4.Location = New System.Drawing.Point(28, 32)
         Me.Label4.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label4.Name = "Label4"
@@ -423,9 +423,9 @@ Partial Public Class CellLocatorForm
         '
         'YS_SM
         '
-        Me.ColorHelpButton.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.ColorHelpButton.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
-        Me.ColorHelpButton.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.ColorHelpButton.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.ColorHelpButton.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
+        Me.ColorHelpButton.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.ColorHelpButton.Location = New System.Drawing.Point(414, 138)
         Me.ColorHelpButton.Margin = New System.Windows.Forms.Padding(4)
         Me.ColorHelpButton.Name = "YS_SM"
@@ -437,10 +437,10 @@ Partial Public Class CellLocatorForm
         '
         'YScom
         '
-        Me.YScom.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputBackColor)
-        Me.YScom.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.YScom.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
+        Me.YScom.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.YScom.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.YScom.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputForeColor)
+        Me.YScom.ForeColor = ColourTable.InvokeSlot(ColourTable.WindowTextColor)
         Me.YScom.Items.AddRange(New Object() {StringResources.StringResources.GetString(16058), GetText(537202), StringResources.StringResources.GetString(537214)})
         Me.YScom.Location = New System.Drawing.Point(166, 148)
         Me.YScom.Margin = New System.Windows.Forms.Padding(4)
@@ -452,9 +452,9 @@ Partial Public Class CellLocatorForm
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Label3.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance02)
-        Me.Label3.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Label3.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Label3.Cursor = CursorLookup.InvokeSlot(CursorLookup.DefaultCursor)
+        Me.Label3.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label3.Location = New System.Drawing.Point(28, 158)
         Me.Label3.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label3.Name = "Label3"
@@ -465,7 +465,7 @@ Partial Public Class CellLocatorForm
         '
         'TabPage3
         '
-        Me.TabPage3.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.TabPageColor)
+        Me.TabPage3.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
         Me.TabPage3.Controls.Add(Me.ZZ_TestTool)
         Me.TabPage3.Controls.Add(Me.TextBox1)
         Me.TabPage3.Controls.Add(Me.ComboBox2)
@@ -491,7 +491,7 @@ Partial Public Class CellLocatorForm
         '
         'TextBox1
         '
-        Me.TextBox1.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.TextBackColor)
+        Me.TextBox1.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
         Me.TextBox1.Location = New System.Drawing.Point(28, 72)
         Me.TextBox1.Margin = New System.Windows.Forms.Padding(4)
         Me.TextBox1.Multiline = True
@@ -501,10 +501,10 @@ Partial Public Class CellLocatorForm
         '
         'ComboBox2
         '
-        Me.ComboBox2.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputBackColor)
-        Me.ComboBox2.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.ComboBox2.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
+        Me.ComboBox2.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBox2.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputForeColor)
+        Me.ComboBox2.ForeColor = ColourTable.InvokeSlot(ColourTable.WindowTextColor)
         Me.ComboBox2.Items.AddRange(New Object() {StringResources.StringResources.GetString(16058), StringResources.StringResources.GetString(537202), StringResources.StringResources.GetString(537214)})
         Me.ComboBox2.Location = New System.Drawing.Point(162, 246)
         Me.ComboBox2.Margin = New System.Windows.Forms.Padding(4)
@@ -516,9 +516,9 @@ Partial Public Class CellLocatorForm
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonBackColor)
-        Me.Label6.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance02)
-        Me.Label6.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.ButtonForeColor)
+        Me.Label6.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
+        Me.Label6.Cursor = CursorLookup.InvokeSlot(CursorLookup.DefaultCursor)
+        Me.Label6.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label6.Location = New System.Drawing.Point(24, 254)
         Me.Label6.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label6.Name = "Label6"
@@ -541,7 +541,7 @@ Partial Public Class CellLocatorForm
         '
         'TabPage4
         '
-        Me.TabPage4.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.TabPageColor)
+        Me.TabPage4.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
         Me.TabPage4.Controls.Add(Me.LinkLabel1)
         Me.TabPage4.Controls.Add(Me.CheckBox1)
         Me.TabPage4.Controls.Add(Me.RadioButton5)
@@ -560,7 +560,7 @@ Partial Public Class CellLocatorForm
         'LinkLabel1
         '
         Me.LinkLabel1.AutoSize = True
-        Me.LinkLabel1.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.LinkLabel1.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.LinkLabel1.Location = New System.Drawing.Point(666, 62)
         Me.LinkLabel1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.LinkLabel1.Name = "LinkLabel1"
@@ -594,9 +594,9 @@ Partial Public Class CellLocatorForm
         '
         'Combo1
         '
-        Me.Combo1.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputBackColor)
-        Me.Combo1.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance02)
-        Me.Combo1.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.InputForeColor)
+        Me.Combo1.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
+        Me.Combo1.Cursor = CursorLookup.InvokeSlot(CursorLookup.DefaultCursor)
+        Me.Combo1.ForeColor = ColourTable.InvokeSlot(ColourTable.WindowTextColor)
         Me.Combo1.Location = New System.Drawing.Point(540, 52)
         Me.Combo1.Margin = New System.Windows.Forms.Padding(4)
         Me.Combo1.Name = "Combo1"
@@ -642,7 +642,7 @@ Partial Public Class CellLocatorForm
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.ForeColor = StringResourceLookup.InvokeSlot(StringResourceLookup.CaptionForeColor)
+        Me.Label7.ForeColor = ColourTable.InvokeSlot(ColourTable.ControlTextColor)
         Me.Label7.Location = New System.Drawing.Point(42, 244)
         Me.Label7.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label7.Name = "Label7"
@@ -652,7 +652,7 @@ Partial Public Class CellLocatorForm
         '
         'TabPage5
         '
-        Me.TabPage5.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.TabPageColor)
+        Me.TabPage5.BackColor = ColourTable.InvokeSlot(ColourTable.ControlColor)
         Me.TabPage5.Controls.Add(Me.Label15)
         Me.TabPage5.Controls.Add(Me.LimitUpDown)
         Me.TabPage5.Controls.Add(Me.Label14)
@@ -771,7 +771,7 @@ Partial Public Class CellLocatorForm
         '
         'DTJ_cxTXT
         '
-        Me.OffsetTextBox.BackColor = StringResourceLookup.InvokeSlot(StringResourceLookup.TextBackColor)
+        Me.OffsetTextBox.BackColor = ColourTable.InvokeSlot(ColourTable.WindowColor)
         Me.OffsetTextBox.Location = New System.Drawing.Point(28, 58)
         Me.OffsetTextBox.Margin = New System.Windows.Forms.Padding(6)
         Me.OffsetTextBox.Multiline = True
@@ -812,7 +812,7 @@ Partial Public Class CellLocatorForm
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Command3)
         Me.Controls.Add(Me.Command1)
-        Me.Cursor = ResourceStringLookup.InvokeSlot(ResourceStringLookup.Instance01)
+        Me.Cursor = CursorLookup.InvokeSlot(CursorLookup.HandCursor)
         Me.Margin = New System.Windows.Forms.Padding(6)
         Me.MaximizeBox = False
         Me.Name = "TJDW"

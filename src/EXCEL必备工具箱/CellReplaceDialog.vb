@@ -44,7 +44,7 @@ Partial Public Class CellReplaceDialog
     End Sub
 
     Private Sub ShowHelpOnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     ''' <summary>
@@ -53,9 +53,9 @@ Partial Public Class CellReplaceDialog
     ''' </summary>
     Private Sub ApplyParentClosingState(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If ObjectComparer.InvokeSlot(_parentForm.chk_PLnotClosing, ObjectComparer.DocumentGlyph) Then
-            FormHelper.Bind(_parentForm, FormHelper.RefreshShortcut)
+            MethodCaller.Bind(_parentForm, MethodCaller.Show)
         Else
-            FormHelper.Bind(_parentForm, FormHelper.HelpShortcut)
+            MethodCaller.Bind(_parentForm, MethodCaller.Close)
         End If
     End Sub
 

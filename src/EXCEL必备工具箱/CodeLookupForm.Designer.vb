@@ -114,9 +114,9 @@ Namespace EXCEL必备工具箱
             'Button5
             '
             Me.Button5.AutoSize = True
-            Me.Button5.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Button5.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
-            Me.Button5.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Button5.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Button5.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
+            Me.Button5.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Button5.Location = New System.Drawing.Point(644, 38)
             Me.Button5.Margin = New System.Windows.Forms.Padding(4)
             Me.Button5.Name = CStr(LookupString(15634))
@@ -168,10 +168,10 @@ Namespace EXCEL必备工具箱
             'Text3
             '
             Me.Text3.AllowDrop = True
-            Me.Text3.BackColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxBackColor)
-            Me.Text3.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance03)
+            Me.Text3.BackColor = ColourTable.GetValue(ColourTable.WindowColor)
+            Me.Text3.Cursor = CursorLookup.GetValue(CursorLookup.IBeamCursor)
             Me.Text3.Font = New System.Drawing.Font(ResourceStrings.StringTable.GetString(5902), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-            Me.Text3.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxForeColor)
+            Me.Text3.ForeColor = ColourTable.GetValue(ColourTable.WindowTextColor)
             Me.Text3.Location = New System.Drawing.Point(258, 182)
             Me.Text3.Margin = New System.Windows.Forms.Padding(4)
             Me.Text3.MaxLength = 0
@@ -185,9 +185,9 @@ Namespace EXCEL必备工具箱
             'Label4
             '
             Me.Label4.AutoSize = True
-            Me.Label4.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Label4.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance02)
-            Me.Label4.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Label4.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Label4.Cursor = CursorLookup.GetValue(CursorLookup.DefaultCursor)
+            Me.Label4.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Label4.Location = New System.Drawing.Point(38, 190)
             Me.Label4.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
             Me.Label4.Name = ResourceStrings.StringTable.GetString(2106)
@@ -199,10 +199,10 @@ Namespace EXCEL必备工具箱
             'Text2
             '
             Me.Text2.AllowDrop = True
-            Me.Text2.BackColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxBackColor)
-            Me.Text2.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance03)
+            Me.Text2.BackColor = ColourTable.GetValue(ColourTable.WindowColor)
+            Me.Text2.Cursor = CursorLookup.GetValue(CursorLookup.IBeamCursor)
             Me.Text2.Font = New System.Drawing.Font(ResourceStrings.StringTable.GetString(5902), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-            Me.Text2.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxForeColor)
+            Me.Text2.ForeColor = ColourTable.GetValue(ColourTable.WindowTextColor)
             Me.Text2.Location = New System.Drawing.Point(258, 120)
             Me.Text2.Margin = New System.Windows.Forms.Padding(4)
             Me.Text2.MaxLength = 0
@@ -216,9 +216,9 @@ Namespace EXCEL必备工具箱
             'Label3
             '
             Me.Label3.AutoSize = True
-            Me.Label3.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Label3.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance02)
-            Me.Label3.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Label3.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Label3.Cursor = CursorLookup.GetValue(CursorLookup.DefaultCursor)
+            Me.Label3.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Label3.Location = New System.Drawing.Point(38, 128)
             Me.Label3.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
             Me.Label3.Name = ResourceStrings.StringTable.GetString(2142)
@@ -230,9 +230,9 @@ Namespace EXCEL必备工具箱
             'Text1
             '
             Me.Text1.AllowDrop = True
-            Me.Text1.BackColor = SharedHolder91.GetValue(SharedHolder91.Instance02)
-            Me.Text1.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance03)
-            Me.Text1.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxForeColor)
+            Me.Text1.BackColor = SystemColourLookup.GetValue(SystemColourLookup.WindowColor)
+            Me.Text1.Cursor = CursorLookup.GetValue(CursorLookup.IBeamCursor)
+            Me.Text1.ForeColor = ColourTable.GetValue(ColourTable.WindowTextColor)
             Me.Text1.Location = New System.Drawing.Point(258, 48)
             Me.Text1.Margin = New System.Windows.Forms.Padding(4)
             Me.Text1.MaxLength = 0
@@ -244,9 +244,9 @@ Namespace EXCEL必备工具箱
             'Label2
             '
             Me.Label2.AutoSize = True
-            Me.Label2.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Label2.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance02)
-            Me.Label2.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Label2.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Label2.Cursor = CursorLookup.GetValue(CursorLookup.DefaultCursor)
+            Me.Label2.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Label2.Location = New System.Drawing.Point(38, 58)
             Me.Label2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
             Me.Label2.Name = ResourceStrings.StringTable.GetString(2176)
@@ -258,9 +258,9 @@ Namespace EXCEL必备工具箱
             'Command1
             '
             Me.Command1.AutoSize = True
-            Me.Command1.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Command1.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
-            Me.Command1.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Command1.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Command1.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
+            Me.Command1.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Command1.Location = New System.Drawing.Point(808, 120)
             Me.Command1.Margin = New System.Windows.Forms.Padding(4)
             Me.Command1.Name = CStr(LookupString(87080))
@@ -284,10 +284,10 @@ Namespace EXCEL必备工具箱
             'Button1
             '
             Me.Button1.AutoSize = True
-            Me.Button1.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Button1.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
+            Me.Button1.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Button1.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
             Me.Button1.DialogResult = System.Windows.Forms.DialogResult.Cancel
-            Me.Button1.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Button1.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Button1.Location = New System.Drawing.Point(443, 604)
             Me.Button1.Margin = New System.Windows.Forms.Padding(4)
             Me.Button1.Name = ResourceStrings.StringTable.GetString(1710)
@@ -300,10 +300,10 @@ Namespace EXCEL必备工具箱
             'Command2
             '
             Me.Command2.AutoSize = True
-            Me.Command2.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Command2.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
+            Me.Command2.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Command2.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
             Me.Command2.DialogResult = System.Windows.Forms.DialogResult.Cancel
-            Me.Command2.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Command2.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Command2.Location = New System.Drawing.Point(721, 604)
             Me.Command2.Margin = New System.Windows.Forms.Padding(4)
             Me.Command2.Name = CStr(LookupString(87060))
@@ -325,7 +325,7 @@ Namespace EXCEL必备工具箱
             '
             'TabPage1
             '
-            Me.TabPage1.BackColor = StringResourceLookup.GetValue(StringResourceLookup.TabPageBackColor)
+            Me.TabPage1.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
             Me.TabPage1.Controls.Add(Me.Button1)
             Me.TabPage1.Controls.Add(Me.Label6)
             Me.TabPage1.Controls.Add(Me.Command2)
@@ -342,7 +342,7 @@ Namespace EXCEL必备工具箱
             '
             'TabPage2
             '
-            Me.TabPage2.BackColor = StringResourceLookup.GetValue(StringResourceLookup.TabPageBackColor)
+            Me.TabPage2.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
             Me.TabPage2.Controls.Add(Me.Label10)
             Me.TabPage2.Controls.Add(Me.Label11)
             Me.TabPage2.Controls.Add(Me.ProgressBar2)
@@ -425,9 +425,9 @@ Namespace EXCEL必备工具箱
             'BatchFetchButton
             '
             Me.BatchFetchButton.AutoSize = True
-            Me.BatchFetchButton.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.BatchFetchButton.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
-            Me.BatchFetchButton.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.BatchFetchButton.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.BatchFetchButton.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
+            Me.BatchFetchButton.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.BatchFetchButton.Location = New System.Drawing.Point(711, 101)
             Me.BatchFetchButton.Margin = New System.Windows.Forms.Padding(4)
             Me.BatchFetchButton.Name = ResourceStrings.StringTable.GetString(95866)
@@ -479,10 +479,10 @@ Namespace EXCEL必备工具箱
             'CompanyNameTextBox
             '
             Me.CompanyNameTextBox.AllowDrop = True
-            Me.CompanyNameTextBox.BackColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxBackColor)
-            Me.CompanyNameTextBox.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance03)
+            Me.CompanyNameTextBox.BackColor = ColourTable.GetValue(ColourTable.WindowColor)
+            Me.CompanyNameTextBox.Cursor = CursorLookup.GetValue(CursorLookup.IBeamCursor)
             Me.CompanyNameTextBox.Font = New System.Drawing.Font(ResourceStrings.StringTable.GetString(5902), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-            Me.CompanyNameTextBox.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxForeColor)
+            Me.CompanyNameTextBox.ForeColor = ColourTable.GetValue(ColourTable.WindowTextColor)
             Me.CompanyNameTextBox.Location = New System.Drawing.Point(204, 38)
             Me.CompanyNameTextBox.Margin = New System.Windows.Forms.Padding(4)
             Me.CompanyNameTextBox.MaxLength = 0
@@ -495,9 +495,9 @@ Namespace EXCEL必备工具箱
             'Label7
             '
             Me.Label7.AutoSize = True
-            Me.Label7.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Label7.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance02)
-            Me.Label7.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Label7.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Label7.Cursor = CursorLookup.GetValue(CursorLookup.DefaultCursor)
+            Me.Label7.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Label7.Location = New System.Drawing.Point(35, 46)
             Me.Label7.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
             Me.Label7.Name = ResourceStrings.StringTable.GetString(3380)
@@ -509,9 +509,9 @@ Namespace EXCEL必备工具箱
             'CodeTextBox
             '
             Me.CodeTextBox.AllowDrop = True
-            Me.CodeTextBox.BackColor = SharedHolder91.GetValue(SharedHolder91.Instance02)
-            Me.CodeTextBox.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance03)
-            Me.CodeTextBox.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.TextBoxForeColor)
+            Me.CodeTextBox.BackColor = SystemColourLookup.GetValue(SystemColourLookup.WindowColor)
+            Me.CodeTextBox.Cursor = CursorLookup.GetValue(CursorLookup.IBeamCursor)
+            Me.CodeTextBox.ForeColor = ColourTable.GetValue(ColourTable.WindowTextColor)
             Me.CodeTextBox.Location = New System.Drawing.Point(255, 121)
             Me.CodeTextBox.Margin = New System.Windows.Forms.Padding(4)
             Me.CodeTextBox.MaxLength = 0
@@ -525,9 +525,9 @@ Namespace EXCEL必备工具箱
             'Label9
             '
             Me.Label9.AutoSize = True
-            Me.Label9.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.Label9.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance02)
-            Me.Label9.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.Label9.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.Label9.Cursor = CursorLookup.GetValue(CursorLookup.DefaultCursor)
+            Me.Label9.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.Label9.Location = New System.Drawing.Point(35, 124)
             Me.Label9.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
             Me.Label9.Name = CStr(LookupString(3236))
@@ -539,10 +539,10 @@ Namespace EXCEL必备工具箱
             'MC_help
             '
             Me.MC_help.AutoSize = True
-            Me.MC_help.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.MC_help.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
+            Me.MC_help.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.MC_help.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
             Me.MC_help.DialogResult = System.Windows.Forms.DialogResult.Cancel
-            Me.MC_help.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.MC_help.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.MC_help.Location = New System.Drawing.Point(443, 604)
             Me.MC_help.Margin = New System.Windows.Forms.Padding(4)
             Me.MC_help.Name = CStr(LookupString(96010))
@@ -555,10 +555,10 @@ Namespace EXCEL必备工具箱
             'MC_Exit
             '
             Me.MC_Exit.AutoSize = True
-            Me.MC_Exit.BackColor = StringResourceLookup.GetValue(StringResourceLookup.ControlBackColor)
-            Me.MC_Exit.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
+            Me.MC_Exit.BackColor = ColourTable.GetValue(ColourTable.ControlColor)
+            Me.MC_Exit.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
             Me.MC_Exit.DialogResult = System.Windows.Forms.DialogResult.Cancel
-            Me.MC_Exit.ForeColor = StringResourceLookup.GetValue(StringResourceLookup.ControlForeColor)
+            Me.MC_Exit.ForeColor = ColourTable.GetValue(ColourTable.ControlTextColor)
             Me.MC_Exit.Location = New System.Drawing.Point(721, 604)
             Me.MC_Exit.Margin = New System.Windows.Forms.Padding(4)
             Me.MC_Exit.Name = ResourceStrings.StringTable.GetString(96028)
@@ -574,7 +574,7 @@ Namespace EXCEL必备工具箱
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
             Me.ClientSize = New System.Drawing.Size(1017, 742)
             Me.Controls.Add(Me.TabControl1)
-            Me.Cursor = ResourceStringLookup.GetValue(ResourceStringLookup.Instance01)
+            Me.Cursor = CursorLookup.GetValue(CursorLookup.HandCursor)
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
             Me.Margin = New System.Windows.Forms.Padding(6)
             Me.MaximizeBox = False

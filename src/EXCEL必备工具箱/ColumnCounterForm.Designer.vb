@@ -98,7 +98,7 @@ Partial Class ColumnCounterForm
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.ForeColor = ResourceLookup.Bind(ResourceLookup.HintColor)
+        Me.Label1.ForeColor = ResourceLookup.Bind(ResourceLookup.GrayTextColor)
         Me.Label1.Location = New System.Drawing.Point(2, 614)
         Me.Label1.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
         Me.Label1.Name = "Label1"
@@ -213,7 +213,7 @@ Partial Class ColumnCounterForm
         '
         'tNR1
         '
-        Me.tNR1.BackColor = SharedHolder91.Bind(SharedHolder91.Instance02)
+        Me.tNR1.BackColor = SystemColourLookup.Bind(SystemColourLookup.WindowColor)
         Me.tNR1.Location = New System.Drawing.Point(738, 34)
         Me.tNR1.Margin = New System.Windows.Forms.Padding(6)
         Me.tNR1.Name = "tNR1"
@@ -232,7 +232,7 @@ Partial Class ColumnCounterForm
         '
         'cCOL1
         '
-        Me.cCOL1.Cursor = SharedHolder103.Bind(SharedHolder103.Instance01)
+        Me.cCOL1.Cursor = CursorLookup.Bind(CursorLookup.HandCursor)
         Me.cCOL1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cCOL1.FormattingEnabled = True
         Me.cCOL1.Location = New System.Drawing.Point(214, 34)
@@ -349,7 +349,7 @@ Partial Class ColumnCounterForm
         '
         'tNR2
         '
-        Me.tNR2.BackColor = SharedHolder91.Bind(SharedHolder91.Instance02)
+        Me.tNR2.BackColor = SystemColourLookup.Bind(SystemColourLookup.WindowColor)
         Me.tNR2.Location = New System.Drawing.Point(738, 40)
         Me.tNR2.Margin = New System.Windows.Forms.Padding(6)
         Me.tNR2.Name = "tNR2"
@@ -378,7 +378,7 @@ Partial Class ColumnCounterForm
         '
         'cCOL2
         '
-        Me.cCOL2.Cursor = SharedHolder103.Bind(SharedHolder103.Instance01)
+        Me.cCOL2.Cursor = CursorLookup.Bind(CursorLookup.HandCursor)
         Me.cCOL2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cCOL2.FormattingEnabled = True
         Me.cCOL2.Location = New System.Drawing.Point(186, 44)
@@ -451,7 +451,7 @@ Partial Class ColumnCounterForm
         '
         'tNR3
         '
-        Me.tNR3.BackColor = SharedHolder91.Bind(SharedHolder91.Instance02)
+        Me.tNR3.BackColor = SystemColourLookup.Bind(SystemColourLookup.WindowColor)
         Me.tNR3.Location = New System.Drawing.Point(738, 40)
         Me.tNR3.Margin = New System.Windows.Forms.Padding(6)
         Me.tNR3.Name = "tNR3"
@@ -480,7 +480,7 @@ Partial Class ColumnCounterForm
         '
         'cCOL3
         '
-        Me.cCOL3.Cursor = SharedHolder103.Bind(SharedHolder103.Instance01)
+        Me.cCOL3.Cursor = CursorLookup.Bind(CursorLookup.HandCursor)
         Me.cCOL3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cCOL3.FormattingEnabled = True
         Me.cCOL3.Location = New System.Drawing.Point(186, 44)
@@ -525,7 +525,7 @@ Partial Class ColumnCounterForm
         '
         Me.Label17.AutoSize = True
         Me.Label17.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label17.ForeColor = ResourceLookup.Bind(ResourceLookup.NoteColor)
+        Me.Label17.ForeColor = ResourceLookup.Bind(ResourceLookup.GrayTextColor)
         Me.Label17.Location = New System.Drawing.Point(78, 659)
         Me.Label17.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
         Me.Label17.Name = "Label17"
@@ -567,7 +567,7 @@ Partial Class ColumnCounterForm
         Me.Controls.Add(Me.ButtonHelp)
         Me.Controls.Add(Me.排序)
         Me.Controls.Add(Me.筛选)
-        Me.Cursor = SharedHolder103.Bind(SharedHolder103.Instance01)
+        Me.Cursor = CursorLookup.Bind(CursorLookup.HandCursor)
         Me.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.MaximizeBox = False

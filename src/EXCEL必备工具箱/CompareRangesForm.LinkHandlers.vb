@@ -6,7 +6,7 @@ Namespace EXCEL必备工具箱
         ''' This makes the same call as HandleCancelClick, so both requests behave identically.
         ''' </summary>
         Private Sub HandleCloseRequest(sender As Object, e As System.EventArgs)
-            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub HandleShowHelp(sender As Object, e As System.EventArgs)
@@ -19,12 +19,12 @@ Namespace EXCEL必备工具箱
                 ' Bind. A failure at any step skips the later ones.
                 Dim detailsForm As New PairValuesForm()
                 NameTextSetter.InsertItem(detailsForm, "", NameTextSetter.Text)
-                FormHelper.Bind(detailsForm, FormHelper.RefreshShortcut)
+                MethodCaller.Bind(detailsForm, MethodCaller.Show)
             Catch ex As Exception
                 ' Any exception while creating or showing the window is logged and passed to
-                ' SharedHolder096.Handle, so it never propagates out of this click handler.
+                ' RuntimeCaller.Handle, so it never propagates out of this click handler.
                 ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
-                SharedHolder096.Handle(SharedHolder096.Instance01)
+                RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
             End Try
         End Sub
 
@@ -32,15 +32,15 @@ Namespace EXCEL必备工具箱
             Try
                 Dim compareForm As New ExcelCompareForm()
                 NameTextSetter.InsertItem(compareForm, "", NameTextSetter.Text)
-                FormHelper.Bind(compareForm, FormHelper.RefreshShortcut)
+                MethodCaller.Bind(compareForm, MethodCaller.Show)
             Catch ex As Exception
                 ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
-                SharedHolder096.Handle(SharedHolder096.Instance01)
+                RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
             End Try
         End Sub
 
         Private Sub HandleCancelClick(sender As Object, e As System.EventArgs)
-            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
     End Class

@@ -19,7 +19,7 @@ Partial Public Class ConsolidateWorkbooksForm
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Function V(ByVal R As Excel.Range)

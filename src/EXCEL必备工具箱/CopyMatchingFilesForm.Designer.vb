@@ -200,7 +200,7 @@ Namespace EXCEL必备工具箱
             'FolderCheckBox
             '
             Me.FolderCheckBox.AutoSize = True
-            ColourSetter.Bind(Me.FolderCheckBox, StringResourceLookup.Bind(StringResourceLookup.Instance01), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.FolderCheckBox, ColourTable.Bind(ColourTable.ControlTextColor), ColourSetter.ForeColor)
             Me.FolderCheckBox.Location = New System.Drawing.Point(10, 27)
             Me.FolderCheckBox.Name = ResourceStrings.StringTable.GetString(15760)
             Me.FolderCheckBox.Size = New System.Drawing.Size(330, 16)
@@ -346,7 +346,7 @@ Namespace EXCEL必备工具箱
             Me.Controls.Add(Me.Button3)
             Me.Controls.Add(Me.Button2)
             Me.Controls.Add(Me.Button1)
-            CursorSetter.Bind(Me, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            CursorSetter.Bind(Me, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             Me.MaximizeBox = False
             Me.Name = ResourceStrings.StringTable.GetString(16108)
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

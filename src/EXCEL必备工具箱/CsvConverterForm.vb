@@ -19,7 +19,7 @@ Namespace EXCEL必备工具箱
                     Exit Sub
                 End If
 
-                FormHelper.ApplyAction(Me, FormHelper.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
 
                 Dim mergeToTxt As Boolean = TXTr1.Checked
                 Dim eachToSheet As Boolean = TXToneSheet.Checked
@@ -80,7 +80,7 @@ Namespace EXCEL必备工具箱
                             ' Written in the same encoding the files were read with.
                             File.WriteAllText(FileName, FieldName, TXTcodecA)
                             If Not AddinGlobals.IsInitialized Then
-                                ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+                                MethodCaller.Bind(Me, MethodCaller.Close)
                             End If
                             MsgBox(ResourceStrings.StringTable.GetString(94456) & TXTFileNames.Count, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                         End If
@@ -98,7 +98,7 @@ Namespace EXCEL必备工具箱
                         TextToSheet(sheet, FieldName, separator, "")
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         If Not AddinGlobals.IsInitialized Then
-                            ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+                            MethodCaller.Bind(Me, MethodCaller.Close)
                         End If
                         MsgBox(ResourceStrings.StringTable.GetString(94506) & TXTFileNames.Count, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                     End If
@@ -140,7 +140,7 @@ Namespace EXCEL必备工具箱
                     AddinGlobals.ExcelApp.ScreenUpdating = True
                     SetRunning(False)
                     If Not AddinGlobals.IsInitialized Then
-                        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+                        MethodCaller.Bind(Me, MethodCaller.Close)
                     End If
                     MsgBox(ResourceStrings.StringTable.GetString(94566) & TXTFileNames.Count, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If

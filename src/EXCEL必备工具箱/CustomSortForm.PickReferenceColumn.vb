@@ -11,12 +11,12 @@ Partial Public Class CustomSortForm
     Private Sub RunButtonClick(sender As Object, e As EventArgs)
         Dim selres As Range = Nothing
         Try
-            FormHelper.ApplyAction(Me, FormHelper.CloseAction)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             Dim objRange As Object = Nothing
             ' Type 8 makes Excel's InputBox return a cell reference as a Range.
             objRange = AppContext.ErrorReporter.ExcelApp.InputBox(StringResources.StringResources.GetString(183572), StringResources.StringResources.GetString(380), , , , , , 8)
-            FormHelper.ApplyAction(Me, FormHelper.ResetAction)
-            If FormulaWriter.ToText(objRange, FormulaWriter.MouseBinding) <> CStr(GetMessageText(8906)) Then
+            MethodCaller.ApplyAction(Me, MethodCaller.Show)
+            If ValueConverter.ToText(objRange, ValueConverter.TypeNameOp) <> CStr(GetMessageText(8906)) Then
                 Exit Sub
             End If
 

@@ -6,7 +6,7 @@ Partial Class CustomSortForm
     ''' Binds the redo shortcut to this dialog.
     ''' </summary>
     Private Sub HandleToolbarClick(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     ''' <summary>

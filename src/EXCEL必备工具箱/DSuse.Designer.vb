@@ -330,7 +330,7 @@ Partial Class DSuse
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.ForeColor = ResourceLookup.InvokeSlot(ResourceLookup.NoteForeColor)
+        Me.Label5.ForeColor = ResourceLookup.InvokeSlot(ResourceLookup.ControlTextColor)
         Me.Label5.Location = New System.Drawing.Point(26, 512)
         Me.Label5.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label5.Name = ResourceStrings.StringTable.GetString(1990)
@@ -381,7 +381,7 @@ Partial Class DSuse
         Me.Controls.Add(Me.LinkLabel1)
         Me.Controls.Add(Me.btnStart)
         Me.Controls.Add(Me.Label1)
-        CursorSetter.InvokeSlot(Me, SharedHolder103.InvokeSlot(SharedHolder103.Instance01), CursorSetter.Cursor)
+        CursorSetter.InvokeSlot(Me, CursorLookup.InvokeSlot(CursorLookup.HandCursor), CursorSetter.Cursor)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.MaximizeBox = False
         Me.MinimizeBox = False

@@ -37,7 +37,7 @@ Partial Public Class DSuse
                 For Each key As String In wzList.Keys
                     ' Each provider key is shown cut to its length minus four characters, so a
                     ' 10-character key shows 6 characters.
-                    ListItemAdder.AddItem(GetComboBoxItems(DScompany), StringSlicer.Slice(key, StringLengthHelper.GetLength(key, StringLengthHelper.NameOrder) - 4, StringSlicer.LeftTarget), ListItemAdder.AddTarget)
+                    ListItemAdder.AddItem(GetComboBoxItems(DScompany), StringSlicer.Slice(key, StringLengthHelper.GetLength(key, StringLengthHelper.NameOrder) - 4, StringSlicer.LeftTarget), ListItemAdder.Add)
                 Next
                 savedCompany = ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(5220))
                 If savedCompany <> "" AndAlso StaticHolder05.ContainsItem(GetComboBoxItems(DScompany), savedCompany, StaticHolder05.Instance02) Then
@@ -82,7 +82,7 @@ Partial Public Class DSuse
     '跳转到文档
     Private Sub OpenHelpLink(sender As Object, e As LinkLabelLinkClickedEventArgs)
         Try
-            ErrorMessageBox.Bind(DirectCast(GetObjectFromIndex(2642), String), ErrorMessageBox.OpenTarget)
+            ProcessStarter.Bind(DirectCast(GetObjectFromIndex(2642), String), ProcessStarter.Start)
         Catch ex As Exception
             InitializeSettings()
         End Try
@@ -90,7 +90,7 @@ Partial Public Class DSuse
 
     '跳转到教程
     Private Sub OpenTutorialLink(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        ErrorMessageBox.Bind(ResourceStrings.StringTable.GetString(2590), ErrorMessageBox.OpenTarget)
+        ProcessStarter.Bind(ResourceStrings.StringTable.GetString(2590), ProcessStarter.Start)
     End Sub
 
     Private Sub ShowHistory(sender As Object, e As LinkLabelLinkClickedEventArgs)
@@ -100,7 +100,7 @@ Partial Public Class DSuse
             ' built below. If disposing throws, the old reference is kept and reused.
             If DShistoryForm IsNot Nothing AndAlso Not CheckedStateHelper.Bind(DShistoryForm, CheckedStateHelper.ImageGlyph) Then
                 Try
-                    ComponentDisposer.Bind(DShistoryForm, ComponentDisposer.HelpShortcut)
+                    MethodCaller.Bind(DShistoryForm, MethodCaller.Dispose)
                     DShistoryForm = Nothing
                 Catch ex As Exception
                 End Try
@@ -113,8 +113,8 @@ Partial Public Class DSuse
             LocationSetter.Bind(DShistoryForm, New Point(StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot1) + MessageSender.Bind(Me, MessageSender.WidthTarget), _
                 StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Location)
             DShistoryForm.Instance(Me)
-            ComponentDisposer.Bind(DShistoryForm, ComponentDisposer.SettingsShortcut)
-            ComponentDisposer.Bind(DShistoryForm, ComponentDisposer.RefreshShortcut)
+            MethodCaller.Bind(DShistoryForm, MethodCaller.Show)
+            MethodCaller.Bind(DShistoryForm, MethodCaller.Activate)
         Catch ex As Exception
             InitializeSettings()
         End Try
@@ -127,7 +127,7 @@ Partial Public Class DSuse
             ' replaced, and one that fails to dispose is kept.
             If DSFavoriteForm IsNot Nothing AndAlso Not CheckedStateHelper.Bind(DSFavoriteForm, CheckedStateHelper.ImageGlyph) Then
                 Try
-                    ComponentDisposer.Bind(DSFavoriteForm, ComponentDisposer.HelpShortcut)
+                    MethodCaller.Bind(DSFavoriteForm, MethodCaller.Dispose)
                     DSFavoriteForm = Nothing
                 Catch ex As Exception
                 End Try
@@ -138,8 +138,8 @@ Partial Public Class DSuse
             LocationSetter.Bind(DSFavoriteForm, New Point(StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot1) + MessageSender.Bind(Me, MessageSender.WidthTarget), _
                 StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Location)
             GetFavoriteFormInstance(DSFavoriteForm, Me)
-            ComponentDisposer.Bind(DSFavoriteForm, ComponentDisposer.SettingsShortcut)
-            ComponentDisposer.Bind(DSFavoriteForm, ComponentDisposer.RefreshShortcut)
+            MethodCaller.Bind(DSFavoriteForm, MethodCaller.Show)
+            MethodCaller.Bind(DSFavoriteForm, MethodCaller.Activate)
         Catch ex As Exception
             InitializeSettings()
         End Try
@@ -150,7 +150,7 @@ Partial Public Class DSuse
         Try
             ' Pending requests are cancelled before the helper windows are closed.
             If _cancellationTokenSource IsNot Nothing Then
-                ComponentDisposer.Bind(_cancellationTokenSource, ComponentDisposer.ExitShortcut)
+                MethodCaller.Bind(_cancellationTokenSource, MethodCaller.Cancel)
             End If
 
             ' Each helper window is closed in its own Try, so a failure with one still lets the
@@ -158,7 +158,7 @@ Partial Public Class DSuse
             If DShistoryForm IsNot Nothing Then
                 If Not CheckedStateHelper.Bind(DShistoryForm, CheckedStateHelper.ImageGlyph) Then
                     Try
-                        ComponentDisposer.Bind(DShistoryForm, ComponentDisposer.HelpShortcut)
+                        MethodCaller.Bind(DShistoryForm, MethodCaller.Dispose)
                     Catch ex As Exception
                     End Try
                 End If
@@ -167,7 +167,7 @@ Partial Public Class DSuse
             If DSFavoriteForm IsNot Nothing Then
                 If Not CheckedStateHelper.Bind(DSFavoriteForm, CheckedStateHelper.ImageGlyph) Then
                     Try
-                        ComponentDisposer.Bind(DSFavoriteForm, ComponentDisposer.HelpShortcut)
+                        MethodCaller.Bind(DSFavoriteForm, MethodCaller.Dispose)
                     Catch ex As Exception
                     End Try
                 End If
@@ -177,7 +177,7 @@ Partial Public Class DSuse
     End Sub
 
     Private Sub OnFormShown(sender As Object, e As EventArgs)
-        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnVbaToggled(sender As Object, e As EventArgs)

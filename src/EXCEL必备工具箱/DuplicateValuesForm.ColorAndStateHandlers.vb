@@ -70,7 +70,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormShown(sender As Object, e As EventArgs)
-            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub OnFormClosedCleanup(sender As Object, e As EventArgs)

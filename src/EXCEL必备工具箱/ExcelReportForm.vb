@@ -81,7 +81,7 @@ Partial Public Class ExcelReportForm
     End Sub
 
     Private Sub OnLinkClick(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     '修改
@@ -90,7 +90,7 @@ Partial Public Class ExcelReportForm
     End Sub
 
     Private Sub OnShortcutClick(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnExitClick(sender As Object, e As EventArgs) Handles BT_exit.Click

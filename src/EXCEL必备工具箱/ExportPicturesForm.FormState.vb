@@ -67,7 +67,7 @@ Partial Public Class ExportPicturesForm
     End Sub
 
     Private Sub HandleDialogClick(sender As System.Object, e As System.EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub UpdateRadioStates(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -101,7 +101,7 @@ Partial Public Class ExportPicturesForm
     End Sub
 
     Private Sub HandleFormShown(sender As System.Object, e As System.EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub HandleSecondActionClick(sender As System.Object, e As System.EventArgs)

@@ -28,7 +28,7 @@ Partial Public Class ExtraToolsForm
     End Sub
 
     Private Sub Button1_Click(ByVal a As Object, ByVal b As EventArgs)
-        ComponentDisposer.Invoke(Me, ComponentDisposer.Target)
+        MethodCaller.Invoke(Me, MethodCaller.Close)
     End Sub
 End Class
 End Namespace

@@ -62,7 +62,7 @@ Partial Public Class FormulaLibraryForm
 #Region "小工具链接"
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me)
+        MethodCaller.Bind(Me)
     End Sub
 
     Private Sub Tab1Click(sender As Object, e As EventArgs)

@@ -28,16 +28,16 @@ Partial Public Class ImageFileToolsForm
             ' Nothing ends the run silently, while an empty list gets an explanatory message
             ' first.
             If files Is Nothing Then
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                 Exit Sub
             End If
             If files.Count = 0 Then
                 SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(221500), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                 Exit Sub
             End If
             If SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(222020), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01) <> MsgBoxResult.Yes Then
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                 Exit Sub
             End If
 
@@ -67,17 +67,17 @@ Partial Public Class ImageFileToolsForm
             ' keeps an earlier stop from ending this run before it starts.
             _isBusy = False
             NameTextSetter.Bind(GetZhChange(Me), CStr(GetText(221202)), NameTextSetter.Text)
-            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+            MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
 
             For Each filePath As String In files
                 Dim bar As ProgressBar = ZH_ProgressBar1
                 ' Advanced before the skip checks, so skipped files still move the bar.
                 NumberSetter.Bind(bar, ControlPropertyHelper.Invoke(bar, ControlPropertyHelper.Instance01) + 1, NumberSetter.Value)
-                SharedHolder096.Handle(SharedHolder096.Instance02)
+                RuntimeCaller.Handle(RuntimeCaller.DoEvents)
                 If _isBusy Then
                     Exit Sub
                 End If
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
 
                 ' Files already in the chosen format are skipped and are not counted.
                 If SharedHolder13.Invoke(SharedHolder14.GetMessageText(filePath, SharedHolder14.Instance04), SharedHolder13.Instance02) = StaticHolder982.Invoke(ResourceStrings.StringTable.GetString(16858), SharedHolder13.Invoke(GetFormatCombo(Me), SharedHolder13.Instance07), StaticHolder982.Instance01) Then
@@ -105,7 +105,7 @@ Partial Public Class ImageFileToolsForm
                         If answer = MsgBoxResult.Yes Then
                             Continue For
                         ElseIf answer = MsgBoxResult.No Then
-                            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+                            MethodCaller.Bind(Me, MethodCaller.Close)
                             Exit Sub
                         End If
                     End If
@@ -120,10 +120,10 @@ Partial Public Class ImageFileToolsForm
                 ' derived from the source path.
                 If Validation.ExcelHelper.CheckImage(img) IsNot Nothing Then
                     Dim newPath As String = StaticHolder982.Invoke(filePath, SharedHolder13.Invoke(GetFormatCombo(Me), SharedHolder13.Instance07), StaticHolder982.Instance03)
-                    StaticHolder662.Invoke(img, newPath, imgFormat, StaticHolder662.Instance01)
+                    ImageSaver.Invoke(img, newPath, imgFormat, ImageSaver.Save)
                     count += 1
                 End If
-                StaticHolder35.ApplyAction(img, StaticHolder35.Slot18)
+                MethodCaller.ApplyAction(img, MethodCaller.Dispose)
             Next
 
             NameTextSetter.Bind(GetZhChange(Me), ResourceStrings.StringTable.GetString(216986), NameTextSetter.Text)
@@ -132,7 +132,7 @@ Partial Public Class ImageFileToolsForm
             If count > 0 Then
                 ' This uses the first selected file even if that file was skipped, and runs only
                 ' when at least one file was converted.
-                ErrorMessageBox.Invoke(SharedHolder14.GetMessageText(files(0), SharedHolder14.Instance06), ErrorMessageBox.Instance01)
+                ProcessStarter.Invoke(SharedHolder14.GetMessageText(files(0), SharedHolder14.Instance06), ProcessStarter.Start)
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.ShowError()
@@ -140,7 +140,7 @@ Partial Public Class ImageFileToolsForm
     End Sub
 
     Private Sub OnCancelClick(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnExitClick(sender As Object, e As EventArgs)
@@ -160,7 +160,7 @@ Partial Public Class ImageFileToolsForm
     End Sub
 
     Private Sub OnCloseClick(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnQuitClick(sender As Object, e As EventArgs)

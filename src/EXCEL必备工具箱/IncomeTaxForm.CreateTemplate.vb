@@ -149,7 +149,7 @@ Namespace EXCEL必备工具箱
                 ExcelExport.AddinGlobals.ExcelApp.ActiveWindow.SplitRow = 4
                 ExcelExport.AddinGlobals.ExcelApp.ActiveWindow.FreezePanes = True
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-                FormHelper.Bind(Me, FormHelper.RedoShortcut)
+                MethodCaller.Bind(Me, MethodCaller.Close)
             Catch ex As Exception
                 ' An exception from any step above lands here, with the workbook already added and
                 ' filled up to the failing line.

@@ -14,7 +14,7 @@ Partial Public Class InfoDialog
             ' load.
             Try
                 If SharedHolder08.Invoke(_connectionString, SharedHolder08.Instance01) Then
-                    DebugLogger.Invoke(_connectionString, DebugLogger.Instance01)
+                    DebugLogger.Invoke(_connectionString, DebugLogger.WriteLine)
                 End If
             Catch ex As Exception
             End Try
@@ -37,7 +37,7 @@ Partial Public Class InfoDialog
     End Sub
 
     Private Sub OnHelpButtonClick(sender As Object, e As EventArgs) Handles Command1.Click
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OpenWebsiteLink(sender As Object, e As EventArgs) Handles LinkLabel1.LinkClicked

@@ -46,7 +46,7 @@ Partial Public Class JoinTwoSheetsForm
         ' Excel stops redrawing while ScreenUpdating is False, so this is switched back on before
         ' anything else, or the workbook could stay frozen after the dialog closes.
         ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
 
     End Sub
 End Class

@@ -54,7 +54,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
                 RunStartup()
-                SharedHolder096.Handle(SharedHolder096.Instance01)
+                RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
             End Try
         End Sub
 
@@ -62,7 +62,7 @@ Namespace EXCEL必备工具箱
             ' Excel does not repaint while ScreenUpdating is False, so it is turned back on once
             ' the window is visible.
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
     End Class

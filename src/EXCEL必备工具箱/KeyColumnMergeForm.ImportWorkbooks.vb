@@ -90,10 +90,10 @@ Namespace EXCEL必备工具箱
                         ' A workbook always has at least one sheet, so index 0 exists.
                         SecondColumnBox.SelectedIndex = 0
                         BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                        StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                        MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                         ' The timer interval is in milliseconds, so this is 1.5 seconds.
                         GetTimer().Interval = 1500
-                        StaticHolder35.ApplyAction(GetCurrentWorkbookName(Me), StaticHolder35.Slot4)
+                        MethodCaller.ApplyAction(GetCurrentWorkbookName(Me), MethodCaller.Show)
                     End If
                 Catch ex As Exception
                     RunStartup()
@@ -102,7 +102,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub RefreshControlStates(sender As Object, e As EventArgs)
-            StaticHolder35.ApplyAction(GetCurrentWorkbookName(Me), StaticHolder35.Slot3)
+            MethodCaller.ApplyAction(GetCurrentWorkbookName(Me), MethodCaller.Hide)
             BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
         End Sub
 

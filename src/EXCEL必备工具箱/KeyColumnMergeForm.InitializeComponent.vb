@@ -62,26 +62,26 @@ Namespace EXCEL必备工具箱
             Me.DB_button1 = New Button()
             SetDataExitButton(Me, New Button())
             SetCaptionLabel16(Me, New Label())
-            ComponentDisposer.Bind(Me.Frame1, ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(Me.NumericUpDown1, ComponentDisposer.UnderlineShortcut)
-            ComponentDisposer.Bind(GetOptionFrame2(Me), ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(GetOptionFrame3(Me), ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(Me.TabControl1, ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(GetMainTabPage(Me), ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(Me.TabPage2, ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(GetDataGroupBox2(Me), ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(Me.DB_GroupBox1, ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(GetOptionGroupBox6(Me), ComponentDisposer.ItalicShortcut)
-            ComponentDisposer.Bind(Me.RowNumericUpDown, ComponentDisposer.UnderlineShortcut)
-            ComponentDisposer.Bind(Me, ComponentDisposer.PrintShortcut)
+            MethodCaller.Bind(Me.Frame1, MethodCaller.SuspendLayout)
+            MethodCaller.Bind(Me.NumericUpDown1, MethodCaller.BeginInit)
+            MethodCaller.Bind(GetOptionFrame2(Me), MethodCaller.SuspendLayout)
+            MethodCaller.Bind(GetOptionFrame3(Me), MethodCaller.SuspendLayout)
+            MethodCaller.Bind(Me.TabControl1, MethodCaller.SuspendLayout)
+            MethodCaller.Bind(GetMainTabPage(Me), MethodCaller.SuspendLayout)
+            MethodCaller.Bind(Me.TabPage2, MethodCaller.SuspendLayout)
+            MethodCaller.Bind(GetDataGroupBox2(Me), MethodCaller.SuspendLayout)
+            MethodCaller.Bind(Me.DB_GroupBox1, MethodCaller.SuspendLayout)
+            MethodCaller.Bind(GetOptionGroupBox6(Me), MethodCaller.SuspendLayout)
+            MethodCaller.Bind(Me.RowNumericUpDown, MethodCaller.BeginInit)
+            MethodCaller.Bind(Me, MethodCaller.SuspendLayout)
             '
             'Label9
             '
             BooleanSetter.Bind(GetCaptionLabel9(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel9(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label9, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel9(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label9, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
             FontSetter.Bind(Me.Label9, New Font(ResourceStrings.StringTable.GetString(5902), 9.0F, FontStyle.Regular, GraphicsUnit.Point, CType(134, Byte)), FontSetter.Font)
-            ColourSetter.Bind(Me.Label9, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label9, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Label9, New Point(290, 558), LocationSetter.Location)
             PaddingSetter.Bind(Me.Label9, New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label9, ResourceStrings.StringTable.GetString(3236), NameTextSetter.Name)
@@ -93,10 +93,10 @@ Namespace EXCEL必备工具箱
             'Label8
             '
             BooleanSetter.Bind(Me.Label8, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel8(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label8, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel8(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label8, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
             FontSetter.Bind(GetCaptionLabel8(Me), New Font(ResourceStrings.StringTable.GetString(5902), 9.0F, FontStyle.Regular, GraphicsUnit.Point, CType(134, Byte)), FontSetter.Font)
-            ColourSetter.Bind(GetCaptionLabel8(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetCaptionLabel8(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Label8, New Point(38, 558), LocationSetter.Location)
             PaddingSetter.Bind(GetCaptionLabel8(Me), New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label8, ResourceStrings.StringTable.GetString(3318), NameTextSetter.Name)
@@ -107,10 +107,10 @@ Namespace EXCEL必备工具箱
             '
             'bHelp
             '
-            ColourSetter.Bind(GetHelpButton(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetHelpButton(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            ColourSetter.Bind(GetHelpButton(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetHelpButton(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DialogResultSetter.Bind(GetHelpButton(Me), DialogResult.Cancel, DialogResultSetter.DialogResult)
-            ColourSetter.Bind(GetHelpButton(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetHelpButton(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.bHelp, New Point(394, 616), LocationSetter.Location)
             PaddingSetter.Bind(GetHelpButton(Me), New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.bHelp, DirectCast(GetBoxedInt(10574), String), NameTextSetter.Name)
@@ -122,10 +122,10 @@ Namespace EXCEL必备工具箱
             '
             'bExit
             '
-            ColourSetter.Bind(Me.bExit, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetExitButton(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.bExit, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetExitButton(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DialogResultSetter.Bind(GetExitButton(Me), DialogResult.Cancel, DialogResultSetter.DialogResult)
-            ColourSetter.Bind(GetExitButton(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetExitButton(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.bExit, New Point(674, 616), LocationSetter.Location)
             PaddingSetter.Bind(GetExitButton(Me), New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetExitButton(Me), ResourceStrings.StringTable.GetString(8636), NameTextSetter.Name)
@@ -138,10 +138,10 @@ Namespace EXCEL必备工具箱
             'Label7
             '
             BooleanSetter.Bind(Me.Label7, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel7(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label7, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel7(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label7, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
             FontSetter.Bind(Me.Label7, New Font(ResourceStrings.StringTable.GetString(5902), 9.0F, FontStyle.Regular, GraphicsUnit.Point, CType(134, Byte)), FontSetter.Font)
-            ColourSetter.Bind(Me.Label7, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label7, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel7(Me), New Point(6, 364), LocationSetter.Location)
             PaddingSetter.Bind(GetCaptionLabel7(Me), New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(GetCaptionLabel7(Me), DirectCast(GetBoxedInt(3380), String), NameTextSetter.Name)
@@ -153,9 +153,9 @@ Namespace EXCEL必备工具箱
             'Option6
             '
             BooleanSetter.Bind(Me.Option6, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetOptionSix(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetOptionSix(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(GetOptionSix(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetOptionSix(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetOptionSix(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(GetOptionSix(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Option6, New Point(188, 48), LocationSetter.Location)
             PaddingSetter.Bind(Me.Option6, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetOptionSix(Me), ResourceStrings.StringTable.GetString(10634), NameTextSetter.Name)
@@ -169,10 +169,10 @@ Namespace EXCEL必备工具箱
             'Option5
             '
             BooleanSetter.Bind(GetOptionFive(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetOptionFive(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(GetOptionFive(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             BooleanSetter.Bind(Me.Option5, True, BooleanSetter.Checked)
-            CursorSetter.Bind(GetOptionFive(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Option5, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            CursorSetter.Bind(GetOptionFive(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Option5, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionFive(Me), New Point(32, 48), LocationSetter.Location)
             PaddingSetter.Bind(GetOptionFive(Me), New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Option5, DirectCast(GetBoxedInt(10670), String), NameTextSetter.Name)
@@ -185,7 +185,7 @@ Namespace EXCEL必备工具箱
             '
             'Frame1
             '
-            ColourSetter.Bind(GetOptionFrame1(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(GetOptionFrame1(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             ControlsAdder.Add(GetFormControls(Me.Frame1), DirectCast(GetSourceComboBox(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(GetFormControls(Me.Frame1), DirectCast(GetOptionOne(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(GetFormControls(Me.Frame1), Me.Option2, ControlsAdder.AddControl)
@@ -193,7 +193,7 @@ Namespace EXCEL必备工具箱
             ControlsAdder.Add(Me.Frame1.Controls, Me.Label4, ControlsAdder.AddControl)
             ControlsAdder.Add(DirectCast(GetOptionFrame1(Me), Control).Controls, DirectCast(GetCaptionLabel3(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(DirectCast(GetOptionFrame1(Me), Control).Controls, Me.Label1, ControlsAdder.AddControl)
-            ColourSetter.Bind(GetOptionFrame1(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetOptionFrame1(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionFrame1(Me), New Point(10, 24), LocationSetter.Location)
             PaddingSetter.Bind(Me.Frame1, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Frame1, ResourceStrings.StringTable.GetString(10698), NameTextSetter.Name)
@@ -206,7 +206,7 @@ Namespace EXCEL必备工具箱
             '
             'ComboBox1
             '
-            CursorSetter.Bind(Me.ComboBox1, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            CursorSetter.Bind(Me.ComboBox1, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DropDownStyleSetter.Bind(GetSourceComboBox(Me), ComboBoxStyle.DropDownList, DropDownStyleSetter.DropDownStyle)
             BooleanSetter.Bind(GetSourceComboBox(Me), True, BooleanSetter.FormattingEnabled)
             LocationSetter.Bind(GetSourceComboBox(Me), New Point(154, 256), LocationSetter.Location)
@@ -219,10 +219,10 @@ Namespace EXCEL必备工具箱
             'Option1
             '
             BooleanSetter.Bind(GetOptionOne(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetOptionOne(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(GetOptionOne(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             BooleanSetter.Bind(GetOptionOne(Me), True, BooleanSetter.Checked)
-            CursorSetter.Bind(Me.Option1, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Option1, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            CursorSetter.Bind(Me.Option1, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Option1, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionOne(Me), New Point(24, 46), LocationSetter.Location)
             PaddingSetter.Bind(Me.Option1, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetOptionOne(Me), ResourceStrings.StringTable.GetString(10744), NameTextSetter.Name)
@@ -236,9 +236,9 @@ Namespace EXCEL必备工具箱
             'Option2
             '
             BooleanSetter.Bind(Me.Option2, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Option2, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetOptionTwo(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Option2, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Option2, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetOptionTwo(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Option2, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionTwo(Me), New Point(26, 100), LocationSetter.Location)
             PaddingSetter.Bind(Me.Option2, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetOptionTwo(Me), DirectCast(GetBoxedInt(10778), String), NameTextSetter.Name)
@@ -251,10 +251,10 @@ Namespace EXCEL必备工具箱
             '
             'FirstColumnBox
             '
-            ColourSetter.Bind(GetFirstColumnBox(Me), StringResourceLookup.Bind(StringResourceLookup.Entry3), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.FirstColumnBox, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            ColourSetter.Bind(GetFirstColumnBox(Me), ColourTable.Bind(ColourTable.Entry3), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.FirstColumnBox, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DropDownStyleSetter.Bind(Me.FirstColumnBox, ComboBoxStyle.DropDownList, DropDownStyleSetter.DropDownStyle)
-            ColourSetter.Bind(Me.FirstColumnBox, StringResourceLookup.Bind(StringResourceLookup.Entry4), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.FirstColumnBox, ColourTable.Bind(ColourTable.WindowTextColor), ColourSetter.ForeColor)
             LocationSetter.Bind(GetFirstColumnBox(Me), New Point(18, 194), LocationSetter.Location)
             PaddingSetter.Bind(Me.FirstColumnBox, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.FirstColumnBox, DirectCast(GetBoxedInt(10812), String), NameTextSetter.Name)
@@ -265,9 +265,9 @@ Namespace EXCEL必备工具箱
             'Label4
             '
             BooleanSetter.Bind(GetCaptionLabel4(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel4(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetCaptionLabel4(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(GetCaptionLabel4(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetCaptionLabel4(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetCaptionLabel4(Me), CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel4(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Label4, New Point(266, 264), LocationSetter.Location)
             PaddingSetter.Bind(GetCaptionLabel4(Me), New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label4, ResourceStrings.StringTable.GetString(2106), NameTextSetter.Name)
@@ -279,9 +279,9 @@ Namespace EXCEL必备工具箱
             'Label3
             '
             BooleanSetter.Bind(GetCaptionLabel3(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Label3, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label3, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Label3, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label3, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label3, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Label3, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel3(Me), New Point(28, 264), LocationSetter.Location)
             PaddingSetter.Bind(GetCaptionLabel3(Me), New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label3, ResourceStrings.StringTable.GetString(2142), NameTextSetter.Name)
@@ -293,9 +293,9 @@ Namespace EXCEL必备工具箱
             'Label1
             '
             BooleanSetter.Bind(GetCaptionLabel1(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel1(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label1, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Label1, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetCaptionLabel1(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label1, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Label1, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel1(Me), New Point(26, 158), LocationSetter.Location)
             PaddingSetter.Bind(Me.Label1, New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(GetCaptionLabel1(Me), DirectCast(GetBoxedInt(4030), String), NameTextSetter.Name)
@@ -307,9 +307,9 @@ Namespace EXCEL必备工具箱
             'Option8
             '
             BooleanSetter.Bind(GetOptionEight(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetOptionEight(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Option8, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(GetOptionEight(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetOptionEight(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Option8, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(GetOptionEight(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionEight(Me), New Point(708, 48), LocationSetter.Location)
             PaddingSetter.Bind(Me.Option8, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Option8, ResourceStrings.StringTable.GetString(10866), NameTextSetter.Name)
@@ -323,9 +323,9 @@ Namespace EXCEL必备工具箱
             'Option7
             '
             BooleanSetter.Bind(GetOptionSeven(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Option7, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Option7, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Option7, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Option7, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Option7, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Option7, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionSeven(Me), New Point(434, 48), LocationSetter.Location)
             PaddingSetter.Bind(Me.Option7, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetOptionSeven(Me), ResourceStrings.StringTable.GetString(10894), NameTextSetter.Name)
@@ -339,10 +339,10 @@ Namespace EXCEL必备工具箱
             'Option3
             '
             BooleanSetter.Bind(GetOptionThree(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Option3, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(Me.Option3, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             BooleanSetter.Bind(GetOptionThree(Me), True, BooleanSetter.Checked)
-            CursorSetter.Bind(GetOptionThree(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Option3, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            CursorSetter.Bind(GetOptionThree(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Option3, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionThree(Me), New Point(34, 46), LocationSetter.Location)
             PaddingSetter.Bind(Me.Option3, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Option3, DirectCast(GetBoxedInt(10930), String), NameTextSetter.Name)
@@ -356,9 +356,9 @@ Namespace EXCEL必备工具箱
             'Option4
             '
             BooleanSetter.Bind(GetOptionFour(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetOptionFour(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Option4, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Option4, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetOptionFour(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Option4, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Option4, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Option4, New Point(34, 94), LocationSetter.Location)
             PaddingSetter.Bind(Me.Option4, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Option4, DirectCast(GetBoxedInt(10948), String), NameTextSetter.Name)
@@ -372,9 +372,9 @@ Namespace EXCEL必备工具箱
             'Label5
             '
             BooleanSetter.Bind(Me.Label5, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Label5, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetCaptionLabel5(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Label5, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label5, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetCaptionLabel5(Me), CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Label5, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel5(Me), New Point(20, 264), LocationSetter.Location)
             PaddingSetter.Bind(Me.Label5, New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(GetCaptionLabel5(Me), ResourceStrings.StringTable.GetString(1990), NameTextSetter.Name)
@@ -397,9 +397,9 @@ Namespace EXCEL必备工具箱
             '
             'ConfirmButton
             '
-            ColourSetter.Bind(GetConfirmButton(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.ConfirmButton, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.ConfirmButton, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetConfirmButton(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.ConfirmButton, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.ConfirmButton, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.ConfirmButton, New Point(96, 616), LocationSetter.Location)
             PaddingSetter.Bind(Me.ConfirmButton, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetConfirmButton(Me), ResourceStrings.StringTable.GetString(10966), NameTextSetter.Name)
@@ -412,9 +412,9 @@ Namespace EXCEL必备工具箱
             'Label6
             '
             BooleanSetter.Bind(GetCaptionLabel6(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Label6, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetCaptionLabel6(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Label6, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label6, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetCaptionLabel6(Me), CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Label6, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Label6, New Point(262, 262), LocationSetter.Location)
             PaddingSetter.Bind(GetCaptionLabel6(Me), New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label6, ResourceStrings.StringTable.GetString(3866), NameTextSetter.Name)
@@ -426,9 +426,9 @@ Namespace EXCEL必备工具箱
             'Label2
             '
             BooleanSetter.Bind(Me.Label2, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Label2, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label2, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Label2, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label2, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label2, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Label2, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel2(Me), New Point(28, 156), LocationSetter.Location)
             PaddingSetter.Bind(Me.Label2, New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(GetCaptionLabel2(Me), DirectCast(GetBoxedInt(2176), String), NameTextSetter.Name)
@@ -439,12 +439,12 @@ Namespace EXCEL必备工具箱
             '
             'Frame2
             '
-            ColourSetter.Bind(GetOptionFrame2(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(GetOptionFrame2(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             ControlsAdder.Add(GetFormControls(Me.Frame2), DirectCast(GetOptionEight(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(GetFormControls(GetOptionFrame2(Me)), Me.Option7, ControlsAdder.AddControl)
             ControlsAdder.Add(DirectCast(GetOptionFrame2(Me), Control).Controls, Me.Option6, ControlsAdder.AddControl)
             ControlsAdder.Add(GetFormControls(GetOptionFrame2(Me)), DirectCast(GetOptionFive(Me), Control), ControlsAdder.AddControl)
-            ColourSetter.Bind(Me.Frame2, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Frame2, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionFrame2(Me), New Point(10, 410), LocationSetter.Location)
             PaddingSetter.Bind(Me.Frame2, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetOptionFrame2(Me), ResourceStrings.StringTable.GetString(10976), NameTextSetter.Name)
@@ -458,10 +458,10 @@ Namespace EXCEL必备工具箱
             '
             'SecondColumnBox
             '
-            ColourSetter.Bind(GetSecondColumnBox(Me), StringResourceLookup.Bind(StringResourceLookup.Entry3), ColourSetter.BackColor)
-            CursorSetter.Bind(GetSecondColumnBox(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            ColourSetter.Bind(GetSecondColumnBox(Me), ColourTable.Bind(ColourTable.Entry3), ColourSetter.BackColor)
+            CursorSetter.Bind(GetSecondColumnBox(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DropDownStyleSetter.Bind(Me.SecondColumnBox, ComboBoxStyle.DropDownList, DropDownStyleSetter.DropDownStyle)
-            ColourSetter.Bind(Me.SecondColumnBox, StringResourceLookup.Bind(StringResourceLookup.Entry4), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.SecondColumnBox, ColourTable.Bind(ColourTable.WindowTextColor), ColourSetter.ForeColor)
             LocationSetter.Bind(GetSecondColumnBox(Me), New Point(14, 190), LocationSetter.Location)
             PaddingSetter.Bind(Me.SecondColumnBox, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetSecondColumnBox(Me), ResourceStrings.StringTable.GetString(11032), NameTextSetter.Name)
@@ -471,7 +471,7 @@ Namespace EXCEL必备工具箱
             '
             'ComboBox2
             '
-            CursorSetter.Bind(GetTargetComboBox(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            CursorSetter.Bind(GetTargetComboBox(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DropDownStyleSetter.Bind(GetTargetComboBox(Me), ComboBoxStyle.DropDownList, DropDownStyleSetter.DropDownStyle)
             BooleanSetter.Bind(GetTargetComboBox(Me), True, BooleanSetter.FormattingEnabled)
             LocationSetter.Bind(Me.ComboBox2, New Point(158, 254), LocationSetter.Location)
@@ -483,7 +483,7 @@ Namespace EXCEL必备工具箱
             '
             'Frame3
             '
-            ColourSetter.Bind(Me.Frame3, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(Me.Frame3, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             ControlsAdder.Add(GetFormControls(GetOptionFrame3(Me)), DirectCast(GetTargetComboBox(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(GetFormControls(Me.Frame3), DirectCast(GetOptionThree(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(Me.Frame3.Controls, DirectCast(GetOptionFour(Me), Control), ControlsAdder.AddControl)
@@ -491,7 +491,7 @@ Namespace EXCEL必备工具箱
             ControlsAdder.Add(Me.Frame3.Controls, DirectCast(GetCaptionLabel6(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(DirectCast(GetOptionFrame3(Me), Control).Controls, DirectCast(GetCaptionLabel5(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(Me.Frame3.Controls, Me.Label2, ControlsAdder.AddControl)
-            ColourSetter.Bind(Me.Frame3, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Frame3, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetOptionFrame3(Me), New Point(460, 26), LocationSetter.Location)
             PaddingSetter.Bind(Me.Frame3, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Frame3, ResourceStrings.StringTable.GetString(11062), NameTextSetter.Name)
@@ -515,7 +515,7 @@ Namespace EXCEL必备工具箱
             '
             'TabPage1
             '
-            ColourSetter.Bind(GetMainTabPage(Me), StringResourceLookup.Bind(StringResourceLookup.Entry5), ColourSetter.BackColor)
+            ColourSetter.Bind(GetMainTabPage(Me), ColourTable.Bind(ColourTable.ControlColor), ColourSetter.BackColor)
             ControlsAdder.Add(Me.TabPage1.Controls, Me.ProgressBar1, ControlsAdder.AddControl)
             ControlsAdder.Add(DirectCast(GetMainTabPage(Me), Control).Controls, DirectCast(GetOptionFrame1(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(Me.TabPage1.Controls, DirectCast(GetCaptionLabel9(Me), Control), ControlsAdder.AddControl)
@@ -545,7 +545,7 @@ Namespace EXCEL必备工具箱
             '
             'TabPage2
             '
-            ColourSetter.Bind(GetSecondTabPage(Me), StringResourceLookup.Bind(StringResourceLookup.Entry5), ColourSetter.BackColor)
+            ColourSetter.Bind(GetSecondTabPage(Me), ColourTable.Bind(ColourTable.ControlColor), ColourSetter.BackColor)
             ControlsAdder.Add(GetFormControls(GetSecondTabPage(Me)), Me.TimeStampLabel, ControlsAdder.AddControl)
             ControlsAdder.Add(Me.TabPage2.Controls, DirectCast(GetDataGroupBox2(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(GetFormControls(Me.TabPage2), Me.DB_GroupBox1, ControlsAdder.AddControl)
@@ -595,10 +595,10 @@ Namespace EXCEL必备工具箱
             'DB_optionBL
             '
             BooleanSetter.Bind(Me.DB_optionBL, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetDataOptionMatched(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(GetDataOptionMatched(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             BooleanSetter.Bind(Me.DB_optionBL, True, BooleanSetter.Checked)
-            CursorSetter.Bind(Me.DB_optionBL, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(GetDataOptionMatched(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            CursorSetter.Bind(Me.DB_optionBL, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(GetDataOptionMatched(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetDataOptionMatched(Me), New Point(588, 142), LocationSetter.Location)
             PaddingSetter.Bind(Me.DB_optionBL, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.DB_optionBL, ResourceStrings.StringTable.GetString(11238), NameTextSetter.Name)
@@ -622,9 +622,9 @@ Namespace EXCEL必备工具箱
             'DB_optionNotBL
             '
             BooleanSetter.Bind(GetDataOptionUnmatched(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.DB_optionNotBL, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.DB_optionNotBL, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.DB_optionNotBL, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.DB_optionNotBL, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.DB_optionNotBL, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.DB_optionNotBL, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetDataOptionUnmatched(Me), New Point(450, 142), LocationSetter.Location)
             PaddingSetter.Bind(GetDataOptionUnmatched(Me), New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.DB_optionNotBL, ResourceStrings.StringTable.GetString(11322), NameTextSetter.Name)
@@ -637,9 +637,9 @@ Namespace EXCEL必备工具箱
             'Label10
             '
             BooleanSetter.Bind(GetCaptionLabel10(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Label10, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label10, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(GetCaptionLabel10(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label10, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label10, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel10(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Label10, New Point(349, 52), LocationSetter.Location)
             PaddingSetter.Bind(GetCaptionLabel10(Me), New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label10, DirectCast(GetBoxedInt(3202), String), NameTextSetter.Name)
@@ -651,9 +651,9 @@ Namespace EXCEL必备工具箱
             'Label11
             '
             BooleanSetter.Bind(GetCaptionLabel11(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(Me.Label11, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetCaptionLabel11(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.Label11, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label11, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetCaptionLabel11(Me), CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.Label11, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel11(Me), New Point(41, 50), LocationSetter.Location)
             PaddingSetter.Bind(GetCaptionLabel11(Me), New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label11, ResourceStrings.StringTable.GetString(3172), NameTextSetter.Name)
@@ -664,7 +664,7 @@ Namespace EXCEL必备工具箱
             '
             'DB_comKEY
             '
-            CursorSetter.Bind(GetDataKeyComboBox(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            CursorSetter.Bind(GetDataKeyComboBox(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DropDownStyleSetter.Bind(Me.DB_comKEY, ComboBoxStyle.DropDownList, DropDownStyleSetter.DropDownStyle)
             BooleanSetter.Bind(GetDataKeyComboBox(Me), True, BooleanSetter.FormattingEnabled)
             LocationSetter.Bind(Me.DB_comKEY, New Point(237, 44), LocationSetter.Location)
@@ -677,10 +677,10 @@ Namespace EXCEL必备工具箱
             'Label12
             '
             BooleanSetter.Bind(GetCaptionLabel12(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel12(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label12, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel12(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label12, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
             FontSetter.Bind(GetCaptionLabel12(Me), New Font(ResourceStrings.StringTable.GetString(5902), 9.0F, FontStyle.Regular, GraphicsUnit.Point, CType(134, Byte)), FontSetter.Font)
-            ColourSetter.Bind(Me.Label12, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label12, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel12(Me), New Point(421, 50), LocationSetter.Location)
             PaddingSetter.Bind(Me.Label12, New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label12, ResourceStrings.StringTable.GetString(4202), NameTextSetter.Name)
@@ -691,11 +691,11 @@ Namespace EXCEL必备工具箱
             '
             'DB_GroupBox1
             '
-            ColourSetter.Bind(Me.DB_GroupBox1, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(Me.DB_GroupBox1, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             ControlsAdder.Add(DirectCast(GetDataGroupBox1(Me), Control).Controls, DirectCast(GetOptionGroupBox6(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(Me.DB_GroupBox1.Controls, DirectCast(GetDataOptionOne(Me), Control), ControlsAdder.AddControl)
             ControlsAdder.Add(GetFormControls(GetDataGroupBox1(Me)), Me.DB_Option2, ControlsAdder.AddControl)
-            ColourSetter.Bind(Me.DB_GroupBox1, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.DB_GroupBox1, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetDataGroupBox1(Me), New Point(8, 28), LocationSetter.Location)
             PaddingSetter.Bind(Me.DB_GroupBox1, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.DB_GroupBox1, ResourceStrings.StringTable.GetString(11376), NameTextSetter.Name)
@@ -756,10 +756,10 @@ Namespace EXCEL必备工具箱
             'DB_Option1
             '
             BooleanSetter.Bind(Me.DB_Option1, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetDataOptionOne(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
+            ColourSetter.Bind(GetDataOptionOne(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
             BooleanSetter.Bind(GetDataOptionOne(Me), True, BooleanSetter.Checked)
-            CursorSetter.Bind(Me.DB_Option1, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(GetDataOptionOne(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            CursorSetter.Bind(Me.DB_Option1, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(GetDataOptionOne(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.DB_Option1, New Point(24, 48), LocationSetter.Location)
             PaddingSetter.Bind(Me.DB_Option1, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.DB_Option1, ResourceStrings.StringTable.GetString(11542), NameTextSetter.Name)
@@ -773,9 +773,9 @@ Namespace EXCEL必备工具箱
             'DB_Option2
             '
             BooleanSetter.Bind(Me.DB_Option2, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetDataOptionTwo(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(GetDataOptionTwo(Me), ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.DB_Option2, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetDataOptionTwo(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(GetDataOptionTwo(Me), CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.DB_Option2, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetDataOptionTwo(Me), New Point(24, 104), LocationSetter.Location)
             PaddingSetter.Bind(GetDataOptionTwo(Me), New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetDataOptionTwo(Me), ResourceStrings.StringTable.GetString(11586), NameTextSetter.Name)
@@ -797,10 +797,10 @@ Namespace EXCEL必备工具箱
             'Label13
             '
             BooleanSetter.Bind(Me.Label13, True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel13(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label13, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel13(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label13, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
             FontSetter.Bind(Me.Label13, New Font(ResourceStrings.StringTable.GetString(5902), 9.0F, FontStyle.Regular, GraphicsUnit.Point, CType(134, Byte)), FontSetter.Font)
-            ColourSetter.Bind(Me.Label13, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(Me.Label13, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Label13, New Point(318, 248), LocationSetter.Location)
             PaddingSetter.Bind(Me.Label13, New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.Label13, ResourceStrings.StringTable.GetString(11662), NameTextSetter.Name)
@@ -812,10 +812,10 @@ Namespace EXCEL必备工具箱
             'Label14
             '
             BooleanSetter.Bind(GetCaptionLabel14(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel14(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.Label14, ResourceStringLookup.Bind(ResourceStringLookup.Instance02), CursorSetter.Cursor)
+            ColourSetter.Bind(GetCaptionLabel14(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.Label14, CursorLookup.Bind(CursorLookup.DefaultCursor), CursorSetter.Cursor)
             FontSetter.Bind(GetCaptionLabel14(Me), New Font(ResourceStrings.StringTable.GetString(5902), 9.0F, FontStyle.Regular, GraphicsUnit.Point, CType(134, Byte)), FontSetter.Font)
-            ColourSetter.Bind(GetCaptionLabel14(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetCaptionLabel14(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(Me.Label14, New Point(30, 248), LocationSetter.Location)
             PaddingSetter.Bind(Me.Label14, New Padding(4, 0, 4, 0), PaddingSetter.Margin)
             NameTextSetter.Bind(GetCaptionLabel14(Me), DirectCast(GetBoxedInt(11680), String), NameTextSetter.Name)
@@ -838,10 +838,10 @@ Namespace EXCEL必备工具箱
             '
             'DataHelpButton
             '
-            ColourSetter.Bind(GetDataHelpButton(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.DataHelpButton, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            ColourSetter.Bind(GetDataHelpButton(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.DataHelpButton, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DialogResultSetter.Bind(Me.DataHelpButton, DialogResult.Cancel, DialogResultSetter.DialogResult)
-            ColourSetter.Bind(GetDataHelpButton(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetDataHelpButton(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetDataHelpButton(Me), New Point(394, 616), LocationSetter.Location)
             PaddingSetter.Bind(Me.DataHelpButton, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(GetDataHelpButton(Me), ResourceStrings.StringTable.GetString(11714), NameTextSetter.Name)
@@ -853,9 +853,9 @@ Namespace EXCEL必备工具箱
             '
             'DB_button1
             '
-            ColourSetter.Bind(GetDataButtonOne(Me), StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.DB_button1, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
-            ColourSetter.Bind(Me.DB_button1, StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetDataButtonOne(Me), ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.DB_button1, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.DB_button1, ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetDataButtonOne(Me), New Point(96, 616), LocationSetter.Location)
             PaddingSetter.Bind(Me.DB_button1, New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.DB_button1, ResourceStrings.StringTable.GetString(11736), NameTextSetter.Name)
@@ -867,10 +867,10 @@ Namespace EXCEL必备工具箱
             '
             'DBbtnExit
             '
-            ColourSetter.Bind(Me.DBbtnExit, StringResourceLookup.Bind(StringResourceLookup.Entry2), ColourSetter.BackColor)
-            CursorSetter.Bind(Me.DBbtnExit, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            ColourSetter.Bind(Me.DBbtnExit, ColourTable.Bind(ColourTable.Entry2), ColourSetter.BackColor)
+            CursorSetter.Bind(Me.DBbtnExit, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             DialogResultSetter.Bind(GetDataExitButton(Me), DialogResult.Cancel, DialogResultSetter.DialogResult)
-            ColourSetter.Bind(GetDataExitButton(Me), StringResourceLookup.Bind(StringResourceLookup.Entry1), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetDataExitButton(Me), ColourTable.Bind(ColourTable.Entry1), ColourSetter.ForeColor)
             LocationSetter.Bind(GetDataExitButton(Me), New Point(674, 616), LocationSetter.Location)
             PaddingSetter.Bind(GetDataExitButton(Me), New Padding(4), PaddingSetter.Margin)
             NameTextSetter.Bind(Me.DBbtnExit, DirectCast(GetBoxedInt(11760), String), NameTextSetter.Name)
@@ -883,7 +883,7 @@ Namespace EXCEL必备工具箱
             'Label16
             '
             BooleanSetter.Bind(GetCaptionLabel16(Me), True, BooleanSetter.AutoSize)
-            ColourSetter.Bind(GetCaptionLabel16(Me), StringResourceLookup.Bind(StringResourceLookup.Entry6), ColourSetter.ForeColor)
+            ColourSetter.Bind(GetCaptionLabel16(Me), ColourTable.Bind(ColourTable.ControlTextColor), ColourSetter.ForeColor)
             LocationSetter.Bind(GetCaptionLabel16(Me), New Point(44, 97), LocationSetter.Location)
             NameTextSetter.Bind(Me.Label16, ResourceStrings.StringTable.GetString(11782), NameTextSetter.Name)
             SizeSetter.Bind(GetCaptionLabel16(Me), New Size(466, 24), SizeSetter.Size)
@@ -896,7 +896,7 @@ Namespace EXCEL必备工具箱
             AutoScaleSetter.Bind(Me, AutoScaleMode.Font, AutoScaleSetter.AutoScaleMode)
             SizeSetter.Bind(Me, New Size(980, 756), SizeSetter.ClientSize)
             ControlsAdder.Add(GetSecondFormControls(Me), DirectCast(GetMainTabControl(Me), Control), ControlsAdder.AddControl)
-            CursorSetter.Bind(Me, ResourceStringLookup.Bind(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+            CursorSetter.Bind(Me, CursorLookup.Bind(CursorLookup.HandCursor), CursorSetter.Cursor)
             PaddingSetter.Bind(Me, New Padding(6), PaddingSetter.Margin)
             BooleanSetter.Bind(Me, False, BooleanSetter.MaximizeBox)
             BooleanSetter.Bind(Me, False, BooleanSetter.MinimizeBox)
@@ -904,24 +904,24 @@ Namespace EXCEL必备工具箱
             StartPositionSetter.Bind(Me, FormStartPosition.CenterScreen, StartPositionSetter.StartPosition)
             NameTextSetter.Bind(Me, ResourceStrings.StringTable.GetString(11858), NameTextSetter.Text)
             BooleanSetter.Bind(GetOptionFrame1(Me), False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(GetOptionFrame1(Me), ComponentDisposer.ZoomInShortcut)
-            ComponentDisposer.Bind(Me.NumericUpDown1, ComponentDisposer.ZoomOutShortcut)
+            MethodCaller.Bind(GetOptionFrame1(Me), MethodCaller.PerformLayout)
+            MethodCaller.Bind(Me.NumericUpDown1, MethodCaller.EndInit)
             BooleanSetter.Bind(Me.Frame2, False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(Me.Frame2, ComponentDisposer.ZoomInShortcut)
+            MethodCaller.Bind(Me.Frame2, MethodCaller.PerformLayout)
             BooleanSetter.Bind(Me.Frame3, False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(Me.Frame3, ComponentDisposer.ZoomInShortcut)
+            MethodCaller.Bind(Me.Frame3, MethodCaller.PerformLayout)
             BooleanSetter.Bind(Me.TabControl1, False, BooleanSetter.ResumeLayout)
             BooleanSetter.Bind(Me.TabPage1, False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(Me.TabPage1, ComponentDisposer.ZoomInShortcut)
+            MethodCaller.Bind(Me.TabPage1, MethodCaller.PerformLayout)
             BooleanSetter.Bind(Me.TabPage2, False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(Me.TabPage2, ComponentDisposer.ZoomInShortcut)
+            MethodCaller.Bind(Me.TabPage2, MethodCaller.PerformLayout)
             BooleanSetter.Bind(Me.DB_GroupBox2, False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(Me.DB_GroupBox2, ComponentDisposer.ZoomInShortcut)
+            MethodCaller.Bind(Me.DB_GroupBox2, MethodCaller.PerformLayout)
             BooleanSetter.Bind(GetDataGroupBox1(Me), False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(GetDataGroupBox1(Me), ComponentDisposer.ZoomInShortcut)
+            MethodCaller.Bind(GetDataGroupBox1(Me), MethodCaller.PerformLayout)
             BooleanSetter.Bind(Me.GroupBox6, False, BooleanSetter.ResumeLayout)
-            ComponentDisposer.Bind(Me.GroupBox6, ComponentDisposer.ZoomInShortcut)
-            ComponentDisposer.Bind(Me.RowNumericUpDown, ComponentDisposer.ZoomOutShortcut)
+            MethodCaller.Bind(Me.GroupBox6, MethodCaller.PerformLayout)
+            MethodCaller.Bind(Me.RowNumericUpDown, MethodCaller.EndInit)
             BooleanSetter.Bind(Me, False, BooleanSetter.ResumeLayout)
         End Sub
     End Class

@@ -49,7 +49,7 @@ Partial Public Class LinkColoredCellsForm
     End Sub
 
     Private Sub HandleHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command2.Click
-        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub HandleRunClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

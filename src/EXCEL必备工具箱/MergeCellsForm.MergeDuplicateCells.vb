@@ -250,7 +250,7 @@ Namespace EXCEL必备工具箱
                 ProcessFileName(BoxIndex(641716))
                 MsgBox(BoxIndex(641738), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 If Not ExcelExport.AddinGlobals.IsInitialized Then
-                    FormHelper.Bind(Me, FormHelper.RedoShortcut)
+                    MethodCaller.Bind(Me, MethodCaller.Close)
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Information, BoxIndex(380))

@@ -64,7 +64,7 @@ Partial Public Class MergeCellsForm
 
             ExcelSheetExporter.RecordAction(CStr(BoxIndex(645326)))
             If Not AddinGlobals.IsInitialized Then
-                FormHelper.Bind(Me, FormHelper.RedoShortcut)
+                MethodCaller.Bind(Me, MethodCaller.Close)
             End If
             MsgBox(ResourceStrings.StringTable.GetString(645352), MsgBoxStyle.Information, "错误信息")
             app = Nothing

@@ -25,7 +25,7 @@ Namespace EXCEL必备工具箱
             Dim Ecc As Exception
 
             Try
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot1)
+                MethodCaller.ApplyAction(Me, MethodCaller.Hide)
                 ' Both arrays are cleared so that only the dialog's selection is used. Later loops
                 ' read them from index 1 to UBound.
                 ExcelExport.AddinGlobals.SheetNames = Nothing
@@ -45,7 +45,7 @@ Namespace EXCEL必备工具箱
                 SharedHolder067.ShowDialog(state, SharedHolder067.Instance01)
                 ' No selection ends the run before anything is opened.
                 If state.SelectedCount = 0 Then
-                    StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                     Exit Sub
                 End If
 
@@ -66,7 +66,7 @@ Namespace EXCEL必备工具箱
                     Next
                     If te Then
                         MsgBox(ResourceStrings.StringTable.GetString(245184), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
-                        StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                        MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                         Exit Sub
                     End If
                 End If
@@ -74,7 +74,7 @@ Namespace EXCEL必备工具箱
                 ' A workbook with protected structure cannot accept new sheets.
                 If ExcelExport.AddinGlobals.ExcelApp.ActiveWorkbook.ProtectStructure Then
                     MsgBox(ResourceStrings.StringTable.GetString(661024), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
-                    StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                     Exit Sub
                 End If
 
@@ -84,12 +84,12 @@ Namespace EXCEL必备工具箱
                 ' prompts. They are restored after the loop.
                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = False
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
-                Global.FormHelper.Bind(tt12, Global.FormHelper.RefreshShortcut)
+                Global.MethodCaller.Bind(tt12, Global.MethodCaller.Show)
 
                 n = UBound(ExcelExport.AddinGlobals.TargetSheets, 1)
                 For I = 1 To n
                     NameTextSetter.Bind(tt12.TitleLabel, ExcelExport.AddinGlobals.TargetSheets(I), NameTextSetter.Text)
-                    SharedHolder096.Handle(SharedHolder096.Instance02)
+                    RuntimeCaller.Handle(RuntimeCaller.DoEvents)
 
                     ' SheetNames holds full paths and TargetSheets holds sheet names in step with
                     ' it. Entries that point at the active workbook itself are skipped.
@@ -138,8 +138,8 @@ Namespace EXCEL必备工具箱
                     End If
                 Next
 
-                Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
-                Global.FormHelper.Bind(tt12, Global.FormHelper.HelpShortcut)
+                Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
+                Global.MethodCaller.Bind(tt12, Global.MethodCaller.Close)
                 ' The last source opened in the loop is still open here.
                 If ec IsNot Nothing Then
                     ec.Close(False)
@@ -154,9 +154,9 @@ Namespace EXCEL必备工具箱
                 If ec IsNot Nothing Then
                     ec.Close(False)
                 End If
-                Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
                 If tt12 IsNot Nothing Then
-                    Global.FormHelper.Bind(tt12, Global.FormHelper.HelpShortcut)
+                    Global.MethodCaller.Bind(tt12, Global.MethodCaller.Close)
                 End If
             End Try
 

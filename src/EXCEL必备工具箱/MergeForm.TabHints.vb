@@ -21,7 +21,7 @@ Partial Public Class MergeForm
     End Sub
 
     Private Sub OnHelpClicked(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
 End Class

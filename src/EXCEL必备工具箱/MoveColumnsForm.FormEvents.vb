@@ -20,7 +20,7 @@ Partial Public Class MoveColumnsForm
     End Sub
 
     Private Sub OnCancelClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnCloseClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -36,12 +36,12 @@ Partial Public Class MoveColumnsForm
         Dim rng As Excel.Range
         Dim sheet As Excel.Worksheet
         Try
-            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot1)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             ' Type:=8 makes Excel's InputBox return a Range reference, and Cancel returns False
             ' instead, so only a real range passes the check below.
             Dim selection As Object = ExcelExport.AddinGlobals.ExcelApp.InputBox(ResourceStrings.StringTable.GetString(540378), ResourceStrings.StringTable.GetString(380), Type:=8)
-            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
-            If ValueConverter.ToText(selection, ValueConverter.MouseBinding) = CStr(BoxInt(8906)) Then
+            MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+            If ValueConverter.ToText(selection, ValueConverter.TypeNameOp) = CStr(BoxInt(8906)) Then
                 rng = CType(selection, Excel.Range)
                 ' Only the first area of a multi-area selection is checked.
                 rng = rng.Areas(1)

@@ -47,7 +47,7 @@ Namespace EXCEL必备工具箱
                 If AddinGlobals.LastSheetName = "" Then
                     SaveSettings()
                     If AddinGlobals.LastSheetName = "" Then
-                        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+                        MethodCaller.Bind(Me, MethodCaller.Close)
                         Call New ZCTIP().ShowDialog()
                         Exit Sub
                     End If
@@ -163,13 +163,13 @@ Namespace EXCEL必备工具箱
                 ' or missing list when nothing was picked.
                 If TypeName(AddinGlobals.SelectionCache) = CStr(GetResourceText(39952)) Then
                     If AddinGlobals.SelectionCache = False Then
-                        FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                        MethodCaller.ApplyAction(Me, MethodCaller.Show)
                         Exit Sub
                     End If
                 End If
                 If AddinGlobals.SelectionCache Is Nothing OrElse CallByName(AddinGlobals.SelectionCache, StringTable.GetString(39970), CallType.Get) = 0 Then
                     MsgBox(GetResourceText(587154), MsgBoxStyle.Information, StringTable.GetString(380))
-                    FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     Exit Sub
                 End If
                 fileNames = AddinGlobals.SelectionCache
@@ -269,7 +269,7 @@ Namespace EXCEL必备工具箱
                         currentBook = AddinGlobals.ExcelApp.Workbooks.Open(CStr(AddinGlobals.SelectionCache), False)
                     End If
                     BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                    FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                     bookPath = currentBook.Path
                     DUO_ProgressBar1.Value += 1
@@ -309,7 +309,7 @@ Namespace EXCEL必备工具箱
 
                             GetDuoTs1(Me).Text = CStr(GetResourceText(174468)) & currentBook.Name & CStr(GetResourceText(586490)) & sheetName
                             DUO_TS2.Text = StringTable.GetString(245652) & bookPath
-                            FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                            MethodCaller.ApplyAction(Me, MethodCaller.Show)
                             Application.DoEvents()
                             If _closeRequested Then
                                 AddinGlobals.ExcelApp.ScreenUpdating = True
@@ -559,9 +559,9 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.DisplayAlerts = True
                 SetDuoControlsEnabled(False)
                 DuoTimestampLabel.Text = ""
-                FormHelper.ApplyAction(Me, FormHelper.CloseAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Hide)
                 MsgBox(StringTable.GetString(586738) & IIf(searchOnly, GetResourceText(366048), GetResourceText(586786)) & StringTable.GetString(31044), MsgBoxStyle.Information, GetResourceText(380))
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
             Catch ex As Exception
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 ResetSettings()

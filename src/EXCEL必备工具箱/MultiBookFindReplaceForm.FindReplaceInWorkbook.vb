@@ -44,7 +44,7 @@ Namespace EXCEL必备工具箱
                 If AddinGlobals.LastSheetName = "" Then
                     SaveSettings()
                     If AddinGlobals.LastSheetName = "" Then
-                        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+                        MethodCaller.Bind(Me, MethodCaller.Close)
                         SharedHolder067.ShowDialog(New ZCTIP(), SharedHolder067.Instance01)
                         Exit Sub
                     End If
@@ -162,13 +162,13 @@ Namespace EXCEL必备工具箱
                 ' zero count means no files were chosen.
                 If TypeName(AddinGlobals.SelectionCache) = StringResources.StringResources.GetString(39952) Then
                     If AddinGlobals.SelectionCache = False Then
-                        FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                        MethodCaller.ApplyAction(Me, MethodCaller.Show)
                         Exit Sub
                     End If
                 End If
                 If AddinGlobals.SelectionCache Is Nothing OrElse CallByName(AddinGlobals.SelectionCache, CStr(DecodeText(39970)), CallType.Get) = 0 Then
                     MsgBox(DecodeText(586448), MsgBoxStyle.Information, DecodeText(380))
-                    FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     Exit Sub
                 End If
                 filePaths = CType(AddinGlobals.SelectionCache, String())
@@ -273,7 +273,7 @@ Namespace EXCEL必备工具箱
                     End If
 
                     BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                    FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                     folderPath = book.Path
                     YI_ProgressBar1.Value += 1
@@ -314,7 +314,7 @@ Namespace EXCEL必备工具箱
 
                             YI_Ts1.Text = StringResources.StringResources.GetString(174468) & book.Name & CStr(DecodeText(586490)) & sheetName
                             YI_TS2.Text = CStr(DecodeText(245652)) & folderPath
-                            FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                            MethodCaller.ApplyAction(Me, MethodCaller.Show)
                             Application.DoEvents()
                             ' This is the same cancel check, made once per sheet, so a long run
                             ' can stop between sheets.
@@ -614,9 +614,9 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.DisplayAlerts = True
                 SetYiControlsEnabled(False)
                 YI_Ts1.Text = ""
-                FormHelper.ApplyAction(Me, FormHelper.CloseAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Hide)
                 MsgBox(DecodeText(586738) & IIf(findOnly, StringResources.StringResources.GetString(366048), DecodeText(586786)) & DecodeText(31044), MsgBoxStyle.Information, DecodeText(380))
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
             Catch ex As Exception
                 ' Any error ends the run silently after the application state is restored.
                 ' Workbooks opened so far are not closed here.

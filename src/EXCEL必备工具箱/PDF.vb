@@ -155,7 +155,7 @@ Partial Class PDF
         '
         'TabPage1
         '
-        Me.TabPage1.BackColor = StringResourceLookup.Bind(StringResourceLookup.PageBackColor)
+        Me.TabPage1.BackColor = ColourTable.Bind(ColourTable.ControlColor)
         Me.TabPage1.Controls.Add(Me.Label3)
         Me.TabPage1.Controls.Add(Me.Label2)
         Me.TabPage1.Controls.Add(Me.Label1)
@@ -171,7 +171,7 @@ Partial Class PDF
         '
         Me.Label3.AutoSize = True
         Me.Label3.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label3.ForeColor = StringResourceLookup.Bind(StringResourceLookup.HintForeColor)
+        Me.Label3.ForeColor = ColourTable.Bind(ColourTable.GrayTextColor)
         Me.Label3.Location = New System.Drawing.Point(12, 88)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(234, 12)
@@ -213,7 +213,7 @@ Partial Class PDF
         '
         'TabPage2
         '
-        Me.TabPage2.BackColor = StringResourceLookup.Bind(StringResourceLookup.PageBackColor)
+        Me.TabPage2.BackColor = ColourTable.Bind(ColourTable.ControlColor)
         Me.TabPage2.Controls.Add(Me.Label5)
         Me.TabPage2.Controls.Add(Me.Label4)
         Me.TabPage2.Location = New System.Drawing.Point(4, 34)
@@ -245,7 +245,7 @@ Partial Class PDF
         '
         'TabPage3
         '
-        Me.TabPage3.BackColor = StringResourceLookup.Bind(StringResourceLookup.PageBackColor)
+        Me.TabPage3.BackColor = ColourTable.Bind(ColourTable.ControlColor)
         Me.TabPage3.Controls.Add(Me.PathBrowseButton)
         Me.TabPage3.Controls.Add(Me.PathTextBox)
         Me.TabPage3.Controls.Add(Me.PathLabel)
@@ -267,7 +267,7 @@ Partial Class PDF
         '
         'tML
         '
-        Me.PathTextBox.BackColor = StringResourceLookup.Bind(StringResourceLookup.BoxBackColor)
+        Me.PathTextBox.BackColor = ColourTable.Bind(ColourTable.WindowColor)
         Me.PathTextBox.Location = New System.Drawing.Point(14, 46)
         Me.PathTextBox.Name = "tML"
         Me.PathTextBox.Size = New System.Drawing.Size(442, 21)
@@ -276,10 +276,10 @@ Partial Class PDF
         'lML
         '
         Me.PathLabel.AutoSize = True
-        Me.PathLabel.BackColor = StringResourceLookup.Bind(StringResourceLookup.LabelBackColor)
-        Me.PathLabel.Cursor = ResourceStringLookup.Bind(ResourceStringLookup.Instance02)
+        Me.PathLabel.BackColor = ColourTable.Bind(ColourTable.ControlColor)
+        Me.PathLabel.Cursor = CursorLookup.Bind(CursorLookup.DefaultCursor)
         Me.PathLabel.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.PathLabel.ForeColor = StringResourceLookup.Bind(StringResourceLookup.LabelForeColor)
+        Me.PathLabel.ForeColor = ColourTable.Bind(ColourTable.ControlTextColor)
         Me.PathLabel.Location = New System.Drawing.Point(12, 20)
         Me.PathLabel.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.PathLabel.Name = "lML"
@@ -290,7 +290,7 @@ Partial Class PDF
         '
         'TabPage4
         '
-        Me.TabPage4.BackColor = StringResourceLookup.Bind(StringResourceLookup.PageBackColor)
+        Me.TabPage4.BackColor = ColourTable.Bind(ColourTable.ControlColor)
         Me.TabPage4.Controls.Add(Me.Label8)
         Me.TabPage4.Controls.Add(Me.Label7)
         Me.TabPage4.Location = New System.Drawing.Point(4, 34)
@@ -322,7 +322,7 @@ Partial Class PDF
         '
         '图片转PDF
         '
-        Me.图片转PDF.BackColor = StringResourceLookup.Bind(StringResourceLookup.PageBackColor)
+        Me.图片转PDF.BackColor = ColourTable.Bind(ColourTable.ControlColor)
         Me.图片转PDF.Controls.Add(Me.PictureLink)
         Me.图片转PDF.Controls.Add(Me.Label11)
         Me.图片转PDF.Controls.Add(Me.PictureTextBox)
@@ -361,7 +361,7 @@ Partial Class PDF
         '
         'picML
         '
-        Me.PictureTextBox.BackColor = StringResourceLookup.Bind(StringResourceLookup.BoxBackColor)
+        Me.PictureTextBox.BackColor = ColourTable.Bind(ColourTable.WindowColor)
         Me.PictureTextBox.Location = New System.Drawing.Point(8, 42)
         Me.PictureTextBox.Name = "picML"
         Me.PictureTextBox.Size = New System.Drawing.Size(442, 21)
@@ -370,10 +370,10 @@ Partial Class PDF
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.BackColor = StringResourceLookup.Bind(StringResourceLookup.LabelBackColor)
-        Me.Label10.Cursor = ResourceStringLookup.Bind(ResourceStringLookup.Instance02)
+        Me.Label10.BackColor = ColourTable.Bind(ColourTable.ControlColor)
+        Me.Label10.Cursor = CursorLookup.Bind(CursorLookup.DefaultCursor)
         Me.Label10.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label10.ForeColor = StringResourceLookup.Bind(StringResourceLookup.LabelForeColor)
+        Me.Label10.ForeColor = ColourTable.Bind(ColourTable.ControlTextColor)
         Me.Label10.Location = New System.Drawing.Point(6, 16)
         Me.Label10.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label10.Name = "Label10"
@@ -384,7 +384,7 @@ Partial Class PDF
         '
         'TabPage5
         '
-        Me.TabPage5.BackColor = StringResourceLookup.Bind(StringResourceLookup.PageBackColor)
+        Me.TabPage5.BackColor = ColourTable.Bind(ColourTable.ControlColor)
         Me.TabPage5.Controls.Add(Me.Label12)
         Me.TabPage5.Controls.Add(Me.Label9)
         Me.TabPage5.Location = New System.Drawing.Point(4, 34)
@@ -397,7 +397,7 @@ Partial Class PDF
         '
         Me.Label12.AutoSize = True
         Me.Label12.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label12.ForeColor = StringResourceLookup.Bind(StringResourceLookup.AlertForeColor)
+        Me.Label12.ForeColor = ColourTable.Bind(ColourTable.RedColor)
         Me.Label12.Location = New System.Drawing.Point(24, 73)
         Me.Label12.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label12.Name = "Label12"
@@ -418,7 +418,7 @@ Partial Class PDF
         '
         'TabPage6
         '
-        Me.TabPage6.BackColor = StringResourceLookup.Bind(StringResourceLookup.PageBackColor)
+        Me.TabPage6.BackColor = ColourTable.Bind(ColourTable.ControlColor)
         ' FpCheck is the first control added to TabPage6, but its properties are set near the end
         ' of the method. With layout suspended, the order of the property blocks does not change
         ' the result.
@@ -451,7 +451,7 @@ Partial Class PDF
         '
         Me.Label15.AutoSize = True
         Me.Label15.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label15.ForeColor = StringResourceLookup.Bind(StringResourceLookup.AlertForeColor)
+        Me.Label15.ForeColor = ColourTable.Bind(ColourTable.RedColor)
         Me.Label15.Location = New System.Drawing.Point(12, 81)
         Me.Label15.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label15.Name = "Label15"
@@ -463,7 +463,7 @@ Partial Class PDF
         '
         Me.Label14.AutoSize = True
         Me.Label14.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label14.ForeColor = StringResourceLookup.Bind(StringResourceLookup.HintForeColor)
+        Me.Label14.ForeColor = ColourTable.Bind(ColourTable.GrayTextColor)
         Me.Label14.Location = New System.Drawing.Point(12, 47)
         Me.Label14.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label14.Name = "Label14"
@@ -546,7 +546,7 @@ Partial Class PDF
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.ModeGroup)
-        Me.Cursor = ResourceStringLookup.Bind(ResourceStringLookup.Instance01)
+        Me.Cursor = CursorLookup.Bind(CursorLookup.HandCursor)
         ' The border is fixed and maximizing is off because every control is placed at absolute
         ' coordinates in a 615 x 312 client area. None is anchored to grow, so a larger window
         ' would only add empty space.

@@ -12,7 +12,7 @@ Partial Public Class PLDYword
     Friend WithEvents Timer1 As System.Timers.Timer
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
 End Class

@@ -14,7 +14,7 @@ Partial Class PageSetupForm
     ''' table, so any control wired here must expose that member.
     ''' </summary>
     Private Sub ShowPopupMenuAtControl(sender As Object, e As EventArgs)
-        SharedHolder055.Invoke(GetMyContextMenu(Me), CType(sender, Control), New Point(0, StaticHolder130.Invoke(StaticHolder592.Invoke(sender, Nothing, ResourceStrings.StringTable.GetString(50926), New Object() {}, Nothing, Nothing, Nothing, StaticHolder592.Instance01), StaticHolder130.Handler)), SharedHolder055.Instance01)
+        ContextMenuShower.Invoke(GetMyContextMenu(Me), CType(sender, Control), New Point(0, StaticHolder130.Invoke(StaticHolder592.Invoke(sender, Nothing, ResourceStrings.StringTable.GetString(50926), New Object() {}, Nothing, Nothing, Nothing, StaticHolder592.Instance01), StaticHolder130.Handler)), ContextMenuShower.Show)
     End Sub
 
     Private Sub ResetSecondText(sender As Object, e As EventArgs)
@@ -77,16 +77,16 @@ Partial Class PageSetupForm
         Try
             Dim previewGraphics As Graphics = StaticHolder18.Invoke(GroupBox5, StaticHolder18.Slot1)
             Dim bounds As Rectangle = StaticHolder2.Invoke(PictureBox1, StaticHolder2.Slot6)
-            StaticHolder60.Invoke(bounds, 2, 2, StaticHolder60.Slot2)
+            RectangleInflater.Invoke(bounds, 2, 2, RectangleInflater.Inflate)
             ' A new pen is made on every call, so nothing is kept between paints.
             Dim borderPen As New Pen(ColorFactory2.Invoke(Me, ColorFactory2.Handler))
-            RectangleDrawer.Invoke(previewGraphics, borderPen, bounds, RectangleDrawer.Instance01)
-            StaticHolder35.ApplyAction(previewGraphics, StaticHolder35.Slot17)
-            PathFigureCloser.Invoke(borderPen, PathFigureCloser.LinkText)
+            RectangleDrawer.Invoke(previewGraphics, borderPen, bounds, RectangleDrawer.DrawRectangle)
+            MethodCaller.ApplyAction(previewGraphics, MethodCaller.Dispose)
+            MethodCaller.Invoke(borderPen, MethodCaller.Dispose)
         Catch ex As Exception
             ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
             ExcelExport.AddinGlobals.ReportError()
-            SharedHolder096.Handle(SharedHolder096.Instance01)
+            RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub
 
@@ -99,13 +99,13 @@ Partial Class PageSetupForm
         Try
             Dim previewGraphics As Graphics = StaticHolder18.Invoke(GroupBox5, StaticHolder18.Slot1)
             Dim bounds As Rectangle = StaticHolder2.Invoke(PictureBox1, StaticHolder2.Slot6)
-            StaticHolder60.Invoke(bounds, 2, 2, StaticHolder60.Slot2)
-            RectangleDrawer.Invoke(previewGraphics, ResourceColorGetter.Invoke(ResourceColorGetter.DefaultRetryPolicy), bounds, RectangleDrawer.Instance01)
-            StaticHolder35.ApplyAction(previewGraphics, StaticHolder35.Slot17)
+            RectangleInflater.Invoke(bounds, 2, 2, RectangleInflater.Inflate)
+            RectangleDrawer.Invoke(previewGraphics, ResourceColorGetter.Invoke(ResourceColorGetter.DefaultRetryPolicy), bounds, RectangleDrawer.DrawRectangle)
+            MethodCaller.ApplyAction(previewGraphics, MethodCaller.Dispose)
         Catch ex As Exception
             ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
             ExecuteInitialize()
-            SharedHolder096.Handle(SharedHolder096.Instance01)
+            RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub
 
@@ -137,11 +137,11 @@ Partial Class PageSetupForm
             DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275128), DialogRequestSetter.Filter)
             ' Slot1 applied here is matched by Slot2 on both the cancel path and the OK path. Any
             ' new exit added between them must apply Slot2 too.
-            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot1)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             ' Any result other than OK returns without touching the text, the check box or the
             ' saved folder.
             If SharedHolder067.ShowDialog(dialog, SharedHolder067.Instance02) <> DialogResult.OK Then
-                StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                 Return
             End If
             ' Reached only after OK, so the text and the check box change only when a file was
@@ -151,11 +151,11 @@ Partial Class PageSetupForm
             ' Written only on the OK path, from BjtpTextBox, so a cancelled browse keeps the
             ' previous folder.
             WriteSetting(WrapIndex(17186), SharedHolder14.GetMessageText(SharedHolder13.Invoke(BjtpTextBox, SharedHolder13.Instance05), SharedHolder14.Instance06))
-            StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+            MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
         Catch ex As Exception
             ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
             ExcelExport.AddinGlobals.ReportError()
-            SharedHolder096.Handle(SharedHolder096.Instance01)
+            RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         Finally
             If dialog IsNot Nothing Then
                 dialog.Dispose()

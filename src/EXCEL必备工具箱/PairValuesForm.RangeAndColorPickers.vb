@@ -15,7 +15,7 @@ Partial Public Class PairValuesForm
     Public WithEvents Label1 As System.Windows.Forms.Label
 
     Private Sub InitializeForm(ByVal sender As Object, ByVal e As System.EventArgs)
-        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnColorPickClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -39,7 +39,7 @@ Partial Public Class PairValuesForm
             Dim valueType As String = ""
             Dim cell As Excel.Range = Nothing
             ' Every Return below is paired with Slot2 so the form is restored on each normal exit.
-            FormHelper.ApplyAction(Me, FormHelper.Slot1)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             excelApp = AppContext.ErrorReporter.ExcelApp
             ' The previous pick, if any, is offered as the default address.
             If _selectedRange2 IsNot Nothing Then
@@ -52,14 +52,14 @@ Partial Public Class PairValuesForm
             inputResult = excelApp.InputBox(StringResources.StringResources.GetString(355714), StringResources.StringResources.GetString(355734), cell.Address(False, False, Excel.XlReferenceStyle.xlA1), , , , , 8)
             ' Only a result whose type text equals the expected value continues. Anything else
             ' restores the form and leaves the stored range unchanged.
-            If FormulaWriter.ToText(inputResult, FormulaWriter.MouseBinding) <> DirectCast(GetLocalizedText(8906), String) Then
-                FormHelper.ApplyAction(Me, FormHelper.Slot2)
+            If ValueConverter.ToText(inputResult, ValueConverter.TypeNameOp) <> DirectCast(GetLocalizedText(8906), String) Then
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 Return
             End If
             _selectedRange2 = CType(inputResult, Excel.Range)
             If _selectedRange2 Is Nothing Then
                 excelApp = Nothing
-                FormHelper.ApplyAction(Me, FormHelper.Slot2)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 Return
             End If
             CallByName(_selectedRange2.Parent, StringResources.StringResources.GetString(114380), CallType.Method)
@@ -71,27 +71,27 @@ Partial Public Class PairValuesForm
                 ' Intersect returns Nothing when the range lies wholly outside the used area, so
                 ' there is nothing to list.
                 If _selectedRange2 Is Nothing Then
-                    FormHelper.ApplyAction(Me, FormHelper.Slot2)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     Return
                 End If
             End If
             NameTextSetter.Bind(Label1, _selectedRange2.Address(False, False, Excel.XlReferenceStyle.xlA1), NameTextSetter.Text)
             NameTextSetter.Bind(Label2, StringResources.StringResources.GetString(672590), NameTextSetter.Text)
-            ComponentDisposer.Bind(GetListItems(GetSourceList(Me)), ComponentDisposer.BoldShortcut)
+            MethodCaller.Bind(GetListItems(GetSourceList(Me)), MethodCaller.Clear)
             ' The variable cell is reused as the loop variable, so its earlier value is discarded.
             For Each cell In _selectedRange2
-                valueType = FormulaWriter.ToText(cell.Value, FormulaWriter.MouseBinding)
+                valueType = ValueConverter.ToText(cell.Value, ValueConverter.TypeNameOp)
                 ' InStr matches substrings, so any type text contained in the accepted list
                 ' passes. Empty cells are excluded separately.
                 If InStr(DirectCast(GetLocalizedText(133098), String), valueType) > 0 And Not IsNothingObject(cell.Value) Then
-                    ListItemAdder.AddItem(GetListItems(List1), FormulaWriter.ToText(cell.Value, FormulaWriter.KeyBinding), ListItemAdder.AddItemMode)
+                    ListItemAdder.AddItem(GetListItems(List1), ValueConverter.ToText(cell.Value, ValueConverter.CStrOp), ListItemAdder.Add)
                 End If
             Next
             excelApp = Nothing
-            FormHelper.ApplyAction(Me, FormHelper.Slot2)
+            MethodCaller.ApplyAction(Me, MethodCaller.Show)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly)
-            FormHelper.ApplyAction(Me, FormHelper.Slot2)
+            MethodCaller.ApplyAction(Me, MethodCaller.Show)
         End Try
     End Sub
 
@@ -103,7 +103,7 @@ Partial Public Class PairValuesForm
         Try
             Dim compareForm As New ExcelCompareForm
             NameTextSetter.InsertItem(compareForm, GetLocalizedText(438242), NameTextSetter.Text)
-            ComponentDisposer.Bind(compareForm, ComponentDisposer.RefreshShortcut)
+            MethodCaller.Bind(compareForm, MethodCaller.Activate)
         Catch ex As Exception
             AppContext.ErrorReporter.ReportError()
         End Try
@@ -113,7 +113,7 @@ Partial Public Class PairValuesForm
         Try
             Dim toolboxForm As New CompareRangesForm
             NameTextSetter.InsertItem(toolboxForm, StringResources.StringResources.GetString(472534), NameTextSetter.Text)
-            ComponentDisposer.Bind(toolboxForm, ComponentDisposer.RefreshShortcut)
+            MethodCaller.Bind(toolboxForm, MethodCaller.Activate)
 
         Catch ex As Exception
             AppContext.ErrorReporter.ReportError()

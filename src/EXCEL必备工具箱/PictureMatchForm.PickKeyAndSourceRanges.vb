@@ -11,11 +11,11 @@ Partial Public Class PictureMatchForm
         Try
             ' Every path that gets past the prompt applies ResetAction, pairing it with this
             ' CloseAction.
-            FormHelper.ApplyAction(Me, FormHelper.CloseAction)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             ' Type:=8 makes Excel return the selection as a cell reference rather than as text.
             Dim selection As Object = ExcelExport.AddinGlobals.ExcelApplication.InputBox(Prompt:=DirectCast(GetResourceString(50116), String), Title:=ResourceStrings.StringTable.GetString(380), Type:=8)
             If CStr(selection) = ResourceStrings.StringTable.GetString(8906) Then
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 FirstRange = CallByName(selection, ResourceStrings.StringTable.GetString(50160), CallType.Get, 1)
                 ' Only the first column is kept, so a selection of B2:D10 becomes B2:B10.
                 FirstRange = FirstRange.Columns(1)
@@ -23,10 +23,10 @@ Partial Public Class PictureMatchForm
                 ' The state is set to True only around the second ResetAction and cleared right
                 ' after; keep that order.
                 BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
             Else
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.HandleError()
@@ -36,20 +36,20 @@ Partial Public Class PictureMatchForm
     Private Sub OnSecondRangeClick(sender As Object, e As EventArgs)
         Dim selection As Object
         Try
-            FormHelper.ApplyAction(Me, FormHelper.CloseAction)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             selection = ExcelExport.AddinGlobals.ExcelApplication.InputBox(Prompt:=ResourceStrings.StringTable.GetString(50174), Title:=ResourceStrings.StringTable.GetString(380), Type:=8)
             If CStr(selection) = DirectCast(GetResourceString(8906), String) Then
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 SecondRange = CallByName(selection, DirectCast(GetResourceString(50160), String), CallType.Get, 1)
                 SecondRange = SecondRange.Columns(1)
                 ' Unlike the first range, this text puts a name read from the range's parent sheet
                 ' and a separator before the address.
                 NameTextSetter.Bind(GetDtTSJY(Me), CStr(CallByName(SecondRange.Parent, ResourceStrings.StringTable.GetString(43576), CallType.Get) & ResourceStrings.StringTable.GetString(50220) & SecondRange.Address), NameTextSetter.Text)
                 BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
             Else
-                FormHelper.ApplyAction(Me, FormHelper.ResetAction)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.HandleError()

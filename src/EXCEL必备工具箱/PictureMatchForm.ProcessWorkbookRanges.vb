@@ -152,7 +152,7 @@ Namespace EXCEL必备工具箱
                     refersTo = ResourceStrings.StringTable.GetString(50814) & quote & bookPrefix & secondSheetName & quote & ResourceStrings.StringTable.GetString(50220) & refColumn & ResourceStrings.StringTable.GetString(50840) & firstSheetName & ResourceStrings.StringTable.GetString(50864) & columnText & CStr(GetResourceString(50872)) & rowNum & ResourceStrings.StringTable.GetString(12048) & quote & bookPrefix & secondSheetName & quote & ResourceStrings.StringTable.GetString(50220) & SecondRange.Address(, , Excel.XlReferenceStyle.xlA1) & ResourceStrings.StringTable.GetString(50878) & startRow & CStr(GetResourceString(7412))
                     firstSheet.Names.Add(nameText, refersTo)
                     BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                    StaticHolder35.ApplyAction(Me, StaticHolder35.Slot2)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                     ' A failure on one row is swallowed and that row is skipped. pictureCount
                     ' counts only pictures placed, so the closing message can be lower than
                     ' rowList.Count.
@@ -204,7 +204,7 @@ Namespace EXCEL必备工具箱
                 SetControlsEnabled(False)
                 DT_TS.Text = ""
                 If Not ExcelExport.AddinGlobals.IsInitialized Then
-                    FormHelper.Bind(Me, FormHelper.RedoShortcut)
+                    MethodCaller.Bind(Me, MethodCaller.Close)
                 End If
                 MsgBox(String.Format(CStr(GetResourceString(50942)), pictureCount), MsgBoxStyle.Information, "提示")
             Catch ex As Exception

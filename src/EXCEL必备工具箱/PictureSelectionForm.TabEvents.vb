@@ -16,7 +16,7 @@ Partial Class PictureSelectionForm
     ''' This has no Handles clause, so it runs only when attached with AddHandler.
     ''' </summary>
     Private Sub GTX(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     ''' <summary>

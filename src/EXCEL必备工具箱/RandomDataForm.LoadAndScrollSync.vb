@@ -20,7 +20,7 @@ Partial Public Class RandomDataForm
     End Sub
 
     Private Sub OnFormShown(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnButtonClickForward(sender As Object, e As EventArgs)
@@ -65,7 +65,7 @@ Partial Public Class RandomDataForm
     ''' Same call as OnFormShown, so both events lead to the same result.
     ''' </summary>
     Private Sub OnHelpRequested(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub RefreshAll(sender As Object, e As EventArgs)

@@ -337,7 +337,7 @@ Partial Public Class RandomGroupingForm
         Me.Controls.Add(Me.Button3)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
-        Me.Icon = CType(SharedHolder103.Bind(SharedHolder103.Instance01), System.Drawing.Icon)
+        Me.Icon = CType(CursorLookup.Bind(CursorLookup.HandCursor), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.MaximizeBox = False
         Me.Name = ResourceStrings.StringTable.GetString(31974)

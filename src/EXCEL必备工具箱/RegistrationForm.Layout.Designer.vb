@@ -107,7 +107,7 @@ Partial Class RegistrationForm
         Me.GroupBox2.Controls.Add(Me.GroupBox10)
         Me.GroupBox2.Controls.Add(Me.GroupBox7)
         Me.GroupBox2.Controls.Add(Me.GroupBox5)
-        Me.GroupBox2.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.GroupBox2.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.GroupBox2.Location = New System.Drawing.Point(4, 2)
         Me.GroupBox2.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.GroupBox2.Name = StringResources.StringResources.GetString(1942)
@@ -134,7 +134,7 @@ Partial Class RegistrationForm
         'Label14
         '
         Me.Label14.AutoSize = True
-        Me.Label14.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry3)
+        Me.Label14.ForeColor = ColourTable.Lookup(ColourTable.Entry3)
         Me.Label14.Location = New System.Drawing.Point(19, 129)
         Me.Label14.Name = StringResources.StringResources.GetString(11680)
         Me.Label14.Size = New System.Drawing.Size(101, 12)
@@ -204,7 +204,7 @@ Partial Class RegistrationForm
         '
         'TextBox18
         '
-        Me.TextBox18.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox18.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox18.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox18.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TextBox18.Location = New System.Drawing.Point(15, 62)
@@ -218,7 +218,7 @@ Partial Class RegistrationForm
         '
         'TextBox20
         '
-        Me.TextBox20.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox20.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox20.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox20.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TextBox20.Location = New System.Drawing.Point(15, 30)
@@ -258,7 +258,7 @@ Partial Class RegistrationForm
         '
         'TextBox3
         '
-        Me.TextBox3.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox3.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox3.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TextBox3.Location = New System.Drawing.Point(10, 37)
@@ -272,7 +272,7 @@ Partial Class RegistrationForm
         '
         'TextBox14
         '
-        Me.TextBox14.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox14.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox14.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox14.Location = New System.Drawing.Point(6, 18)
         Me.TextBox14.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
@@ -284,7 +284,7 @@ Partial Class RegistrationForm
         '
         'TextBox2
         '
-        Me.TextBox2.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox2.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox2.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TextBox2.Location = New System.Drawing.Point(6, 66)
@@ -301,7 +301,7 @@ Partial Class RegistrationForm
         Me.TabControl1.Controls.Add(Me.与电脑绑定注册方式)
         Me.TabControl1.Controls.Add(Me.与U盘绑定注册方式)
         Me.TabControl1.Controls.Add(Me.TabPage1)
-        CursorSetter.Bind(Me.TabControl1, ResourceStringLookup.Lookup(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+        CursorSetter.Bind(Me.TabControl1, CursorLookup.Lookup(CursorLookup.HandCursor), CursorSetter.Cursor)
         Me.TabControl1.Location = New System.Drawing.Point(2, 190)
         Me.TabControl1.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TabControl1.Name = CStr(GetResourceString(11088))
@@ -311,7 +311,7 @@ Partial Class RegistrationForm
         '
         '与电脑绑定注册方式
         '
-        Me.与电脑绑定注册方式.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.与电脑绑定注册方式.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.与电脑绑定注册方式.Controls.Add(Me.GroupBox3)
         Me.与电脑绑定注册方式.Controls.Add(Me.TextBox1)
         Me.与电脑绑定注册方式.Controls.Add(Me.GroupBox1)
@@ -330,7 +330,7 @@ Partial Class RegistrationForm
         Me.GroupBox3.Controls.Add(Me.Label1)
         Me.GroupBox3.Controls.Add(Me.TextBox8)
         Me.GroupBox3.Controls.Add(Me.TextBox12)
-        Me.GroupBox3.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.GroupBox3.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.GroupBox3.Location = New System.Drawing.Point(3, 28)
         Me.GroupBox3.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.GroupBox3.Name = StringResources.StringResources.GetString(15588)
@@ -342,8 +342,8 @@ Partial Class RegistrationForm
         '
         'TextBox13
         '
-        Me.TextBox13.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry5)
-        Me.TextBox13.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox13.BackColor = ColourTable.Lookup(ColourTable.ControlColor)
+        Me.TextBox13.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox13.Location = New System.Drawing.Point(254, 18)
         Me.TextBox13.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox13.Name = StringResources.StringResources.GetString(507818)
@@ -354,7 +354,7 @@ Partial Class RegistrationForm
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry4)
+        Me.Label1.ForeColor = ColourTable.Lookup(ColourTable.WindowTextColor)
         Me.Label1.Location = New System.Drawing.Point(139, 22)
         Me.Label1.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label1.Name = StringResources.StringResources.GetString(4030)
@@ -364,7 +364,7 @@ Partial Class RegistrationForm
         '
         'TextBox8
         '
-        Me.TextBox8.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox8.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox8.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox8.Location = New System.Drawing.Point(8, 83)
         Me.TextBox8.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
@@ -377,9 +377,9 @@ Partial Class RegistrationForm
         '
         'TextBox12
         '
-        Me.TextBox12.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox12.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox12.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox12.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox12.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox12.Location = New System.Drawing.Point(4, 46)
         Me.TextBox12.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox12.Multiline = True
@@ -391,9 +391,9 @@ Partial Class RegistrationForm
         '
         'TextBox1
         '
-        Me.TextBox1.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox1.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox1.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox1.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry4)
+        Me.TextBox1.ForeColor = ColourTable.Lookup(ColourTable.WindowTextColor)
         Me.TextBox1.Location = New System.Drawing.Point(41, 7)
         Me.TextBox1.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox1.Multiline = True
@@ -409,7 +409,7 @@ Partial Class RegistrationForm
         Me.GroupBox1.Controls.Add(Me.Label6)
         Me.GroupBox1.Controls.Add(Me.TextBox6)
         Me.GroupBox1.Controls.Add(Me.Button1)
-        Me.GroupBox1.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.GroupBox1.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.GroupBox1.Location = New System.Drawing.Point(0, 149)
         Me.GroupBox1.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.GroupBox1.Name = CStr(GetResourceString(1812))
@@ -422,7 +422,7 @@ Partial Class RegistrationForm
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry3)
+        Me.Label7.ForeColor = ColourTable.Lookup(ColourTable.Entry3)
         Me.Label7.Location = New System.Drawing.Point(427, 43)
         Me.Label7.Name = CStr(GetResourceString(3380))
         Me.Label7.Size = New System.Drawing.Size(65, 12)
@@ -433,7 +433,7 @@ Partial Class RegistrationForm
         '
         Me.Label6.AutoSize = True
         Me.Label6.Font = New System.Drawing.Font(StringResources.StringResources.GetString(5902), 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label6.ForeColor = SharedHolder91.Lookup(SharedHolder91.Instance19)
+        Me.Label6.ForeColor = SystemColourLookup.Lookup(SystemColourLookup.ControlTextColor)
         Me.Label6.Location = New System.Drawing.Point(25, 43)
         Me.Label6.Name = CStr(GetResourceString(3866))
         Me.Label6.Size = New System.Drawing.Size(317, 12)
@@ -442,9 +442,9 @@ Partial Class RegistrationForm
         '
         'TextBox6
         '
-        Me.TextBox6.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox6.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox6.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox6.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox6.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox6.Location = New System.Drawing.Point(27, 20)
         Me.TextBox6.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox6.Multiline = True
@@ -466,7 +466,7 @@ Partial Class RegistrationForm
         '
         'TextBox11
         '
-        Me.TextBox11.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox11.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox11.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox11.Location = New System.Drawing.Point(5, 226)
         Me.TextBox11.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
@@ -479,7 +479,7 @@ Partial Class RegistrationForm
         '
         '与U盘绑定注册方式
         '
-        Me.与U盘绑定注册方式.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.与U盘绑定注册方式.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.与U盘绑定注册方式.Controls.Add(Me.TextBox17)
         Me.与U盘绑定注册方式.Controls.Add(Me.GroupBox8)
         Me.与U盘绑定注册方式.Controls.Add(Me.GroupBox9)
@@ -494,7 +494,7 @@ Partial Class RegistrationForm
         '
         'TextBox17
         '
-        Me.TextBox17.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox17.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox17.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox17.Location = New System.Drawing.Point(6, 218)
         Me.TextBox17.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
@@ -510,7 +510,7 @@ Partial Class RegistrationForm
         Me.GroupBox8.Controls.Add(Me.Label8)
         Me.GroupBox8.Controls.Add(Me.LinkLabel1)
         Me.GroupBox8.Controls.Add(Me.TextBox16)
-        Me.GroupBox8.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.GroupBox8.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.GroupBox8.Location = New System.Drawing.Point(0, 133)
         Me.GroupBox8.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.GroupBox8.Name = CStr(GetResourceString(126564))
@@ -524,7 +524,7 @@ Partial Class RegistrationForm
         '
         Me.Label8.AutoSize = True
         Me.Label8.Font = New System.Drawing.Font(CStr(GetResourceString(5902)), 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label8.ForeColor = SharedHolder91.Lookup(SharedHolder91.Instance19)
+        Me.Label8.ForeColor = SystemColourLookup.Lookup(SystemColourLookup.ControlTextColor)
         Me.Label8.Location = New System.Drawing.Point(26, 41)
         Me.Label8.Name = StringResources.StringResources.GetString(3318)
         Me.Label8.Size = New System.Drawing.Size(317, 12)
@@ -543,9 +543,9 @@ Partial Class RegistrationForm
         '
         'TextBox16
         '
-        Me.TextBox16.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox16.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox16.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox16.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox16.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox16.Location = New System.Drawing.Point(28, 18)
         Me.TextBox16.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox16.Multiline = True
@@ -564,7 +564,7 @@ Partial Class RegistrationForm
         Me.GroupBox9.Controls.Add(Me.Button4)
         Me.GroupBox9.Controls.Add(Me.RegistrationCodeBox)
         Me.GroupBox9.Controls.Add(Me.Label2)
-        Me.GroupBox9.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.GroupBox9.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.GroupBox9.Location = New System.Drawing.Point(2, 24)
         Me.GroupBox9.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.GroupBox9.Name = CStr(GetResourceString(141758))
@@ -576,7 +576,7 @@ Partial Class RegistrationForm
         '
         'TextBox9
         '
-        Me.TextBox9.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox9.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox9.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox9.Location = New System.Drawing.Point(-4, 77)
         Me.TextBox9.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
@@ -589,9 +589,9 @@ Partial Class RegistrationForm
         '
         'TextBox15
         '
-        Me.TextBox15.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox15.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox15.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox15.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox15.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox15.Location = New System.Drawing.Point(-1, 43)
         Me.TextBox15.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox15.Multiline = True
@@ -633,8 +633,8 @@ Partial Class RegistrationForm
         '
         'RegistrationCodeBox
         '
-        Me.RegistrationCodeBox.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry5)
-        Me.RegistrationCodeBox.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.RegistrationCodeBox.BackColor = ColourTable.Lookup(ColourTable.ControlColor)
+        Me.RegistrationCodeBox.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.RegistrationCodeBox.Location = New System.Drawing.Point(431, 14)
         Me.RegistrationCodeBox.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.RegistrationCodeBox.Name = CStr(GetResourceString(509176))
@@ -645,7 +645,7 @@ Partial Class RegistrationForm
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry4)
+        Me.Label2.ForeColor = ColourTable.Lookup(ColourTable.WindowTextColor)
         Me.Label2.Location = New System.Drawing.Point(345, 17)
         Me.Label2.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label2.Name = CStr(GetResourceString(2176))
@@ -655,9 +655,9 @@ Partial Class RegistrationForm
         '
         'TextBox29
         '
-        Me.TextBox29.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox29.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox29.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox29.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry4)
+        Me.TextBox29.ForeColor = ColourTable.Lookup(ColourTable.WindowTextColor)
         Me.TextBox29.Location = New System.Drawing.Point(6, 5)
         Me.TextBox29.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox29.Multiline = True
@@ -669,7 +669,7 @@ Partial Class RegistrationForm
         '
         'TabPage1
         '
-        Me.TabPage1.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TabPage1.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TabPage1.Controls.Add(Me.TextBox7)
         Me.TabPage1.Controls.Add(Me.GroupBox4)
         Me.TabPage1.Controls.Add(Me.GroupBox6)
@@ -683,7 +683,7 @@ Partial Class RegistrationForm
         '
         'TextBox7
         '
-        Me.TextBox7.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox7.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox7.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox7.Location = New System.Drawing.Point(8, 220)
         Me.TextBox7.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
@@ -699,7 +699,7 @@ Partial Class RegistrationForm
         Me.GroupBox4.Controls.Add(Me.Label9)
         Me.GroupBox4.Controls.Add(Me.LinkLabel2)
         Me.GroupBox4.Controls.Add(Me.TextBox24)
-        Me.GroupBox4.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.GroupBox4.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.GroupBox4.Location = New System.Drawing.Point(2, 135)
         Me.GroupBox4.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.GroupBox4.Name = StringResources.StringResources.GetString(15682)
@@ -713,7 +713,7 @@ Partial Class RegistrationForm
         '
         Me.Label9.AutoSize = True
         Me.Label9.Font = New System.Drawing.Font(CStr(GetResourceString(5902)), 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.Label9.ForeColor = SharedHolder91.Lookup(SharedHolder91.Instance19)
+        Me.Label9.ForeColor = SystemColourLookup.Lookup(SystemColourLookup.ControlTextColor)
         Me.Label9.Location = New System.Drawing.Point(26, 46)
         Me.Label9.Name = CStr(GetResourceString(3236))
         Me.Label9.Size = New System.Drawing.Size(317, 12)
@@ -732,9 +732,9 @@ Partial Class RegistrationForm
         '
         'TextBox24
         '
-        Me.TextBox24.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox24.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox24.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox24.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox24.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox24.Location = New System.Drawing.Point(28, 18)
         Me.TextBox24.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox24.Multiline = True
@@ -754,7 +754,7 @@ Partial Class RegistrationForm
         Me.GroupBox6.Controls.Add(Me.Button3)
         Me.GroupBox6.Controls.Add(Me.KeyTextBox)
         Me.GroupBox6.Controls.Add(Me.Label5)
-        Me.GroupBox6.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.GroupBox6.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.GroupBox6.Location = New System.Drawing.Point(4, 25)
         Me.GroupBox6.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.GroupBox6.Name = CStr(GetResourceString(11418))
@@ -777,7 +777,7 @@ Partial Class RegistrationForm
         '
         'TextBox26
         '
-        Me.TextBox26.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox26.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox26.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox26.Location = New System.Drawing.Point(3, 77)
         Me.TextBox26.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
@@ -790,9 +790,9 @@ Partial Class RegistrationForm
         '
         'TextBox27
         '
-        Me.TextBox27.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox27.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox27.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox27.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox27.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox27.Location = New System.Drawing.Point(-1, 43)
         Me.TextBox27.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox27.Multiline = True
@@ -834,8 +834,8 @@ Partial Class RegistrationForm
         '
         'KeyTextBox
         '
-        Me.KeyTextBox.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry5)
-        Me.KeyTextBox.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.KeyTextBox.BackColor = ColourTable.Lookup(ColourTable.ControlColor)
+        Me.KeyTextBox.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.KeyTextBox.Location = New System.Drawing.Point(492, 13)
         Me.KeyTextBox.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.KeyTextBox.Name = StringResources.StringResources.GetString(509980)
@@ -846,7 +846,7 @@ Partial Class RegistrationForm
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry4)
+        Me.Label5.ForeColor = ColourTable.Lookup(ColourTable.WindowTextColor)
         Me.Label5.Location = New System.Drawing.Point(410, 19)
         Me.Label5.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label5.Name = CStr(GetResourceString(1990))
@@ -856,9 +856,9 @@ Partial Class RegistrationForm
         '
         'TextBox30
         '
-        Me.TextBox30.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox30.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox30.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox30.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry4)
+        Me.TextBox30.ForeColor = ColourTable.Lookup(ColourTable.WindowTextColor)
         Me.TextBox30.Location = New System.Drawing.Point(8, 7)
         Me.TextBox30.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox30.Multiline = True
@@ -870,10 +870,10 @@ Partial Class RegistrationForm
         '
         'TextBox19
         '
-        Me.TextBox19.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox19.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox19.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox19.Font = New System.Drawing.Font(CStr(GetResourceString(5902)), 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.TextBox19.ForeColor = SharedHolder91.Lookup(SharedHolder91.Instance07)
+        Me.TextBox19.ForeColor = SystemColourLookup.Lookup(SystemColourLookup.WindowTextColor)
         Me.TextBox19.Location = New System.Drawing.Point(9, 472)
         Me.TextBox19.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox19.Multiline = True
@@ -885,9 +885,9 @@ Partial Class RegistrationForm
         '
         'TextBox31
         '
-        Me.TextBox31.BackColor = StringResourceLookup.Lookup(StringResourceLookup.Entry1)
+        Me.TextBox31.BackColor = ColourTable.Lookup(ColourTable.Entry1)
         Me.TextBox31.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox31.ForeColor = StringResourceLookup.Lookup(StringResourceLookup.Entry2)
+        Me.TextBox31.ForeColor = ColourTable.Lookup(ColourTable.Entry2)
         Me.TextBox31.Location = New System.Drawing.Point(9, 496)
         Me.TextBox31.Margin = New System.Windows.Forms.Padding(2, 2, 2, 2)
         Me.TextBox31.Multiline = True
@@ -920,7 +920,7 @@ Partial Class RegistrationForm
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Button2)
-        CursorSetter.Bind(Me, ResourceStringLookup.Lookup(ResourceStringLookup.Instance01), CursorSetter.Cursor)
+        CursorSetter.Bind(Me, CursorLookup.Lookup(CursorLookup.HandCursor), CursorSetter.Cursor)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = StringResources.StringResources.GetString(510360)

@@ -11,7 +11,7 @@ Partial Class RegistrationForm
     End Sub
 
     Private Sub OnAboutClick(sender As Object, e As System.EventArgs) Handles Button2.Click
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub OnLinkClickedNoop(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
@@ -63,7 +63,7 @@ Partial Class RegistrationForm
         Catch ex As System.Exception
             ErrorLogger.LogError(ex, ErrorLogger.ErrorCategory)
             ExcelExport.AddinGlobals.HandleError()
-            SharedHolder096.Handle(SharedHolder096.ComObjects)
+            RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub
 

@@ -5,7 +5,7 @@ Namespace EXCEL必备工具箱
         Inherits Form
 
         Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub HandleFormAction(ByVal sender As System.Object, ByVal e As System.EventArgs)

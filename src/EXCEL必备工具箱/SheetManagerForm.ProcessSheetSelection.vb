@@ -13,11 +13,11 @@ Namespace EXCEL必备工具箱
         Public WithEvents option4 As RadioButton
 
         Private Sub OnHelpClick(sender As Object, e As EventArgs)
-            ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub OnHelpMenuClick(sender As Object, e As EventArgs)
-            ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub OnFormLoad(sender As Object, e As EventArgs)
@@ -79,11 +79,11 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnHelpLinkClick(sender As Object, e As EventArgs)
-            ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub OnHelpIconClick(sender As Object, e As EventArgs)
-            ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+            MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub OnOption1Check(sender As Object, e As EventArgs)

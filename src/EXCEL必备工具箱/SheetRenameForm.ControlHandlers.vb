@@ -5,7 +5,7 @@ Namespace EXCEL必备工具箱
         Inherits System.Windows.Forms.Form
 
         Private Sub OnFormLoadClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+            Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
         End Sub
 
         Private Sub OnCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -53,7 +53,7 @@ Namespace EXCEL必备工具箱
                 If AddinGlobals.LastSheetName = "" Then
                     LoadSheetName()
                     If AddinGlobals.LastSheetName = "" Then
-                        Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                        Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
                         Call New ZCTIP().ShowDialog()
                         Exit Sub
                     End If
@@ -164,14 +164,14 @@ Namespace EXCEL必备工具箱
                 ' Answering Yes cancels so the user can clean it up first.
                 If lastRow >= sheet.Rows.Count - 10 Then
                     If MsgBox(ResourceStrings.StringTable.GetString(619086), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                        Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
                         KS_JD.Text = ""
                         Exit Sub
                     End If
                 End If
                 If lastCol >= sheet.Columns.Count - 10 Then
                     If MsgBox(GetLocalizedText(619174), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        Global.FormHelper.Bind(Me, Global.FormHelper.RedoShortcut)
+                        Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
                         KS_JD.Text = ""
                         Exit Sub
                     End If
@@ -574,7 +574,7 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.CutCopyMode = False
                 If AddinGlobals.IsDocked Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
-                    PathFigureCloser.Apply(Me, PathFigureCloser.EmphasisText)
+                    MethodCaller.Apply(Me, MethodCaller.Refresh)
                 End If
                 AddinGlobals.ExcelApp.ScreenUpdating = True
                 AddinGlobals.ExcelApp.DisplayAlerts = True

@@ -50,7 +50,7 @@ Partial Public Class SumCombinationForm
     End Sub
 
     Private Sub ApplyFormSettings(sender As Object, e As EventArgs)
-        ComponentDisposer.Bind(Me, ComponentDisposer.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub MarkAsAccepted(sender As Object, e As EventArgs)

@@ -117,7 +117,7 @@ Partial Class TabSetup
     End Sub
 
     Private Sub OpenLinkFromLabel(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        ColourSetter.Invoke(GetTabBackColor(Me), SharedHolder91.Invoke(SharedHolder91.Instance08), ColourSetter.BackColor)
+        ColourSetter.Invoke(GetTabBackColor(Me), SystemColourLookup.Invoke(SystemColourLookup.ControlColor), ColourSetter.BackColor)
     End Sub
 
     Private Sub ToggleFirstOption(sender As Object, e As EventArgs)

@@ -95,7 +95,7 @@ Partial Public Class TableMergeForm
 #End Region
 
     Private Sub ShowMenuList(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub ApplyRangeOptions(ByVal sender As Object, ByVal e As System.EventArgs)

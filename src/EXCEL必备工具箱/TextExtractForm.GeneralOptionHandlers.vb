@@ -29,7 +29,7 @@ Namespace EXCEL必备工具箱
             If Not _isInitialized Then
                 ' The stored value depends on chk_closeForm: it is either an empty string or the
                 ' resource text, converted to text before it is saved.
-                Call ExcelHost.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(447234), ValueConverter.ToText(StaticHolder11.Invoke(ObjectComparer.Invoke(chk_closeForm, ObjectComparer.DocumentGlyph), "", ResourceStrings.StringTable.GetString(2462), StaticHolder11.Slot1), ValueConverter.KeyBinding))
+                Call ExcelHost.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(447234), ValueConverter.ToText(StaticHolder11.Invoke(ObjectComparer.Invoke(chk_closeForm, ObjectComparer.DocumentGlyph), "", ResourceStrings.StringTable.GetString(2462), StaticHolder11.Slot1), ValueConverter.CStrOp))
             End If
         End Sub
 
@@ -38,7 +38,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OpenHelp(sender As Object, e As EventArgs)
-            Call FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            Call MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub EnableRadio2(sender As Object, e As EventArgs)
@@ -74,7 +74,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OpenHelpTopic(sender As Object, e As EventArgs)
-            Call FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            Call MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
         Private Sub CaptureScreenRegion(sender As Object, e As EventArgs)
@@ -84,14 +84,14 @@ Namespace EXCEL必备工具箱
             Dim g As Graphics = SharedHolder72.Invoke(bitmap, SharedHolder72.Instance01)
             ' Source and destination both start at (0,0) and the size equals the bitmap's, so the
             ' copy fills the bitmap with no offset.
-            Call StaticHolder912.Invoke(g, New Point(0, 0), New Point(0, 0), New Size(RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.Slot8), RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.UtcZone)), StaticHolder912.Instance01)
+            Call ScreenCopier.Invoke(g, New Point(0, 0), New Point(0, 0), New Size(RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.Slot8), RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.UtcZone)), ScreenCopier.CopyFromScreen)
             Dim jt As New 截图窗体() '定义一个截图窗体
             Call BackgroundImageSetter.Invoke(jt, bitmap, BackgroundImageSetter.BackgroundImage)
             Call GetScreenshotForm(jt, Me)
-            Call FormHelper.Bind(jt, FormHelper.RefreshShortcut)
+            Call MethodCaller.Bind(jt, MethodCaller.Show)
             ' This comes only after jt has been given the bitmap and shown; g is not used after
             ' it.
-            Call StaticHolder35.ApplyAction(g, StaticHolder35.Slot17)
+            Call MethodCaller.ApplyAction(g, MethodCaller.Dispose)
         End Sub
 
         Private Sub ApplyChangesOnce(sender As Object, e As EventArgs)
@@ -132,7 +132,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OpenManual(sender As Object, e As EventArgs)
-            Call FormHelper.Bind(Me, FormHelper.RedoShortcut)
+            Call MethodCaller.Bind(Me, MethodCaller.Close)
         End Sub
 
     End Class

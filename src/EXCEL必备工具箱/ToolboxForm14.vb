@@ -28,7 +28,7 @@ Partial Public Class ToolboxForm14
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
 End Class

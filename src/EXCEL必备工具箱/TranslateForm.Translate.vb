@@ -94,7 +94,7 @@ Partial Public Class TranslateForm
     End Sub
 
     Private Sub HandleFormShown(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub HandleLanguageSelection(ByVal sender As Object, ByVal e As System.EventArgs)

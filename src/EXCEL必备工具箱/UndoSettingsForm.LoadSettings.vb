@@ -49,7 +49,7 @@ Partial Public Class UndoSettingsForm
 			' by the first name match the resource prefix.
 			For Each g As Object In x.ActiveWorkbook.CustomDocumentProperties
 				If Strings.Left(CStr(CallByName(g, CStr(GetResourceString(8238)), CallType.Get)), 3) = ResourceStrings.StringTable.GetString(49314) Then
-					ComboBoxHelper.AddItem(GetListItems(List1), CallByName(g, ResourceStrings.StringTable.GetString(21678), CallType.Get), ComboBoxHelper.AddItemMode)
+					ListItemAdder.AddItem(GetListItems(List1), CallByName(g, ResourceStrings.StringTable.GetString(21678), CallType.Get), ListItemAdder.Add)
 				End If
 			Next
 			' When the check on the list is positive, Option1 is selected; otherwise Option1 is

@@ -60,7 +60,7 @@ Partial Public Class WordTableImportForm
     End Sub
 
     Private Sub HandleResize(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormHelper.Bind(Me, FormHelper.RedoShortcut)
+        MethodCaller.Bind(Me, MethodCaller.Close)
     End Sub
 
     Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -23,7 +23,7 @@ Partial Public Class WordTableImportForm
 
         Catch ex As Exception
             ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
-            SharedHolder096.Handle(SharedHolder096.Instance01)
+            RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub
 

@@ -12,8 +12,8 @@ Partial Public Class ZhwyDialog
             ' goes to Ending().
             SettingForm.ComYH.Items.AddRange(SettingValues.Keys.ToArray)
             SettingForm.Show(Me)
-            FormHelper.ApplyAction(Me, FormHelper.Slot1)
-            ComponentDisposer.Bind(SettingForm, ComponentDisposer.RefreshShortcut)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
+            MethodCaller.Bind(SettingForm, MethodCaller.Activate)
         Catch ex As Exception
             Ending()
         End Try
@@ -50,14 +50,14 @@ Partial Public Class ZhwyDialog
             If ExcelExport.AddinGlobals.ExcelApp.Windows.Count = 0 Then
                 ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add(Missing.Value)
             End If
-            FormHelper.ApplyAction(Me, FormHelper.Slot1)
+            MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             If CheckBox1.Checked Then
                 ExcelExport.AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
             Else
                 ExcelExport.AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
             End If
             BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-            FormHelper.ApplyAction(Me, FormHelper.Slot2)
+            MethodCaller.ApplyAction(Me, MethodCaller.Show)
             BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
             ' Compact mode hides both group boxes and keeps this form on top while Excel is
             ' minimised.

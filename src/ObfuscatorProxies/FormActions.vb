@@ -1,77 +1,35 @@
 ' Obfuscator proxies: each slot stands for one plain member access, and the class's methods run the slot
 ' they are handed, so `X.Bind(target, value, X.Slot)` does what `target.Member = value` did.
 
-' Showing, hiding and closing forms.
-Friend NotInheritable Class FormHelper
+' Calls of one method without arguments on the target: showing, hiding, closing, disposing, layout.
+Friend NotInheritable Class MethodCaller
 
-    Friend Shared ReadOnly RedoShortcut As Action(Of Object) = Sub(t) t.Close()
-    Friend Shared ReadOnly HelpShortcut As Action(Of Object) = Sub(t) t.Close()
-    Friend Shared ReadOnly RefreshShortcut As Action(Of Object) = Sub(t) t.Show()
-    Friend Shared ReadOnly ResetAction As Action(Of Object) = Sub(t) t.Show()
-    Friend Shared ReadOnly Slot2 As Action(Of Object) = Sub(t) t.Show()
-    Friend Shared ReadOnly CloseAction As Action(Of Object) = Sub(t) t.Hide()
-    Friend Shared ReadOnly Slot1 As Action(Of Object) = Sub(t) t.Hide()
+    Friend Shared ReadOnly Close As Action(Of Object) = Sub(t) t.Close()
+    Friend Shared ReadOnly Show As Action(Of Object) = Sub(t) t.Show()
+    Friend Shared ReadOnly Hide As Action(Of Object) = Sub(t) t.Hide()
+    Friend Shared ReadOnly SuspendLayout As Action(Of Object) = Sub(t) t.SuspendLayout()
+    Friend Shared ReadOnly PerformLayout As Action(Of Object) = Sub(t) t.PerformLayout()
+    Friend Shared ReadOnly BeginInit As Action(Of Object) = Sub(t) CType(t, System.ComponentModel.ISupportInitialize).BeginInit()
+    Friend Shared ReadOnly EndInit As Action(Of Object) = Sub(t) CType(t, System.ComponentModel.ISupportInitialize).EndInit()
+    Friend Shared ReadOnly Dispose As Action(Of Object) = Sub(t) t.Dispose()
+    Friend Shared ReadOnly Activate As Action(Of Object) = Sub(t) t.Activate()
+    Friend Shared ReadOnly Cancel As Action(Of Object) = Sub(t) t.Cancel()
+    Friend Shared ReadOnly Clear As Action(Of Object) = Sub(t) t.Clear()
+    Friend Shared ReadOnly Refresh As Action(Of Object) = Sub(t) t.Refresh()
 
     Friend Shared Sub Bind(ByVal t As Object, ByVal slot As Action(Of Object))
         slot(t)
     End Sub
 
     Friend Shared Sub ApplyAction(ByVal t As Object, ByVal slot As Action(Of Object))
-        slot(t)
-    End Sub
-End Class
-
-' Layout, initialisation and lifetime calls.
-Friend NotInheritable Class ComponentDisposer
-
-    Friend Shared ReadOnly ItalicShortcut As Action(Of Object) = Sub(t) t.SuspendLayout()
-    Friend Shared ReadOnly PrintShortcut As Action(Of Object) = Sub(t) t.SuspendLayout()
-    Friend Shared ReadOnly ZoomInShortcut As Action(Of Object) = Sub(t) t.PerformLayout()
-    Friend Shared ReadOnly UnderlineShortcut As Action(Of Object) = Sub(t) CType(t, System.ComponentModel.ISupportInitialize).BeginInit()
-    Friend Shared ReadOnly ZoomOutShortcut As Action(Of Object) = Sub(t) CType(t, System.ComponentModel.ISupportInitialize).EndInit()
-    Friend Shared ReadOnly RedoShortcut As Action(Of Object) = Sub(t) t.Close()
-    Friend Shared ReadOnly Target As Action(Of Object) = Sub(t) t.Close()
-    Friend Shared ReadOnly HelpShortcut As Action(Of Object) = Sub(t) t.Dispose()
-    Friend Shared ReadOnly SettingsShortcut As Action(Of Object) = Sub(t) t.Show()
-    Friend Shared ReadOnly RefreshShortcut As Action(Of Object) = Sub(t) t.Activate()
-    Friend Shared ReadOnly ExitShortcut As Action(Of Object) = Sub(t) t.Cancel()
-    Friend Shared ReadOnly BoldShortcut As Action(Of Object) = Sub(t) t.Clear()
-
-    Friend Shared Sub Bind(ByVal t As Object, ByVal slot As Action(Of Object))
         slot(t)
     End Sub
 
     Friend Shared Sub Invoke(ByVal t As Object, ByVal slot As Action(Of Object))
         slot(t)
     End Sub
-End Class
-
-' Hiding, showing, refreshing and disposing.
-Friend NotInheritable Class StaticHolder35
-
-    Friend Shared ReadOnly Slot1 As Action(Of Object) = Sub(t) t.Hide()
-    Friend Shared ReadOnly Slot2 As Action(Of Object) = Sub(t) t.Refresh()
-    Friend Shared ReadOnly Slot3 As Action(Of Object) = Sub(t) t.Hide()
-    Friend Shared ReadOnly Slot4 As Action(Of Object) = Sub(t) t.Show()
-    Friend Shared ReadOnly Slot17 As Action(Of Object) = Sub(t) t.Dispose()
-    Friend Shared ReadOnly Slot18 As Action(Of Object) = Sub(t) t.Dispose()
-
-    Friend Shared Sub ApplyAction(ByVal t As Object, ByVal slot As Action(Of Object))
-        slot(t)
-    End Sub
-End Class
-
-' Refreshing a form, disposing a pen.
-Friend NotInheritable Class PathFigureCloser
-
-    Friend Shared ReadOnly EmphasisText As Action(Of Object) = Sub(t) t.Refresh()
-    Friend Shared ReadOnly LinkText As Action(Of Object) = Sub(t) t.Dispose()
 
     Friend Shared Sub Apply(ByVal t As Object, ByVal slot As Action(Of Object))
-        slot(t)
-    End Sub
-
-    Friend Shared Sub Invoke(ByVal t As Object, ByVal slot As Action(Of Object))
         slot(t)
     End Sub
 End Class
@@ -79,7 +37,7 @@ End Class
 ' Debug output.
 Friend NotInheritable Class DebugLogger
 
-    Friend Shared ReadOnly Instance01 As Action(Of Object) = Sub(t) Debug.WriteLine(t)
+    Friend Shared ReadOnly WriteLine As Action(Of Object) = Sub(t) Debug.WriteLine(t)
 
     Friend Shared Sub Invoke(ByVal t As Object, ByVal slot As Action(Of Object))
         slot(t)
@@ -87,10 +45,9 @@ Friend NotInheritable Class DebugLogger
 End Class
 
 ' Opening a link or a folder.
-Friend NotInheritable Class ErrorMessageBox
+Friend NotInheritable Class ProcessStarter
 
-    Friend Shared ReadOnly OpenTarget As Action(Of Object) = Sub(t) Process.Start(CStr(t))
-    Friend Shared ReadOnly Instance01 As Action(Of Object) = Sub(t) Process.Start(CStr(t))
+    Friend Shared ReadOnly Start As Action(Of Object) = Sub(t) Process.Start(CStr(t))
 
     Friend Shared Sub Bind(ByVal t As Object, ByVal slot As Action(Of Object))
         slot(t)
@@ -102,11 +59,10 @@ Friend NotInheritable Class ErrorMessageBox
 End Class
 
 ' Runtime calls with no target.
-Friend NotInheritable Class SharedHolder096
+Friend NotInheritable Class RuntimeCaller
 
-    Friend Shared ReadOnly Instance01 As Action = Sub() Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
-    Friend Shared ReadOnly ComObjects As Action = Sub() Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
-    Friend Shared ReadOnly Instance02 As Action = Sub() Application.DoEvents()
+    Friend Shared ReadOnly ClearProjectError As Action = Sub() Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
+    Friend Shared ReadOnly DoEvents As Action = Sub() Application.DoEvents()
 
     Friend Shared Sub Handle(ByVal slot As Action)
         slot()
@@ -114,9 +70,9 @@ Friend NotInheritable Class SharedHolder096
 End Class
 
 ' Showing a context menu.
-Friend NotInheritable Class SharedHolder055
+Friend NotInheritable Class ContextMenuShower
 
-    Friend Shared ReadOnly Instance01 As Action(Of Object, Object, Object) = Sub(t, v, w) t.Show(v, w)
+    Friend Shared ReadOnly Show As Action(Of Object, Object, Object) = Sub(t, v, w) t.Show(v, w)
 
     Friend Shared Sub Invoke(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Action(Of Object, Object, Object))
         slot(t, v, w)
@@ -124,9 +80,9 @@ Friend NotInheritable Class SharedHolder055
 End Class
 
 ' Copying the screen into a bitmap.
-Friend NotInheritable Class StaticHolder912
+Friend NotInheritable Class ScreenCopier
 
-    Friend Shared ReadOnly Instance01 As Action(Of Object, Object, Object, Object) = Sub(t, v, w, x) t.CopyFromScreen(v, w, x)
+    Friend Shared ReadOnly CopyFromScreen As Action(Of Object, Object, Object, Object) = Sub(t, v, w, x) t.CopyFromScreen(v, w, x)
 
     Friend Shared Sub Invoke(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal x As Object, ByVal slot As Action(Of Object, Object, Object, Object))
         slot(t, v, w, x)
@@ -134,9 +90,9 @@ Friend NotInheritable Class StaticHolder912
 End Class
 
 ' Saving an image.
-Friend NotInheritable Class StaticHolder662
+Friend NotInheritable Class ImageSaver
 
-    Friend Shared ReadOnly Instance01 As Action(Of Object, Object, Object) = Sub(t, v, w) t.Save(v, w)
+    Friend Shared ReadOnly Save As Action(Of Object, Object, Object) = Sub(t, v, w) t.Save(v, w)
 
     Friend Shared Sub Invoke(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Action(Of Object, Object, Object))
         slot(t, v, w)
@@ -144,9 +100,9 @@ Friend NotInheritable Class StaticHolder662
 End Class
 
 ' Inflating a rectangle.
-Friend NotInheritable Class StaticHolder60
+Friend NotInheritable Class RectangleInflater
 
-    Friend Shared ReadOnly Slot2 As Action(Of Object, Object, Object) = Sub(t, v, w) t.Inflate(v, w)
+    Friend Shared ReadOnly Inflate As Action(Of Object, Object, Object) = Sub(t, v, w) t.Inflate(v, w)
 
     Friend Shared Sub Invoke(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Action(Of Object, Object, Object))
         slot(t, v, w)
@@ -156,7 +112,7 @@ End Class
 ' Drawing a rectangle.
 Friend NotInheritable Class RectangleDrawer
 
-    Friend Shared ReadOnly Instance01 As Action(Of Object, Object, Object) = Sub(t, v, w) t.DrawRectangle(v, w)
+    Friend Shared ReadOnly DrawRectangle As Action(Of Object, Object, Object) = Sub(t, v, w) t.DrawRectangle(v, w)
 
     Friend Shared Sub Invoke(ByVal t As Object, ByVal v As Object, ByVal w As Object, ByVal slot As Action(Of Object, Object, Object))
         slot(t, v, w)

@@ -51,21 +51,10 @@ Friend NotInheritable Class StringTrimHelper
 End Class
 
 ' Value to text.
-Friend NotInheritable Class FormulaWriter
-
-    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) TypeName(t)
-    Friend Shared ReadOnly KeyBinding As Func(Of Object, Object) = Function(t) CStr(t)
-
-    Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-End Class
-
-' Value to text.
 Friend NotInheritable Class ValueConverter
 
-    Friend Shared ReadOnly MouseBinding As Func(Of Object, Object) = Function(t) TypeName(t)
-    Friend Shared ReadOnly KeyBinding As Func(Of Object, Object) = Function(t) CStr(t)
+    Friend Shared ReadOnly TypeNameOp As Func(Of Object, Object) = Function(t) TypeName(t)
+    Friend Shared ReadOnly CStrOp As Func(Of Object, Object) = Function(t) CStr(t)
 
     Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
         Return slot(t)
@@ -75,20 +64,10 @@ End Class
 ' Adding an item to a list.
 Friend NotInheritable Class ListItemAdder
 
-    Friend Shared ReadOnly AddTarget As Action(Of Object, Object) = Sub(t, v) t.Add(v)
-    Friend Shared ReadOnly AddItemMode As Action(Of Object, Object) = Sub(t, v) t.Add(v)
+    Friend Shared ReadOnly Add As Action(Of Object, Object) = Sub(t, v) t.Add(v)
 
     Friend Shared Sub AddItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
         slot(t, v)
     End Sub
 End Class
 
-' Adding an item to a list.
-Friend NotInheritable Class ComboBoxHelper
-
-    Friend Shared ReadOnly AddItemMode As Action(Of Object, Object) = Sub(t, v) t.Add(v)
-
-    Friend Shared Sub AddItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
-        slot(t, v)
-    End Sub
-End Class

@@ -217,7 +217,7 @@ Partial Module ExcelHelper
                     ConfirmAndRun = False
                 Else
                     Try
-                        DebugLogger.Invoke(a, DebugLogger.Instance01)
+                        DebugLogger.Invoke(a, DebugLogger.WriteLine)
 
                     Catch ex As Exception
 
