@@ -51,7 +51,7 @@ Namespace EXCEL必备工具箱
                         sheet = AppContext.ErrorReporter.ExcelApp.ActiveWorkbook.Worksheets(StringResources.StringResources.GetString(49314))
                         lastColumn = SheetNameHelper.ExcelHelper.GetLastColumn(sheet)
                         For column = 1 To lastColumn
-                            If SharedHolder14.GetMessageText(CStr(CallByName(sheet.Cells(1, column), StringResources.StringResources.GetString(44630), CallType.Get)), SharedHolder14.Operation) = StringResources.StringResources.GetString(186622) Then
+                            If TextFunctions.GetMessageText(CStr(CallByName(sheet.Cells(1, column), StringResources.StringResources.GetString(44630), CallType.Get)), TextFunctions.Trimmed) = StringResources.StringResources.GetString(186622) Then
                                 If CallByName(sheet.Cells(2, column), StringResources.StringResources.GetString(80872), CallType.Get) IsNot Nothing Then
                                     ' Every matching column overwrites the format, so the last
                                     ' match wins.
@@ -101,7 +101,7 @@ Namespace EXCEL必备工具箱
                 Return result
             End If
 
-            formula = StringOperations.Transform(formula, StringOperations.Instance08)
+            formula = TextFunctions.Transform(formula, TextFunctions.Trimmed)
             position = InStr(formula, StringResources.StringResources.GetString(186776))
             ' Keeps the text after the first marker. With a 20-character formula, the marker found
             ' at 5 and 1 character long, this keeps the last 15 characters.

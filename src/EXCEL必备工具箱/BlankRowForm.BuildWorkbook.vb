@@ -69,7 +69,7 @@ Partial Public Class BlankRowForm
     Private Sub SyncStatus(ByVal a As Object, ByVal b As EventArgs)
         ' A checked box enables the group and an unchecked box disables it, so the controls follow
         ' the checkbox on every change.
-        If CheckedStateHelper.GetChecked(GetJghCTc(Me), CheckedStateHelper.DocumentGlyph) Then
+        If ControlStateReader.GetChecked(GetJghCTc(Me), ControlStateReader.Checked) Then
             BooleanSetter.Bind(JGH_Grp1, True, BooleanSetter.Enabled)
         Else
             BooleanSetter.Bind(GetJghGrp1(Me), False, BooleanSetter.Enabled)

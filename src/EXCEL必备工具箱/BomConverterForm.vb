@@ -12,7 +12,7 @@ Partial Public Class BomConverterForm
     ''' hand.
     ''' </summary>
     Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        FormPropertySetter.Bind(Me, AppContext.ErrorReporter.Resolve(Me), FormPropertySetter.Owner)
+        FormPropertySetter.Bind(Me, AppContext.ErrorReporter.GetFormIcon(Me), FormPropertySetter.Owner)
         ' The flag is reset on every load, so a pending action left from an earlier showing of
         ' this form does not carry over.
         _actionPending = False
@@ -23,7 +23,7 @@ Partial Public Class BomConverterForm
     End Sub
 
     Private Sub HandleButtonFourClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        AppContext.ErrorReporter.Process(Me)
+        AppContext.ErrorReporter.ShowHelp(Me)
     End Sub
 End Class
 End Namespace

@@ -52,7 +52,7 @@ Partial Public Class CellReplaceDialog
     ''' same name. Toggling the local checkbox alone does not change which path runs.
     ''' </summary>
     Private Sub ApplyParentClosingState(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If ObjectComparer.InvokeSlot(_parentForm.chk_PLnotClosing, ObjectComparer.DocumentGlyph) Then
+        If ControlStateReader.InvokeSlot(_parentForm.chk_PLnotClosing, ControlStateReader.Checked) Then
             MethodCaller.Bind(_parentForm, MethodCaller.Show)
         Else
             MethodCaller.Bind(_parentForm, MethodCaller.Close)

@@ -23,7 +23,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' Any exception while creating or showing the window is logged and passed to
                 ' RuntimeCaller.Handle, so it never propagates out of this click handler.
-                ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+                ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
                 RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
             End Try
         End Sub
@@ -34,7 +34,7 @@ Namespace EXCEL必备工具箱
                 NameTextSetter.InsertItem(compareForm, "", NameTextSetter.Text)
                 MethodCaller.Bind(compareForm, MethodCaller.Show)
             Catch ex As Exception
-                ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+                ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
                 RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
             End Try
         End Sub

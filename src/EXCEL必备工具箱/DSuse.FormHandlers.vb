@@ -24,7 +24,7 @@ Partial Public Class DSuse
                 NameTextSetter.Bind(GetInputTextBox(Me), savedKey, NameTextSetter.Text)
             End If
             ControlsAdder.Add(Me, RichTextBox1, ControlsAdder.AddToControls)
-            CheckedStateHelper.Bind(RichTextBox1, CheckedStateHelper.AudioGlyph)
+            ControlStateReader.Bind(RichTextBox1, ControlStateReader.BringToFront)
             ' The checkbox is enabled only while this setting is empty.
             If ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(6960)) = "" Then
                 BooleanSetter.Bind(GetUseVbaCheckBox(Me), True, BooleanSetter.Checked)
@@ -37,18 +37,18 @@ Partial Public Class DSuse
                 For Each key As String In wzList.Keys
                     ' Each provider key is shown cut to its length minus four characters, so a
                     ' 10-character key shows 6 characters.
-                    ListItemAdder.AddItem(GetComboBoxItems(DScompany), StringSlicer.Slice(key, StringLengthHelper.GetLength(key, StringLengthHelper.NameOrder) - 4, StringSlicer.LeftTarget), ListItemAdder.Add)
+                    ListItemAdder.AddItem(GetComboBoxItems(DScompany), TextOperations.Slice(key, NumberConverter.GetLength(key, NumberConverter.Length) - 4, TextOperations.LeftPart), ListItemAdder.Add)
                 Next
                 savedCompany = ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(5220))
-                If savedCompany <> "" AndAlso StaticHolder05.ContainsItem(GetComboBoxItems(DScompany), savedCompany, StaticHolder05.Instance02) Then
+                If savedCompany <> "" AndAlso ListMembership.ContainsItem(GetComboBoxItems(DScompany), savedCompany, ListMembership.Contains) Then
                     NameTextSetter.Bind(GetCompanyComboBox(Me), savedCompany, NameTextSetter.Text)
                 End If
                 ' With no saved provider, or one no longer in the list, the first entry is
                 ' selected and its text becomes the current provider. The list is non-empty here,
                 ' so index 0 exists.
-                If savedCompany = "" OrElse Not StaticHolder05.ContainsItem(GetComboBoxItems(DScompany), savedCompany, StaticHolder05.Instance02) Then
+                If savedCompany = "" OrElse Not ListMembership.ContainsItem(GetComboBoxItems(DScompany), savedCompany, ListMembership.Contains) Then
                     NumberSetter.Bind(GetCompanyComboBox(Me), 0, NumberSetter.SelectedIndex)
-                    savedCompany = StringOperations.Bind(GetCompanyComboBox(Me), StringOperations.Instance07)
+                    savedCompany = TextFunctions.Bind(GetCompanyComboBox(Me), TextFunctions.Text)
                 End If
             End If
             ExcelExport.AddinGlobals.LayoutFormControls(Me)
@@ -98,7 +98,7 @@ Partial Public Class DSuse
         Try
             ' A history window that fails this check is disposed and cleared, so a new one is
             ' built below. If disposing throws, the old reference is kept and reused.
-            If DShistoryForm IsNot Nothing AndAlso Not CheckedStateHelper.Bind(DShistoryForm, CheckedStateHelper.ImageGlyph) Then
+            If DShistoryForm IsNot Nothing AndAlso Not ControlStateReader.Bind(DShistoryForm, ControlStateReader.IsDisposed) Then
                 Try
                     MethodCaller.Bind(DShistoryForm, MethodCaller.Dispose)
                     DShistoryForm = Nothing
@@ -110,8 +110,8 @@ Partial Public Class DSuse
             End If
             ' The window opens against this form's right edge, at the same top. A form at (100,
             ' 50) and 400 wide puts it at (500, 50).
-            LocationSetter.Bind(DShistoryForm, New Point(StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot1) + MessageSender.Bind(Me, MessageSender.WidthTarget), _
-                StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Location)
+            LocationSetter.Bind(DShistoryForm, New Point(IntegerReader.Bind(PropertyReader.Bind(Me, PropertyReader.Location), IntegerReader.X) + IntegerReader.Bind(Me, IntegerReader.Width), _
+                IntegerReader.Bind(PropertyReader.Bind(Me, PropertyReader.Location), IntegerReader.Y)), LocationSetter.Location)
             DShistoryForm.Instance(Me)
             MethodCaller.Bind(DShistoryForm, MethodCaller.Show)
             MethodCaller.Bind(DShistoryForm, MethodCaller.Activate)
@@ -125,7 +125,7 @@ Partial Public Class DSuse
         Try
             ' Same rule as the history window: a favourites window that fails the check is
             ' replaced, and one that fails to dispose is kept.
-            If DSFavoriteForm IsNot Nothing AndAlso Not CheckedStateHelper.Bind(DSFavoriteForm, CheckedStateHelper.ImageGlyph) Then
+            If DSFavoriteForm IsNot Nothing AndAlso Not ControlStateReader.Bind(DSFavoriteForm, ControlStateReader.IsDisposed) Then
                 Try
                     MethodCaller.Bind(DSFavoriteForm, MethodCaller.Dispose)
                     DSFavoriteForm = Nothing
@@ -135,8 +135,8 @@ Partial Public Class DSuse
             If DSFavoriteForm Is Nothing Then
                 DSFavoriteForm = New dsFavorite()
             End If
-            LocationSetter.Bind(DSFavoriteForm, New Point(StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot1) + MessageSender.Bind(Me, MessageSender.WidthTarget), _
-                StaticHolder80.Bind(PointHelper.Bind(Me, PointHelper.LocationTarget), StaticHolder80.Slot2)), LocationSetter.Location)
+            LocationSetter.Bind(DSFavoriteForm, New Point(IntegerReader.Bind(PropertyReader.Bind(Me, PropertyReader.Location), IntegerReader.X) + IntegerReader.Bind(Me, IntegerReader.Width), _
+                IntegerReader.Bind(PropertyReader.Bind(Me, PropertyReader.Location), IntegerReader.Y)), LocationSetter.Location)
             GetFavoriteFormInstance(DSFavoriteForm, Me)
             MethodCaller.Bind(DSFavoriteForm, MethodCaller.Show)
             MethodCaller.Bind(DSFavoriteForm, MethodCaller.Activate)
@@ -156,7 +156,7 @@ Partial Public Class DSuse
             ' Each helper window is closed in its own Try, so a failure with one still lets the
             ' other close. The outer Catch keeps any error from blocking the close.
             If DShistoryForm IsNot Nothing Then
-                If Not CheckedStateHelper.Bind(DShistoryForm, CheckedStateHelper.ImageGlyph) Then
+                If Not ControlStateReader.Bind(DShistoryForm, ControlStateReader.IsDisposed) Then
                     Try
                         MethodCaller.Bind(DShistoryForm, MethodCaller.Dispose)
                     Catch ex As Exception
@@ -165,7 +165,7 @@ Partial Public Class DSuse
             End If
 
             If DSFavoriteForm IsNot Nothing Then
-                If Not CheckedStateHelper.Bind(DSFavoriteForm, CheckedStateHelper.ImageGlyph) Then
+                If Not ControlStateReader.Bind(DSFavoriteForm, ControlStateReader.IsDisposed) Then
                     Try
                         MethodCaller.Bind(DSFavoriteForm, MethodCaller.Dispose)
                     Catch ex As Exception
@@ -186,7 +186,7 @@ Partial Public Class DSuse
     Private Sub OnSubmitClick(sender As Object, e As EventArgs)
         ' The provider is saved only while _isReady is False.
         If Not _isReady Then
-            WriteSetting(ResourceStrings.StringTable.GetString(5220), StringOperations.Bind(GetCompanyComboBox(Me), StringOperations.Instance07))
+            WriteSetting(ResourceStrings.StringTable.GetString(5220), TextFunctions.Bind(GetCompanyComboBox(Me), TextFunctions.Text))
         End If
     End Sub
 

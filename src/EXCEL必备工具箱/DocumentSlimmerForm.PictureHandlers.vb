@@ -5,7 +5,7 @@ Namespace EXCEL必备工具箱
         Private Sub OnDeleteAllPicsClick(a As Object, b As EventArgs)
             ' Choosing to delete all pictures sets the dependent option False through both
             ' accessors, so it cannot conflict with full deletion.
-            If CheckedStateHelper.Evaluate(ZH_DelAllPic, CheckedStateHelper.PrimaryAccessor) Then
+            If ControlStateReader.Evaluate(ZH_DelAllPic, ControlStateReader.Checked) Then
                 BooleanSetter.Apply(GetFirstDependentControl(Me), False, BooleanSetter.Checked)
                 BooleanSetter.Apply(GetFirstDependentControl(Me), False, BooleanSetter.Enabled)
             Else
@@ -16,7 +16,7 @@ Namespace EXCEL必备工具箱
         Private Sub OnClearPicturesClick(a As Object, b As EventArgs)
             ' This mirrors the handler above. Checking this option sets delete-all False through
             ' both accessors.
-            If Not CheckedStateHelper.Evaluate(GetFirstDependentControl(Me), CheckedStateHelper.PrimaryAccessor) Then
+            If Not ControlStateReader.Evaluate(GetFirstDependentControl(Me), ControlStateReader.Checked) Then
                 BooleanSetter.Apply(GetSecondDependentControl(Me), True, BooleanSetter.Enabled)
             Else
                 BooleanSetter.Apply(ZH_DelAllPic, False, BooleanSetter.Checked)
@@ -28,7 +28,7 @@ Namespace EXCEL必备工具箱
         ''' Runs on load, so the initial state already follows the third control.
         ''' </summary>
         Private Sub OnToolboxLoad(a As Object, b As EventArgs)
-            If CheckedStateHelper.Evaluate(GetThirdDependentControl(Me), CheckedStateHelper.SecondaryAccessor) Then
+            If ControlStateReader.Evaluate(GetThirdDependentControl(Me), ControlStateReader.Checked) Then
                 BooleanSetter.Apply(GetFourthDependentControl(Me), True, BooleanSetter.Enabled)
             Else
                 BooleanSetter.Apply(Czml, False, BooleanSetter.Enabled)

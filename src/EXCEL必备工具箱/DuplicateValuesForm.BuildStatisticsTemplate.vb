@@ -75,7 +75,7 @@ Namespace EXCEL必备工具箱
                     With .Range(GetResourceObject(530880))
                         .Font.Underline = Excel.XlUnderlineStyle.xlUnderlineStyleDouble
                         .Font.ColorIndex = 10
-                        .Interior.Color = StaticHolder25.ToColorValue(ColorFactory2.GetColor(GetStatusLabel(Me), ColorFactory2.SpinnerIndicator), StaticHolder25.Slot1)
+                        .Interior.Color = OleColourConverter.ToColorValue(ColourReader.GetColor(GetStatusLabel(Me), ColourReader.BackColor), OleColourConverter.ToOle)
                     End With
                     ' The sheet is still active here, so Select does not fail.
                     .Range(ResourceStrings.StringTable.GetString(530906)).Select()

@@ -29,7 +29,7 @@ Partial Public Class DuplicateValuesForm
                     Dim count As Integer = 0
                     Dim start As Integer = 0
                     If isSavelistpp Then
-                        celltext = StringOperations.Transform(celltext, StringOperations.Instance02)
+                        celltext = TextFunctions.Transform(celltext, TextFunctions.Trimmed)
                     End If
                     ' celltext keeps only what follows each match, while start holds that match's
                     ' 1-based end in the full text. For "abcab" and "ab", start becomes 2 then 5,
@@ -84,10 +84,10 @@ Partial Public Class DuplicateValuesForm
                 For Count As Integer = 0 To UBound(关键词只统计一次, 1)
                     Dim temp1 As String = 关键词只统计一次(Count)
                     If isHighlightWrongText Then
-                        temp1 = StringOperations.Transform(temp1, StringOperations.Instance06)
+                        temp1 = TextFunctions.Transform(temp1, TextFunctions.Trimmed)
                     End If
                     If isSavelistpp Then
-                        temp1 = StringOperations.Transform(temp1, StringOperations.Instance02)
+                        temp1 = TextFunctions.Transform(temp1, TextFunctions.Trimmed)
                     End If
                     ' The lookup uses the transformed part, but the untransformed part is written
                     ' back.

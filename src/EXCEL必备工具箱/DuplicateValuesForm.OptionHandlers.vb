@@ -7,7 +7,7 @@ Partial Public Class DuplicateValuesForm
     End Sub
 
     Private Sub OnCloseRequested(sender As System.Object, e As System.EventArgs)
-        Call AppContext.ErrorReporter.ProcessForm(Me)
+        Call AppContext.ErrorReporter.ShowHelp(Me)
     End Sub
 
     ''' <summary>

@@ -70,7 +70,7 @@ Partial Public Class ExcelReportForm
         If _suppressStartupMessage Then
             Return
         End If
-        ApplyTextPair(ResourceStrings.StringTable.GetString(551988), NumberFormatter3.Bind(ControlPropertyHelper.Bind(GetInfoControl(Me), ControlPropertyHelper.ValueGetter), NumberFormatter3.Converter))
+        ApplyTextPair(ResourceStrings.StringTable.GetString(551988), TextConverter.Bind(PropertyReader.Bind(GetInfoControl(Me), PropertyReader.Value), TextConverter.AsText))
     End Sub
 
     ''' <summary>

@@ -21,7 +21,7 @@ Partial Public Class GSTY
     Private Sub OnApplyClick(sender As Object, e As EventArgs) Handles RQ.CheckedChanged
         ' Both branches pass opposite flags for the same three controls, so chkXS is always
         ' switched opposite to cLWZF and cSJ.
-        If CheckedStateHelper.Bind(RQ, CheckedStateHelper.VideoGlyph) Then
+        If ControlStateReader.Bind(RQ, ControlStateReader.Checked) Then
             BooleanSetter.Bind(chkXS, True, BooleanSetter.Checked)
             BooleanSetter.Bind(cLWZF, False, BooleanSetter.Enabled)
             BooleanSetter.Bind(cSJ, False, BooleanSetter.Enabled)
@@ -34,7 +34,7 @@ Partial Public Class GSTY
 
     Private Sub OnXsCheckChanged(sender As Object, e As EventArgs) Handles chkXS.CheckedChanged
         ' Only the checked case acts; unchecking chkXS leaves RQ as it was.
-        If CheckedStateHelper.Bind(chkXS, CheckedStateHelper.DocumentGlyph) Then
+        If ControlStateReader.Bind(chkXS, ControlStateReader.Checked) Then
             BooleanSetter.Bind(RQ, True, BooleanSetter.Checked)
         End If
     End Sub
@@ -42,7 +42,7 @@ Partial Public Class GSTY
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         ' On load, WB follows cLWZF only when it is checked; otherwise WB keeps its designer
         ' state.
-        If CheckedStateHelper.Bind(cLWZF, CheckedStateHelper.DocumentGlyph) Then
+        If ControlStateReader.Bind(cLWZF, ControlStateReader.Checked) Then
             BooleanSetter.Bind(WB, True, BooleanSetter.Checked)
         End If
     End Sub
@@ -53,7 +53,7 @@ Partial Public Class GSTY
             Exit Sub
         End If
         ' GroupBox3 always follows chkYS's state.
-        If CheckedStateHelper.Bind(chkYS, CheckedStateHelper.DocumentGlyph) Then
+        If ControlStateReader.Bind(chkYS, ControlStateReader.Checked) Then
             BooleanSetter.Bind(GroupBox3, True, BooleanSetter.Enabled)
         Else
             BooleanSetter.Bind(GroupBox3, False, BooleanSetter.Enabled)

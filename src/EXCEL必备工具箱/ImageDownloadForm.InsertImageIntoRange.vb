@@ -101,7 +101,7 @@ Partial Public Class ImageDownloadForm
                         img = Image.FromFile(imagePath)
                     End If
                 End Try
-                Dim shapeName As String = SharedHolder14.Instance03.Invoke(imagePath)
+                Dim shapeName As String = TextFunctions.GetFileName.Invoke(imagePath)
                 If img Is Nothing Then
                     picHeight = CDbl(rng.Height - marginY * 2.0F)
                     picWidth = CDbl(rng.Width - marginX * 2.0F)

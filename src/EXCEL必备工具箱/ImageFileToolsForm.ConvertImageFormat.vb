@@ -7,7 +7,7 @@ Partial Public Class ImageFileToolsForm
     Private Sub HandleStartup(sender As Object, e As EventArgs)
         If Not _cancelRequested Then
             BooleanSetter.Bind(GetTmXq1(Me), True, BooleanSetter.Checked)
-            If ObjectComparer.Evaluate(GetTmChkZml(Me), ObjectComparer.DocumentGlyph) Then
+            If ControlStateReader.Evaluate(GetTmChkZml(Me), ControlStateReader.Checked) Then
                 ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(221072), ResourceStrings.StringTable.GetString(10170))
             Else
                 ProcessPair(GetText(221072), "")
@@ -17,14 +17,14 @@ Partial Public Class ImageFileToolsForm
 
     Private Sub SaveAlphaSetting(sender As Object, e As EventArgs)
         If Not _cancelRequested Then
-            ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(221108), SharedHolder69.Invoke(ObjectMemberAccessor.Invoke(TM_alpha, ObjectMemberAccessor.Instance01), SharedHolder69.Instance01))
+            ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(221108), TextConverter.Invoke(PropertyReader.Invoke(TM_alpha, PropertyReader.Value), TextConverter.AsText))
         End If
     End Sub
 
     Private Sub ConvertImageFiles(sender As Object, e As EventArgs)
         Try
             Dim imgFormat As Imaging.ImageFormat = Nothing
-            Dim files As List(Of String) = Validation.ExcelHelper.SelectFiles(ObjectComparer.Evaluate(GetZhXq1(Me), ObjectComparer.VideoGlyph), ObjectComparer.Evaluate(ZH_chkZML, ObjectComparer.DocumentGlyph), ResourceStrings.StringTable.GetString(221378), "", ResourceStrings.StringTable.GetString(221974), ResourceStrings.StringTable.GetString(222000))
+            Dim files As List(Of String) = Validation.ExcelHelper.SelectFiles(ControlStateReader.Evaluate(GetZhXq1(Me), ControlStateReader.Checked), ControlStateReader.Evaluate(ZH_chkZML, ControlStateReader.Checked), ResourceStrings.StringTable.GetString(221378), "", ResourceStrings.StringTable.GetString(221974), ResourceStrings.StringTable.GetString(222000))
             ' Nothing ends the run silently, while an empty list gets an explanatory message
             ' first.
             If files Is Nothing Then
@@ -32,29 +32,29 @@ Partial Public Class ImageFileToolsForm
                 Exit Sub
             End If
             If files.Count = 0 Then
-                SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(221500), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
+                MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(221500), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox)
                 MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                 Exit Sub
             End If
-            If SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(222020), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01) <> MsgBoxResult.Yes Then
+            If MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(222020), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox) <> MsgBoxResult.Yes Then
                 MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                 Exit Sub
             End If
 
-            Dim fmtText As String = SharedHolder13.Invoke(ZH_cbFormat, SharedHolder13.Instance07)
+            Dim fmtText As String = TextFunctions.Invoke(ZH_cbFormat, TextFunctions.Text)
             ' Each combo entry maps to one image format; text matching no case leaves imgFormat as
             ' Nothing.
             Select Case fmtText
                 Case CStr(GetText(27338))
-                    imgFormat = SharedHolder123.Invoke(SharedHolder123.Instance02)
+                    imgFormat = StaticValueReader.Invoke(StaticValueReader.Jpeg)
                 Case ResourceStrings.StringTable.GetString(27360)
-                    imgFormat = SharedHolder123.Invoke(SharedHolder123.Instance01)
+                    imgFormat = StaticValueReader.Invoke(StaticValueReader.Bmp)
                 Case CStr(GetText(27380))
-                    imgFormat = SharedHolder123.Invoke(SharedHolder123.Instance03)
+                    imgFormat = StaticValueReader.Invoke(StaticValueReader.Gif)
                 Case CStr(GetText(216868))
-                    imgFormat = SharedHolder123.Invoke(SharedHolder123.Instance04)
+                    imgFormat = StaticValueReader.Invoke(StaticValueReader.Png)
                 Case ResourceStrings.StringTable.GetString(27370)
-                    imgFormat = SharedHolder123.Invoke(SharedHolder123.Instance05)
+                    imgFormat = StaticValueReader.Invoke(StaticValueReader.Tiff)
             End Select
 
             Dim count As Integer = 0
@@ -72,7 +72,7 @@ Partial Public Class ImageFileToolsForm
             For Each filePath As String In files
                 Dim bar As ProgressBar = ZH_ProgressBar1
                 ' Advanced before the skip checks, so skipped files still move the bar.
-                NumberSetter.Bind(bar, ControlPropertyHelper.Invoke(bar, ControlPropertyHelper.Instance01) + 1, NumberSetter.Value)
+                NumberSetter.Bind(bar, PropertyReader.Invoke(bar, PropertyReader.Value) + 1, NumberSetter.Value)
                 RuntimeCaller.Handle(RuntimeCaller.DoEvents)
                 If _isBusy Then
                     Exit Sub
@@ -80,26 +80,26 @@ Partial Public Class ImageFileToolsForm
                 MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
 
                 ' Files already in the chosen format are skipped and are not counted.
-                If SharedHolder13.Invoke(SharedHolder14.GetMessageText(filePath, SharedHolder14.Instance04), SharedHolder13.Instance02) = StaticHolder982.Invoke(ResourceStrings.StringTable.GetString(16858), SharedHolder13.Invoke(GetFormatCombo(Me), SharedHolder13.Instance07), StaticHolder982.Instance01) Then
+                If TextFunctions.Invoke(TextFunctions.GetMessageText(filePath, TextFunctions.GetExtension), TextFunctions.LowerCase) = TextOperations.Invoke(ResourceStrings.StringTable.GetString(16858), TextFunctions.Invoke(GetFormatCombo(Me), TextFunctions.Text), TextOperations.Concatenate) Then
                     Continue For
                 End If
 
                 Dim img As Image = Nothing
                 ' Empty files are skipped without any attempt to load them.
-                If FileLengthProvider.Invoke(New FileInfo(filePath), FileLengthProvider.Instance01) = 0L Then
+                If PropertyReader.Invoke(New FileInfo(filePath), PropertyReader.Length) = 0L Then
                     Continue For
                 End If
 
                 Try
-                    img = SharedHolder117.Invoke(filePath, SharedHolder117.Instance01)
+                    img = DrawingFactory.Invoke(filePath, DrawingFactory.FromFile)
                 Catch ex As Exception
                     Dim repairMsg As String = RIclass.RepairImage(filePath)
                     ' An empty message means the repair succeeded; if the reload still fails, the
                     ' outer handler ends the whole run.
                     If repairMsg = "" Then
-                        img = SharedHolder117.Invoke(filePath, SharedHolder117.Instance01)
+                        img = DrawingFactory.Invoke(filePath, DrawingFactory.FromFile)
                     Else
-                        Dim answer As MsgBoxResult = SharedHolder29.Invoke(StringJoiner.Invoke(New String() {CStr(GetText(31050)), filePath, ResourceStrings.StringTable.GetString(31064), repairMsg, ResourceStrings.StringTable.GetString(31120)}, StringJoiner.PngCodec), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
+                        Dim answer As MsgBoxResult = MessageBoxShower.Invoke(StringJoiner.Invoke(New String() {CStr(GetText(31050)), filePath, ResourceStrings.StringTable.GetString(31064), repairMsg, ResourceStrings.StringTable.GetString(31120)}, StringJoiner.Concat), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox)
                         ' Yes skips only this file, No ends the run, and any other answer leaves
                         ' img as Nothing.
                         If answer = MsgBoxResult.Yes Then
@@ -119,7 +119,7 @@ Partial Public Class ImageFileToolsForm
                 ' Only images that pass CheckImage are written and counted; the output path is
                 ' derived from the source path.
                 If Validation.ExcelHelper.CheckImage(img) IsNot Nothing Then
-                    Dim newPath As String = StaticHolder982.Invoke(filePath, SharedHolder13.Invoke(GetFormatCombo(Me), SharedHolder13.Instance07), StaticHolder982.Instance03)
+                    Dim newPath As String = TextOperations.Invoke(filePath, TextFunctions.Invoke(GetFormatCombo(Me), TextFunctions.Text), TextOperations.ChangeExtension)
                     ImageSaver.Invoke(img, newPath, imgFormat, ImageSaver.Save)
                     count += 1
                 End If
@@ -128,11 +128,11 @@ Partial Public Class ImageFileToolsForm
 
             NameTextSetter.Bind(GetZhChange(Me), ResourceStrings.StringTable.GetString(216986), NameTextSetter.Text)
             BooleanSetter.Bind(ZH_ProgressBar1, False, BooleanSetter.Visible)
-            SharedHolder29.Invoke(StringFormatter.Invoke(ResourceStrings.StringTable.GetString(222092), count, StringFormatter.Instance01), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
+            MessageBoxShower.Invoke(TextOperations.Invoke(ResourceStrings.StringTable.GetString(222092), count, TextOperations.Format), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox)
             If count > 0 Then
                 ' This uses the first selected file even if that file was skipped, and runs only
                 ' when at least one file was converted.
-                ProcessStarter.Invoke(SharedHolder14.GetMessageText(files(0), SharedHolder14.Instance06), ProcessStarter.Start)
+                ProcessStarter.Invoke(TextFunctions.GetMessageText(files(0), TextFunctions.GetDirectoryName), ProcessStarter.Start)
             End If
         Catch ex As Exception
             ExcelExport.AddinGlobals.ShowError()

@@ -16,7 +16,7 @@ Partial Class ImageFileToolsForm
         End If
         ' Stores the selected tab's index, converted to a string, under a key taken from the
         ' string table, e.g. the third tab is saved as "2".
-        ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(220474), NumberFormatter3.Invoke(ControlPropertyHelper.Invoke(TabControl1, ControlPropertyHelper.SelectedIndexGetter), NumberFormatter3.ToStringMethod))
+        ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(220474), TextConverter.Invoke(PropertyReader.Invoke(TabControl1, PropertyReader.SelectedIndex), TextConverter.AsText))
     End Sub
 
     ''' <summary>

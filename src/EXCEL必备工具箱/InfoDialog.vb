@@ -13,7 +13,7 @@ Partial Public Class InfoDialog
             ' Failures in this check are swallowed, so a problem here never stops the rest of the
             ' load.
             Try
-                If SharedHolder08.Invoke(_connectionString, SharedHolder08.Instance01) Then
+                If EmptyTextTest.Invoke(_connectionString, EmptyTextTest.IsNullOrEmpty) Then
                     DebugLogger.Invoke(_connectionString, DebugLogger.WriteLine)
                 End If
             Catch ex As Exception

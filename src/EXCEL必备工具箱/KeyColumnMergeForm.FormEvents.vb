@@ -17,8 +17,8 @@ Namespace EXCEL必备工具箱
 
         Private Sub OnStatusCheck(ByVal sender As Object, ByVal e As EventArgs)
             ' Saves the main tab's state only when the _formLoaded check passes.
-            If SharedHolder108.Bind(_formLoaded, False, False, SharedHolder108.Instance01) Then
-                ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(11878), IntegerMath.Bind(MessageSender.Bind(GetMainTabControl(Me), MessageSender.Instance01), IntegerMath.Instance01))
+            If ObjectEquality.Bind(_formLoaded, False, False, ObjectEquality.ConditionalCompareObjectEqual) Then
+                ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(11878), TextConverter.Bind(IntegerReader.Bind(GetMainTabControl(Me), IntegerReader.SelectedIndex), TextConverter.AsText))
             End If
         End Sub
 
@@ -27,15 +27,15 @@ Namespace EXCEL必备工具箱
                 FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), FormPropertySetter.Icon)
                 ' Reopens on the last-used tab from the saved setting. Fix truncates toward zero
                 ' before CInt, so a stored 2.7 gives 2, not 3.
-                NumberSetter.Bind(GetMainTabControl(Me), CInt(Fix(IntConverter.Bind(NumberConverter.Bind(ExcelExport.AddinGlobals.ReadSetting(CStr(GetBoxedInt(11878))), NumberConverter.Instance01), IntConverter.PenTool))), NumberSetter.SelectedIndex)
+                NumberSetter.Bind(GetMainTabControl(Me), CInt(Fix(NumberConverter.Bind(NumberConverter.Bind(ExcelExport.AddinGlobals.ReadSetting(CStr(GetBoxedInt(11878))), NumberConverter.NumberValue), NumberConverter.IntegerPart))), NumberSetter.SelectedIndex)
                 ' Columns are read from the active sheet, so a blank workbook is added when none
                 ' is open. Otherwise the column lookup has no sheet to read.
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
-                    ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add(ComHelper.Bind(System.Reflection.Missing.Value, ComHelper.Instance01))
+                    ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add(ArgumentPasser.Bind(System.Reflection.Missing.Value, ArgumentPasser.GetObjectValue))
                 End If
                 ' One comma-separated column list is split once, and the same array fills all
                 ' three drop-down lists.
-                Dim items As String() = StaticHolder782.Bind(Validation.ExcelHelper.GetLastColumnLetter(True), New Char() {","c}, StaticHolder782.Instance01)
+                Dim items As String() = TextOperations.Bind(Validation.ExcelHelper.GetLastColumnLetter(True), New Char() {","c}, TextOperations.Split)
                 ItemRangeAdder.Bind(CType(GetSourceComboBox(Me), ComboBox).Items, items, ItemRangeAdder.AddRange)
                 NumberSetter.Bind(GetSourceComboBox(Me), 0, NumberSetter.SelectedIndex)
                 BooleanSetter.ApplyFormState(GetSourceComboBox(Me), False, BooleanSetter.Enabled)
@@ -52,7 +52,7 @@ Namespace EXCEL必备工具箱
                 ' it unchanged, and OnStatusCheck reads it before saving.
                 _formLoaded = False
             Catch ex As Exception
-                ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+                ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
                 RunStartup()
                 RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
             End Try

@@ -4,7 +4,7 @@ Namespace EXCEL必备工具箱
 
         Private Sub OnFormLoad(a As Object, b As EventArgs)
             ' Only a True result enables the control; otherwise its state stays unchanged on load.
-            If StringOperationsHelper.Bind(_components2, False, False, StringOperationsHelper.Instance01) Then
+            If ObjectEquality.Bind(_components2, False, False, ObjectEquality.ConditionalCompareObjectEqual) Then
                 BooleanSetter.Bind(GetCGOptHBKZ(Me), True, BooleanSetter.Enabled)
             End If
         End Sub

@@ -38,11 +38,11 @@ Namespace EXCEL必备工具箱
                 Validation.ExcelHelper.CheckSheet(theSht, True)
 
                 Dim state As New OptionSelectionState
-                BooleanSetter.Bind(state.cWJJ, ObjectComparer.GetValue(CwjjCheckBox, ObjectComparer.DocumentGlyph), BooleanSetter.Checked)
-                BooleanSetter.Bind(state.Czml, ObjectComparer.GetValue(CzmlCheckBox, ObjectComparer.DocumentGlyph), BooleanSetter.Checked)
+                BooleanSetter.Bind(state.cWJJ, ControlStateReader.GetValue(CwjjCheckBox, ControlStateReader.Checked), BooleanSetter.Checked)
+                BooleanSetter.Bind(state.Czml, ControlStateReader.GetValue(CzmlCheckBox, ControlStateReader.Checked), BooleanSetter.Checked)
                 state.Option1_Checked = False
                 state.Option2_Checked = True
-                SharedHolder067.ShowDialog(state, SharedHolder067.Instance01)
+                DialogShower.ShowDialog(state, DialogShower.ShowDialogResult)
                 ' No selection ends the run before anything is opened.
                 If state.SelectedCount = 0 Then
                     MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
@@ -59,7 +59,7 @@ Namespace EXCEL必备工具箱
                         ' When a five-character slice of any selected path matches either resource
                         ' string, the merge stops before any workbook is opened or any sheet is
                         ' copied.
-                        If SharedHolder13.Invoke(StringSlicer.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, StringSlicer.Target), SharedHolder13.Instance08) = ResourceStrings.StringTable.GetString(54920) Or SharedHolder13.Invoke(StringSlicer.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, StringSlicer.Target), SharedHolder13.Instance08) = ResourceStrings.StringTable.GetString(54934) Then
+                        If TextFunctions.Invoke(TextOperations.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, TextOperations.LeftPart), TextFunctions.LowerCase) = ResourceStrings.StringTable.GetString(54920) Or TextFunctions.Invoke(TextOperations.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, TextOperations.LeftPart), TextFunctions.LowerCase) = ResourceStrings.StringTable.GetString(54934) Then
                             te = True
                             Exit For
                         End If
@@ -113,7 +113,7 @@ Namespace EXCEL必备工具箱
                         ' Source sheets whose used range and first cell both match the resource
                         ' values are not copied.
                         If Not (sht.UsedRange.Address(ReferenceStyle:=XlReferenceStyle.xlA1) = CStr(GetResourceText(49302)) And CStr(CallByName(sht.Cells(1, 1), CStr(GetResourceText(21678)), CallType.Get)) = CStr(GetResourceText(92380))) Then
-                            If ObjectComparer.GetValue(GetOptionFive(Me), ObjectComparer.VideoGlyph) Then
+                            If ControlStateReader.GetValue(GetOptionFive(Me), ControlStateReader.Checked) Then
                                 ' Excel activates the new copy, so ActiveSheet below refers to it.
                                 sht.Copy(After:=wb.Sheets(wb.Sheets.Count))
                                 If ExcelExport.AddinGlobals.RetryCount < 12 Then
@@ -122,7 +122,7 @@ Namespace EXCEL必备工具箱
                                 End If
                             End If
 
-                            If ObjectComparer.GetValue(Option6, ObjectComparer.VideoGlyph) Then
+                            If ControlStateReader.GetValue(Option6, ControlStateReader.Checked) Then
                                 sht.Copy(Before:=wb.Sheets(1))
                                 If ExcelExport.AddinGlobals.RetryCount < 12 Then
                                     gy = CType(wb.ActiveSheet, Worksheet)

@@ -466,7 +466,7 @@ Namespace EXCEL必备工具箱
                     Me.Show()
                 End If
                 MsgBox(StringResources.StringResources.GetString(661260), MsgBoxStyle.Information, GetResourceText(380))
-                MessageSender.Send(ErrorTextProvider.GetText())
+                DebugTrace.Send(ErrorTextProvider.GetText())
             Catch ex As Exception
                 ' Any exception stops the run here. Files already merged stay in the destination.
                 AddinGlobals.ResetApplicationState()

@@ -29,7 +29,7 @@ Partial Public Class MoveColumnsForm
 
     Private Sub OnTabSelectedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If _initialized = True Then Exit Sub
-        WriteSetting(BoxInt(540348), NumberFormatter3.Convert(ControlPropertyHelper.Read(TabControl1, ControlPropertyHelper.ReadSlot), NumberFormatter3.ConvertSlot))
+        WriteSetting(BoxInt(540348), TextConverter.Convert(PropertyReader.Read(TabControl1, PropertyReader.SelectedIndex), TextConverter.AsText))
     End Sub
 
     Private Sub OnPickRangeClick(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -45,7 +45,7 @@ Namespace EXCEL必备工具箱
                     SaveSettings()
                     If AddinGlobals.LastSheetName = "" Then
                         MethodCaller.Bind(Me, MethodCaller.Close)
-                        SharedHolder067.ShowDialog(New ZCTIP(), SharedHolder067.Instance01)
+                        DialogShower.ShowDialog(New ZCTIP(), DialogShower.ShowDialogResult)
                         Exit Sub
                     End If
                 End If
@@ -101,7 +101,7 @@ Namespace EXCEL必备工具箱
                 activeBook = AddinGlobals.ExcelApp.ActiveWorkbook
 
                 If YI_RangeR2.Checked Then
-                    targetText = SharedHolder14.GetMessageText(YI_TextBox2.Text, SharedHolder14.Instance02)
+                    targetText = TextFunctions.GetMessageText(YI_TextBox2.Text, TextFunctions.Trimmed)
                     If targetText = "" Then
                         MsgBox(StringResources.StringResources.GetString(586002), MsgBoxStyle.Information, StringResources.StringResources.GetString(380))
                         YI_TextBox2.Focus()
@@ -257,13 +257,13 @@ Namespace EXCEL必备工具箱
                     ' A workbook that is already open by full path is used as it is. It is not
                     ' opened again and not closed at the end.
                     If openNames.Contains(filePath) Then
-                        book = AddinGlobals.ExcelApp.Workbooks(SharedHolder14.GetMessageText(filePath, SharedHolder14.Instance03))
+                        book = AddinGlobals.ExcelApp.Workbooks(TextFunctions.GetMessageText(filePath, TextFunctions.GetFileName))
                     Else
                         ' If a different file with the same file name is already open, this one
                         ' cannot be opened alongside it. It is reported and skipped, and the
                         ' progress bar does not advance for it.
-                        If openFileNames.Contains(SharedHolder14.GetMessageText(filePath, SharedHolder14.Instance03)) Then
-                            MsgBox(DecodeText(28108) & IIf(AddinGlobals.IsDocked, StringResources.StringResources.GetString(28132), StringResources.StringResources.GetString(28142)) & DecodeText(28156) & DecodeText(28186) & DecodeText(28186) & DecodeText(28194) & SharedHolder14.GetMessageText(filePath, SharedHolder14.Instance03) & DecodeText(28218) & filePath & DecodeText(28232), MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
+                        If openFileNames.Contains(TextFunctions.GetMessageText(filePath, TextFunctions.GetFileName)) Then
+                            MsgBox(DecodeText(28108) & IIf(AddinGlobals.IsDocked, StringResources.StringResources.GetString(28132), StringResources.StringResources.GetString(28142)) & DecodeText(28156) & DecodeText(28186) & DecodeText(28186) & DecodeText(28194) & TextFunctions.GetMessageText(filePath, TextFunctions.GetFileName) & DecodeText(28218) & filePath & DecodeText(28232), MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
                             Continue For
                         End If
                         ' The active sheet is saved before Open makes another workbook active.
@@ -503,7 +503,7 @@ Namespace EXCEL必备工具箱
                                             ' one uses FindNext.
                                             If AddinGlobals.IsDocked Then
                                                 cell = .FindNext(cell)
-                                            ElseIf SharedHolder041.Evaluate(_sheetNameText, SharedHolder041.Instance04) Then
+                                            ElseIf EmptyTextTest.Evaluate(_sheetNameText, EmptyTextTest.IsNullOrEmpty) Then
                                                 cell = .Find(_sheetNameText, cell, lookIn, lookAt, , Excel.XlSearchDirection.xlNext, matchCase)
                                             Else
                                                 cell = .FindNext(cell)

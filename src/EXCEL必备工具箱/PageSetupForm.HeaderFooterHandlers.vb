@@ -14,7 +14,7 @@ Partial Class PageSetupForm
     ''' table, so any control wired here must expose that member.
     ''' </summary>
     Private Sub ShowPopupMenuAtControl(sender As Object, e As EventArgs)
-        ContextMenuShower.Invoke(GetMyContextMenu(Me), CType(sender, Control), New Point(0, StaticHolder130.Invoke(StaticHolder592.Invoke(sender, Nothing, ResourceStrings.StringTable.GetString(50926), New Object() {}, Nothing, Nothing, Nothing, StaticHolder592.Instance01), StaticHolder130.Handler)), ContextMenuShower.Show)
+        ContextMenuShower.Invoke(GetMyContextMenu(Me), CType(sender, Control), New Point(0, NumberConverter.Invoke(LateBinder.Invoke(sender, Nothing, ResourceStrings.StringTable.GetString(50926), New Object() {}, Nothing, Nothing, Nothing, LateBinder.LateGet), NumberConverter.ToInteger)), ContextMenuShower.Show)
     End Sub
 
     Private Sub ResetSecondText(sender As Object, e As EventArgs)
@@ -51,21 +51,21 @@ Partial Class PageSetupForm
     ''' </summary>
     Private Sub RunReplaceWithPrompt(sender As Object, e As EventArgs)
         NameTextSetter.Bind(GetYJmiddle(Me), ResourceStrings.StringTable.GetString(273982), NameTextSetter.Text)
-        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274028), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
+        MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(274028), MsgBoxStyle.Information, WrapIndex(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub ApplyYjReplace(sender As Object, e As EventArgs)
         NameTextSetter.Bind(YJmiddle, CStr(WrapIndex(274204)), NameTextSetter.Text)
-        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274238), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
+        MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(274238), MsgBoxStyle.Information, WrapIndex(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub ApplyYjPrompt(sender As Object, e As EventArgs)
         NameTextSetter.Bind(YJmiddle, CStr(WrapIndex(274566)), NameTextSetter.Text)
-        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(274606), MsgBoxStyle.Information, WrapIndex(380), SharedHolder29.Instance01)
+        MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(274606), MsgBoxStyle.Information, WrapIndex(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub ShowLinkHelp(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        SharedHolder29.Invoke(ResourceStrings.StringTable.GetString(23754), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
+        MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(23754), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     ''' <summary>
@@ -75,47 +75,47 @@ Partial Class PageSetupForm
     ''' </summary>
     Private Sub PaintPreviewBorder(sender As Object, e As EventArgs)
         Try
-            Dim previewGraphics As Graphics = StaticHolder18.Invoke(GroupBox5, StaticHolder18.Slot1)
-            Dim bounds As Rectangle = StaticHolder2.Invoke(PictureBox1, StaticHolder2.Slot6)
+            Dim previewGraphics As Graphics = DrawingFactory.Invoke(GroupBox5, DrawingFactory.CreateGraphics)
+            Dim bounds As Rectangle = PropertyReader.Invoke(PictureBox1, PropertyReader.ClientRectangle)
             RectangleInflater.Invoke(bounds, 2, 2, RectangleInflater.Inflate)
             ' A new pen is made on every call, so nothing is kept between paints.
-            Dim borderPen As New Pen(ColorFactory2.Invoke(Me, ColorFactory2.Handler))
+            Dim borderPen As New Pen(ColourReader.Invoke(Me, ColourReader.ForeColor))
             RectangleDrawer.Invoke(previewGraphics, borderPen, bounds, RectangleDrawer.DrawRectangle)
             MethodCaller.ApplyAction(previewGraphics, MethodCaller.Dispose)
             MethodCaller.Invoke(borderPen, MethodCaller.Dispose)
         Catch ex As Exception
-            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             ExcelExport.AddinGlobals.ReportError()
             RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub
 
     ''' <summary>
-    ''' Draws the same frame as PaintPreviewBorder, but takes its colour from ResourceColorGetter
+    ''' Draws the same frame as PaintPreviewBorder, but takes its colour from StaticValueReader
     ''' and creates no pen. On failure it calls ExecuteInitialize instead of the global error
     ''' report.
     ''' </summary>
     Private Sub PaintPreviewOnClick(sender As Object, e As MouseEventArgs)
         Try
-            Dim previewGraphics As Graphics = StaticHolder18.Invoke(GroupBox5, StaticHolder18.Slot1)
-            Dim bounds As Rectangle = StaticHolder2.Invoke(PictureBox1, StaticHolder2.Slot6)
+            Dim previewGraphics As Graphics = DrawingFactory.Invoke(GroupBox5, DrawingFactory.CreateGraphics)
+            Dim bounds As Rectangle = PropertyReader.Invoke(PictureBox1, PropertyReader.ClientRectangle)
             RectangleInflater.Invoke(bounds, 2, 2, RectangleInflater.Inflate)
-            RectangleDrawer.Invoke(previewGraphics, ResourceColorGetter.Invoke(ResourceColorGetter.DefaultRetryPolicy), bounds, RectangleDrawer.DrawRectangle)
+            RectangleDrawer.Invoke(previewGraphics, StaticValueReader.Invoke(StaticValueReader.HighlightPen), bounds, RectangleDrawer.DrawRectangle)
             MethodCaller.ApplyAction(previewGraphics, MethodCaller.Dispose)
         Catch ex As Exception
-            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             ExecuteInitialize()
             RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub
 
     ''' <summary>
-    ''' Sets CzmlCheckBox from comparing ScaleOptionThree with ObjectComparer.VideoGlyph, but only
+    ''' Sets CzmlCheckBox from comparing ScaleOptionThree with ControlStateReader.Checked, but only
     ''' while _isLoaded is False.
     ''' </summary>
     Private Sub ShowRequiredMessage(sender As Object, e As EventArgs)
         If Not _isLoaded Then
-            BooleanSetter.Bind(CzmlCheckBox, ObjectComparer.Invoke(ScaleOptionThree, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
+            BooleanSetter.Bind(CzmlCheckBox, ControlStateReader.Invoke(ScaleOptionThree, ControlStateReader.Checked), BooleanSetter.Enabled)
         End If
     End Sub
 
@@ -130,7 +130,7 @@ Partial Class PageSetupForm
             ' The remembered folder is handed to the dialog only when the check on the next line
             ' passes. Otherwise the dialog opens at its own default.
             Dim lastPath As String = CStr(ReadSetting(ResourceStrings.StringTable.GetString(17186)))
-            If SharedHolder80.HasFormat(SharedHolder39.GetResource(GetDefaultValue(), SharedHolder39.Instance01), lastPath, SharedHolder80.Instance05) Then
+            If TextTester.HasFormat(PropertyReader.GetResource(GetDefaultValue(), PropertyReader.FileSystem), lastPath, TextTester.DirectoryExists) Then
                 DialogRequestSetter.ShowMessage(dialog, lastPath, DialogRequestSetter.InitialDirectory)
             End If
             DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275014), DialogRequestSetter.Title)
@@ -140,20 +140,20 @@ Partial Class PageSetupForm
             MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             ' Any result other than OK returns without touching the text, the check box or the
             ' saved folder.
-            If SharedHolder067.ShowDialog(dialog, SharedHolder067.Instance02) <> DialogResult.OK Then
+            If DialogShower.ShowDialog(dialog, DialogShower.ShowDialogResult) <> DialogResult.OK Then
                 MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
                 Return
             End If
             ' Reached only after OK, so the text and the check box change only when a file was
             ' actually chosen.
-            NameTextSetter.Bind(GetBlankSheetText(Me), ControlAccessor.Invoke(dialog, ControlAccessor.EsEsCode), NameTextSetter.Text)
+            NameTextSetter.Bind(GetBlankSheetText(Me), PropertyReader.Invoke(dialog, PropertyReader.SelectedPath), NameTextSetter.Text)
             BooleanSetter.Bind(BjtpCheckBox, True, BooleanSetter.Checked)
             ' Written only on the OK path, from BjtpTextBox, so a cancelled browse keeps the
             ' previous folder.
-            WriteSetting(WrapIndex(17186), SharedHolder14.GetMessageText(SharedHolder13.Invoke(BjtpTextBox, SharedHolder13.Instance05), SharedHolder14.Instance06))
+            WriteSetting(WrapIndex(17186), TextFunctions.GetMessageText(TextFunctions.Invoke(BjtpTextBox, TextFunctions.Text), TextFunctions.GetDirectoryName))
             MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
         Catch ex As Exception
-            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             ExcelExport.AddinGlobals.ReportError()
             RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         Finally

@@ -13,7 +13,7 @@ Partial Public Class PageSetupForm
         End If
 
         ' Only enables; unchecking Option3 leaves both boxes unchanged.
-        If CheckedStateHelper.IsChecked(Option3, CheckedStateHelper.VideoGlyph) Then
+        If ControlStateReader.IsChecked(Option3, ControlStateReader.Checked) Then
             BooleanSetter.Bind(Text2, True, BooleanSetter.Visible)
             BooleanSetter.Bind(GetHeaderBox(Me), True, BooleanSetter.Visible)
         End If

@@ -20,11 +20,11 @@ Partial Public Class PairValuesForm
 
     Private Sub OnColorPickClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If SharedHolder067.ShowDialog(GetColorDialog1(), SharedHolder067.Instance02) = DialogResult.OK Then
+            If DialogShower.ShowDialog(GetColorDialog1(), DialogShower.ShowDialogResult) = DialogResult.OK Then
                 ' The colour is read from the dialog twice: once for the label and once for the
                 ' saved setting.
-                ColourSetter.Invoke(ResultLabel, ColorFactory2.Invoke(GetColorDialog1(), ColorFactory2.BarIndicator), ColourSetter.BackColor)
-                AppContext.ErrorReporter.SaveSetting(StringResources.StringResources.GetString(529664), ReferenceHelper.Invoke(SharedHolder082.Invoke(ColorFactory2.Invoke(GetColorDialog1(), ColorFactory2.BarIndicator), SharedHolder082.Instance01), ReferenceHelper.WorkerPool))
+                ColourSetter.Invoke(ResultLabel, ColourReader.Invoke(GetColorDialog1(), ColourReader.Color), ColourSetter.BackColor)
+                AppContext.ErrorReporter.SaveSetting(StringResources.StringResources.GetString(529664), TextConverter.Invoke(OleColourConverter.Invoke(ColourReader.Invoke(GetColorDialog1(), ColourReader.Color), OleColourConverter.ToOle), TextConverter.AsText))
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly)

@@ -48,7 +48,7 @@ Partial Public Class PictureInfoForm
     End Sub
 
     Private Sub HandleRunClick(sender As Object, e As EventArgs) Handles Button2.Click
-        AppContext.ErrorReporter.HandleFormCommand(Me)
+        AppContext.ErrorReporter.ShowHelp(Me)
 
     End Sub
 

@@ -25,7 +25,7 @@ Namespace EXCEL必备工具箱
                 End If
                 ' When both checks hold, a new workbook is added; Workbooks.Add makes it the
                 ' active one, so every later step works in that workbook.
-                If Not SharedHolder80.HasFormat(ExcelExport.AddinGlobals.ExcelApp.ActiveWorkbook.Path, CStr(GetResourceString(400)), SharedHolder80.Instance04) AndAlso CallByName(CallByName(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, CStr(GetResourceString(49280)), CallType.Get), ResourceStrings.StringTable.GetString(44612), CallType.Get) = ResourceStrings.StringTable.GetString(49302) Then
+                If Not TextTester.HasFormat(ExcelExport.AddinGlobals.ExcelApp.ActiveWorkbook.Path, CStr(GetResourceString(400)), TextTester.Contains) AndAlso CallByName(CallByName(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, CStr(GetResourceString(49280)), CallType.Get), ResourceStrings.StringTable.GetString(44612), CallType.Get) = ResourceStrings.StringTable.GetString(49302) Then
                     ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add()
                 End If
                 ' The workbook is captured now so that Worksheets.Add and Names.Add further down
@@ -66,7 +66,7 @@ Namespace EXCEL必备工具箱
                 For i = 1 To 3
                     rng = sheet.Range(ResourceStrings.StringTable.GetString(22210) & (i + 2))
                     shp = sheet.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, CSng(rng.Left), CSng(rng.Top), CSng(rng.Width), CSng(rng.Height))
-                    shp.Fill.UserPicture(SharedHolder14.GetMessageText(ResourceStrings.StringTable.GetString(388), SharedHolder14.Instance01) & CStr(GetResourceString(49522)) & i & ResourceStrings.StringTable.GetString(27402))
+                    shp.Fill.UserPicture(TextFunctions.GetMessageText(ResourceStrings.StringTable.GetString(388), TextFunctions.EnvironmentVariable) & CStr(GetResourceString(49522)) & i & ResourceStrings.StringTable.GetString(27402))
                     shp.Line.Visible = Office.MsoTriState.msoFalse
                     If ExcelExport.AddinGlobals.IsDocked Then
                         shp.Fill.TextureTile = Office.MsoTriState.msoTrue

@@ -12,7 +12,7 @@ Partial Public Class PictureMatchForm
     End Sub
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
-        AppContext.ErrorReporter.VisualStyles(Me)
+        AppContext.ErrorReporter.InitializeForm(Me)
     End Sub
 
     Private Sub OnCopyColumnsClick(sender As Object, e As EventArgs)

@@ -16,7 +16,7 @@ Partial Public Class RandomDataForm
 
     Private Sub SJS_Load(sender As Object, e As EventArgs)
         If huaji Then Exit Sub
-        ForwardTwoStrings(ResourceStrings.StringTable.GetString(453454), NumberFormatter3.Invoke(ControlPropertyHelper.Invoke(GetSourceControl(Me), ControlPropertyHelper.Instance), NumberFormatter3.Instance))
+        ForwardTwoStrings(ResourceStrings.StringTable.GetString(453454), TextConverter.Invoke(PropertyReader.Invoke(GetSourceControl(Me), PropertyReader.Value), TextConverter.AsText))
     End Sub
 
     Private Sub OnFormShown(sender As Object, e As EventArgs)
@@ -24,7 +24,7 @@ Partial Public Class RandomDataForm
     End Sub
 
     Private Sub OnButtonClickForward(sender As Object, e As EventArgs)
-        ForwardClick(StaticHolder81.Invoke(sender, StaticHolder81.Instance), e)
+        ForwardClick(ArgumentPasser.Invoke(sender, ArgumentPasser.GetObjectValue), e)
     End Sub
 
     Private Sub RefreshContent(sender As Object, e As EventArgs)
@@ -37,7 +37,7 @@ Partial Public Class RandomDataForm
     ''' </summary>
     Private Sub SyncTextScroll(sender As Object, e As ScrollEventArgs)
         Try
-            NameTextSetter.Bind(GetInputTextOne(Me), NumberFormatter3.Invoke(StaticHolder1042.Invoke(GetInputScrollOne(Me), StaticHolder1042.Instance03), NumberFormatter3.Instance), NameTextSetter.Text)
+            NameTextSetter.Bind(GetInputTextOne(Me), TextConverter.Invoke(PropertyReader.Invoke(GetInputScrollOne(Me), PropertyReader.Value), TextConverter.AsText), NameTextSetter.Text)
         Catch ex As Exception
         End Try
 
@@ -48,7 +48,7 @@ Partial Public Class RandomDataForm
     ''' </summary>
     Private Sub SyncVerticalScroll(sender As Object, e As ScrollEventArgs)
         Try
-            NameTextSetter.Bind(SJS_Text2, NumberFormatter3.Invoke(StaticHolder1042.Invoke(VScroll2, StaticHolder1042.Instance03), NumberFormatter3.Instance), NameTextSetter.Text)
+            NameTextSetter.Bind(SJS_Text2, TextConverter.Invoke(PropertyReader.Invoke(VScroll2, PropertyReader.Value), TextConverter.AsText), NameTextSetter.Text)
         Catch ex As Exception
         End Try
     End Sub

@@ -46,7 +46,7 @@ Partial Class RegistrationForm
             If _isInitialized Then
                 Return
             End If
-            Dim tabIndex As Integer = ControlPropertyHelper.GetValue(GetTabControl1(Me), ControlPropertyHelper.Accessor)
+            Dim tabIndex As Integer = PropertyReader.GetValue(GetTabControl1(Me), PropertyReader.SelectedIndex)
             ' The tab index picks the action: 0 fills TextBox13 with the machine code, 1 verifies
             ' the registration, and 2 refreshes the USB binding. Any other index falls through and
             ' does nothing, so adding or reordering tab pages means updating these cases.
@@ -61,7 +61,7 @@ Partial Class RegistrationForm
                     RefreshUsbKey()
             End Select
         Catch ex As System.Exception
-            ErrorLogger.LogError(ex, ErrorLogger.ErrorCategory)
+            ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             ExcelExport.AddinGlobals.HandleError()
             RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
@@ -83,11 +83,11 @@ Partial Class RegistrationForm
         ' This reads the table directly, while the second note uses GetResourceString. Both
         ' resolve through ResourceStrings.StringTable.GetString, and both notes share the caption
         ' string 380.
-        SharedHolder29.Show(ResourceStrings.StringTable.GetString(512332), MsgBoxStyle.Information, GetResourceString(380), SharedHolder29.Instance01)
+        MessageBoxShower.Show(ResourceStrings.StringTable.GetString(512332), MsgBoxStyle.Information, GetResourceString(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub ShowLinkTwoInfo(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        SharedHolder29.Show(GetResourceString(512550), MsgBoxStyle.Information, GetResourceString(380), SharedHolder29.Instance01)
+        MessageBoxShower.Show(GetResourceString(512550), MsgBoxStyle.Information, GetResourceString(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     ''' <summary>

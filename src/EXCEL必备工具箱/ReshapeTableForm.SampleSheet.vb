@@ -159,11 +159,11 @@ Partial Public Class ReshapeTableForm
         Catch ex As Exception
             ' The error is not rethrown, so the caller carries on as if the method had finished.
             ' Any cells written before the failure stay on the sheet.
-            ExceptionLogger.LogError(ex, ExceptionLogger.ErrorCategory)
+            ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             ' COM objects are released before the error is handed on, so any Excel references are
             ' already freed when the report runs.
             ReleaseComObjects()
-            ErrorReportHelper.Handle(ErrorReportHelper.ComObjects)
+            ProjectErrorClearer.Handle(ProjectErrorClearer.ClearProjectError)
         End Try
     End Sub
 

@@ -22,7 +22,7 @@ Namespace EXCEL必备工具箱
 
         Private Sub OnFormLoad(sender As Object, e As EventArgs)
             If CBool(CallByName(sender, ResourceStrings.StringTable.GetString(10196), CallType.Get)) Then
-                If CheckedStateHelper.Evaluate(GetModeOption(Me), CheckedStateHelper.VideoGlyph) Then
+                If ControlStateReader.Evaluate(GetModeOption(Me), ControlStateReader.Checked) Then
                     BooleanSetter.Bind(GetDefaultControl(Me), True, BooleanSetter.Enabled)
                 Else
                     BooleanSetter.Bind(Text1, False, BooleanSetter.Enabled)
@@ -56,7 +56,7 @@ Namespace EXCEL必备工具箱
 
                 For i = 0 To lastIndex
                     sheetName = CStr(GetListItems(GetSheetList(Me))(i))
-                    If DataFormatChecker.HasFormat(sheetName, pattern, DataFormatChecker.Instance04) Then
+                    If TextTester.HasFormat(sheetName, pattern, TextTester.IsLike) Then
                         CType(GetSheetList(Me), ListBox).SetSelected(i, True)
                         ' Matching hidden sheets are still selected in the list but are left out
                         ' of the workbook call, which gets only the visible names.

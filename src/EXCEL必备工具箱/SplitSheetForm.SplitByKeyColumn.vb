@@ -63,7 +63,7 @@ Namespace EXCEL必备工具箱
 
                 wb = AddinGlobals.ExcelApp.ActiveWorkbook
                 sheet = AddinGlobals.ExcelApp.ActiveSheet
-                bookName = SharedHolder14.GetMessageText(wb.Name, SharedHolder14.Instance05)
+                bookName = TextFunctions.GetMessageText(wb.Name, TextFunctions.GetFileNameWithoutExtension)
                 useNameRule = KS_CustomName.Checked
                 If useNameRule Then
                     ' The custom naming rule needs a saved setting. Without one the command stops
@@ -196,7 +196,7 @@ Namespace EXCEL必备工具箱
                     If Strings.Right(folder, 1) <> CStr(GetLocalizedText(400)) Then
                         folder = folder & CStr(GetLocalizedText(400))
                     End If
-                    DialogRequestSetter.ShowMessage(SharedHolder39.GetResource(Defaults.MyContainer.Computer, SharedHolder39.Instance01), folder, DialogRequestSetter.CreateDirectory)
+                    DialogRequestSetter.ShowMessage(PropertyReader.GetResource(Defaults.MyContainer.Computer, PropertyReader.FileSystem), folder, DialogRequestSetter.CreateDirectory)
                     Me.Show()
                 End If
                 ' With a single column, a one-row range would be a single cell, whose Value is a

@@ -5,12 +5,12 @@ Partial Public Class TableMergeForm
     Inherits System.Windows.Forms.Form
 
     Private Sub ShowInfoMessage(ByVal sender As Object, ByVal e As System.EventArgs)
-        SharedHolder29.Show(LoadText(246504), MsgBoxStyle.Information, LoadText(11460), SharedHolder29.Instance01)
+        MessageBoxShower.Show(LoadText(246504), MsgBoxStyle.Information, LoadText(11460), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub ApplyOptionStates(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
-            If ObjectComparer.IsChecked(Option3, ObjectComparer.VideoGlyph) Then
+            If ControlStateReader.IsChecked(Option3, ControlStateReader.Checked) Then
                 NameTextSetter.Bind(GetCaptionLabel(Me), CStr(LoadText(243970)), NameTextSetter.Text)
                 NameTextSetter.Bind(Label5, CStr(LoadText(17328)), NameTextSetter.Text)
                 BooleanSetter.Bind(Check4, True, BooleanSetter.Visible)
@@ -18,7 +18,7 @@ Partial Public Class TableMergeForm
             End If
             ' This test is independent of the Option3 test above, so both groups of updates can
             ' run in the same call.
-            If ObjectComparer.IsChecked(GetModeOption(Me), ObjectComparer.VideoGlyph) Then
+            If ControlStateReader.IsChecked(GetModeOption(Me), ControlStateReader.Checked) Then
                 NameTextSetter.Bind(Label10, ResourceStrings.StringTable.GetString(246874), NameTextSetter.Text)
                 NameTextSetter.Bind(GetNoteLabel(Me), ResourceStrings.StringTable.GetString(10820), NameTextSetter.Text)
                 BooleanSetter.Bind(GetResetCheck(Me), False, BooleanSetter.Visible)
@@ -32,16 +32,16 @@ Partial Public Class TableMergeForm
     End Sub
 
     Private Sub OnFirstLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        SharedHolder29.Show(ResourceStrings.StringTable.GetString(246366), MsgBoxStyle.Information, LoadText(380), SharedHolder29.Instance01)
+        MessageBoxShower.Show(ResourceStrings.StringTable.GetString(246366), MsgBoxStyle.Information, LoadText(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub OnSecondLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        SharedHolder29.Show(LoadText(12600), MsgBoxStyle.OkOnly, Nothing, SharedHolder29.Instance01)
+        MessageBoxShower.Show(LoadText(12600), MsgBoxStyle.OkOnly, Nothing, MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub UpdateGroupStates(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
-            If ObjectComparer.IsChecked(GetGroupSourceCheck(Me), ObjectComparer.VideoGlyph) Then
+            If ControlStateReader.IsChecked(GetGroupSourceCheck(Me), ControlStateReader.Checked) Then
                 BooleanSetter.Bind(GetSecondGroupOption(Me), False, BooleanSetter.Enabled)
                 BooleanSetter.Bind(GetFirstGroupOption(Me), False, BooleanSetter.Enabled)
             Else
@@ -53,7 +53,7 @@ Partial Public Class TableMergeForm
 
     Private Sub RefreshCheckStates(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
-            If ObjectComparer.IsChecked(GetRefreshSourceCheck(Me), ObjectComparer.DocumentGlyph) Then
+            If ControlStateReader.IsChecked(GetRefreshSourceCheck(Me), ControlStateReader.Checked) Then
                 BooleanSetter.Bind(GetRefreshTargetCheck(Me), True, BooleanSetter.Enabled)
             Else
                 BooleanSetter.Bind(CgCzmlCheck, False, BooleanSetter.Enabled)
@@ -62,7 +62,7 @@ Partial Public Class TableMergeForm
     End Sub
 
     Private Sub OnThirdLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        SharedHolder29.Show(ResourceStrings.StringTable.GetString(246938), MsgBoxStyle.Information, LoadText(380), SharedHolder29.Instance01)
+        MessageBoxShower.Show(ResourceStrings.StringTable.GetString(246938), MsgBoxStyle.Information, LoadText(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub ClearExtraOptions(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -100,7 +100,7 @@ Partial Public Class TableMergeForm
 
     Private Sub ApplyRangeOptions(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
-            If ObjectComparer.IsChecked(GetRangeSourceCheck(Me), ObjectComparer.DocumentGlyph) Then
+            If ControlStateReader.IsChecked(GetRangeSourceCheck(Me), ControlStateReader.Checked) Then
                 BooleanSetter.Bind(KZ_Option2, True, BooleanSetter.Enabled)
                 BooleanSetter.Bind(KzCzmlCheck, True, BooleanSetter.Enabled)
             Else
@@ -111,14 +111,14 @@ Partial Public Class TableMergeForm
 
     Private Sub ShowRangeWarning(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not _isAdvancedMode Then
-            ' Stores the text of KzNumberOne, converted through SharedHolder69, under the key read
+            ' Stores the text of KzNumberOne, converted through TextConverter, under the key read
             ' from string 245114. Nothing is saved in advanced mode.
-            Call ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(245114), SharedHolder69.ToText(ObjectMemberAccessor.GetValue(KzNumberOne, ObjectMemberAccessor.TextMember), SharedHolder69.Instance01))
+            Call ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(245114), TextConverter.ToText(PropertyReader.GetValue(KzNumberOne, PropertyReader.Text), TextConverter.AsText))
         End If
     End Sub
 
     Private Sub OnFourthLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        SharedHolder29.Show(ResourceStrings.StringTable.GetString(247128), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), SharedHolder29.Instance01)
+        MessageBoxShower.Show(ResourceStrings.StringTable.GetString(247128), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox)
     End Sub
 
     Private Sub ResetFormLayout(ByVal sender As Object, ByVal e As System.EventArgs)

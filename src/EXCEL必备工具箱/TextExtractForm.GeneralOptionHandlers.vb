@@ -8,8 +8,8 @@ Namespace EXCEL必备工具箱
         ''' </summary>
         Private Sub RefreshOptionStates(sender As Object, e As EventArgs)
             If Not _isInitialized Then
-                Call BooleanSetter.Bind(GetCgChkFgf(Me), Not ObjectComparer.Invoke(Jg3Radio, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
-                Call BooleanSetter.Bind(FgfCombo, Not ObjectComparer.Invoke(GetCgJg3(Me), ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(GetCgChkFgf(Me), Not ControlStateReader.Invoke(Jg3Radio, ControlStateReader.Checked), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(FgfCombo, Not ControlStateReader.Invoke(GetCgJg3(Me), ControlStateReader.Checked), BooleanSetter.Enabled)
             End If
         End Sub
 
@@ -19,9 +19,9 @@ Namespace EXCEL必备工具箱
         ''' </summary>
         Private Sub UpdateSheetLabels(sender As Object, e As EventArgs)
             If Not _isInitialized Then
-                Call BooleanSetter.Bind(GetCgSzChkst(Me), ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
-                Call BooleanSetter.Bind(CG_SZ_text, ObjectComparer.Invoke(GetCgDx7(Me), ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
-                Call BooleanSetter.Bind(WbgsCheck, ObjectComparer.Invoke(DxRadio7, ObjectComparer.VideoGlyph), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(GetCgSzChkst(Me), ControlStateReader.Invoke(DxRadio7, ControlStateReader.Checked), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(CG_SZ_text, ControlStateReader.Invoke(GetCgDx7(Me), ControlStateReader.Checked), BooleanSetter.Enabled)
+                Call BooleanSetter.Bind(WbgsCheck, ControlStateReader.Invoke(DxRadio7, ControlStateReader.Checked), BooleanSetter.Enabled)
             End If
         End Sub
 
@@ -29,7 +29,7 @@ Namespace EXCEL必备工具箱
             If Not _isInitialized Then
                 ' The stored value depends on chk_closeForm: it is either an empty string or the
                 ' resource text, converted to text before it is saved.
-                Call ExcelHost.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(447234), ValueConverter.ToText(StaticHolder11.Invoke(ObjectComparer.Invoke(chk_closeForm, ObjectComparer.DocumentGlyph), "", ResourceStrings.StringTable.GetString(2462), StaticHolder11.Slot1), ValueConverter.CStrOp))
+                Call ExcelHost.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(447234), ValueConverter.ToText(ConditionalChoice.Invoke(ControlStateReader.Invoke(chk_closeForm, ControlStateReader.Checked), "", ResourceStrings.StringTable.GetString(2462), ConditionalChoice.IIfValue), ValueConverter.CStrOp))
             End If
         End Sub
 
@@ -79,12 +79,12 @@ Namespace EXCEL必备工具箱
 
         Private Sub CaptureScreenRegion(sender As Object, e As EventArgs)
             ' Width and height both come from the first entry of the array returned by
-            ' StaticHolder97.
-            Dim bitmap As New Bitmap(RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.Slot8), RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.UtcZone)) '整个截图
-            Dim g As Graphics = SharedHolder72.Invoke(bitmap, SharedHolder72.Instance01)
+            ' StaticValueReader.
+            Dim bitmap As New Bitmap(IntegerReader.Invoke(PropertyReader.Invoke(StaticValueReader.Invoke(StaticValueReader.AllScreens)(0), PropertyReader.Bounds), IntegerReader.Width), IntegerReader.Invoke(PropertyReader.Invoke(StaticValueReader.Invoke(StaticValueReader.AllScreens)(0), PropertyReader.Bounds), IntegerReader.Height)) '整个截图
+            Dim g As Graphics = DrawingFactory.Invoke(bitmap, DrawingFactory.FromImage)
             ' Source and destination both start at (0,0) and the size equals the bitmap's, so the
             ' copy fills the bitmap with no offset.
-            Call ScreenCopier.Invoke(g, New Point(0, 0), New Point(0, 0), New Size(RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.Slot8), RectangleAccessor.Invoke(StaticHolder2.Invoke(StaticHolder97.Invoke(StaticHolder97.Slot1)(0), StaticHolder2.Slot5), RectangleAccessor.UtcZone)), ScreenCopier.CopyFromScreen)
+            Call ScreenCopier.Invoke(g, New Point(0, 0), New Point(0, 0), New Size(IntegerReader.Invoke(PropertyReader.Invoke(StaticValueReader.Invoke(StaticValueReader.AllScreens)(0), PropertyReader.Bounds), IntegerReader.Width), IntegerReader.Invoke(PropertyReader.Invoke(StaticValueReader.Invoke(StaticValueReader.AllScreens)(0), PropertyReader.Bounds), IntegerReader.Height)), ScreenCopier.CopyFromScreen)
             Dim jt As New 截图窗体() '定义一个截图窗体
             Call BackgroundImageSetter.Invoke(jt, bitmap, BackgroundImageSetter.BackgroundImage)
             Call GetScreenshotForm(jt, Me)

@@ -54,7 +54,7 @@ Partial Public Class UndoSettingsForm
 			Next
 			' When the check on the list is positive, Option1 is selected; otherwise Option1 is
 			' cleared and Option2 is selected.
-			If ControlPropertyHelper.Bind(GetListItems(List1), ControlPropertyHelper.Slot) > 0 Then
+			If PropertyReader.Bind(GetListItems(List1), PropertyReader.Count) > 0 Then
 				BooleanSetter.Bind(GetOption1(Me), True, BooleanSetter.Checked)
 			Else
 				BooleanSetter.Bind(GetOption1(Me), False, BooleanSetter.Enabled)
@@ -75,7 +75,7 @@ Partial Public Class UndoSettingsForm
 			Else
 				BooleanSetter.Bind(GetCheck1(Me), False, BooleanSetter.Checked)
 			End If
-			If ObjectComparer.Bind(GetOption5(Me), ObjectComparer.VideoGlyph) Then
+			If ControlStateReader.Bind(GetOption5(Me), ControlStateReader.Checked) Then
 				BooleanSetter.Bind(GetCheck1(Me), False, BooleanSetter.Visible)
 				BooleanSetter.Bind(GetPanel1(Me), False, BooleanSetter.Visible)
 			Else
@@ -103,7 +103,7 @@ Partial Public Class UndoSettingsForm
 				NameTextSetter.Bind(GetStatusCombo(Me), CStr(GetSetting(ResourceStrings.StringTable.GetString(628920))), NameTextSetter.Text)
 			End If
 			If ExcelExport.AddinGlobals.ReadSetting(CStr(GetResourceString(628938))) <> "" Then
-				NumberSetter.Bind(GetRowValue(Me), New Decimal(StaticHolder722.Bind(ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628938)), StaticHolder722.Instance01)), NumberSetter.Value)
+				NumberSetter.Bind(GetRowValue(Me), New Decimal(NumberParser.Bind(ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(628938)), NumberParser.NumberValue)), NumberSetter.Value)
 			End If
 
 			ExcelExport.AddinGlobals.LayoutFormControls(Me)

@@ -13,16 +13,16 @@ Partial Public Class WordTableImportForm
             ' Once _isInitialized is set, the handler returns without reading or saving anything.
             If _isInitialized Then Return
 
-            settingValue = SharedHolder14.GetMessageText(SharedHolder13.Invoke(GetTFN(Me), SharedHolder13.Instance05), SharedHolder14.Target)
+            settingValue = TextFunctions.GetMessageText(TextFunctions.Invoke(GetTFN(Me), TextFunctions.Text), TextFunctions.Trimmed)
 
             ' The setting is written only when this check passes; otherwise the stored value stays
             ' unchanged.
-            If SharedHolder08.Invoke(settingValue, SharedHolder08.Instance01) Then
+            If EmptyTextTest.Invoke(settingValue, EmptyTextTest.IsNullOrEmpty) Then
                 ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(67064), settingValue)
             End If
 
         Catch ex As Exception
-            ErrorLogger.LogError(ex, ErrorLogger.MarginSetting)
+            ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub

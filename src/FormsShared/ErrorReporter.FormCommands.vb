@@ -1,18 +1,11 @@
-' Form commands called through the ErrorReporter name (AppContext.ErrorReporter.X(Me)) that the
-' add-in globals hold under other names.
+' ErrorReporter members that only this file holds: InitializeForm, which runs the add-in globals' InitializeForm
+' at a form's Load (AppContext.ErrorReporter.InitializeForm(Me)), and SendMail.
 Namespace ExcelExport
     Partial Public NotInheritable Class ErrorReporter
         ''' <summary>
-        ''' The tool form's top help button: opens the help window for the form.
-        ''' </summary>
-        Public Shared Sub HandleFormCommand(ByVal F As Form)
-            AddinGlobals.ShowHelp(F)
-        End Sub
-
-        ''' <summary>
         ''' Run at Load: the form's icon and layout (AddinGlobals.InitializeForm).
         ''' </summary>
-        Public Shared Sub VisualStyles(ByVal F As Form)
+        Public Shared Sub InitializeForm(ByVal F As Form)
             AddinGlobals.InitializeForm(F)
         End Sub
 

@@ -6,7 +6,7 @@ Friend NotInheritable Class ErrorTextProvider
     End Function
 End Class
 
-Partial Friend NotInheritable Class MessageSender
+Friend NotInheritable Class DebugTrace
     Friend Shared Sub Send(ByVal text As String)
         If text <> "" Then Debug.WriteLine(text)
     End Sub

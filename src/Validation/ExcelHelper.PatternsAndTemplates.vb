@@ -46,7 +46,7 @@ Partial Module ExcelHelper
             For position = 1 To textLength
                 ch = Mid(a, position, 1)
 
-                If Not SharedHolder80.HasFormat(allowedChars, ch, SharedHolder80.Instance04) Then Return isMatch
+                If Not TextTester.HasFormat(allowedChars, ch, TextTester.Contains) Then Return isMatch
 
                 ' A leading marker is skipped, so the marker check below never reads the character
                 ' before position 1.
@@ -62,7 +62,7 @@ Partial Module ExcelHelper
                     If Asc(prevChar) < 65 OrElse Asc(prevChar) > 90 Then Return isMatch
                     ' When the character after a marker passes this test, it is treated as the
                     ' start of the digits, so any letter after that point fails.
-                    If SharedHolder80.HasFormat(ResourceStrings.StringTable.GetString(64964), Mid(a, position + 1, 1), SharedHolder80.Instance07) Then
+                    If TextTester.HasFormat(ResourceStrings.StringTable.GetString(64964), Mid(a, position + 1, 1), TextTester.Contains) Then
                         digitsFound = True
                     End If
                 Else
@@ -80,7 +80,7 @@ Partial Module ExcelHelper
             End If
 
             ch = Mid(a, 1, digitStart - 1)
-            If SharedHolder80.HasFormat(ch, ResourceStrings.StringTable.GetString(50872), SharedHolder80.Instance03) Then
+            If TextTester.HasFormat(ch, ResourceStrings.StringTable.GetString(50872), TextTester.IsLike) Then
                 ch = Left(ch, Len(ch) - 1)
             End If
 
@@ -90,7 +90,7 @@ Partial Module ExcelHelper
 
             ' The row is everything from the first digit on: for "AB12", digitStart is 3 and Right
             ' takes 4 - 3 + 1 = 2 characters, "12".
-            rowNumber = StringLengthHelper.Invoke(Right(a, Len(a) - digitStart + 1), StringLengthHelper.DateOrder)
+            rowNumber = NumberConverter.Invoke(Right(a, Len(a) - digitStart + 1), NumberConverter.NumberValue)
             If rowNumber <= 0 Then Return isMatch
             If rowNumber <= b Then isMatch = True
 
@@ -146,7 +146,7 @@ Partial Module ExcelHelper
                 found = False
                 ' A character is kept when its code matches a single entry or lies within a
                 ' low-high entry, both ends inclusive; all others are dropped.
-                code = CUInt(StringLengthHelper.Invoke(ch, StringLengthHelper.PriorityOrder))
+                code = CUInt(NumberConverter.Invoke(ch, NumberConverter.CharCode))
 
                 ' Items are separated by commas; each part is parsed only after the prefix is put
                 ' in front of it.
@@ -157,13 +157,13 @@ Partial Module ExcelHelper
                     If InStr(item, ResourceStrings.StringTable.GetString(24518)) > 0 Then
                         lowText = DirectCast(GetText(66360), String) & item.Split("-"c)(0)
                         highText = ResourceStrings.StringTable.GetString(66360) & item.Split("-"c)(1)
-                        low = StaticHolder722.Invoke(lowText, StaticHolder722.Instance01)
-                        high = StaticHolder722.Invoke(highText, StaticHolder722.Instance01)
+                        low = NumberParser.Invoke(lowText, NumberParser.NumberValue)
+                        high = NumberParser.Invoke(highText, NumberParser.NumberValue)
                         If code >= low AndAlso code <= high Then
                             found = True
                             Exit For
                         End If
-                    ElseIf code = NumberConverter.Invoke(DirectCast(GetText(66360), String) & item, NumberConverter.Instance01) Then
+                    ElseIf code = NumberConverter.Invoke(DirectCast(GetText(66360), String) & item, NumberConverter.NumberValue) Then
                         found = True
                         Exit For
                     End If
@@ -190,12 +190,12 @@ Partial Module ExcelHelper
         ReplaceTokens = ""
 
         Try
-            p = SharedHolder14.GetMessageText(b, SharedHolder14.Instance08)
+            p = TextFunctions.GetMessageText(b, TextFunctions.Trimmed)
 
             ' The inner replacement runs before the outer one, so the outer one also sees its
             ' output.
-            p = SharedHolder043.Invoke(SharedHolder043.Invoke(p, DirectCast(GetText(66368), String), ResourceStrings.StringTable.GetString(66376), SharedHolder043.Instance01), DirectCast(GetText(66386), String), DirectCast(GetText(16858), String), SharedHolder043.Instance01)
-            ReplaceTokens = StaticHolder93.Invoke(a, p, e, StaticHolder93.Slot2)
+            p = StringReplacer.Invoke(StringReplacer.Invoke(p, DirectCast(GetText(66368), String), ResourceStrings.StringTable.GetString(66376), StringReplacer.Replace), DirectCast(GetText(66386), String), DirectCast(GetText(16858), String), StringReplacer.Replace)
+            ReplaceTokens = StringReplacer.Invoke(a, p, e, StringReplacer.RegexReplace)
 
         Catch ex As Exception
         End Try
@@ -211,7 +211,7 @@ Partial Module ExcelHelper
         ConfirmAndRun = True
 
         Try
-            If SharedHolder08.Invoke(a, SharedHolder08.Instance01) Then
+            If EmptyTextTest.Invoke(a, EmptyTextTest.IsNullOrEmpty) Then
 
                 If MsgBox(ResourceStrings.StringTable.GetString(64986) & a & ResourceStrings.StringTable.GetString(65000), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) <> MsgBoxResult.Yes Then
                     ConfirmAndRun = False

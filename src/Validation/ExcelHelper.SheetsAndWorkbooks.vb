@@ -174,7 +174,7 @@ Partial Module ExcelHelper
             ' yields Nothing, and the function returns False without creating a file.
             Using m1 As Stream = currentAssembly.GetManifestResourceStream(currentAssembly.GetName().Name & ResourceStrings.StringTable.GetString(16858) & a)
                 If m1 Is Nothing Then Exit Function
-                Using m2 As FileStream = File.Create(SharedHolder14.GetMessageText(ResourceStrings.StringTable.GetString(388), SharedHolder14.Instance01) & ResourceStrings.StringTable.GetString(400) & a)
+                Using m2 As FileStream = File.Create(TextFunctions.GetMessageText(ResourceStrings.StringTable.GetString(388), TextFunctions.EnvironmentVariable) & ResourceStrings.StringTable.GetString(400) & a)
                     ' Copies one byte at a time until ReadByte returns -1 at end of stream.
                     d = m1.ReadByte()
                     While Not d = -1
