@@ -116,7 +116,7 @@ Partial Public Class BatchCellToolsForm
             LogMessage(ResourceStrings.StringTable.GetString(671652))
             MsgBox(String.Format(CStr(GetResourceString(671672)), total), MsgBoxStyle.Information, GetResourceString(380))
             If chk_PLnotClosing.Checked Then
-                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
             Else
                 Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
             End If

@@ -99,7 +99,7 @@ Partial Public Class BatchCellToolsForm
             MsgBox(String.Format(ResourceStrings.StringTable.GetString(671870), CC), MsgBoxStyle.Information, GetResourceString(380))
 
             If GetNotClosingCheckBox(Me).Checked Then
-                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
             Else
                 Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
             End If

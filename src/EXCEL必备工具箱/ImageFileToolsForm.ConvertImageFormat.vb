@@ -28,16 +28,16 @@ Partial Public Class ImageFileToolsForm
             ' Nothing ends the run silently, while an empty list gets an explanatory message
             ' first.
             If files Is Nothing Then
-                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 Exit Sub
             End If
             If files.Count = 0 Then
                 MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(221500), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox)
-                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 Exit Sub
             End If
             If MessageBoxShower.Invoke(ResourceStrings.StringTable.GetString(222020), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380), MessageBoxShower.ShowMessageBox) <> MsgBoxResult.Yes Then
-                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 Exit Sub
             End If
 
@@ -67,7 +67,7 @@ Partial Public Class ImageFileToolsForm
             ' keeps an earlier stop from ending this run before it starts.
             _isBusy = False
             NameTextSetter.Bind(GetZhChange(Me), CStr(GetText(221202)), NameTextSetter.Text)
-            MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+            MethodCaller.ApplyAction(Me, MethodCaller.Show)
 
             For Each filePath As String In files
                 Dim bar As ProgressBar = ZH_ProgressBar1
@@ -77,7 +77,7 @@ Partial Public Class ImageFileToolsForm
                 If _isBusy Then
                     Exit Sub
                 End If
-                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
 
                 ' Files already in the chosen format are skipped and are not counted.
                 If TextFunctions.Invoke(TextFunctions.GetMessageText(filePath, TextFunctions.GetExtension), TextFunctions.LowerCase) = TextOperations.Invoke(ResourceStrings.StringTable.GetString(16858), TextFunctions.Invoke(GetFormatCombo(Me), TextFunctions.Text), TextOperations.Concatenate) Then

@@ -90,7 +90,7 @@ Namespace EXCEL必备工具箱
                         ' A workbook always has at least one sheet, so index 0 exists.
                         SecondColumnBox.SelectedIndex = 0
                         BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                        MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                        MethodCaller.ApplyAction(Me, MethodCaller.Show)
                         ' The timer interval is in milliseconds, so this is 1.5 seconds.
                         GetTimer().Interval = 1500
                         MethodCaller.ApplyAction(GetCurrentWorkbookName(Me), MethodCaller.Show)

@@ -36,7 +36,7 @@ Partial Public Class MainForm
     Public WithEvents FH3 As System.Windows.Forms.RadioButton
 
     Private Sub OnOption2Click(sender As System.Object, e As System.EventArgs)
-        ' Option2 and Option3 make the same call with the same flag and Instance14, differing only
+        ' Option2 and Option3 make the same call with the same flag and slot, differing only
         ' in the control passed. A change to one handler should be mirrored in the other.
         BooleanSetter.Bind(Me.Option2, True, BooleanSetter.Checked)
     End Sub

@@ -45,7 +45,7 @@ Namespace EXCEL必备工具箱
                 DialogShower.ShowDialog(state, DialogShower.ShowDialogResult)
                 ' No selection ends the run before anything is opened.
                 If state.SelectedCount = 0 Then
-                    MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     Exit Sub
                 End If
 
@@ -66,7 +66,7 @@ Namespace EXCEL必备工具箱
                     Next
                     If te Then
                         MsgBox(ResourceStrings.StringTable.GetString(245184), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
-                        MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                        MethodCaller.ApplyAction(Me, MethodCaller.Show)
                         Exit Sub
                     End If
                 End If
@@ -74,7 +74,7 @@ Namespace EXCEL必备工具箱
                 ' A workbook with protected structure cannot accept new sheets.
                 If ExcelExport.AddinGlobals.ExcelApp.ActiveWorkbook.ProtectStructure Then
                     MsgBox(ResourceStrings.StringTable.GetString(661024), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
-                    MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     Exit Sub
                 End If
 

@@ -40,7 +40,7 @@ Partial Public Class MoveColumnsForm
             ' Type:=8 makes Excel's InputBox return a Range reference, and Cancel returns False
             ' instead, so only a real range passes the check below.
             Dim selection As Object = ExcelExport.AddinGlobals.ExcelApp.InputBox(ResourceStrings.StringTable.GetString(540378), ResourceStrings.StringTable.GetString(380), Type:=8)
-            MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+            MethodCaller.ApplyAction(Me, MethodCaller.Show)
             If ValueConverter.ToText(selection, ValueConverter.TypeNameOp) = CStr(BoxInt(8906)) Then
                 rng = CType(selection, Excel.Range)
                 ' Only the first area of a multi-area selection is checked.

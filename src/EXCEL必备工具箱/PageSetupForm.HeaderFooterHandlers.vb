@@ -135,13 +135,13 @@ Partial Class PageSetupForm
             End If
             DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275014), DialogRequestSetter.Title)
             DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275128), DialogRequestSetter.Filter)
-            ' Slot1 applied here is matched by Slot2 on both the cancel path and the OK path. Any
-            ' new exit added between them must apply Slot2 too.
+            ' Hide applied here is matched by Show on both the cancel path and the OK path. Any
+            ' new exit added between them must apply Show too.
             MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             ' Any result other than OK returns without touching the text, the check box or the
             ' saved folder.
             If DialogShower.ShowDialog(dialog, DialogShower.ShowDialogResult) <> DialogResult.OK Then
-                MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 Return
             End If
             ' Reached only after OK, so the text and the check box change only when a file was
@@ -151,7 +151,7 @@ Partial Class PageSetupForm
             ' Written only on the OK path, from BjtpTextBox, so a cancelled browse keeps the
             ' previous folder.
             WriteSetting(WrapIndex(17186), TextFunctions.GetMessageText(TextFunctions.Invoke(BjtpTextBox, TextFunctions.Text), TextFunctions.GetDirectoryName))
-            MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+            MethodCaller.ApplyAction(Me, MethodCaller.Show)
         Catch ex As Exception
             ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             ExcelExport.AddinGlobals.ReportError()

@@ -38,7 +38,7 @@ Partial Public Class PairValuesForm
         Try
             Dim valueType As String = ""
             Dim cell As Excel.Range = Nothing
-            ' Every Return below is paired with Slot2 so the form is restored on each normal exit.
+            ' Every Return below is paired with Show so the form is restored on each normal exit.
             MethodCaller.ApplyAction(Me, MethodCaller.Hide)
             excelApp = AppContext.ErrorReporter.ExcelApp
             ' The previous pick, if any, is offered as the default address.

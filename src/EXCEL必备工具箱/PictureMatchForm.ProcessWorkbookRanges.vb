@@ -152,7 +152,7 @@ Namespace EXCEL必备工具箱
                     refersTo = ResourceStrings.StringTable.GetString(50814) & quote & bookPrefix & secondSheetName & quote & ResourceStrings.StringTable.GetString(50220) & refColumn & ResourceStrings.StringTable.GetString(50840) & firstSheetName & ResourceStrings.StringTable.GetString(50864) & columnText & CStr(GetResourceString(50872)) & rowNum & ResourceStrings.StringTable.GetString(12048) & quote & bookPrefix & secondSheetName & quote & ResourceStrings.StringTable.GetString(50220) & SecondRange.Address(, , Excel.XlReferenceStyle.xlA1) & ResourceStrings.StringTable.GetString(50878) & startRow & CStr(GetResourceString(7412))
                     firstSheet.Names.Add(nameText, refersTo)
                     BooleanSetter.ApplyFormState(Me, True, BooleanSetter.TopMost)
-                    MethodCaller.ApplyAction(Me, MethodCaller.Refresh)
+                    MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     ' A failure on one row is swallowed and that row is skipped. pictureCount
                     ' counts only pictures placed, so the closing message can be lower than
                     ' rowList.Count.
