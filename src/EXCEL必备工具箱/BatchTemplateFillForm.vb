@@ -24,7 +24,7 @@ Namespace EXCEL必备工具箱
                 inputValue = AppContext.ErrorReporter.ExcelApp.InputBox("请选择要引用的单元格，如果是其他表格，请在设置好单元格后再点击其它表，然后再次调用我", "提示", address, Type:=8)
                 ' Anything other than the expected range result, such as a cancelled box, restores
                 ' the form and leaves.
-                If ValueConverter.ToText(inputValue, ValueConverter.TypeNameOp) <> StringResources.StringResources.GetString(8906) Then
+                If TextConverter.ToText(inputValue, TextConverter.TypeNameOp) <> StringResources.StringResources.GetString(8906) Then
                     MethodCaller.ApplyAction(Me, MethodCaller.Show)
                     Exit Sub
                 End If

@@ -16,7 +16,7 @@ Partial Public Class CustomSortForm
             ' Type 8 makes Excel's InputBox return a cell reference as a Range.
             objRange = AppContext.ErrorReporter.ExcelApp.InputBox(StringResources.StringResources.GetString(183572), StringResources.StringResources.GetString(380), , , , , , 8)
             MethodCaller.ApplyAction(Me, MethodCaller.Show)
-            If ValueConverter.ToText(objRange, ValueConverter.TypeNameOp) <> CStr(GetMessageText(8906)) Then
+            If TextConverter.ToText(objRange, TextConverter.TypeNameOp) <> CStr(GetMessageText(8906)) Then
                 Exit Sub
             End If
 

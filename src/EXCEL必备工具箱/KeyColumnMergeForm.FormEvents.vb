@@ -36,15 +36,15 @@ Namespace EXCEL必备工具箱
                 ' One comma-separated column list is split once, and the same array fills all
                 ' three drop-down lists.
                 Dim items As String() = TextOperations.Bind(Validation.ExcelHelper.GetLastColumnLetter(True), New Char() {","c}, TextOperations.Split)
-                ItemRangeAdder.Bind(CType(GetSourceComboBox(Me), ComboBox).Items, items, ItemRangeAdder.AddRange)
+                ListItemAdder.Bind(CType(GetSourceComboBox(Me), ComboBox).Items, items, ListItemAdder.AddRange)
                 NumberSetter.Bind(GetSourceComboBox(Me), 0, NumberSetter.SelectedIndex)
                 BooleanSetter.ApplyFormState(GetSourceComboBox(Me), False, BooleanSetter.Enabled)
                 NumberSetter.Bind(GetSourceComboBox(Me), 12, NumberSetter.MaxDropDownItems)
-                ItemRangeAdder.Bind(GetComboBoxItems(ComboBox2), items, ItemRangeAdder.AddRange)
+                ListItemAdder.Bind(GetComboBoxItems(ComboBox2), items, ListItemAdder.AddRange)
                 NumberSetter.Bind(GetTargetComboBox(Me), 0, NumberSetter.SelectedIndex)
                 BooleanSetter.ApplyFormState(GetTargetComboBox(Me), False, BooleanSetter.Enabled)
                 NumberSetter.Bind(ComboBox2, 12, NumberSetter.MaxDropDownItems)
-                ItemRangeAdder.Bind(CType(GetDataKeyComboBox(Me), ComboBox).Items, items, ItemRangeAdder.AddRange)
+                ListItemAdder.Bind(CType(GetDataKeyComboBox(Me), ComboBox).Items, items, ListItemAdder.AddRange)
                 NumberSetter.Bind(DB_comKEY, 0, NumberSetter.SelectedIndex)
                 BooleanSetter.ApplyFormState(DB_comKEY, False, BooleanSetter.Enabled)
                 NumberSetter.Bind(DB_comKEY, 12, NumberSetter.MaxDropDownItems)

@@ -41,7 +41,7 @@ Partial Public Class MoveColumnsForm
             ' instead, so only a real range passes the check below.
             Dim selection As Object = ExcelExport.AddinGlobals.ExcelApp.InputBox(ResourceStrings.StringTable.GetString(540378), ResourceStrings.StringTable.GetString(380), Type:=8)
             MethodCaller.ApplyAction(Me, MethodCaller.Show)
-            If ValueConverter.ToText(selection, ValueConverter.TypeNameOp) = CStr(BoxInt(8906)) Then
+            If TextConverter.ToText(selection, TextConverter.TypeNameOp) = CStr(BoxInt(8906)) Then
                 rng = CType(selection, Excel.Range)
                 ' Only the first area of a multi-area selection is checked.
                 rng = rng.Areas(1)

@@ -52,7 +52,7 @@ Partial Public Class PairValuesForm
             inputResult = excelApp.InputBox(StringResources.StringResources.GetString(355714), StringResources.StringResources.GetString(355734), cell.Address(False, False, Excel.XlReferenceStyle.xlA1), , , , , 8)
             ' Only a result whose type text equals the expected value continues. Anything else
             ' restores the form and leaves the stored range unchanged.
-            If ValueConverter.ToText(inputResult, ValueConverter.TypeNameOp) <> DirectCast(GetLocalizedText(8906), String) Then
+            If TextConverter.ToText(inputResult, TextConverter.TypeNameOp) <> DirectCast(GetLocalizedText(8906), String) Then
                 MethodCaller.ApplyAction(Me, MethodCaller.Show)
                 Return
             End If
@@ -80,11 +80,11 @@ Partial Public Class PairValuesForm
             MethodCaller.Bind(GetListItems(GetSourceList(Me)), MethodCaller.Clear)
             ' The variable cell is reused as the loop variable, so its earlier value is discarded.
             For Each cell In _selectedRange2
-                valueType = ValueConverter.ToText(cell.Value, ValueConverter.TypeNameOp)
+                valueType = TextConverter.ToText(cell.Value, TextConverter.TypeNameOp)
                 ' InStr matches substrings, so any type text contained in the accepted list
                 ' passes. Empty cells are excluded separately.
                 If InStr(DirectCast(GetLocalizedText(133098), String), valueType) > 0 And Not IsNothingObject(cell.Value) Then
-                    ListItemAdder.AddItem(GetListItems(List1), ValueConverter.ToText(cell.Value, ValueConverter.CStrOp), ListItemAdder.Add)
+                    ListItemAdder.AddItem(GetListItems(List1), TextConverter.ToText(cell.Value, TextConverter.AsText), ListItemAdder.Add)
                 End If
             Next
             excelApp = Nothing

@@ -163,7 +163,7 @@ Partial Public Class ReshapeTableForm
             ' COM objects are released before the error is handed on, so any Excel references are
             ' already freed when the report runs.
             ReleaseComObjects()
-            ProjectErrorClearer.Handle(ProjectErrorClearer.ClearProjectError)
+            RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub
 

@@ -29,7 +29,7 @@ Namespace EXCEL必备工具箱
             If Not _isInitialized Then
                 ' The stored value depends on chk_closeForm: it is either an empty string or the
                 ' resource text, converted to text before it is saved.
-                Call ExcelHost.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(447234), ValueConverter.ToText(ConditionalChoice.Invoke(ControlStateReader.Invoke(chk_closeForm, ControlStateReader.Checked), "", ResourceStrings.StringTable.GetString(2462), ConditionalChoice.IIfValue), ValueConverter.CStrOp))
+                Call ExcelHost.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(447234), TextConverter.ToText(ConditionalChoice.Invoke(ControlStateReader.Invoke(chk_closeForm, ControlStateReader.Checked), "", ResourceStrings.StringTable.GetString(2462), ConditionalChoice.IIfValue), TextConverter.AsText))
             End If
         End Sub
 

@@ -38,7 +38,7 @@ Partial Public Class UndoSettingsForm
 			End If
 
 			Dim letters As String() = Validation.ExcelHelper.GetLastColumnLetter(True).Split(New Char() {","c})
-			ItemRangeAdder.Bind(GetComboItems(GetStatusCombo(Me)), letters, ItemRangeAdder.AddRange)
+			ListItemAdder.Bind(GetComboItems(GetStatusCombo(Me)), letters, ListItemAdder.AddRange)
 			NumberSetter.Bind(cCOL, 0, NumberSetter.Value)
 			BooleanSetter.ApplyFormState(cCOL, False, BooleanSetter.Enabled)
 			NumberSetter.Bind(cCOL, 12, NumberSetter.MaxDropDownItems)

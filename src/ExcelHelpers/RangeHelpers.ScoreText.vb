@@ -13,7 +13,7 @@ Partial Module RangeHelpers
 		Dim values As Dictionary(Of String, Integer)
 		' Trimming and removals run before the known-input mapping, so the comparisons below see
 		' the stripped text.
-		text = StringTrimHelper.InvokeSlot(text, StringTrimHelper.TrimOp)
+		text = TextFunctions.InvokeSlot(text, TextFunctions.Trimmed)
 		text = TextReplacer.InvokeSlot(text, LookupString(52286), "", TextReplacer.ReplaceOp)
 		text = TextReplacer.InvokeSlot(text, LookupString(7844), "", TextReplacer.ReplaceOp)
 		text = TextReplacer.InvokeSlot(text, LookupString(52292), "", TextReplacer.ReplaceOp)

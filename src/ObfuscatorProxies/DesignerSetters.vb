@@ -251,11 +251,16 @@ Friend NotInheritable Class ControlsAdder
 End Class
 
 ' Adding items to a list.
-Friend NotInheritable Class ItemRangeAdder
+Friend NotInheritable Class ListItemAdder
 
     Friend Shared ReadOnly AddRange As Action(Of Object, Object) = Sub(t, v) t.AddRange(v)
+    Friend Shared ReadOnly Add As Action(Of Object, Object) = Sub(t, v) t.Add(v)
 
     Friend Shared Sub Bind(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
+        slot(t, v)
+    End Sub
+
+    Friend Shared Sub AddItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
         slot(t, v)
     End Sub
 End Class

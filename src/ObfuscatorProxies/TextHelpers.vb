@@ -41,33 +41,58 @@ Friend NotInheritable Class TextSearch
 End Class
 
 ' Trim.
-Friend NotInheritable Class StringTrimHelper
+Friend NotInheritable Class TextFunctions
 
-    Friend Shared ReadOnly TrimOp As Func(Of Object, Object) = Function(t) Trim(CStr(t))
+    Friend Shared ReadOnly Trimmed As Func(Of Object, Object) = Function(t) Trim(CStr(t))
+    Friend Shared ReadOnly LowerCase As Func(Of Object, Object) = Function(t) LCase(CStr(t))
+    Friend Shared ReadOnly Text As Func(Of Object, Object) = Function(t) t.Text
+    Friend Shared ReadOnly EnvironmentVariable As Func(Of Object, Object) = Function(t) Environ(CStr(t))
+    Friend Shared ReadOnly GetFileName As Func(Of Object, Object) = Function(t) IO.Path.GetFileName(t)
+    Friend Shared ReadOnly GetExtension As Func(Of Object, Object) = Function(t) IO.Path.GetExtension(t)
+    Friend Shared ReadOnly GetFileNameWithoutExtension As Func(Of Object, Object) = Function(t) IO.Path.GetFileNameWithoutExtension(t)
+    Friend Shared ReadOnly GetDirectoryName As Func(Of Object, Object) = Function(t) IO.Path.GetDirectoryName(t)
 
     Friend Shared Function InvokeSlot(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
+
+    Friend Shared Function Invoke(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
+
+    Friend Shared Function GetMessageText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
+
+    Friend Shared Function Bind(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
+
+    Friend Shared Function Transform(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
         Return slot(t)
     End Function
 End Class
 
 ' Value to text.
-Friend NotInheritable Class ValueConverter
+Friend NotInheritable Class TextConverter
 
     Friend Shared ReadOnly TypeNameOp As Func(Of Object, Object) = Function(t) TypeName(t)
-    Friend Shared ReadOnly CStrOp As Func(Of Object, Object) = Function(t) CStr(t)
+    Friend Shared ReadOnly AsText As Func(Of Object, Object) = Function(t) CStr(t)
 
     Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
         Return slot(t)
     End Function
-End Class
 
-' Adding an item to a list.
-Friend NotInheritable Class ListItemAdder
+    Friend Shared Function Invoke(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
 
-    Friend Shared ReadOnly Add As Action(Of Object, Object) = Sub(t, v) t.Add(v)
+    Friend Shared Function Convert(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
 
-    Friend Shared Sub AddItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
-        slot(t, v)
-    End Sub
+    Friend Shared Function Bind(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
+        Return slot(t)
+    End Function
 End Class
 

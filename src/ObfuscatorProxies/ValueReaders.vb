@@ -37,35 +37,6 @@ Friend NotInheritable Class ControlStateReader
     End Function
 End Class
 
-' Text of a control; lower case, trimmed text, environment values and path parts.
-Friend NotInheritable Class TextFunctions
-
-    Friend Shared ReadOnly LowerCase As Func(Of Object, Object) = Function(t) LCase(CStr(t))
-    Friend Shared ReadOnly Text As Func(Of Object, Object) = Function(t) t.Text
-    Friend Shared ReadOnly EnvironmentVariable As Func(Of Object, Object) = Function(t) Environ(CStr(t))
-    Friend Shared ReadOnly Trimmed As Func(Of Object, Object) = Function(t) Trim(CStr(t))
-    Friend Shared ReadOnly GetFileName As Func(Of Object, Object) = Function(t) IO.Path.GetFileName(t)
-    Friend Shared ReadOnly GetExtension As Func(Of Object, Object) = Function(t) IO.Path.GetExtension(t)
-    Friend Shared ReadOnly GetFileNameWithoutExtension As Func(Of Object, Object) = Function(t) IO.Path.GetFileNameWithoutExtension(t)
-    Friend Shared ReadOnly GetDirectoryName As Func(Of Object, Object) = Function(t) IO.Path.GetDirectoryName(t)
-
-    Friend Shared Function Invoke(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-
-    Friend Shared Function GetMessageText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-
-    Friend Shared Function Bind(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-
-    Friend Shared Function Transform(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-End Class
-
 ' Number from text.
 Friend NotInheritable Class NumberParser
 
@@ -172,28 +143,6 @@ Friend NotInheritable Class IntegerReader
     End Function
 
     Friend Shared Function Bind(ByVal t As Object, ByVal slot As Func(Of Object, Integer)) As Integer
-        Return slot(t)
-    End Function
-End Class
-
-' Value to text.
-Friend NotInheritable Class TextConverter
-
-    Friend Shared ReadOnly AsText As Func(Of Object, Object) = Function(t) CStr(t)
-
-    Friend Shared Function Invoke(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-
-    Friend Shared Function Convert(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-
-    Friend Shared Function Bind(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
-        Return slot(t)
-    End Function
-
-    Friend Shared Function ToText(ByVal t As Object, ByVal slot As Func(Of Object, Object)) As Object
         Return slot(t)
     End Function
 End Class
