@@ -55,7 +55,7 @@ Partial Public Class BatchCellToolsForm
         ' other form instead of converting anything.
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
             Dim frm As New HelpForm
-            NameTextSetter.InsertItem(frm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
+            NameTextSetter.Bind(frm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
             Global.MethodCaller.Bind(frm, Global.MethodCaller.Show)
             Exit Sub
         End If

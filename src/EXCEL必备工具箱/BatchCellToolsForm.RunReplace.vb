@@ -12,7 +12,7 @@ Partial Public Class BatchCellToolsForm
         ' so a Ctrl+click opens help instead of running the replacement.
         If AddinGlobals.GetKeyState(17) < 0 Then
             Dim helpForm As New HelpForm()
-            NameTextSetter.InsertItem(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
+            NameTextSetter.Bind(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
             Global.MethodCaller.Bind(helpForm, Global.MethodCaller.Show)
             Exit Sub
         End If
@@ -112,14 +112,14 @@ Partial Public Class BatchCellToolsForm
 
         If AddinGlobals.GetKeyState(17) < 0 Then
             Dim helpForm As New HelpForm()
-            NameTextSetter.InsertItem(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
+            NameTextSetter.Bind(helpForm, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
             Global.MethodCaller.Bind(helpForm, Global.MethodCaller.Show)
             Exit Sub
         End If
 
         Try
             Dim ss As New SuperscriptForm
-            NameTextSetter.InsertItem(ss, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
+            NameTextSetter.Bind(ss, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
             ' Copy the current scope and not-closing choices into the options form.
             ss.Format1Radio.Checked = GetFormatOptionOne(Me).Checked
             ss.Format2Radio.Checked = SheetScopeOption.Checked

@@ -18,7 +18,7 @@ Namespace EXCEL必备工具箱
                 ' The steps run in a fixed order: create the form, pass it to InsertItem, then
                 ' Bind. A failure at any step skips the later ones.
                 Dim detailsForm As New PairValuesForm()
-                NameTextSetter.InsertItem(detailsForm, "", NameTextSetter.Text)
+                NameTextSetter.Bind(detailsForm, "", NameTextSetter.Text)
                 MethodCaller.Bind(detailsForm, MethodCaller.Show)
             Catch ex As Exception
                 ' Any exception while creating or showing the window is logged and passed to
@@ -31,7 +31,7 @@ Namespace EXCEL必备工具箱
         Private Sub HandleFeedbackLinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
             Try
                 Dim compareForm As New ExcelCompareForm()
-                NameTextSetter.InsertItem(compareForm, "", NameTextSetter.Text)
+                NameTextSetter.Bind(compareForm, "", NameTextSetter.Text)
                 MethodCaller.Bind(compareForm, MethodCaller.Show)
             Catch ex As Exception
                 ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)

@@ -49,7 +49,7 @@ Partial Public Class MainForm
         ' This runs before CloseForm so the form still receives the value while open. The text is
         ' looked up by its numeric key in the resource table, so changing the key changes what is
         ' passed.
-        NameTextSetter.InsertItem(Me, ResourceStrings.StringTable.GetString(472686), NameTextSetter.Text)
+        NameTextSetter.Bind(Me, ResourceStrings.StringTable.GetString(472686), NameTextSetter.Text)
         ExcelExport.AddinGlobals.CloseForm(Me)
     End Sub
 End Class

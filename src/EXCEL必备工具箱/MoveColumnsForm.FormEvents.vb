@@ -15,7 +15,7 @@ Partial Public Class MoveColumnsForm
     Dim _dataRange As Excel.Range
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
-        NameTextSetter.InsertItem(Me, ResourceStrings.StringTable.GetString(472804), NameTextSetter.Text)
+        NameTextSetter.Bind(Me, ResourceStrings.StringTable.GetString(472804), NameTextSetter.Text)
         ExcelExport.AddinGlobals.UpdateForm(Me)
     End Sub
 

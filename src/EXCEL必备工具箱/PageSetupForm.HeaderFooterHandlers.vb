@@ -131,10 +131,10 @@ Partial Class PageSetupForm
             ' passes. Otherwise the dialog opens at its own default.
             Dim lastPath As String = CStr(ReadSetting(ResourceStrings.StringTable.GetString(17186)))
             If TextTester.HasFormat(PropertyReader.GetResource(GetDefaultValue(), PropertyReader.FileSystem), lastPath, TextTester.DirectoryExists) Then
-                DialogRequestSetter.ShowMessage(dialog, lastPath, DialogRequestSetter.InitialDirectory)
+                DialogRequestSetter.Bind(dialog, lastPath, DialogRequestSetter.InitialDirectory)
             End If
-            DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275014), DialogRequestSetter.Title)
-            DialogRequestSetter.ShowMessage(dialog, ResourceStrings.StringTable.GetString(275128), DialogRequestSetter.Filter)
+            DialogRequestSetter.Bind(dialog, ResourceStrings.StringTable.GetString(275014), DialogRequestSetter.Title)
+            DialogRequestSetter.Bind(dialog, ResourceStrings.StringTable.GetString(275128), DialogRequestSetter.Filter)
             ' Hide applied here is matched by Show on both the cancel path and the OK path. Any
             ' new exit added between them must apply Show too.
             MethodCaller.ApplyAction(Me, MethodCaller.Hide)

@@ -102,7 +102,7 @@ Partial Public Class PairValuesForm
     Private Sub OnAuthorLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
             Dim compareForm As New ExcelCompareForm
-            NameTextSetter.InsertItem(compareForm, GetLocalizedText(438242), NameTextSetter.Text)
+            NameTextSetter.Bind(compareForm, GetLocalizedText(438242), NameTextSetter.Text)
             MethodCaller.Bind(compareForm, MethodCaller.Activate)
         Catch ex As Exception
             AppContext.ErrorReporter.ReportError()
@@ -112,7 +112,7 @@ Partial Public Class PairValuesForm
     Private Sub OnToolboxLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
             Dim toolboxForm As New CompareRangesForm
-            NameTextSetter.InsertItem(toolboxForm, StringResources.StringResources.GetString(472534), NameTextSetter.Text)
+            NameTextSetter.Bind(toolboxForm, StringResources.StringResources.GetString(472534), NameTextSetter.Text)
             MethodCaller.Bind(toolboxForm, MethodCaller.Activate)
 
         Catch ex As Exception

@@ -70,7 +70,7 @@ Partial Class RegistrationForm
     Private Sub OnCloseClick(sender As Object, e As System.EventArgs) Handles Button5.Click
         ' This call receives Me while the form is still whole. Keep it ahead of DisposeTarget(Me),
         ' which is the last step.
-        NameTextSetter.InsertItem(Me, GetResourceString(363376), NameTextSetter.Text)
+        NameTextSetter.Bind(Me, GetResourceString(363376), NameTextSetter.Text)
         DisposeTarget(Me)
     End Sub
 

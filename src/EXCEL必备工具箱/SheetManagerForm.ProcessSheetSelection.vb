@@ -99,7 +99,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnRefreshNavigationClick(sender As Object, e As EventArgs)
-            NameTextSetter.InsertItem(Me, GetResourceString(472786), NameTextSetter.Text)
+            NameTextSetter.Bind(Me, GetResourceString(472786), NameTextSetter.Text)
             ExcelExport.AddinGlobals.ApplyFormSettings(Me)
         End Sub
 

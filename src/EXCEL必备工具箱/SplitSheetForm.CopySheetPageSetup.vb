@@ -152,7 +152,7 @@ Partial Public Class SplitSheetForm
     End Sub
 
     Private Sub OpenHelp(sender As Object, e As EventArgs)
-        NameTextSetter.InsertItem(Me, ResourceStrings.StringTable.GetString(438128), NameTextSetter.Text)
+        NameTextSetter.Bind(Me, ResourceStrings.StringTable.GetString(438128), NameTextSetter.Text)
         ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 

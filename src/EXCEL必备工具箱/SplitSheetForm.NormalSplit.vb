@@ -127,7 +127,7 @@ Namespace EXCEL必备工具箱
                     ' Paths below are built by concatenation, so the folder must end with a
                     ' separator.
                     If Strings.Right(folderPath, 1) <> CStr(GetLocalizedText(400)) Then folderPath = folderPath & StringTable.GetString(400)
-                    DialogRequestSetter.ShowMessage(PropertyReader.GetResource(GetSettings(), PropertyReader.FileSystem), folderPath, DialogRequestSetter.CreateDirectory)
+                    DialogRequestSetter.Bind(PropertyReader.GetResource(GetSettings(), PropertyReader.FileSystem), folderPath, DialogRequestSetter.CreateDirectory)
                     Me.Show()
                 End If
                 showGridlines = app.ActiveWindow.DisplayGridlines

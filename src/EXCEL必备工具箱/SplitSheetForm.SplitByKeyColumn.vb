@@ -196,7 +196,7 @@ Namespace EXCEL必备工具箱
                     If Strings.Right(folder, 1) <> CStr(GetLocalizedText(400)) Then
                         folder = folder & CStr(GetLocalizedText(400))
                     End If
-                    DialogRequestSetter.ShowMessage(PropertyReader.GetResource(Defaults.MyContainer.Computer, PropertyReader.FileSystem), folder, DialogRequestSetter.CreateDirectory)
+                    DialogRequestSetter.Bind(PropertyReader.GetResource(Defaults.MyContainer.Computer, PropertyReader.FileSystem), folder, DialogRequestSetter.CreateDirectory)
                     Me.Show()
                 End If
                 ' With a single column, a one-row range would be a single cell, whose Value is a

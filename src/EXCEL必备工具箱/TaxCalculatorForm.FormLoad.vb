@@ -53,7 +53,7 @@ Partial Class TaxCalculatorForm
     Private Sub OnSubmitClick(sender As Object, e As EventArgs)
         If ExcelExport.AddinGlobals.GetKeyState(17) < 0 Then
             Dim form As New HelpForm()
-            NameTextSetter.InsertItem(form, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
+            NameTextSetter.Bind(form, CallByName(sender, ResourceStrings.StringTable.GetString(107170), CallType.Get), NameTextSetter.Text)
             form.Show()
             Me.Close()
         Else

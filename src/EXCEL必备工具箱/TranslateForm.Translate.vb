@@ -16,11 +16,11 @@ Partial Public Class TranslateForm
 
             request = WebRequest.Create(ResourceStrings.StringTable.GetString(75460) & SrcLang & DirectCast(GetResourceString(75538), String) & DstLang & ResourceStrings.StringTable.GetString(75564) & text)
 
-            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(75608), DialogRequestSetter.Method)
-            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(73606), DialogRequestSetter.ContentType)
-            DialogRequestSetter.ShowMessage(request, DirectCast(GetResourceString(75674), String), DialogRequestSetter.UserAgent)
-            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(75726), DialogRequestSetter.Accept)
-            DialogRequestSetter.ShowMessage(request, ResourceStrings.StringTable.GetString(73596), DialogRequestSetter.Referer)
+            DialogRequestSetter.Bind(request, ResourceStrings.StringTable.GetString(75608), DialogRequestSetter.Method)
+            DialogRequestSetter.Bind(request, ResourceStrings.StringTable.GetString(73606), DialogRequestSetter.ContentType)
+            DialogRequestSetter.Bind(request, DirectCast(GetResourceString(75674), String), DialogRequestSetter.UserAgent)
+            DialogRequestSetter.Bind(request, ResourceStrings.StringTable.GetString(75726), DialogRequestSetter.Accept)
+            DialogRequestSetter.Bind(request, ResourceStrings.StringTable.GetString(73596), DialogRequestSetter.Referer)
 
             Try
                 Using response As HttpWebResponse = request.GetResponse()

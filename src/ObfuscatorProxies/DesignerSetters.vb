@@ -100,10 +100,6 @@ Friend NotInheritable Class NameTextSetter
     Friend Shared Sub Bind(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
         slot(t, v)
     End Sub
-
-    Friend Shared Sub InsertItem(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
-        slot(t, v)
-    End Sub
 End Class
 
 ' Cursor.
@@ -234,7 +230,7 @@ Friend NotInheritable Class DialogRequestSetter
     Friend Shared ReadOnly Method As Action(Of Object, Object) = Sub(t, v) t.Method = v
     Friend Shared ReadOnly UserAgent As Action(Of Object, Object) = Sub(t, v) t.UserAgent = v
 
-    Friend Shared Sub ShowMessage(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
+    Friend Shared Sub Bind(ByVal t As Object, ByVal v As Object, ByVal slot As Action(Of Object, Object))
         slot(t, v)
     End Sub
 End Class
