@@ -15,7 +15,7 @@ Partial Public Class About
     ''' </summary>
     Private Sub LoadConfigurationFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
-            FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormStyle(Me), FormPropertySetter.Font)
+            FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormFont(Me), FormPropertySetter.Font)
             Dim settingText As String = ExcelExport.AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(511914))
             ComboBox1.DrawMode = DrawMode.OwnerDrawVariable
             ' Item height scales with _hourlyRate. For example, 1.5 gives 36 pixels, and CInt

@@ -60,7 +60,7 @@ Partial Public Class BatchCellToolsForm
                 Next
             End If
             app = Nothing
-            LogMessage("")
+            SheetExport.ExcelSheetExporter.CommitBackup("")
             MsgBox("", vbInformation, "友情提示")
             If GetNotClosingCheckBox(Me).Checked Then
                 Me.Activate()

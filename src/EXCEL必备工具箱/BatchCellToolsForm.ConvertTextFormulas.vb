@@ -113,7 +113,7 @@ Partial Public Class BatchCellToolsForm
             End If
             app = Nothing
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
-            LogMessage(ResourceStrings.StringTable.GetString(671652))
+            SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(671652))
             MsgBox(String.Format(CStr(GetResourceString(671672)), total), MsgBoxStyle.Information, GetResourceString(380))
             If chk_PLnotClosing.Checked Then
                 MethodCaller.ApplyAction(Me, MethodCaller.Show)

@@ -35,7 +35,7 @@ Partial Public Class BatchCellToolsForm
         Catch ex As Exception
             ' The cells changed before the error keep their new values, and their count is still
             ' returned.
-            AppContext.ErrorReporter.Report()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return fohn
     End Function

@@ -49,7 +49,7 @@ Namespace EXCEL必备工具箱
             Return AmountTextToNumberForm.ReadWorkbookValue(ch, isUnit)
         End Function
 
-        ' An Excel error value counts as empty (as CheckValue tests it).
+        ' An Excel error value counts as empty (as IsErrorValue tests it).
         Private Shared Function CheckValueEmpty(ByVal value As Object) As Boolean
             Return Validation.ExcelHelper.IsErrorValue(value)
         End Function

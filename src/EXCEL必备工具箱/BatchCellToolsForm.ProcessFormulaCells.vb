@@ -111,7 +111,7 @@ Partial Public Class BatchCellToolsForm
 
             AddinGlobals.ExcelApp.ScreenUpdating = True
             AddinGlobals.ExcelApp.Calculation = XlCalculation.xlCalculationAutomatic
-            LogMessage("删除公式")
+            SheetExport.ExcelSheetExporter.CommitBackup("删除公式")
             If GetNotClosingCheckBox(Me).Checked Then
                 Me.Activate()
             Else

@@ -89,7 +89,7 @@ Partial Public Class BatchCellToolsForm
             End If
 
             app = Nothing
-            LogMessage(ResourceStrings.StringTable.GetString(473412))
+            SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(473412))
 
             If changed Then
                 MsgBox(ResourceStrings.StringTable.GetString(670710), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))

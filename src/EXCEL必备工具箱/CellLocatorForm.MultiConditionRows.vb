@@ -50,7 +50,7 @@ Partial Public Class CellLocatorForm
     End Sub
 
     Private Sub CenterOnScreen(sender As Object, e As EventArgs)
-        AddinGlobals.ActivateWorksheet(Me)
+        AddinGlobals.CenterForm(Me)
     End Sub
 
     Private Sub OnPlaceholderClick(sender As Object, e As EventArgs)
@@ -194,7 +194,7 @@ Partial Public Class CellLocatorForm
 
         Catch ex As Exception
             ' Any Excel or COM error is passed to SendError.
-            AddinGlobals.SendError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

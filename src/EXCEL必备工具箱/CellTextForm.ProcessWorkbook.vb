@@ -127,7 +127,7 @@ Namespace EXCEL必备工具箱
                 rng = Nothing
                 message = ""
                 visibleOnly = GetWorkbookRadio2(Me).Checked
-                ' CInt throws on non-numeric text. The Catch then calls ClearLog and the dialog
+                ' CInt throws on non-numeric text. The Catch then calls ReportError and the dialog
                 ' stays open.
                 digits = CInt(WB_XSW.Text)
                 count = 0
@@ -185,7 +185,7 @@ Namespace EXCEL必备工具箱
                     MsgBox(message & CStr(ResolveString(681304)) & count, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If
             Catch ex As Exception
-                ClearLog()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 

@@ -64,7 +64,7 @@ Partial Public Class CellTextForm
                 End If
             Next
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ClearLog()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
         Return 计数
     End Function
@@ -120,7 +120,7 @@ Partial Public Class CellTextForm
                 结果 = 结果 & lowerCaseString1 & lowerCaseString2
             Next match
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ClearLog()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
         Return 结果
     End Function

@@ -74,7 +74,7 @@ Partial Public Class CellTextForm
                     R2.NumberFormatLocal = ""
             End Select
         Catch ex As Exception
-            ClearLog()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -156,7 +156,7 @@ Partial Public Class CellTextForm
     End Function
 
     Private Sub ShowParentDialog(ByVal sender As Object, ByVal e As System.EventArgs)
-        ExcelExport.AddinGlobals.ShowDialogFor(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
 End Class

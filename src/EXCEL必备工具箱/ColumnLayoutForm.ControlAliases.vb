@@ -59,7 +59,7 @@ Namespace EXCEL必备工具箱
             Return columns.Count
         End Function
 
-        ' The window's gridlines, as SetWindowOption sets them.
+        ' The window's gridlines, as SetDisplayGridlines sets them.
         Private Shared Function GetWindowOption(ByVal wnd As Excel.Window) As Boolean
             Return wnd.DisplayGridlines
         End Function

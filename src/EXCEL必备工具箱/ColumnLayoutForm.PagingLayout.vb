@@ -83,7 +83,7 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
                 表.ActiveWindow.DisplayZeros = False
-                SetWindowOption(表.ActiveWindow, False)
+                AddinGlobals.SetDisplayGridlines(表.ActiveWindow, False)
                 If YL_复制.Checked And YL_清除公式.Checked Then
                     表.Cells.Copy()
                     表.Cells.PasteSpecial(Excel.XlPasteType.xlPasteValues, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone)

@@ -70,7 +70,7 @@ Namespace EXCEL必备工具箱
                 Dim windowOption As Boolean = GetWindowOption(AddinGlobals.ExcelApp.ActiveWindow)
                 Dim addedSheet As Excel.Worksheet = CType(CType(sourceSheet.Parent, Excel.Workbook).Worksheets.Add(), Excel.Worksheet)
                 PrepareSheet(addedSheet)
-                SetWindowOption(AddinGlobals.ExcelApp.ActiveWindow, windowOption)
+                AddinGlobals.SetDisplayGridlines(AddinGlobals.ExcelApp.ActiveWindow, windowOption)
 
                 firstRow = CInt(CallByName(SelectedRange.Cells(1), ResourceStrings.StringTable.GetString(43732), CallType.Get))
                 lastRow = firstRow + SelectedRange.Rows.Count - 1

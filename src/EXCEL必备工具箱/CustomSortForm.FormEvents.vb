@@ -42,7 +42,7 @@ Partial Public Class CustomSortForm
 
     End Sub
     Private Sub OnApplyButtonClick(sender As Object, e As EventArgs)
-        Call ExcelExport.AddinGlobals.RestoreFromTray(Me)
+        Call ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
     ''' <summary>
     ''' Changes are ignored once _isLoaded is True. Index 0 turns the related inputs off, and any

@@ -13,7 +13,7 @@ Partial Class CustomSortForm
     ''' Layout rules live in the add-in's shared services.
     ''' </summary>
     Private Sub ApplyLayout(sender As Object, e As EventArgs)
-        ExcelHost.AddinGlobals.ApplyFormLayout(Me)
+        ExcelHost.AddinGlobals.InitializeForm(Me)
     End Sub
 
 End Class

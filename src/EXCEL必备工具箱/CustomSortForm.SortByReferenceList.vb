@@ -407,7 +407,7 @@ Namespace EXCEL必备工具箱
                 _selectedRange.Select()
                 sortSheet = Nothing
                 ExcelHost.AddinGlobals.ExcelApp.ScreenUpdating = True
-                LogMessage(ResourceStrings.StringTable.GetString(183236))
+                SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(183236))
                 If Not ExcelHost.AddinGlobals.IsInitialized Then
                     Me.Close()
                 End If

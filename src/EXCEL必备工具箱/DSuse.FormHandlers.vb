@@ -17,7 +17,7 @@ Partial Public Class DSuse
         Dim wzList As Dictionary(Of String, String)
         Try
             NumberSetter.Bind(GetLeftPanel(Me), 0, NumberSetter.TabIndex)
-            FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), FormPropertySetter.Icon)
+            FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), FormPropertySetter.Icon)
             savedKey = ExcelExport.AddinGlobals.ReadSetting(DirectCast(GetObjectFromIndex(6928), String))
             ' An empty stored key leaves the input box unchanged.
             If savedKey <> "" Then

@@ -137,7 +137,7 @@ Partial Public Class ExcelCompareForm
     End Sub
 
     Private Sub OnCheckButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ExcelExport.AddinGlobals.RunFormCommand(Me)
+        ExcelExport.AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub ClearSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -142,7 +142,7 @@ Partial Public Class ExcelToJSON
             MsgBox("", MsgBoxStyle.Information, "提示")
 
         Catch ex As Exception
-            AddinGlobals.HideWaitForm()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -192,7 +192,7 @@ Partial Public Class ExcelToJSON
                 AddinGlobals.ExcelApp.ScreenUpdating = True
             End With
         Catch ex As Exception
-            AddinGlobals.HideWaitForm()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

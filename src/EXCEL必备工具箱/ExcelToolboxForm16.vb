@@ -7,7 +7,7 @@ Partial Public Class ExcelToolboxForm16
     ''' if attached to an event.
     ''' </summary>
     Private Sub InitializeForm(sender As Object, e As EventArgs)
-        FormPropertySetter.Bind(Me, AppContext.ErrorReporter.ResolveFormValue(Me), FormPropertySetter.Font)
+        FormPropertySetter.Bind(Me, AppContext.AddinGlobals.GetFormFont(Me), FormPropertySetter.Font)
         ' Cleared only after Bind returns, so whatever value the flag held stays in place while
         ' the resolved values are written into the controls.
         _initializing = False

@@ -5,7 +5,7 @@ Partial Public Class ExtraToolsForm
     Inherits System.Windows.Forms.Form
 
     Private Sub SetupForm(ByVal a As Object, ByVal b As EventArgs)
-        ApplySettings(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 
 

@@ -330,15 +330,7 @@ Partial Class ImageFileToolsForm
     End Function
 
     Friend Shared Sub ResetState()
-        ExcelExport.AddinGlobals.ResetState()
-    End Sub
-
-    ''' <summary>
-    ''' The value is passed on without a cast, so any type check is left to
-    ''' AddinGlobals.ApplyOption.
-    ''' </summary>
-    Friend Shared Sub ApplyOption(ByVal value As Object)
-        ExcelExport.AddinGlobals.ApplyOption(value)
+        ExcelExport.AddinGlobals.RestoreExcelState()
     End Sub
 
     ''' <summary>

@@ -135,7 +135,7 @@ Partial Public Class ImageFileToolsForm
                 ProcessStarter.Invoke(TextFunctions.GetMessageText(files(0), TextFunctions.GetDirectoryName), ProcessStarter.Start)
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -144,7 +144,7 @@ Partial Public Class ImageFileToolsForm
     End Sub
 
     Private Sub OnExitClick(sender As Object, e As EventArgs)
-        ApplyOption(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub OnFormShown(sender As Object, e As EventArgs)
@@ -164,7 +164,7 @@ Partial Public Class ImageFileToolsForm
     End Sub
 
     Private Sub OnQuitClick(sender As Object, e As EventArgs)
-        ApplyOption(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 End Class
 End Namespace

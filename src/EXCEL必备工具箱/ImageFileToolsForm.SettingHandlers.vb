@@ -171,7 +171,7 @@ Partial Public Class ImageFileToolsForm
     End Sub
 
     Private Sub OpenHelpPage(sender As Object, e As EventArgs)
-        ApplyOption(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 
     ''' <summary>

@@ -28,9 +28,9 @@ Partial Class ImageFileToolsForm
     End Sub
 
     Private Sub OnButtonClick(sender As Object, e As EventArgs)
-        ' Every button wired to this handler runs the same ApplyOption call, with this form as its
+        ' Every button wired to this handler opens the form's help (ShowHelp), with this form as its
         ' argument.
-        ApplyOption(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 End Class
 End Namespace

@@ -293,7 +293,7 @@ Namespace EXCEL必备工具箱
                 ' which matches resultData's bounds.
                 resultSheet.Range(resultSheet.Cells(startRow, 1), resultSheet.Cells(resultPairs.Count + (startRow - 2 + 1), firstLastColumn + secondLastColumn)).Value = resultData
                 ActivateSheet(resultSheet)
-                SetWindowOption(app.ActiveWindow, False)
+                AddinGlobals.SetDisplayGridlines(app.ActiveWindow, False)
                 信息窗口.Close()
                 app = Nothing
             Catch ex As Exception

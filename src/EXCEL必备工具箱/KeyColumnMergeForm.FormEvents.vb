@@ -24,7 +24,7 @@ Namespace EXCEL必备工具箱
 
         Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs)
             Try
-                FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormValue(Me), FormPropertySetter.Icon)
+                FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), FormPropertySetter.Icon)
                 ' Reopens on the last-used tab from the saved setting. Fix truncates toward zero
                 ' before CInt, so a stored 2.7 gives 2, not 3.
                 NumberSetter.Bind(GetMainTabControl(Me), CInt(Fix(NumberConverter.Bind(NumberConverter.Bind(ExcelExport.AddinGlobals.ReadSetting(CStr(GetBoxedInt(11878))), NumberConverter.NumberValue), NumberConverter.IntegerPart))), NumberSetter.SelectedIndex)

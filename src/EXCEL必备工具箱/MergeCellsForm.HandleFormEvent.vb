@@ -6,7 +6,7 @@ Partial Public Class MergeCellsForm
     ''' Ignores sender and e, so every wired event reports this whole dialog.
     ''' </summary>
     Private Sub HandleFormEvent(sender As Object, e As EventArgs)
-        AppContext.ErrorReporter.Report(Me)
+        AppContext.AddinGlobals.ShowHelp(Me)
     End Sub
 
 End Class

@@ -47,7 +47,7 @@ Partial Public Class OptionsForm
         End If
     End Sub
     Private Sub Button2_Click(a As Object, b As EventArgs) Handles Button2.Click
-        AppContext.ErrorReporter.ProcessOptionsForm(Me)
+        AppContext.AddinGlobals.ShowHelp(Me)
     End Sub
 End Class
 End Namespace

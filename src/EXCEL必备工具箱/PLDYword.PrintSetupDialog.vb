@@ -41,7 +41,7 @@ Partial Public Class PLDYword
     End Function
 
     Private Sub OnBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ExcelExport.AddinGlobals.HH(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
 
     End Sub
 
@@ -107,7 +107,7 @@ Partial Public Class PLDYword
             End If
 
         Catch ex As Exception
-            ExcelExport.AddinGlobals.Loadcaptureed()
+            ExcelExport.AddinGlobals.ReportError()
 
         End Try
 
@@ -137,7 +137,7 @@ Partial Public Class PLDYword
             End If
 
         Catch ex As Exception
-            ExcelExport.AddinGlobals.Loadcaptureed()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
 
     End Sub

@@ -35,7 +35,7 @@ Partial Public Class PictureInfoForm
                 ' out-of-range part such as month 0 throws, leaving MinValue.
                 dDateValue = New DateTime(year1 * 1000 + year2 * 100 + year3 * 10 + year4, month1 * 10 + month2, day1 * 10 + day2, hour1 * 10 + hour2, minute1 * 10 + minute2, second1 * 10 + second2)
             Catch ex As Exception
-                AppContext.ErrorReporter.Report()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End If
         Return dDateValue
@@ -54,7 +54,7 @@ Partial Public Class PictureInfoForm
             fmx.Text = StringResources.StringResources.GetString(109428)
             fmx.Show()
         Catch ex As Exception
-            AppContext.ErrorReporter.Report()
+            AppContext.AddinGlobals.ReportError()
         End Try
 
     End Sub

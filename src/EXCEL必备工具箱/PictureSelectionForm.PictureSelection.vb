@@ -107,7 +107,7 @@ Partial Public Class PictureSelectionForm
 
     End Sub
     Private Sub OnShowDialog(sender As Object, e As EventArgs)
-        AppContext.ErrorReporter.ShowForm(Me)
+        AppContext.AddinGlobals.ShowHelp(Me)
     End Sub
     Private Sub UpdateCheckBoxState(sender As Object, e As EventArgs)
         ' Because FirstCheckBox is forced on, the test below depends only on SecondCheckBox.

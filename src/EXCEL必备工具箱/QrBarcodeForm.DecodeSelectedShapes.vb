@@ -124,7 +124,7 @@ Namespace EXCEL必备工具箱
                     result = Nothing
                     AddinGlobals.ExcelApp.ScreenUpdating = True
                     SetControlsEnabled(False)
-                    LogMessage(ResourceStrings.StringTable.GetString(229346))
+                    SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(229346))
                     MsgBox(String.Format(ResourceStrings.StringTable.GetString(229370), decodedCount), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If
                 If PLR2.Checked Then

@@ -5,7 +5,7 @@ Partial Public Class ReshapeTableForm
     Inherits System.Windows.Forms.Form
 
     Private Sub ToolboxForm41_Load(sender As Object, e As EventArgs)
-        Me.Text = AddinGlobals.HS5_JM_WYY(Me)
+        Me.Text = AddinGlobals.GetFormTitle(Me)
         ' Val gives 0 for an empty or non-numeric saved value, so the first tab opens then. The
         ' same key is used when the tab is saved in OnConfirmClick.
         TabControl1.SelectedIndex = CInt(Val(AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(112222))))

@@ -5,7 +5,7 @@ Partial Class SheetExportForm
     Private Shared _defaultInstance As SheetExportForm
 
     Private Sub OnButtonClick(sender As Object, e As System.EventArgs)
-        Global.ExcelExport.AddinGlobals.ApplyFormStyle(Me)
+        Global.ExcelExport.AddinGlobals.InitializeForm(Me)
     End Sub
 
     ''' <summary>

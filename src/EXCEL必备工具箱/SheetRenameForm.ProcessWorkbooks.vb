@@ -99,7 +99,7 @@ Namespace EXCEL必备工具箱
                             CellCount = 10000
                         End If
                         ' The array gets bounds 0 to CellCount and is filled from index 1, so slot
-                        ' 0 stays Nothing. Cells that CheckValue flags also leave their slot
+                        ' 0 stays Nothing. Excel error values (IsErrorValue) also leave their slot
                         ' Nothing, so gaps are possible.
                         ReDim ObjWorkbooks(CellCount)
                         CellValue = Nothing
@@ -107,7 +107,7 @@ Namespace EXCEL必备工具箱
                         For Row = 1 To LastRow
                             CellValue = CallByName(Rng.Cells(Row), ResourceStrings.StringTable.GetString(21678), CallType.Get)
                             If CellValue IsNot Nothing Then
-                                If Not CheckValue(CellValue) Then
+                                If Not ExcelHelper.IsErrorValue(CellValue) Then
                                     ObjWorkbooks(Row) = CStr(CellValue)
                                 End If
                             End If
@@ -149,7 +149,7 @@ Namespace EXCEL必备工具箱
                             KeyValue = CallByName(DataRange.Cells(i, 1), ResourceStrings.StringTable.GetString(21678), CallType.Get)
                             ItemValue = CallByName(DataRange.Cells(i, 2), ResourceStrings.StringTable.GetString(44630), CallType.Get)
                             If KeyValue IsNot Nothing And ItemValue IsNot Nothing Then
-                                If Not ExcelHelper.IsErrorValue(KeyValue) And Not CheckValue(ItemValue) Then
+                                If Not ExcelHelper.IsErrorValue(KeyValue) And Not ExcelHelper.IsErrorValue(ItemValue) Then
                                     If CStr(KeyValue) <> "" And CStr(ItemValue) <> "" Then
                                         Key = CStr(KeyValue)
                                         dict(Key) = CStr(ItemValue)

@@ -141,12 +141,12 @@ Namespace EXCEL必备工具箱
                                 For i = 1 To SheetCount
                                     If Selected(i) Then
                                         ' Reads the cell at the typed address on each sheet. An
-                                        ' empty cell, or a value CheckValue flags, leaves
+                                        ' empty cell, or an Excel error value (IsErrorValue), leaves
                                         ' NewNames(i) as Nothing, which compares equal to "". The
                                         ' old name is then kept.
                                         CellValue = CType(CallByName(.Sheets(i), ResourceStrings.StringTable.GetString(8906), CallType.Get, NameText), Range).Value
                                         If CellValue IsNot Nothing Then
-                                            If Not CheckValue(CellValue) Then
+                                            If Not ExcelHelper.IsErrorValue(CellValue) Then
                                                 NewNames(i) = CStr(CellValue)
                                             End If
                                         End If

@@ -43,7 +43,7 @@ Partial Public Class SumCombinationForm
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs)
-        FormPropertySetter.Bind(Me, AppContext.ErrorReporter.GetFormSetting(Me), FormPropertySetter.Font)
+        FormPropertySetter.Bind(Me, AppContext.AddinGlobals.GetFormFont(Me), FormPropertySetter.Font)
         ' Cleared only after the saved settings are bound, so the combination check applies from
         ' here on.
         _suppressUpdates = False

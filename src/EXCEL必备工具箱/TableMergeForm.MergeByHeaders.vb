@@ -314,8 +314,8 @@ Partial Public Class TableMergeForm
             MsgBox(ResourceStrings.StringTable.GetString(247466), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             summarySheet.Activate()
         Catch ex As Exception
-            ' On any error, the application status is cleared through ClearAppStatus.
-            ExcelExport.AddinGlobals.ClearAppStatus()
+            ' On any error, the error is reported through ReportError.
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

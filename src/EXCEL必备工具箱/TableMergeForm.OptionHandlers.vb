@@ -28,7 +28,7 @@ Partial Public Class TableMergeForm
     End Sub
 
     Private Sub LaunchAuxiliaryForm(ByVal sender As Object, ByVal e As System.EventArgs)
-        ExcelExport.AddinGlobals.ShowToolForm(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub OnFirstLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
@@ -122,7 +122,7 @@ Partial Public Class TableMergeForm
     End Sub
 
     Private Sub ResetFormLayout(ByVal sender As Object, ByVal e As System.EventArgs)
-        RestoreForm(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 End Class
 End Namespace

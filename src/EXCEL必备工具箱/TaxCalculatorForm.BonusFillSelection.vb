@@ -97,7 +97,7 @@ Partial Public Class TaxCalculatorForm
                     Next
 
                     xlApp = Nothing
-                    LogMessage(ResourceStrings.StringTable.GetString(691730))
+                    SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(691730))
                     If GetQuickRadio1(Me).Checked Then
                         MsgBox(ResourceStrings.StringTable.GetString(691762), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                     End If
@@ -137,7 +137,7 @@ Partial Public Class TaxCalculatorForm
     End Sub
 
     Private Sub ExecuteDefaultAction(sender As Object, e As EventArgs)
-        ApplySettings(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub OnExitClicked(sender As Object, e As EventArgs)

@@ -5,7 +5,7 @@ Namespace EXCEL必备工具箱
         Inherits Form
 
         Private Sub OnBackClick(sender As Object, e As EventArgs)
-            AddinGlobals.ShowMainForm(Me)
+            AddinGlobals.ShowHelp(Me)
         End Sub
 
         Private Sub OnExitClick(sender As Object, e As EventArgs)
@@ -13,7 +13,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnResetClick(sender As Object, e As EventArgs)
-            ApplySettings(Me)
+            AddinGlobals.ShowHelp(Me)
         End Sub
 
         Private Sub OnEmptyClick(sender As Object, e As EventArgs)
@@ -24,7 +24,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnClearClick(sender As Object, e As EventArgs)
-            ApplySettings(Me)
+            AddinGlobals.ShowHelp(Me)
         End Sub
 
         Private Sub OnLinkLabelClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)

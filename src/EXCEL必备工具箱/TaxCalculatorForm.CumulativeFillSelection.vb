@@ -143,7 +143,7 @@ Namespace EXCEL必备工具箱
                 Next
 
                 app = Nothing
-                LogMessage(LookupMessage(691684))
+                SheetExport.ExcelSheetExporter.CommitBackup(LookupMessage(691684))
                 MsgBox(ResourceStrings.StringTable.GetString(691708), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             Catch ex As Exception
                 ' Dropping TopMost lets the error box appear above the form.

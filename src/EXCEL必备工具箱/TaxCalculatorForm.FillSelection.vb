@@ -168,7 +168,7 @@ Namespace EXCEL必备工具箱
                 Next
 
                 xlApp = Nothing
-                LogMessage(ResourceStrings.StringTable.GetString(690208))
+                SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(690208))
                 MsgBox(ResourceStrings.StringTable.GetString(690228), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             Catch ex As Exception
                 Me.TopMost = False

@@ -67,7 +67,7 @@ Namespace EXCEL必备工具箱
                     If DC_CHlgs.Checked Then
                         If Mid(CStr(cell.Formula), 1, 1) = GetLookupItem(43628) Then Continue For
                     End If
-                    If Not CheckValue(cell.Value) And TypeName(cell.Value) <> ResourceStrings.StringTable.GetString(92380) Then
+                    If Not ExcelHelper.IsErrorValue(cell.Value) And TypeName(cell.Value) <> ResourceStrings.StringTable.GetString(92380) Then
                         cellText = CStr(cell.Value)
                         ' Empty text is left untouched, so no blank result overwrites a neighbour.
                         If cellText <> "" Then
@@ -92,7 +92,7 @@ Namespace EXCEL必备工具箱
                 ' written cells can be restored.
                 If backedUp Then SheetExport.ExcelSheetExporter.RegisterUndo(GetLookupItem(447780))
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
-                ResetState()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

@@ -23,7 +23,7 @@ Partial Public Class UndoSettingsForm
 	'加载
 	Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
 		Try
-			FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), FormPropertySetter.Icon)
+			FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), FormPropertySetter.Icon)
 			' Protected-view documents are not in the Workbooks collection, so the active one is
 			' switched to editing before the workbook count is checked.
 			If GetProtectedViewCount(ExcelExport.AddinGlobals.ExcelApp.ProtectedViewWindows) > 0 Then '如果有文档处于保护视图，就点击启用编辑按钮

@@ -8,7 +8,7 @@ Partial Public Class WordTableImportForm
     Private _isInitialized As Boolean
 
     Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), FormPropertySetter.Icon)
+        FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), FormPropertySetter.Icon)
         Dim value As String = DirectCast(LookupText(GetStringResource(67064)), String)
         ' An empty stored path leaves the text box's current text unchanged.
         If value <> "" Then

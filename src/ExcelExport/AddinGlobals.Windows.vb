@@ -6,12 +6,5 @@ Partial Module AddinGlobals
     Public Function IsHiddenWindow(ByVal wnd As Microsoft.Office.Interop.Excel.Window) As Boolean
         Return Not wnd.Visible
     End Function
-
-    ''' <summary>
-    ''' The workbook tabs' Catch handler: the same as ReportError.
-    ''' </summary>
-    Public Sub RefreshAddIn()
-        ReportError()
-    End Sub
 End Module
 End Namespace

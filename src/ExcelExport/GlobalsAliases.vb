@@ -76,9 +76,6 @@ Namespace ExcelExport
         Public Shared Sub ReportCaughtError()
             AddinGlobals.ReportError()
         End Sub
-        Public Shared Sub Report()
-            AddinGlobals.ReportError()
-        End Sub
         Public Shared Sub MsgErr()
             AddinGlobals.ReportError()
         End Sub

@@ -1,14 +1,7 @@
-' Members of the add-in globals under the names that About, ZCTIP and RegistrationForm call them
-' by, which the module lacks. Each forwards to the member it stands for.
+' Members of the add-in globals under the names that ZCTIP and RegistrationForm call them by, which
+' the module lacks.
 Namespace ExcelExport
 Partial Module AddinGlobals
-    ''' <summary>
-    ''' About's Load sets the form's font from this (FormPropertySetter.Font).
-    ''' </summary>
-    Public Function GetFormStyle(ByVal F As Form) As Font
-        Return GetFormFont(F)
-    End Function
-
     ''' <summary>
     ''' ZCTIP's "start using" button: the free tier starts behind the add-in's own licence check
     ''' (rca.dll), which decides; nothing here sets the licence state.

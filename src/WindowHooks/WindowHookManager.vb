@@ -160,7 +160,7 @@ Module WindowHookManager
         Catch ex As Exception
             ' Any failure in the steps above refreshes the whole add-in instead of leaving a
             ' half-built layout.
-            AddinGlobals.RefreshAddIn()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -324,7 +324,7 @@ Module WindowHookManager
             Catch ex As Exception
             End Try
         Catch ex As Exception
-            AddinGlobals.RefreshAddIn()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
