@@ -185,7 +185,7 @@ Module HookManager
             End If
             StopMonitor()
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -199,7 +199,7 @@ Module HookManager
                 monitorThread.Start()
             End If
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

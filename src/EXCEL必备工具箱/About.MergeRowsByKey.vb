@@ -199,7 +199,7 @@ Namespace EXCEL必备工具箱
                 If data IsNot Nothing Then
                     MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.GetString(380))
                 End If
-                AddinGlobals.ResetApplication()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

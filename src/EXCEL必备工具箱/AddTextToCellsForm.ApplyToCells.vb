@@ -47,7 +47,7 @@ Namespace EXCEL必备工具箱
                     End Try
                 End If
             Catch ex As Exception
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 

@@ -156,7 +156,7 @@ Partial Public Class AmountTextToNumberForm
             MsgBox(ResourceStrings.StringTable.GetString(100724), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             x = Nothing
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -17,7 +17,7 @@ Partial Public Class AmountTextToNumberForm
     Inherits Form
 
     Friend Shared Sub InvokeSharedInit()
-        Global.ExcelExport.AddinGlobals.ReportCaughtError()
+        Global.ExcelExport.AddinGlobals.ReportError()
     End Sub
 
     Friend Shared Function GetWorkbookCount(a As Object) As Integer

@@ -80,7 +80,7 @@ Namespace EXCEL必备工具箱
                     Me.Close()
                 End If
             Catch ER As Exception
-                ExcelExport.AddinGlobals.ReleaseResources()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
         End Sub
     End Class

@@ -190,7 +190,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ' Any failure ends the run here with a message and shows the form again.
-                ReleaseResources()
+                AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "错误提醒")
                 Me.Show()
             End Try

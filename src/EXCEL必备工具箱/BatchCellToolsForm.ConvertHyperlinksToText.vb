@@ -138,7 +138,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ExcelExport.AddinGlobals.ExcelApp.Calculation = calcMode
                 MsgBox(ex.Message, MsgBoxStyle.Critical, GetResourceString(380))
-                ReleaseResources()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

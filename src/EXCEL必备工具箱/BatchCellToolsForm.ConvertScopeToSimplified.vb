@@ -70,7 +70,7 @@ Partial Public Class BatchCellToolsForm
 
         Catch ex As Exception
             ' Any failure skips the done message and leaves the dialog open.
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
             MsgBox(ex.Message, vbExclamation, "友情提示")
         End Try
     End Sub

@@ -38,7 +38,7 @@ Partial Public Class BatchCellToolsForm
                 Next
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.错误处理方法()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
         ' When an error stops the loop, the cells converted so far are still counted and returned.
         Return n
@@ -121,7 +121,7 @@ Partial Public Class BatchCellToolsForm
                 Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.错误处理方法()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

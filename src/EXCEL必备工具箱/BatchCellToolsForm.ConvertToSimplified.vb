@@ -64,7 +64,7 @@ Partial Public Class BatchCellToolsForm
                 Me.Close()
             End If
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, GetResourceString(380))
         End Try
     End Sub

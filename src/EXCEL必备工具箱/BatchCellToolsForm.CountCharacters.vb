@@ -29,7 +29,7 @@ Partial Public Class BatchCellToolsForm
 
             Validation.ExcelHelper.RestoreFormState(f)
         Catch ex As Exception
-            AddinGlobals.ReleaseResources()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -86,7 +86,7 @@ Partial Public Class BatchCellToolsForm
                 Me.Close()
             End If
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
         End Try
 
     End Sub

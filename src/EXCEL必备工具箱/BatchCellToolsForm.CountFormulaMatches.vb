@@ -66,7 +66,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' Any failure ends the loop and is passed on to the caller. Cells already rewritten
                 ' stay rewritten.
-                ExcelExport.AddinGlobals.ReleaseResources()
+                ExcelExport.AddinGlobals.RestoreExcelState()
                 Throw
             End Try
             Return count

@@ -210,7 +210,7 @@ Namespace EXCEL必备工具箱
                 Next
             Catch ex As Exception
                 ' Any error stops the remaining cells. The count reached so far is still returned.
-                ExcelExport.AddinGlobals.RestoreApplicationState()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
             Return count
         End Function

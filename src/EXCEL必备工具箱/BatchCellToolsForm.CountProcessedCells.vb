@@ -96,7 +96,7 @@ Partial Public Class BatchCellToolsForm
                 Return fho
             End If
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
             Throw
         End Try
         ' Reached for text shorter than two characters.

@@ -17,7 +17,7 @@ Partial Public Class BatchCellToolsForm
                 frm.Instance(Me)
                 Validation.ExcelHelper.RestoreFormState(frm)
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
+                ExcelExport.AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                 Me.Show()
             End Try
@@ -118,7 +118,7 @@ Partial Public Class BatchCellToolsForm
                     MsgBox(String.Format(ResourceStrings.StringTable.GetString(669046), count), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If
             Catch ex As Exception
-                ReleaseResources()
+                AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                 Me.Show()
             End Try

@@ -40,7 +40,7 @@ Partial Public Class BatchCellToolsForm
 
             ' The result is never assigned on this path, so the function returns 0 even if some
             ' cells were already written.
-            AppContext.ErrorReporter.ReportCaughtError()
+            AppContext.AddinGlobals.ReportError()
 
         End Try
 
@@ -89,7 +89,7 @@ Partial Public Class BatchCellToolsForm
             向上填充 = Num
         Catch ex As Exception
 
-            AppContext.ErrorReporter.ReportCaughtError()
+            AppContext.AddinGlobals.ReportError()
 
         End Try
 

@@ -230,7 +230,7 @@ Partial Public Class BatchCellToolsForm
                 Me.Close()
             End If
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -64,7 +64,7 @@ Namespace EXCEL必备工具箱
                 Catch ex As Exception
                     ' On an error the text converted so far is returned and the rest of the input
                     ' is dropped.
-                    ReleaseResources()
+                    AddinGlobals.RestoreExcelState()
                 End Try
                 Return result
             Else
@@ -184,7 +184,7 @@ Namespace EXCEL必备工具箱
                 Next
             Catch ex As Exception
                 ' On an error the run is returned as it was given.
-                ReleaseResources()
+                AddinGlobals.RestoreExcelState()
                 Return text
             End Try
             Return CStr(value)

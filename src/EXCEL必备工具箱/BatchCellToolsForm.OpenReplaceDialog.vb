@@ -21,7 +21,7 @@ Partial Public Class BatchCellToolsForm
                 GGG.Instance(Me)
                 Validation.ExcelHelper.RestoreFormState(GGG)
             Catch ex As Exception
-                ReleaseResources()
+                AddinGlobals.RestoreExcelState()
             End Try
         End If
     End Sub
@@ -33,7 +33,7 @@ Partial Public Class BatchCellToolsForm
             ' it anywhere inside a cell's text.
             sy.Replace(Strings.Left(CStr(GetResourceString(79756)), 1), GetResourceString(7406), Excel.XlLookAt.xlPart)
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

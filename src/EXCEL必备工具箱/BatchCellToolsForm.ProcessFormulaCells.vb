@@ -119,7 +119,7 @@ Partial Public Class BatchCellToolsForm
             End If
             MsgBox("此文件已删除公式" & myCount, MsgBoxStyle.Information, Title:=DTStitle)
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
             MsgBox(ex.Message, MsgBoxStyle.Critical, Title:=DTStitle)
         End Try
     End Sub

@@ -104,7 +104,7 @@ Partial Public Class BatchCellToolsForm
                 Global.MethodCaller.Bind(Me, Global.MethodCaller.Close)
             End If
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -133,7 +133,7 @@ Partial Public Class BatchCellToolsForm
             Validation.ExcelHelper.RestoreFormState(EE)
             ss = EE
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
             Exit Sub
         End Try
 

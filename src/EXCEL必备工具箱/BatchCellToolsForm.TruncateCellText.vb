@@ -102,7 +102,7 @@ Partial Public Class BatchCellToolsForm
             End If
 
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
         End Try
 
     End Sub
@@ -144,7 +144,7 @@ Partial Public Class BatchCellToolsForm
             changed = True
 
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

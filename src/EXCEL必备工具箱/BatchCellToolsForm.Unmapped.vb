@@ -34,7 +34,7 @@ Partial Public Class BatchCellToolsForm
                 Validation.ExcelHelper.RestoreFormState(frm)
             Catch ex As Exception
                 ' A failure is swallowed here after the global Excel references are cleared.
-                ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
         Else
             Dim helpForm As New HelpForm
@@ -56,7 +56,7 @@ Partial Public Class BatchCellToolsForm
                 frm.Instance(Me)
                 Validation.ExcelHelper.RestoreFormState(frm)
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ClearExcelGlobalRefs()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
         Else
             Dim helpForm As New HelpForm
@@ -161,7 +161,7 @@ Partial Public Class BatchCellToolsForm
             GGG.Instance(Me)
             Validation.ExcelHelper.RestoreFormState(GGG)
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -182,7 +182,7 @@ Partial Public Class BatchCellToolsForm
                 GGG.Instance(Me)
                 Validation.ExcelHelper.RestoreFormState(GGG)
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ShowError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End If
     End Sub
@@ -210,7 +210,7 @@ Partial Public Class BatchCellToolsForm
             Validation.ExcelHelper.RestoreFormState(optionsDialog)
 
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -236,7 +236,7 @@ Partial Public Class BatchCellToolsForm
                 Fm.Instance(Me)
                 Validation.ExcelHelper.RestoreFormState(Fm)
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ReleaseResources()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

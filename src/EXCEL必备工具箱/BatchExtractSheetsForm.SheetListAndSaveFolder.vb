@@ -46,7 +46,7 @@ next11:
             Next
         Catch ex As Exception
             ' If an error occurs partway through, the list may be left partly filled.
-            AddinGlobals.RestoreApplicationState()
+            AddinGlobals.RestoreExcelState()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "提示")
         End Try
     End Sub
@@ -65,7 +65,7 @@ next11:
                 SaveMLtext.Focus()
             End If
         Catch ex As Exception
-            AddinGlobals.RestoreApplicationState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
     Private Sub CheckAllSheets(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
@@ -82,7 +82,7 @@ next11:
             End While
 
         Catch ex As Exception
-            AddinGlobals.RestoreApplicationState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
     Private Sub UncheckAllSheets(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
@@ -97,7 +97,7 @@ next11:
             End While
 
         Catch ex As Exception
-            AddinGlobals.RestoreApplicationState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

@@ -42,7 +42,7 @@ Partial Public Class BatchRenameForm
             ' px, 120 DPI gives 25 px.
             tSSTab.ItemSize = New Size(tSSTab.ItemSize.Width, CInt(IIf(DpiScale <= 1, 25, 20 * DpiScale)))
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -71,7 +71,7 @@ Partial Class BatchReplaceForm
             Next
             grid = Nothing
         Catch ex As Exception
-            AddinGlobals.ReportCaughtError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -109,7 +109,7 @@ Partial Class BatchReplaceForm
             g.DrawRectangle(Pens.Red, rect)
             g.Dispose()
         Catch ex As Exception
-            AddinGlobals.ReportCaughtError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -137,7 +137,7 @@ Partial Class BatchReplaceForm
             g.Dispose()
             borderPen.Dispose()
         Catch ex As Exception
-            AddinGlobals.ReportCaughtError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -51,7 +51,7 @@ Namespace EXCEL必备工具箱
                     File.Delete(dataFile)
                 End If
             Catch ex As Exception
-                AddinGlobals.ShowError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -94,7 +94,7 @@ Namespace EXCEL必备工具箱
                 ' that entry.
                 File.WriteAllText(Environment.GetEnvironmentVariable(CStr(GetResourceString(388))) & ResourceStrings.StringTable.GetString(259584), text, Encoding.GetEncoding(CStr(GetResourceString(1274))))
             Catch ex As Exception
-                AddinGlobals.ShowError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -153,7 +153,7 @@ Namespace EXCEL必备工具箱
                 Me.Show()
                 File.WriteAllText(fileName, text, Encoding.GetEncoding(CStr(GetResourceString(1274))))
             Catch ex As Exception
-                AddinGlobals.ShowError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
     End Class

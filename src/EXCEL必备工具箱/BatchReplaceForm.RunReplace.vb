@@ -374,7 +374,7 @@ Namespace EXCEL必备工具箱
                 ' Every failure ends here, including a bad pattern or a file that fails to open.
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 If wb IsNot Nothing AndAlso Not openFullNames.Contains(wb.FullName) Then wb.Close(False)
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
     End Class

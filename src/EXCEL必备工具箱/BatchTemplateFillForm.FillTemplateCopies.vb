@@ -403,7 +403,7 @@ Namespace EXCEL必备工具箱
                     ProgressBar1.Visible = False
                     ' Any failure restores the Excel application state, so screen updating is not
                     ' left off.
-                    ExcelExport.AddinGlobals.ResetExcelState()
+                    ExcelExport.AddinGlobals.RestoreExcelState()
                     MsgBox(ex.Message, MsgBoxStyle.Critical, GetLabelTextId(380))
                 End Try
             End If

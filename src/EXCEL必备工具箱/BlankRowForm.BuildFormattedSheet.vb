@@ -106,7 +106,7 @@ Namespace EXCEL必备工具箱
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
             Catch ex As Exception
                 ' Any failure ends here and is not rethrown, so the caller sees no error.
-                ReleaseExcelSession()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
     End Class

@@ -47,7 +47,7 @@ Partial Public Class BlankRowForm
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
         Catch ex As Exception
             ' Any failure while building the sheet ends here, with the Excel session released.
-            ReleaseExcelSession()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

@@ -17,7 +17,7 @@ Partial Public Class BlankRowForm
             End If
         Catch ex As System.Exception
             ' Runs the shared cleanup and does not rethrow; values already set stay.
-            ExcelExport.AddinGlobals.ReleaseExcelSession()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -34,7 +34,7 @@ Partial Public Class BlankRowForm
                 End If
             End If
         Catch ex As System.Exception
-            ExcelExport.AddinGlobals.ReleaseExcelSession()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

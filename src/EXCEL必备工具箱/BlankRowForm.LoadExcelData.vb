@@ -85,7 +85,7 @@ Partial Public Class BlankRowForm
             TabControl1.SelectedIndex = CInt(Val(AddinGlobals.ReadSetting("BlankRowTabIndex")))
             _cachedState = False
         Catch ex As Exception
-            ReleaseExcelSession()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

@@ -170,7 +170,7 @@ Partial Public Class BlankRowForm
             AddinGlobals.ExcelApp.ScreenUpdating = True
             SaveSetting("插入空行")
         Catch ex As Exception
-            ReleaseExcelSession()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

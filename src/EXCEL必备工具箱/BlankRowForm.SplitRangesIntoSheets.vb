@@ -154,7 +154,7 @@ Partial Public Class BlankRowForm
             CallByName(AddinGlobals.ExcelApp.Cells(1), ResourceStrings.StringTable.GetString(13336), CallType.Method)
             SaveSetting(ResourceStrings.StringTable.GetString(546886))
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

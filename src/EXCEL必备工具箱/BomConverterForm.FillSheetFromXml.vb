@@ -194,7 +194,7 @@ Partial Public Class BomConverterForm
             End If
             MsgBox(ResourceStrings.StringTable.GetString(21428), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowLastError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

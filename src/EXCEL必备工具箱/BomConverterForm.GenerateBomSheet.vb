@@ -123,7 +123,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(StringTable.GetString(21560), MsgBoxStyle.Information, StringTable.GetString(380))
             Catch ex As Exception
                 ' Any failure ends here with screen updating restored and no message shown.
-                AddinGlobals.RestoreScreenUpdating()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

@@ -54,7 +54,7 @@ Partial Public Class BomConverterForm
             End If
         Catch ex As Exception
             ' Errors are reported here, and the screen and notification state is restored.
-            ExcelExport.AddinGlobals.还原屏幕与通知()
+            ExcelExport.AddinGlobals.RestoreExcelState()
             MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
         End Try
     End Sub

@@ -89,7 +89,7 @@ Partial Public Class CellLocatorForm
             ExcelExport.AddinGlobals.ExcelApp.ActiveWindow.DisplayGridlines = False
         Catch ex As Exception
             ' No message is shown. The only handling here is the reset call.
-            ExcelExport.AddinGlobals.ResetApplicationState()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -224,7 +224,7 @@ Partial Public Class CellLocatorForm
 
         Catch ex As Exception
             ' Any failure, including Excel COM errors, ends the run here with nothing selected.
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
 
 

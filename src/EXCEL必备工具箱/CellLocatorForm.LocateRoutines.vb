@@ -90,7 +90,7 @@ Namespace EXCEL必备工具箱
                 Dim colour As Object = If(byFill, active.Interior.Color, active.Font.Color)
                 SelectMatches(rng, Function(c) Object.Equals(If(byFill, c.Interior.Color, c.Font.Color), colour))
             Catch ex As Exception
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -105,7 +105,7 @@ Namespace EXCEL必备工具箱
                 Dim re As New System.Text.RegularExpressions.Regex(TextBox1.Text)
                 SelectMatches(rng, Function(c) c.Value IsNot Nothing AndAlso re.IsMatch(CStr(c.Text)))
             Catch ex As Exception
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -116,7 +116,7 @@ Namespace EXCEL必备工具箱
                 Dim sht As Excel.Worksheet = ExcelExport.AddinGlobals.ExcelApp.ActiveSheet
                 sht.Range(Trim(TextBox2.Text)).Select()
             Catch ex As Exception
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
     End Class

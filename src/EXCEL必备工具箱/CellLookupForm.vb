@@ -77,7 +77,7 @@ Public Class CellLookupForm
         Catch ex As Exception
             ' Errors numbered 0 or 5 are ignored. Any other error is passed to ReportCaughtError.
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.ReportCaughtError()
+                AddinGlobals.ReportError()
             End If
         End Try
     End Sub
@@ -101,7 +101,7 @@ Public Class CellLookupForm
             ' percentage.
             Me.Height = CInt(position + (labelTS.Location.Y - 5 * number / 100) + coordinate1 * 2)
         Catch ex As Exception
-            AddinGlobals.ReportCaughtError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -128,7 +128,7 @@ Public Class CellLookupForm
             End If
         Catch ex As Exception
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.ReportCaughtError()
+                AddinGlobals.ReportError()
             End If
         End Try
     End Sub
@@ -210,7 +210,7 @@ Public Class CellLookupForm
             End If
         Catch ex As Exception
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.ReportCaughtError()
+                AddinGlobals.ReportError()
             End If
         End Try
     End Sub
@@ -256,7 +256,7 @@ Public Class CellLookupForm
             End If
         Catch ex As Exception
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.ReportCaughtError()
+                AddinGlobals.ReportError()
             End If
         End Try
     End Sub

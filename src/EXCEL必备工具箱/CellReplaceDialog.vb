@@ -379,7 +379,7 @@ Partial Public Class CellReplaceDialog
     End Function
 
     Friend Shared Sub ReleaseHelperState()
-        ExcelExport.AddinGlobals.ReportCaughtError()
+        ExcelExport.AddinGlobals.ReportError()
     End Sub
 End Class
 End Namespace

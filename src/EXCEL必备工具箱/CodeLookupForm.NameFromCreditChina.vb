@@ -92,7 +92,7 @@ Partial Public Class CodeLookupForm
             ' CStr turns an empty cell into "".
             CompanyNameTextBox.Text = CStr(ExcelExport.AddinGlobals.ExcelApp.ActiveCell.Value)
         Catch ex As Exception
-            ShowError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

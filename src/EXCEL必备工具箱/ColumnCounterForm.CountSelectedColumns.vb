@@ -79,7 +79,7 @@ Partial Public Class ColumnCounterForm
                 Me.Show()
             End If
         Catch ex As Exception
-            ResetApplicationState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -88,7 +88,7 @@ Partial Public Class ColumnCounterForm
             ' The clicked button's Name selects the action.
             CX(CStr(sender.Name))
         Catch ex As Exception
-            ResetApplicationState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

@@ -41,7 +41,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' A failure part-way leaves the settings already written in place before the state
                 ' reset.
-                ExcelExport.AddinGlobals.ResetApplicationState()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

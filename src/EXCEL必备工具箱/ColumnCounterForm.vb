@@ -217,7 +217,7 @@ Partial Public Class ColumnCounterForm
             ' keeps its previous value.
             _isInitializing = False
         Catch ex As Exception
-            ResetApplicationState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -156,7 +156,7 @@ Namespace EXCEL必备工具箱
                 Me.Show()
                 ' Error 424 is passed over silently. Any other error goes to the shared handler.
                 If Err.Number <> 424 Then
-                    ExcelExport.AddinGlobals.ReportCaughtError()
+                    ExcelExport.AddinGlobals.ReportError()
                 End If
             End Try
         End Sub

@@ -19,7 +19,7 @@ Partial Public Class CreateFoldersForm
                 tML.Text = My.Computer.FileSystem.SpecialDirectories.Desktop
             End If
         Catch ex As Exception
-            AddinGlobals.ErrResult()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -67,7 +67,7 @@ Partial Public Class CreateFoldersForm
             End If
 
         Catch ex As Exception
-            AddinGlobals.ErrResult()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -217,7 +217,7 @@ Partial Public Class CreateFoldersForm
             End If
 
         Catch ex As Exception
-            AddinGlobals.ErrResult()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -146,7 +146,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 SetRunning(False)
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 

@@ -97,7 +97,7 @@ Partial Public Class CustomSortForm
                 End If
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -50,7 +50,7 @@ Partial Public Class CustomSortForm
             _columnRange = _columnRange.Columns(1)
             NameTextSetter.Bind(CG_Tseries2, _columnRange.Address(False, False, XlReferenceStyle.xlA1), NameTextSetter.Text)
         Catch ex As Exception
-            ReleaseComObjects()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -195,7 +195,7 @@ Namespace EXCEL必备工具箱
                 If helperColumn > 0 Then
                     CallByName(ws.Columns(helperColumn), ResourceStrings.StringTable.GetString(38084), CallType.Method)
                 End If
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 

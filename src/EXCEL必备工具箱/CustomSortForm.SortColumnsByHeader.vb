@@ -96,7 +96,7 @@ Partial Public Class CustomSortForm
             End If
         Catch ex As Exception
             ' Errors are not shown; the handler only releases the COM objects.
-            AddinGlobals.ReleaseComObjects()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

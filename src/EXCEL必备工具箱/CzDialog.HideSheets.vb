@@ -124,7 +124,7 @@ Namespace EXCEL必备工具箱
                             ' Failures mentioning a password are skipped silently. Other open
                             ' errors are reported.
                             If Not ex.Message.Contains("密码") Then
-                                AddinGlobals.ReportLastError()
+                                AddinGlobals.ReportError()
                             End If
                             Continue For
                         End Try

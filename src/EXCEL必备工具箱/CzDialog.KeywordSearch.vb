@@ -27,7 +27,7 @@ Partial Public Class CzDialog
             End If
 
         Catch ex As Exception
-            AddinGlobals.ReCopy()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -58,7 +58,7 @@ Partial Public Class CzDialog
             Me.Show()
         Catch ex As Exception
             Me.Show()
-            AddinGlobals.ReCopy()
+            AddinGlobals.RestoreExcelState()
         End Try
 
 
@@ -72,7 +72,7 @@ Partial Public Class CzDialog
             SSS.Instance(Me)
             SSS.ShowDialog()
         Catch ex As Exception
-            AddinGlobals.ReCopy()
+            AddinGlobals.RestoreExcelState()
         End Try
 
 

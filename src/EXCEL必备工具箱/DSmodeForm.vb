@@ -47,7 +47,7 @@ Public Class DSmodeForm
 
             isLoading = False
         Catch ex As Exception
-            AddinGlobals.ErrOut()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -127,7 +127,7 @@ Public Class DSmodeForm
             Me.Dispose()
             MsgBox(ResourceStrings.StringTable.GetString(3054), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
         Catch ex As Exception
-            AddinGlobals.ErrOut()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -59,7 +59,7 @@ Public Class DSsetup
                 ReDict = WZDict
             End If
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
 
         Return ReDict
@@ -104,7 +104,7 @@ Public Class DSsetup
             End If
 
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -116,7 +116,7 @@ Public Class DSsetup
             ' do not reload the fields a second time.
             Loading = False
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -194,7 +194,7 @@ Public Class DSsetup
 
             MsgBox("", MsgBoxStyle.Information, "提示")
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Public Class DSsetup
                 MsgBox("" & CURRENTkey & "", MsgBoxStyle.Information, "提示")
             End If
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -266,7 +266,7 @@ Public Class DSsetup
                 Process.Start(CURURlstr)
             End If
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
 
     End Sub
@@ -305,7 +305,7 @@ Public Class DSsetup
                 End If
             End If
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
 
     End Sub
@@ -338,7 +338,7 @@ Public Class DSsetup
                 End If
             End If
         Catch ex As Exception
-            AddinGlobals.WriteLogFile()
+            AddinGlobals.ReportError()
         End Try
 
     End Sub

@@ -177,7 +177,7 @@ Partial Public Class DependentDropdownForm
             End With
         Catch ex As Exception
             ' No cleanup runs here. Sheets already named or filled keep their changes.
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

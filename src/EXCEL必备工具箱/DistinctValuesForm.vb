@@ -194,7 +194,7 @@ Public Class DistinctValuesForm
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
-            ExcelExport.AddinGlobals.ReleaseExcel()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -580,7 +580,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 TS.Text = ""
-                AppContext.ErrorReporter.RestoreExcel()
+                AppContext.AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
             Finally
                 If savedSetting <> "" Then

@@ -100,7 +100,7 @@ Partial Public Class DocumentPropertiesForm
             _isProcessing = False
         Catch ex As Exception
             ' Any failure stops the loop, so later properties are not applied.
-            AddinGlobals.HandleException()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -15,7 +15,7 @@ Partial Public Class DuplicateValuesForm
             End If
         Catch ex As Exception
             ' Errors from either action are reported here, not rethrown.
-            AppContext.ErrorReporter.MsgErr()
+            AppContext.AddinGlobals.ReportError()
         End Try
 
     End Sub

@@ -147,7 +147,7 @@ Partial Public Class DuplicateValuesForm
             ' This is reached only when every step above succeeded.
             _isDone = False
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

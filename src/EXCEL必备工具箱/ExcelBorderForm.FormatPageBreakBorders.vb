@@ -130,7 +130,7 @@ Partial Public Class ExcelBorderForm
             End With
         Catch ex As Exception
             ' Blocks already split stay split when a later step fails.
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -51,7 +51,7 @@ Partial Public Class ExportPicturesForm
             filesPuoerty.StartPosition = FormStartPosition.CenterScreen
             filesPuoerty.ShowDialog()
         Catch ex As Exception
-            AppContext.ErrorReporter.ShowError()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -15,7 +15,7 @@ Partial Public Class ExtraToolsForm
             ' here, 4 there), so a change to one usually belongs in both.
             AppContext.ErrorReporter.选定区域(Me, XT_textQY1, _selectionRange, "选定原表格区域，并回车。", 2, False)
         Catch ex As Exception
-            AppContext.ErrorReporter.HandleError()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -23,7 +23,7 @@ Partial Public Class ExtraToolsForm
         Try
             AppContext.ErrorReporter.选定区域(Me, XT_textQY2, _resultRange, "选择目标取数区域，并回车。", 4, False)
         Catch ex As Exception
-            AppContext.ErrorReporter.HandleError()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 

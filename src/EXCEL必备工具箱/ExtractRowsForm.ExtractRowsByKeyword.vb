@@ -310,7 +310,7 @@ Namespace EXCEL必备工具箱
                 If progress IsNot Nothing Then
                     progress.Close()
                 End If
-                AddinGlobals.ResetState()
+                AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
             End Try
         End Sub

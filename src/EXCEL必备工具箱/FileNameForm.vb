@@ -15,7 +15,7 @@ Public Class FileNameForm
             End If
             myRangeChanging = False
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ReleaseExcelObjects()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -30,7 +30,7 @@ Public Class FileNameForm
                 MsgBox("", MsgBoxStyle.Information, "消息标题")
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ReleaseExcelObjects()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -148,7 +148,7 @@ Public Class FileNameForm
                 JG = F & GZ
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ReleaseExcelObjects()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
         Return JG
     End Function

@@ -52,7 +52,7 @@ Partial Public Class FormulaLibraryForm
             ' 'C:\Data\[B.xlsx]S1'!A1:B2; a range on the same sheet gives plain A1:B2.
             result = CStr(IIf(ee & ff <> "", "'", "") & ee & ff & IIf(ee & ff <> "", "'", "") & IIf(ff <> "", "!", "") & address)
         Catch ex As Exception
-            ExcelExport.AddinGlobals.显示错误信息()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
         Return result
     End Function

@@ -30,7 +30,7 @@ Public Class HighlightForm
             End If
             _firstLoad = False
         Catch ex As Exception
-            AddinGlobals.MyErr()
+            AddinGlobals.ReportError()
         End Try
 
     End Sub
@@ -53,7 +53,7 @@ Public Class HighlightForm
                 UnderLineEvent(SHX, AddinGlobals.ExcelApp.ActiveCell)
             End If
         Catch ex As Exception
-            AddinGlobals.MyErr()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -77,7 +77,7 @@ Public Class HighlightForm
                 Next
             End If
         Catch ex As Exception
-            AddinGlobals.MyErr()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -122,7 +122,7 @@ Public Class HighlightForm
             acrg.Select()
             myApp = Nothing
         Catch ex As Exception
-            AddinGlobals.MyErr()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -250,7 +250,7 @@ Public Class HighlightForm
             targetRng = Nothing
 
         Catch ex As Exception
-            AddinGlobals.MyErr()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -465,7 +465,7 @@ Namespace EXCEL必备工具箱
                 downloads.Clear()
                 downloads = Nothing
             Catch ex As Exception
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
     End Class

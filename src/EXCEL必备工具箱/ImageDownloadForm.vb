@@ -43,7 +43,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 If Err.Number <> 0 Then
-                    HandleError()
+                    AddinGlobals.ReportError()
                 End If
             End Try
         End Sub

@@ -309,7 +309,7 @@ Partial Public Class ImportPicturesForm
         Catch ex As Exception
             ' This is the only place in this method that clears _isInitializing.
             _isInitializing = False
-            ExcelExport.AddinGlobals.AllErrorOpr()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

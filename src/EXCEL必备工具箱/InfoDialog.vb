@@ -28,7 +28,7 @@ Partial Public Class InfoDialog
         Catch ex As Exception
             ' Any exception above, from styling, the warning or layout, ends up here, and the
             ' steps after the failing one are skipped.
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -29,7 +29,7 @@ Public Class InsertColForm
             End If
             shouldExit = False
         Catch ex As Exception
-            AddinGlobals.ReportCaughtError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -117,7 +117,7 @@ Public Class InsertColForm
                 Me.Close()
             End If
         Catch ex As Exception
-            AddinGlobals.ReportCaughtError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -15,7 +15,7 @@ Public Class ItemPickerForm
                 Me.CheckedListBox1.SetItemChecked(i, isChecked)
             Next
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -38,7 +38,7 @@ Public Class ItemPickerForm
                 Me.Close()
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -159,7 +159,7 @@ Partial Public Class JSVLOOKUP
         Catch ex As Exception
             ' If any step fails, the new workbook stays open with whatever was written before the
             ' failure.
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -297,7 +297,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(ResourceStrings.StringTable.GetString(631988), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             Catch ex As Exception
                 ' Any unexpected error ends here, and the application state is restored.
-                RestoreApplicationState()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

@@ -81,7 +81,7 @@ Partial Public Class MergeCellsForm
 
         Catch ex As Exception
             ' Steps already done before a failure remain on the new workbook.
-            AddinGlobals.SHOWERRORBOX()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

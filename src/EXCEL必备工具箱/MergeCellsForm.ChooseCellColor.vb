@@ -56,7 +56,7 @@ Namespace EXCEL必备工具箱
                     Me.Show()
                 End With
             Catch ex As Exception
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -71,7 +71,7 @@ Namespace EXCEL必备工具箱
                     LogoPictureBox.BackColor = ColorTranslator.FromOle(CInt(c1.Interior.Color))
                 End If
             Catch ex As Exception
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 

@@ -125,7 +125,7 @@ Partial Public Class MergeCellsForm
             End If
             MsgBox(msg, MsgBoxStyle.Information, "")
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ResetApplicationState()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

@@ -30,7 +30,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ' Any error here resets the application state instead of reaching the user.
-                ExcelExport.AddinGlobals.ResetApplication()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 
@@ -145,7 +145,7 @@ Namespace EXCEL必备工具箱
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                 result = count
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ResetApplication()
+                ExcelExport.AddinGlobals.RestoreExcelState()
             End Try
             Return result
         End Function

@@ -469,7 +469,7 @@ Namespace EXCEL必备工具箱
                 DebugTrace.Send(ErrorTextProvider.GetText())
             Catch ex As Exception
                 ' Any exception stops the run here. Files already merged stay in the destination.
-                AddinGlobals.ResetApplicationState()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
     End Class

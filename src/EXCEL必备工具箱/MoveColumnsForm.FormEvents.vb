@@ -66,7 +66,7 @@ Partial Public Class MoveColumnsForm
                 NameTextSetter.Bind(ZDY_Tseries, _dataRange.Address(False, False, Excel.XlReferenceStyle.xlA1), NameTextSetter.Text)
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.RestoreApplication()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -621,7 +621,7 @@ Namespace EXCEL必备工具箱
                 ' Any error ends the run silently after the application state is restored.
                 ' Workbooks opened so far are not closed here.
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                AddinGlobals.RestoreApplicationState()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

@@ -69,7 +69,7 @@ Namespace EXCEL必备工具箱
                 End If
 
             Catch ex As Exception
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 

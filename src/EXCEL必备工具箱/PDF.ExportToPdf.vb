@@ -101,7 +101,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(String.Format(ResourceStrings.StringTable.GetString(90292), 成功数), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 Exit Sub
             Catch ex As Exception
-                ExcelExport.AddinGlobals.RestoreExcelSettings()
+                ExcelExport.AddinGlobals.RestoreExcelState()
                 SetControlsEnabled(False)
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try

@@ -100,7 +100,7 @@ Partial Public Class PDF
         Catch ex As Exception
             ' Any failure while collecting or dispatching ends in ResetState rather than in the
             ' error report used on drag enter.
-            ResetState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

@@ -89,7 +89,7 @@ Namespace EXCEL必备工具箱
                             pdfText = pdfText & PdfTextExtractor.GetTextFromPage(reader, 1, strategy)
                         End Using
                     Catch ex As Exception
-                        ResetState()
+                        AddinGlobals.RestoreExcelState()
                     End Try
                     pdfText = Replace(pdfText, "", "")
 

@@ -102,7 +102,7 @@ Namespace EXCEL必备工具箱
                         ' Only errors with Err.Number 5 show a per-file message. Any other error
                         ' calls ResetState. In both cases the loop moves on to the next file.
                         If Err.Number <> 5 Then
-                            ResetState()
+                            AddinGlobals.RestoreExcelState()
                         Else
                             MsgBox(filePath & CStr(LoadResourceText(89900)), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                         End If

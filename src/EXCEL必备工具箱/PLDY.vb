@@ -529,7 +529,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' On any error, Excel state and the grid are restored so the form and Excel stay
                 ' usable.
-                ExcelExport.AddinGlobals.ResetExcelState()
+                ExcelExport.AddinGlobals.RestoreExcelState()
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                 DG.Enabled = True
                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True

@@ -174,7 +174,7 @@ Partial Public Class PLTYYM
 
             If Not AddinGlobals.IsInitialized Then Me.Activate()
         Catch ex As Exception
-            AddinGlobals.ResetState()
+            AddinGlobals.RestoreExcelState()
             DataGrid.Enabled = True
             AddinGlobals.ExcelApp.DisplayAlerts = True
             AddinGlobals.ExcelApp.AskToUpdateLinks = True

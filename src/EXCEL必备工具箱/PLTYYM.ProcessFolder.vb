@@ -66,7 +66,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub InitializeSettings()
-            ExcelExport.AddinGlobals.ResetState()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Sub
 
         ' True while the footers are written: the options and list are locked and the progress bar shows.

@@ -51,7 +51,7 @@ Public Class PSclass
 
             AddinGlobals.ExcelApp.Dialogs(XlBuiltInDialog.xlDialogPrinterSetup).Show()
         Catch ex As Exception
-            Call AddinGlobals.WriteExceptLog()
+            Call AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -78,7 +78,7 @@ Public Class PSclass
                 Timer2.Start()
             End If
         Catch ex As Exception
-            Call AddinGlobals.WriteExceptLog()
+            Call AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -96,7 +96,7 @@ Public Class PSclass
                 SendMessage(ptrHwnd, 16, 0, 0)
             End If
         Catch ex As Exception
-            Call AddinGlobals.WriteExceptLog()
+            Call AddinGlobals.ReportError()
         End Try
     End Sub
 

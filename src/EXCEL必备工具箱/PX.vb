@@ -118,7 +118,7 @@ Partial Public Class PX
             Catch
             End Try
             MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
-            AddinGlobals.ReleaseExcelApplication()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -168,7 +168,7 @@ Partial Public Class PX
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
-            AddinGlobals.ReleaseExcelApplication()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

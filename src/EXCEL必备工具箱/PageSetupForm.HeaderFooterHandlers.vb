@@ -217,7 +217,7 @@ Partial Class PageSetupForm
     ''' the embedded assembly loader is initialised.
     ''' </summary>
     Shared Sub New()
-        ResetState()
+        AddinGlobals.RestoreExcelState()
         ApplicationCore.EmbeddedAssemblyLoader.EnsureInitialized()
     End Sub
 

@@ -82,7 +82,7 @@ Partial Class PageSetupForm
             Pagesetup = Nothing
         Catch ex As Exception
             ExcelExport.AddinGlobals.ExcelApp.PrintCommunication = True
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
     ''' <summary>

@@ -10,7 +10,7 @@ Public Class PdfToolsForm
             Me.Icon = ExcelExport.AddinGlobals.GetFormIcon(Me)
             ArrangeControls(Me, Nothing)
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -123,7 +123,7 @@ Public Class PdfToolsForm
             Dim textRect As New RectangleF(e.Bounds.X, CSng(e.Bounds.Y + offset), e.Bounds.Width, e.Font.Height)
             e.Graphics.DrawString(CStr(sender.Items(e.Index)), e.Font, Brushes.Black, textRect)
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

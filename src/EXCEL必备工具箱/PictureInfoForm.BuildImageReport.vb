@@ -365,7 +365,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
 
                 ' Any failure puts the Excel application settings back and is shown to the user.
-                AddinGlobals.RestoreApplicationState()
+                AddinGlobals.RestoreExcelState()
 
                 MsgBox(ex.Message, MsgBoxStyle.Critical, GetResourceString(380))
 

@@ -91,7 +91,7 @@ Partial Public Class PictureInfoForm
 							图片合并.Dispose()
 							bm2.Save(hengxiang, 图片格式)
 						Catch ex As Exception
-							ExcelExport.AddinGlobals.ReportCaughtError()
+							ExcelExport.AddinGlobals.ReportError()
 							Continue For
 						Finally
 							If g IsNot Nothing Then g.Dispose()
@@ -117,7 +117,7 @@ Partial Public Class PictureInfoForm
 			End If
 			MsgBox(StringResources.StringResources.GetString(109006), MsgBoxStyle.Information, "提示")
 		Catch ex As Exception
-			ExcelExport.AddinGlobals.ReportCaughtError()
+			ExcelExport.AddinGlobals.ReportError()
 		End Try
 	End Sub
 

@@ -210,7 +210,7 @@ Partial Class PictureInfoForm
     End Sub
 
     Friend Shared Sub ResetWorkbookState()
-        ExcelExport.AddinGlobals.ReportCaughtError()
+        ExcelExport.AddinGlobals.ReportError()
     End Sub
 
     Friend Shared Sub SetSplitColumn(ByVal window As Object, ByVal column As Integer)

@@ -150,7 +150,7 @@ Partial Public Class PictureInfoForm
             MsgBox(StringResources.StringResources.GetString(109588), MsgBoxStyle.Information, StringResources.StringResources.GetString(380))
         Catch ex As Exception
             ' Any unexpected error ends the run after the application settings are restored.
-            AddinGlobals.RestoreSettings()
+            AddinGlobals.RestoreExcelState()
             SetOptionsEnabled(False)
             MsgBox(ex.Message, MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
         End Try

@@ -118,7 +118,7 @@ Partial Class PictureMatchForm
             AddinGlobals.ExcelApp.ScreenUpdating = True
             MsgBox(ResourceStrings.StringTable.GetString(50098), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -209,7 +209,7 @@ Partial Public Class PictureMatchForm
             SetAllControlsEnabled(False)
 
             AddinGlobals.ExcelApp.CutCopyMode = False
-            AddinGlobals.RestoreScreenUpdating()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -29,7 +29,7 @@ Partial Public Class PictureMatchForm
                 MethodCaller.ApplyAction(Me, MethodCaller.Show)
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -52,7 +52,7 @@ Partial Public Class PictureMatchForm
                 MethodCaller.ApplyAction(Me, MethodCaller.Show)
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -28,7 +28,7 @@ Public Class PicturePreviewForm
                 End If
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -67,7 +67,7 @@ Public Class PicturePreviewForm
                 ExcelExport.AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(27118), selectedPath)
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -93,7 +93,7 @@ Public Class PicturePreviewForm
                 MsgBox(ResourceStrings.StringTable.GetString(27158), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -250,7 +250,7 @@ Public Class PicturePreviewForm
         Try
             R1.chkTPYL.Checked = ExcelExport.AddinGlobals.IsBusy
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -180,7 +180,7 @@ Namespace EXCEL必备工具箱
                                     img.Dispose()
                                     img = Nothing
                                 End If
-                                AddinGlobals.ResetExcelState()
+                                AddinGlobals.RestoreExcelState()
                             End Try
                         End If
                     Next
@@ -201,7 +201,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ' Any unexpected error ends the scan and reports the error.
-                AddinGlobals.ResetExcelState()
+                AddinGlobals.RestoreExcelState()
                 SetControlsEnabled(False)
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try

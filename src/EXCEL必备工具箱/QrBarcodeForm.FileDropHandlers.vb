@@ -96,7 +96,7 @@ Partial Class QrBarcodeForm
                 End If
             End If
         Catch ex As Exception
-            AppContext.ErrorReporter.HandleError()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -104,7 +104,7 @@ Partial Class QrBarcodeForm
         Try
             PLlistbox1.Items.Clear()
         Catch ex As Exception
-            AppContext.ErrorReporter.HandleError()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -125,7 +125,7 @@ Partial Class QrBarcodeForm
                 PLlistbox1.DoDragDrop(itemText, DragDropEffects.Move)
             End If
         Catch ex As Exception
-            AppContext.ErrorReporter.HandleError()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -24,7 +24,7 @@ Partial Public Class QrBarcodeForm
         Try
             AddinGlobals.选定区域(Me, PLtqy, _selectionRange, "台账表_请选择标题行", 4, False)
         Catch ex As Exception
-            AddinGlobals.ResetExcelState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -33,7 +33,7 @@ Partial Public Class QrBarcodeForm
         Try
             AddinGlobals.选定区域(Me, PLtJGQY, _qrCodeRange, "台账表_二维码选择标题行", 1, False)
         Catch ex As Exception
-            AddinGlobals.ResetExcelState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -82,7 +82,7 @@ Partial Public Class QrBarcodeForm
             End If
             Me.Show()
         Catch ex As Exception
-            AddinGlobals.ResetExcelState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -101,7 +101,7 @@ Partial Public Class QrBarcodeForm
                 PLR2.Enabled = True
             Next
         Catch ex As Exception
-            AddinGlobals.ResetExcelState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -113,7 +113,7 @@ Partial Public Class QrBarcodeForm
                 e.Effect = DragDropEffects.Move
             End If
         Catch ex As Exception
-            AddinGlobals.ResetExcelState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

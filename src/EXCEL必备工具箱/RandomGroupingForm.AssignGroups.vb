@@ -1075,7 +1075,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' Any exception ends the run through RestoreApplication and shows the error
                 ' message. The cancel branches restore the Excel settings themselves instead.
-                ExcelExport.AddinGlobals.RestoreApplication()
+                ExcelExport.AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, GetLocalizedText(380))
             End Try
         End Sub

@@ -62,7 +62,7 @@ Partial Class RegistrationForm
             End Select
         Catch ex As System.Exception
             ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
             RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub

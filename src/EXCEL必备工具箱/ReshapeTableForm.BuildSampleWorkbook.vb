@@ -40,7 +40,7 @@ Partial Public Class ReshapeTableForm
 
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ResetExcelState()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -51,7 +51,7 @@ Partial Public Class ReshapeTableForm
         Try
             ExcelExport.AddinGlobals.选定区域(Me, EW_QYtext, _selectionRange, CStr(GetResourceByIndex(114400)), 4, True)
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ResetExcelState()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
 
     End Sub

@@ -103,7 +103,7 @@ Partial Public Class ReshapeTableForm
             ' Re-enabled only after all formatting, so the finished layout appears in one redraw.
             ExcelHost.AddinGlobals.ExcelApp.ScreenUpdating = True
         Catch ex As Exception
-            ExcelHost.AddinGlobals.HandleError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

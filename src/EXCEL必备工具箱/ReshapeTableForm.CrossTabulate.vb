@@ -328,7 +328,7 @@ Partial Public Class ReshapeTableForm
             ShowMessage(ResourceStrings.StringTable.GetString(112596))
 
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -168,7 +168,7 @@ Partial Public Class ReshapeTableForm
         Catch ex As Exception
             ' This runs only on failure, so formatting already applied before the error stays on
             ' the sheet.
-            ReleaseComObjects()
+            AddinGlobals.RestoreExcelState()
             ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub

@@ -205,7 +205,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' Any failure ends the run after showing the error and releasing COM objects.
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
-                ReleaseComObjects()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
     End Class

@@ -33,7 +33,7 @@ Partial Public Class ReshapeTableForm
                 EW_HLCF.Checked = EW_R2.Checked
             Catch ex As Exception
                 ' Any copy failure is handed to this call and never reaches the caller.
-                Call ExcelExport.AddinGlobals.ReportCaughtError()
+                Call ExcelExport.AddinGlobals.ReportError()
             End Try
         End If
     End Sub

@@ -162,7 +162,7 @@ Partial Public Class ReshapeTableForm
             ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)
             ' COM objects are released before the error is handed on, so any Excel references are
             ' already freed when the report runs.
-            ReleaseComObjects()
+            AddinGlobals.RestoreExcelState()
             RuntimeCaller.Handle(RuntimeCaller.ClearProjectError)
         End Try
     End Sub

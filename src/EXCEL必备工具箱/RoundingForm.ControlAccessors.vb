@@ -156,7 +156,7 @@ Partial Class RoundingForm
     ''' It takes no form or workbook argument, so it can be called without a form instance.
     ''' </summary>
     Friend Shared Sub ResetWorkbookState()
-        Global.ExcelExport.AddinGlobals.ReportCaughtError()
+        Global.ExcelExport.AddinGlobals.ReportError()
     End Sub
 
     ''' <summary>

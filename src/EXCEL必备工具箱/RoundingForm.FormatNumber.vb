@@ -105,7 +105,7 @@ Namespace EXCEL必备工具箱
                     result = CStr(rounded)
                 End If
             Catch ex As Exception
-                AppContext.ErrorReporter.ReportCaughtError()
+                AppContext.AddinGlobals.ReportError()
             End Try
             Return result
         End Function

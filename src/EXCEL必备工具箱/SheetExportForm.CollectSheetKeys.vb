@@ -29,7 +29,7 @@ Namespace EXCEL必备工具箱
                 End If
                 sto.Value = strvalue
             Catch ex As Exception
-                AddinGlobals.ResetAfterError()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 
@@ -45,7 +45,7 @@ Namespace EXCEL必备工具箱
                     End If
                 Next
             Catch ex As Exception
-                AddinGlobals.ResetAfterError()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Function
 
@@ -62,7 +62,7 @@ Namespace EXCEL必备工具箱
                 SetDocumentProperty("FGWDDataGridView", CStr(grid(0, rowIndex).Value), CStr(grid(1, rowIndex).Value & "," & grid(2, rowIndex).Value & "," & grid(3, rowIndex).Value & "," & grid(4, rowIndex).Value))
                 grid = Nothing
             Catch ex As Exception
-                AddinGlobals.ResetAfterError()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 
@@ -86,7 +86,7 @@ Namespace EXCEL必备工具箱
                     i += 1
                 End While
             Catch ex As Exception
-                AddinGlobals.ResetAfterError()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Function
 
@@ -232,7 +232,7 @@ Namespace EXCEL必备工具箱
                 End With
             Catch ex As Exception
                 ' On any error, the keys gathered before it are still returned.
-                AddinGlobals.ResetAfterError()
+                AddinGlobals.RestoreExcelState()
                 Stop_Excel = True
                 SetPreviewControlsEnabled(False)
             End Try

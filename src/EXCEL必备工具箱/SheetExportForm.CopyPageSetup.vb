@@ -41,7 +41,7 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ReportCaughtError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -68,7 +68,7 @@ Namespace EXCEL必备工具箱
                     End If
                 Next
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ReportCaughtError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 

@@ -300,7 +300,7 @@ Partial Public Class SheetExportForm
             ' acts only after all four sheets are built.
             CallByName(wchj.Sheets(1), CStr(GetOwnerAt(114380)), CallType.Method)
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -24,7 +24,7 @@ Namespace EXCEL必备工具箱
                 ' Any failure ends the loop part way, such as CInt on a non-numeric value or a
                 ' property the sender lacks. Rows already done keep their new cell and stored
                 ' property.
-                AppContext.ErrorReporter.ShowError()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -40,7 +40,7 @@ Namespace EXCEL必备工具箱
                 Next
                 d1 = Nothing
             Catch ex As Exception
-                AppContext.ErrorReporter.ShowError()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -55,7 +55,7 @@ Namespace EXCEL必备工具箱
                 Next
                 d1 = Nothing
             Catch ex As Exception
-                AppContext.ErrorReporter.ShowError()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -70,7 +70,7 @@ Namespace EXCEL必备工具箱
                 Next
                 d1 = Nothing
             Catch ex As Exception
-                AppContext.ErrorReporter.ShowError()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -83,7 +83,7 @@ Namespace EXCEL必备工具箱
                 Next
                 d1 = Nothing
             Catch ex As Exception
-                AppContext.ErrorReporter.ShowError()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -100,7 +100,7 @@ Namespace EXCEL必备工具箱
                 Next
                 d1 = Nothing
             Catch ex As Exception
-                AppContext.ErrorReporter.ShowError()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End Sub
 

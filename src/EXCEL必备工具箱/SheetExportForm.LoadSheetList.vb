@@ -133,7 +133,7 @@ Namespace EXCEL必备工具箱
                 GjzGjzl.MaxDropDownItems = 12
                 _isCancelled = False
             Catch ex As Exception
-                ExcelExport.AddinGlobals.ShowErrorMessage()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 

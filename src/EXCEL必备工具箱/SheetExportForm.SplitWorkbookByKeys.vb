@@ -275,7 +275,7 @@ Namespace EXCEL必备工具箱
                                             CallByName(targetRow, ResourceStrings.StringTable.GetString(38530), CallType.Let, False)
                                             targetRow = Nothing
                                         Catch ex As Exception
-                                            AddinGlobals.RestoreApplicationState()
+                                            AddinGlobals.RestoreExcelState()
                                         End Try
                                     End If
                                 Next
@@ -384,7 +384,7 @@ Namespace EXCEL必备工具箱
                 ' On any error, the controls are reset and the application state restored. No
                 ' message is shown.
                 SetPreviewControlsEnabled(False)
-                AddinGlobals.RestoreApplicationState()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

@@ -223,7 +223,7 @@ Namespace EXCEL必备工具箱
                                     End If
                                 Next
                             Else
-                                AddinGlobals.HandleError()
+                                AddinGlobals.ReportError()
                                 Continue For
                             End If
                         End Try
@@ -369,7 +369,7 @@ Namespace EXCEL必备工具箱
                 If OriCalculation <> 0 AndAlso AddinGlobals.IsDocked Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                 End If
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 

@@ -77,7 +77,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' The flag is cleared on failure too, so it doesn't stay set.
                 _isLoading = False
-                ReleaseExcelApplication()
+                AddinGlobals.RestoreExcelState()
             Finally
                 _isLoading = False
             End Try
@@ -96,7 +96,7 @@ Namespace EXCEL必备工具箱
                     Me.TopMost = True
                 End If
             Catch ex As Exception
-                ReleaseExcelApplication()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

@@ -74,7 +74,7 @@ Namespace EXCEL必备工具箱
                 End If
 
             Catch ex As Exception
-                ReleaseExcelApplication()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 

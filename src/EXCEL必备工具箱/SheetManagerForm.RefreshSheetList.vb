@@ -37,7 +37,7 @@ Partial Public Class SheetManagerForm
             End If
 
         Catch ex As Exception
-            AddinGlobals.ErrorsGo()
+            AddinGlobals.ReportError()
         End Try
 
 
@@ -75,7 +75,7 @@ Partial Public Class SheetManagerForm
                 End If
             End If
         Catch ex As Exception
-            AddinGlobals.ErrorsGo()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -169,7 +169,7 @@ Partial Public Class SheetManagerForm
             _isLoading = False
         Catch ex As Exception
             _isLoading = False
-            AddinGlobals.ErrorsGo()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -75,7 +75,7 @@ Partial Public Class SheetManagerForm
                 MapSheetIndexes.Item(Key:=WSHEETS) = WorkWkb.Sheets(WSHEETS).Index
             Next
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ErrReset()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Function
 
@@ -88,7 +88,7 @@ Partial Public Class SheetManagerForm
                 List1.Items.Add(ExcelExport.AddinGlobals.ExcelApp.Sheets(index).Name)
             Next
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ErrReset()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

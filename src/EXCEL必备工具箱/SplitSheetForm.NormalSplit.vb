@@ -757,7 +757,7 @@ Namespace EXCEL必备工具箱
                 ' Any failure restores the saved calculation mode before the add-in state is
                 ' reset.
                 AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
-                AddinGlobals.ResetAfterError()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
     End Class

@@ -584,7 +584,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(String.Format(CStr(GetLocalizedText(619678)), doneCount, Validation.ExcelHelper.FormatDuration(Date.Now.Subtract(startTime))), MsgBoxStyle.Information, GetLocalizedText(380))
             Catch ex As Exception
                 KS_JD.Text = ""
-                ResetExcelState()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
     End Class

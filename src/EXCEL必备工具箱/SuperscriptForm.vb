@@ -20,7 +20,7 @@ Public Class SuperscriptForm
             Next II
             C = False
         Catch myError As Exception
-            AddinGlobals.不能没有Excel环境()
+            AddinGlobals.ReportError()
         End Try
     End Sub
     Private Sub SuperscriptForm_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
@@ -110,7 +110,7 @@ Public Class SuperscriptForm
                 Me.Close()
             End If
         Catch myError As Exception
-            AddinGlobals.不能没有Excel环境()
+            AddinGlobals.ReportError()
         End Try
     End Sub
     ''' <summary>
@@ -225,7 +225,7 @@ Public Class SuperscriptForm
                     R.Font.Subscript = False
             End Select
         Catch myError As Exception
-            AddinGlobals.不能没有Excel环境()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -101,7 +101,7 @@ Partial Class TabSetup
             ' Reached only when every step above succeeded.
             Close()
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -89,7 +89,7 @@ Partial Public Class TableMergeForm
         Catch ex As Exception
             ' A column number outside the sheet, or a missing sheet, ends here. The error is shown
             ' and the empty string set above is returned.
-            ShowErrorMessage()
+            AddinGlobals.ReportError()
         End Try
     End Function
 #End Region

@@ -63,7 +63,7 @@ Namespace EXCEL必备工具箱
 
         ' The error handler, as the other Catch blocks of this form call it.
         Private Sub InitializeModule()
-            ExcelExport.AddinGlobals.ShowErrorMessage()
+            ExcelExport.AddinGlobals.ReportError()
         End Sub
 
         ' The registered-name loader, as the other licence gates of this form call it.

@@ -172,7 +172,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(ResourceStrings.StringTable.GetString(690228), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             Catch ex As Exception
                 Me.TopMost = False
-                ExcelExport.AddinGlobals.ShowError()
+                ExcelExport.AddinGlobals.ReportError()
                 Me.TopMost = True
             End Try
         End Sub

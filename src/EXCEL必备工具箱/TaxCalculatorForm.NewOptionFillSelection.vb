@@ -138,7 +138,7 @@ Partial Public Class TaxCalculatorForm
         Catch ex As Exception
             ' TopMost is dropped so the error message can appear above the dialog.
             Me.TopMost = False
-            ExcelExport.AddinGlobals.ShowErrorMessage()
+            ExcelExport.AddinGlobals.ReportError()
             Me.TopMost = True
         End Try
     End Sub

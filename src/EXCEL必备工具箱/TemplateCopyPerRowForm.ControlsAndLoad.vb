@@ -60,7 +60,7 @@ Partial Public Class TemplateCopyPerRowForm
         Me.Show()
         Exit Sub
 errline:
-        ExcelExport.AddinGlobals.HandleError()
+        ExcelExport.AddinGlobals.ReportError()
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)

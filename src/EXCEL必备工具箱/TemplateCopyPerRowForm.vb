@@ -358,7 +358,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(GetResourceString(514620) & IIf(mergeMode = 1 And splitMode = 1, "", StringTable.GetString(514646)), MsgBoxStyle.Information, GetResourceString(380))
                 app = Nothing
             Catch ex As Exception
-                AddinGlobals.RestoreApplication()
+                AddinGlobals.RestoreExcelState()
                 If progress IsNot Nothing Then progress.Close()
                 Try
                     If targetBook IsNot Nothing Then targetBook.Close(False)

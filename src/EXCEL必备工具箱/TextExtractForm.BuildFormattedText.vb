@@ -221,7 +221,7 @@ Namespace EXCEL必备工具箱
                 Loop
 
             Catch ex As Exception
-                ResetState()
+                AddinGlobals.RestoreExcelState()
             End Try
             Return count
         End Function

@@ -94,7 +94,7 @@ Partial Public Class TextExtractForm
         Catch ex As Exception
             ' Any failure while building the preview is passed to the reporter instead of escaping
             ' the event handler.
-            AppContext.ErrorReporter.当过程被中断()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -81,7 +81,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' Any error stops the loop, so cells after the failing one stay unchanged.
                 If backedUp Then ExcelSheetExporter.RegisterUndo("")
-                AddinGlobals.ResetApplication()
+                AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, vbCritical, 提示标题)
             End Try
         End Sub

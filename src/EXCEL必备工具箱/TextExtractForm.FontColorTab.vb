@@ -161,7 +161,7 @@ Namespace EXCEL必备工具箱
                 OpenFile(ResourceStrings.StringTable.GetString(448204))
             Catch ex As Exception
                 If backedUp Then OpenFile(ResourceStrings.StringTable.GetString(448204))
-                ExcelExport.AddinGlobals.ReportCaughtError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 

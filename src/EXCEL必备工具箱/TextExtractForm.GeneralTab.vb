@@ -248,7 +248,7 @@ Namespace EXCEL必备工具箱
                 OpenFile(GetLookupItem(447538))
             Catch ex As Exception
                 If backedUp Then OpenFile(GetLookupItem(447538))
-                ExcelExport.AddinGlobals.RestoreApplication()
+                ExcelExport.AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, vbCritical, GetLookupItem(380))
             End Try
         End Sub

@@ -178,7 +178,7 @@ Namespace EXCEL必备工具箱
                 ' On an error after the backup, the undo step is still registered so partly
                 ' written cells can be restored.
                 If backedUp Then OpenFile(GetLookupItem(447978))
-                ResetState()
+                AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub

@@ -496,7 +496,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' On any exception the state is reset and whatever result held at that point is
                 ' returned, possibly "" or a partial value.
-                ResetState()
+                AddinGlobals.RestoreExcelState()
             End Try
             Return result
         End Function

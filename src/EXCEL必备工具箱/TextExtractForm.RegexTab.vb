@@ -250,7 +250,7 @@ Namespace EXCEL必备工具箱
                 OpenFile(ResourceStrings.StringTable.GetString(448096))
             Catch ex As Exception
                 If backedUp Then OpenFile(ResourceStrings.StringTable.GetString(448096))
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 

@@ -89,7 +89,7 @@ Namespace EXCEL必备工具箱
                 ' here sets it to True.
                 _isInitialized = False
             Catch ex As Exception
-                AddinGlobals.ShowErrorMessage()
+                AddinGlobals.ReportError()
             End Try
 
         End Sub

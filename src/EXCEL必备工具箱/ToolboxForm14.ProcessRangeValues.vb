@@ -36,7 +36,7 @@ Namespace EXCEL必备工具箱
                 Next
             Catch ex As Exception
                 ' Areas already written keep their new values.
-                AppContext.ErrorReporter.ReportCaughtError()
+                AppContext.AddinGlobals.ReportError()
             End Try
         End Sub
 

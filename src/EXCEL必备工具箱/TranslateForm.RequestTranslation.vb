@@ -24,7 +24,7 @@ Namespace EXCEL必备工具箱
                 ComboBox1.Text = temp
             Catch ex As Exception
                 ' Errors are handed to SkipOneError instead of being shown.
-                AddinGlobals.SkipOneError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -37,7 +37,7 @@ Namespace EXCEL必备工具箱
                 ' means engine one.
                 AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(72266), CStr(IIf(RadioEngineTwo.Checked, "", ResourceStrings.StringTable.GetString(2462))))
             Catch ex As Exception
-                AddinGlobals.SkipOneError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -49,7 +49,7 @@ Namespace EXCEL必备工具箱
             Try
                 Process.Start(ResourceStrings.StringTable.GetString(75608))
             Catch ex As Exception
-                AddinGlobals.SkipOneError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -60,7 +60,7 @@ Namespace EXCEL必备工具箱
             Try
                 Process.Start(ResourceStrings.StringTable.GetString(72934))
             Catch ex As Exception
-                AddinGlobals.SkipOneError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -108,7 +108,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' A failure also clears _isBusy.
                 _isBusy = False
-                AddinGlobals.SkipOneError()
+                AddinGlobals.ReportError()
             End Try
             Return result
         End Function

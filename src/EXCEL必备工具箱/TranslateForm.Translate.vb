@@ -47,7 +47,7 @@ Partial Public Class TranslateForm
                 ' Only a failed request or parse clears _isBusy. A successful call leaves it
                 ' unchanged.
                 _isBusy = False
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         Catch ex As Exception
             Call ClearErrorState()
@@ -69,7 +69,7 @@ Partial Public Class TranslateForm
         Try
             Call Bribevan_IE(ResourceStrings.StringTable.GetString(76064))
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -24,7 +24,7 @@ Namespace EXCEL必备工具箱
         End Function
 
         Private Shared Sub ClearErrorState()
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Sub
 
         ' Commits the undo backup that BackupRange took, under the given caption.

@@ -111,7 +111,7 @@ Partial Public Class UndoSettingsForm
 			' instead.
 			_isBusy = False
 		Catch ex As Exception
-			ExcelExport.AddinGlobals.ResetState()
+			ExcelExport.AddinGlobals.RestoreExcelState()
 		End Try
 	End Sub
 End Class

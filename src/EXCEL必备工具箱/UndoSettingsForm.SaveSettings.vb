@@ -129,7 +129,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(GetResourceString(629066), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(248062))
             Catch ex As Exception
                 ' Any failure goes to HandleError, and steps already done are not rolled back.
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 

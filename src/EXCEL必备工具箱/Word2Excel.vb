@@ -107,7 +107,7 @@ Public Class Word2Excel
             End If
             MsgBox(String.Format(ResourceStrings.StringTable.GetString(51528) & msgs, okCount), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
         Catch ex As Exception
-            ExcelExport.AddinGlobals.RestoreExcel()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
@@ -233,7 +233,7 @@ Public Class Word2Excel
                 Catch ex3 As Exception
                 End Try
             End If
-            ExcelExport.AddinGlobals.RestoreExcel()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
     End Function
 

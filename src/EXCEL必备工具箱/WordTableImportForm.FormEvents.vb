@@ -75,7 +75,7 @@ Partial Public Class WordTableImportForm
                 GroupBox3.Enabled = TQ2.Checked
             End If
         Catch ex As Exception
-            ResetState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -218,7 +218,7 @@ Partial Public Class WordTableImportForm
                 Me.Show()
             End With
         Catch ex As Exception
-            ResetState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

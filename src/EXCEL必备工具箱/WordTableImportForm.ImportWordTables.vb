@@ -308,7 +308,7 @@ Namespace EXCEL必备工具箱
             Catch ex As Exception
                 ' Any Word or Excel failure ends here in ResetState. Its message is shown on this
                 ' path.
-                ResetState()
+                AddinGlobals.RestoreExcelState()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try
         End Sub

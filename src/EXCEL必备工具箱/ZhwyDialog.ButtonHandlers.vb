@@ -77,7 +77,7 @@ Partial Public Class ZhwyDialog
                 b.Effect = DragDropEffects.None
             End If
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ShowError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -58,7 +58,7 @@ Partial Public Class ZhwyDialog
         Catch ex As Exception
             ' On failure, ScreenUpdating is not restored by the line above it, so recovery is left
             ' to this call.
-            AddinGlobals.ResetApplicationState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

@@ -52,7 +52,7 @@ Public Class dsFavorite
             End If
             withbao = False
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -85,7 +85,7 @@ Public Class dsFavorite
                 e.DrawFocusRectangle()
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -125,7 +125,7 @@ Public Class dsFavorite
                     DSuseForm.RichTextBox1.Text = CStr(ListBox1.Items(index))
                 End If
             Catch ex As Exception
-                AddinGlobals.ShowError()
+                AddinGlobals.ReportError()
             End Try
         End If
     End Sub
@@ -151,7 +151,7 @@ Public Class dsFavorite
                 End If
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -165,7 +165,7 @@ Public Class dsFavorite
                 File.Delete(lujing)
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 

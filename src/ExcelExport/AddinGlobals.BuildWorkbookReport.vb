@@ -408,7 +408,7 @@ Namespace ExcelExport
                 If connection IsNot Nothing Then
                     connection.Dispose()
                 End If
-                ResetState()
+                RestoreExcelState()
             End Try
         End Sub
 

@@ -88,7 +88,7 @@ Namespace ExcelExport
                             End If
                         Next
                     Else
-                        ResetState()
+                        RestoreExcelState()
                         Throw
                     End If
                 End Try

@@ -54,7 +54,7 @@ Partial Module AddinGlobals
             If ThisForm IsNot Nothing Then ShowFrmVisible(ThisForm)
         Catch ex As Exception
             If ThisForm IsNot Nothing Then ShowFrmVisible(ThisForm)
-            ShowErr()
+            ReportError()
         End Try
     End Sub
 
@@ -83,7 +83,7 @@ Partial Module AddinGlobals
             bsh.Dispose()
             fontBrush.Dispose()
         Catch ex As Exception
-            ShowErr()
+            ReportError()
         End Try
     End Sub
 

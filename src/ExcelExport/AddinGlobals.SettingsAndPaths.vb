@@ -41,7 +41,7 @@ Partial Module AddinGlobals
             End If
 
         Catch ex As Exception
-            ReportCaughtError()
+            ReportError()
 
         End Try
 

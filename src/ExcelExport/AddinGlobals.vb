@@ -127,7 +127,7 @@ Partial Module AddinGlobals
             End If
         Catch ex As Exception
             ' Any exception leaves passed False.
-            HandleCheckError()
+            ReportError()
         End Try
         Return passed
     End Function
@@ -145,7 +145,7 @@ Partial Module AddinGlobals
                 ready = U00(path)
             End If
         Catch ex As Exception
-            ResetState()
+            RestoreExcelState()
         End Try
         ' If the native call throws, ready keeps its default of False.
         Return ready
@@ -174,7 +174,7 @@ Partial Module AddinGlobals
                 buffer = buffer.Replace(ResourceStrings.StringTable.GetString(524078), "")
             End If
         Catch ex As Exception
-            ResetState()
+            RestoreExcelState()
         End Try
         ' If the call fails or throws, an empty string is returned, never the raw buffer.
         If ok Then

@@ -207,7 +207,7 @@ Namespace ExcelExport
                                                 Process.Start(StringTable.Decoder.GetText(694670))
                                             End If
                                         Else
-                                            ResetState()
+                                            AddinGlobals.RestoreExcelState()
                                         End If
                                         Return
                                     End Try
@@ -404,7 +404,7 @@ Namespace ExcelExport
 
             Catch ex As Exception
                 ' Any other failure ends in ResetState.
-                ResetState()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
     End Module

@@ -61,7 +61,7 @@ Partial Module ExcelExporter
                 Rng = Res
             End If
         Catch ex As Exception
-            ResetState()
+            AddinGlobals.RestoreExcelState()
         Finally
             If ThisForm IsNot Nothing Then
                 ThisForm.Show()
@@ -93,7 +93,7 @@ Partial Module ExcelExporter
             e.Graphics.FillRectangle(BackBrush, TabRect)
             e.Graphics.DrawString(MyTabControl.TabPages(e.Index).Text, ThisForm.Font, ForeBrush, RectangleF.op_Implicit(TabRect), Format)
         Catch ex As Exception
-            ResetState()
+            AddinGlobals.RestoreExcelState()
         Finally
             If BackBrush IsNot Nothing Then BackBrush.Dispose()
             If ForeBrush IsNot Nothing Then ForeBrush.Dispose()

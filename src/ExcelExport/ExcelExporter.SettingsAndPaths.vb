@@ -65,7 +65,7 @@ Partial Module ExcelExporter
                 form.Height = maxBottom + (captionHeight + borderWidth + borderWidth) + borderWidth
             End If
         Catch ex As Exception
-            ResetState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 

@@ -196,7 +196,7 @@ Public Function ValidateLicense(Optional showPrompt As Boolean = True) As Boolea
         End If
     Catch ex As Exception
         ' Any exception, including an unreadable file, leaves the result False.
-        HandleError()
+        AddinGlobals.ReportError()
     End Try
 
     Return result
@@ -217,7 +217,7 @@ Public Function CheckNativeLibrary(text As String) As Boolean
             result = U00(text)
         End If
     Catch ex As Exception
-        HandleError()
+        AddinGlobals.ReportError()
     End Try
     Return result
 End Function
@@ -242,7 +242,7 @@ Public Function QueryNativeString(name As String, key As String) As String
             buffer = buffer.Replace(CStr(GetString(515900)), "")
         End If
     Catch ex As Exception
-        HandleError()
+        AddinGlobals.ReportError()
     End Try
     ' Returns an empty string when the call fails or throws before success is set.
     If success Then

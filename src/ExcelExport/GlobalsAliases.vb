@@ -49,12 +49,6 @@ Namespace ExcelExport
         Public Shared Sub ReportError()
             AddinGlobals.ReportError()
         End Sub
-        Public Shared Sub ShowError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub HandleError()
-            AddinGlobals.ReportError()
-        End Sub
         Public Shared Function ReadSetting(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
@@ -73,18 +67,6 @@ Namespace ExcelExport
                 AddinGlobals.IsInitialized = value
             End Set
         End Property
-        Public Shared Sub ReportCaughtError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub MsgErr()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub 当过程被中断()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub RestoreExcel()
-            AddinGlobals.RestoreExcelState()
-        End Sub
         Public Shared Function GetFormIcon(ByVal F As Form) As Icon
             Return AddinGlobals.GetFormIcon(F)
         End Function
@@ -126,12 +108,6 @@ Namespace ExcelExport
                 AddinGlobals.IsDocked = value
             End Set
         End Property
-        Public Shared Sub 记录错误日志()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub FileErrorHandler()
-            AddinGlobals.ReportError()
-        End Sub
         Public Shared Function GetSetting(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
@@ -187,27 +163,6 @@ Namespace ExcelExport
                 AddinGlobals.RetryCount = value
             End Set
         End Property
-        Public Shared Sub ReportHostError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub ResetState()
-            AddinGlobals.RestoreExcelState()
-        End Sub
-        Public Shared Sub Restore()
-            AddinGlobals.RestoreExcelState()
-        End Sub
-        Public Shared Sub Restore_waiwei()
-            AddinGlobals.RestoreExcelState()
-        End Sub
-        Public Shared Sub ResetApplication()
-            AddinGlobals.RestoreExcelState()
-        End Sub
-        Public Shared Sub ResetSelection()
-            AddinGlobals.RestoreExcelState()
-        End Sub
-        Public Shared Sub ReleaseApplication()
-            AddinGlobals.RestoreExcelState()
-        End Sub
         Public Shared Function GetSetting(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
@@ -234,18 +189,6 @@ Namespace ExcelExport
                 AddinGlobals.SelectionCache = value
             End Set
         End Property
-        Public Shared Sub PublicErrHand()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub PrivateDisplayError()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub LogException()
-            AddinGlobals.ReportError()
-        End Sub
-        Public Shared Sub RestoreState()
-            AddinGlobals.RestoreExcelState()
-        End Sub
         Public Shared Function READINI(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
@@ -268,12 +211,6 @@ Namespace ExcelExport
         Public Shared Function ReadIniValue(ByVal a As String) As String
             Return AddinGlobals.ReadSetting(a)
         End Function
-        Public Shared Sub ReleaseObjects()
-            AddinGlobals.RestoreExcelState()
-        End Sub
-        Public Shared Sub Cleanup()
-            AddinGlobals.RestoreExcelState()
-        End Sub
     End Class
 
     Partial Public NotInheritable Class WorkbookUtilities

@@ -113,7 +113,7 @@ Partial Module RangeHelpers
       End If
       ExcelHost.ApplicationState.SelectedFiles = Nothing
     Catch ex As Exception
-      ExcelHost.ApplicationState.ResetSelection()
+      ExcelHost.AddinGlobals.RestoreExcelState()
     End Try
     Return file_list
   End Function

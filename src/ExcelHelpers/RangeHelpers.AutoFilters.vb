@@ -56,7 +56,7 @@ Partial Module RangeHelpers
             End If
         Catch ex As Exception
             ' Any failure restores the host state and reports False.
-            ExcelHost.ApplicationState.Restore_waiwei()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Try
         Return shown
     End Function
@@ -137,7 +137,7 @@ Partial Module RangeHelpers
                 Next
             End If
         Catch ex As Exception
-            ExcelHost.ApplicationState.Restore_waiwei()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Try
 
         Return result
@@ -186,7 +186,7 @@ Partial Module RangeHelpers
                 End If
             End If
         Catch ex As Exception
-            ExcelHost.ApplicationState.Restore_waiwei()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Try
         Return False
     End Function

@@ -46,7 +46,7 @@ Partial Module RangeHelpers
                 End If
             End If
         Catch ex As Exception
-            ExcelHost.ApplicationState.HandleError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return result
     End Function

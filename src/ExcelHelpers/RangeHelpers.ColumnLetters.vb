@@ -49,7 +49,7 @@ Partial Module RangeHelpers
         Catch ex As Exception
             ' On error the list holds only the areas found so far; Nothing is returned only for a
             ' null range.
-            ExcelHost.ApplicationState.ResetApplication()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Try
         Return 合并单元格区域
     End Function

@@ -167,7 +167,7 @@ Partial Module RangeHelpers
                 fs.Close()
             End Using
         Catch ex As Exception
-            ExcelHost.ApplicationState.ResetState()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Try
 
     End Function

@@ -23,7 +23,7 @@ Namespace ExcelHelpers
                     result = TimeSpan.Minutes & StringResources.ComponentInitializer.GetString(55262)
                 End If
             Catch ex As Exception
-                ExcelHost.ApplicationState.ResetState()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
             FormatElapsed = result
         End Function
@@ -75,7 +75,7 @@ Namespace ExcelHelpers
                     End If
                 End If
             Catch ex As Exception
-                ExcelHost.ApplicationState.ResetState()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
             ConvertCellValue = str
         End Function
@@ -123,7 +123,7 @@ Namespace ExcelHelpers
                 End If
                 Collection = New ReadOnlyCollection(Of String)(Liebiao)
             Catch ex As Exception
-                ExcelHost.ApplicationState.ResetState()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
             SearchFiles = Collection
         End Function
@@ -142,7 +142,7 @@ Namespace ExcelHelpers
                     MsgBox(StringResources.ComponentInitializer.GetString(55498) & IIf(isSameName, StringResources.ComponentInitializer.GetString(55516), "") & StringResources.ComponentInitializer.GetString(28030) & LookupString(28030) & LookupString(55590) & WorkbookName, MsgBoxStyle.Information, StringResources.ComponentInitializer.GetString(362))
                 End If
             Catch ex As Exception
-                ExcelHost.ApplicationState.ResetState()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
         End Function
 

@@ -73,7 +73,7 @@ Namespace ExcelHelpers
                     Next
                 Next
             Catch ex As Exception
-                ExcelHost.ApplicationState.Restore()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 
@@ -122,7 +122,7 @@ Namespace ExcelHelpers
                     b = StringResources.ComponentInitializer.GetString(22098) & b
                 End If
             Catch ex As Exception
-                ExcelHost.ApplicationState.Restore()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 
@@ -159,7 +159,7 @@ Namespace ExcelHelpers
                     result.Add(bounds)
                 Next
             Catch ex As Exception
-                ExcelHost.ApplicationState.Restore()
+                ExcelHost.AddinGlobals.RestoreExcelState()
                 Throw
             End Try
             Return result
@@ -179,7 +179,7 @@ Namespace ExcelHelpers
                     Return True
                 Next
             Catch ex As Exception
-                ExcelHost.ApplicationState.Restore()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
             Return found
         End Function

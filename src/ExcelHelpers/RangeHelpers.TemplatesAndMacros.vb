@@ -46,7 +46,7 @@ Partial Module RangeHelpers
 
         Catch ex As Exception
             ' Characters kept before the failure are still returned.
-            ExcelHost.ApplicationState.ReleaseApplication()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Try
         Return JHOutPath
     End Function

@@ -21,7 +21,7 @@ Partial Module RangeHelpers
             End With
             ScaleGridColumns = True
         Catch ex As Exception
-            ExcelHost.ApplicationState.ReportHostError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
     End Function
 

@@ -99,7 +99,7 @@ Namespace ExcelHelpers
             Catch ex As Exception
                 ' Any failure resets the application and returns whatever was gathered, possibly
                 ' Nothing.
-                ExcelHost.ApplicationState.ResetApplication()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
             Return sheetNames
         End Function
@@ -153,7 +153,7 @@ Namespace ExcelHelpers
                     files = filtered
                 End If
             Catch ex As Exception
-                ExcelHost.ApplicationState.ResetApplication()
+                ExcelHost.AddinGlobals.RestoreExcelState()
             End Try
             Return files
         End Function

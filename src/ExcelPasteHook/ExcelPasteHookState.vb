@@ -124,7 +124,7 @@ Module ExcelPasteHookState
             ' Other errors swallow the key.
             isPasting = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                ExcelHost.RecoverFromError()
+                ExcelHost.AddinGlobals.ReportError()
                 result = 1
                 Return result
             End If

@@ -155,7 +155,7 @@ Namespace ExcelToolkit
             ExcelRangeHelpers.ExcelInteropWrappers.WriteLog(CStr(a))
         End Sub
         Friend Sub ReleaseExcelObjects()
-            ExcelHost.Session.ReleaseObjects()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Sub
     End Module
 End Namespace
@@ -194,7 +194,7 @@ Namespace ExcelRangeHelpers
             ExcelHost.Session.BeginUpdate()
         End Sub
         Friend Sub ReleaseExcelObjects()
-            ExcelHost.Session.ReleaseObjects()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Sub
         Friend Function ValidateSheetName() As Boolean
             Return CheckSheetNameValid()
@@ -254,7 +254,7 @@ Namespace ExcelRangeHelpers
             CType(a, Excel.Shape).Width = b
         End Sub
         Friend Sub ReleaseResources()
-            ExcelHost.Session.Cleanup()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Sub
         Public Structure ShapeBounds
             Public Text As String

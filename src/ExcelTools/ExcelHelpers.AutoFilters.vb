@@ -51,7 +51,7 @@ Partial Friend Module ExcelHelpers
                 CheckProtectedView = True
             End If
         Catch ex As Exception
-            ExcelHost.HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Function
 
@@ -110,7 +110,7 @@ Partial Friend Module ExcelHelpers
                 Next
             End If
         Catch ex As Exception
-            ExcelHost.HandleError()
+            AddinGlobals.ReportError()
         End Try
         Return filters
     End Function

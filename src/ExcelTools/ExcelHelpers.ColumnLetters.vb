@@ -102,7 +102,7 @@ Partial Module ExcelHelpers
             End If
             r = Nothing
         Catch ex As Exception
-            ExcelHost.ExcelHost.RestoreState()
+            ExcelHost.AddinGlobals.RestoreExcelState()
         End Try
         Return e
     End Function

@@ -154,7 +154,7 @@ Partial Module ExcelHelpers
             End Using
             End Using
         Catch e As Exception
-            ExcelHost.HandleError()
+            AddinGlobals.ReportError()
         End Try
         Return result
     End Function

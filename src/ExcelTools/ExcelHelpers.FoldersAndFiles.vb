@@ -59,7 +59,7 @@ Partial Module ExcelHelpers
                 End If
             End If
         Catch ex As Exception
-            ExcelHost.ExcelHost.PrivateDisplayError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return m
     End Function
@@ -104,7 +104,7 @@ Partial Module ExcelHelpers
             ' Rewrapped because the sort replaced cpy2 with a new list.
             collection = New System.Collections.ObjectModel.ReadOnlyCollection(Of String)(cpy2)
         Catch ex As Exception
-            ExcelHost.ExcelHost.PrivateDisplayError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return collection
     End Function
@@ -147,7 +147,7 @@ Partial Module ExcelHelpers
                 End If
             End If
         Catch ex As Exception
-            ExcelHost.ExcelHost.PrivateDisplayError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return s
     End Function
@@ -170,7 +170,7 @@ Partial Module ExcelHelpers
                 temp = a.Minutes & "分"
             End If
         Catch ex As Exception
-            ExcelHost.ExcelHost.PrivateDisplayError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return temp
     End Function

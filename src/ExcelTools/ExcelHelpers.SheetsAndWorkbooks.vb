@@ -18,7 +18,7 @@ Partial Module ExcelHelpers
                 Next
             End If
         Catch ex As Exception
-            ExcelHost.ExcelHost.LogException()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return found
     End Function
@@ -132,7 +132,7 @@ Partial Module ExcelHelpers
                 End If
             Next
         Catch ex As Exception
-            ExcelHost.ExcelHost.LogException()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return names
     End Function
@@ -160,7 +160,7 @@ Partial Module ExcelHelpers
                 End If
             End If
         Catch ex As Exception
-            ExcelHost.ExcelHost.LogException()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
         Return result
     End Function

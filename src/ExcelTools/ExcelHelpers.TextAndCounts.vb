@@ -54,7 +54,7 @@ Partial Module ExcelHelpers
         Next
       End If
     Catch ex As Exception
-      ExcelHost.ExcelHost.PublicErrHand()
+      ExcelHost.AddinGlobals.ReportError()
     End Try
     Return totalCount
   End Function
@@ -189,7 +189,7 @@ Partial Module ExcelHelpers
         Return ""
       End If
     Catch ex As Exception
-      ExcelHost.ExcelHost.PublicErrHand()
+      ExcelHost.AddinGlobals.ReportError()
     End Try
     Return result
   End Function
@@ -214,7 +214,7 @@ Partial Module ExcelHelpers
         End If
       End If
     Catch ex As Exception
-      ExcelHost.ExcelHost.PublicErrHand()
+      ExcelHost.AddinGlobals.ReportError()
     End Try
 
     Return rr.ToArray
@@ -237,7 +237,7 @@ Partial Module ExcelHelpers
 
     Catch ex As System.Exception
 
-      ExcelHost.ExcelHost.PublicErrHand()
+      ExcelHost.AddinGlobals.ReportError()
 
     End Try
 
@@ -262,7 +262,7 @@ Partial Module ExcelHelpers
       End If
 
     Catch ex As Exception
-      ExcelHost.ExcelHost.PublicErrHand()
+      ExcelHost.AddinGlobals.ReportError()
     End Try
     Return oDataArr
 

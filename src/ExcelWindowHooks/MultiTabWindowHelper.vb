@@ -289,7 +289,7 @@ Partial Module MultiTabWindowHelper
             End Try
 
         Catch ex As Exception
-            ExcelHost.ApplicationState.ReportHostError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
 
     End Sub

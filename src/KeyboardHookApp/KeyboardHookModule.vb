@@ -197,7 +197,7 @@ Module KeyboardHookModule
             ' to the next hook.
             _isProcessing = False
             If Not (Err.Number = 0 Or Err.Number = 5) Then
-                AddinGlobals.ReportHookError()
+                AddinGlobals.ReportError()
                 Return 1
             End If
         End Try

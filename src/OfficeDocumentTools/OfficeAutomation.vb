@@ -453,7 +453,7 @@ Namespace OfficeDocumentTools
                 WD.Selection.HomeKey(Unit:=Word.WdUnits.wdStory)
                 finder = Nothing
             Catch ex As Exception
-                AddinGlobals.ReleaseWordApplication()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 
@@ -503,7 +503,7 @@ Namespace OfficeDocumentTools
                     .Selection.Font.Borders(1).LineStyle = Word.WdLineStyle.wdLineStyleNone
                 End With
             Catch ex As Exception
-                AddinGlobals.ReleaseWordApplication()
+                AddinGlobals.RestoreExcelState()
             End Try
         End Sub
 
@@ -572,7 +572,7 @@ Namespace OfficeDocumentTools
 
                 resultText = yearText & ResourceStrings.StringTable.GetString(79684) & monthText & ResourceStrings.StringTable.GetString(79690) & dayText & ResourceStrings.StringTable.GetString(85676)
             Catch ex As Exception
-                AddinGlobals.ReleaseWordApplication()
+                AddinGlobals.RestoreExcelState()
             End Try
             Return resultText
         End Function

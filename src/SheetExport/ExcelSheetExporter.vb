@@ -197,7 +197,7 @@ Partial Module ExcelSheetExporter
                 End If
             Catch
             End Try
-            ExcelExport.AddinGlobals.EnableScreenUpdating()         '开启屏幕刷新
+            ExcelExport.AddinGlobals.RestoreExcelState()         '开启屏幕刷新
         End Try
     End Sub
     ''' <summary>

@@ -121,7 +121,7 @@ Partial Module ExcelHelper
             End If
             ExcelExport.AddinGlobals.SelectionCache = Nothing
         Catch ex As Exception
-            ExcelExport.AddinGlobals.ResetState()
+            ExcelExport.AddinGlobals.RestoreExcelState()
         End Try
 
         Return kCol

@@ -103,7 +103,7 @@ Partial Module ExcelHelper
             lstFiles = lstFiles.ToArray.ToList
         Catch ex As Exception
             ' Files collected before the error are still returned.
-            ExcelExport.AddinGlobals.是否发生错误处理()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
 
         Return lstFiles
@@ -136,7 +136,7 @@ Partial Module ExcelHelper
             End If
         Catch ex As Exception
             ' If trimming fails, the untrimmed used range is returned.
-            ExcelExport.AddinGlobals.是否发生错误处理()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
 
         Return rgUsed

@@ -21,7 +21,7 @@ Partial Module ExcelHelper
                 result = ts.Seconds.ToString & ResourceStrings.StringTable.GetString(55404)
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
         Return result
     End Function
@@ -69,7 +69,7 @@ Partial Module ExcelHelper
                 End If
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
         Return result
     End Function
@@ -117,7 +117,7 @@ Partial Module ExcelHelper
 
             files = New ReadOnlyCollection(Of String)(results)
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
 
         Return files
@@ -134,7 +134,7 @@ Partial Module ExcelHelper
                        MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
     End Function
 
@@ -153,7 +153,7 @@ Partial Module ExcelHelper
                 Next
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
         Return total
     End Function
@@ -190,7 +190,7 @@ Partial Module ExcelHelper
                 position = totalLength
             End If
         Catch ex As Exception
-            AddinGlobals.ShowError()
+            AddinGlobals.ReportError()
         End Try
         Return position
     End Function

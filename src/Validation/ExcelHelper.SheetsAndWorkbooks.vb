@@ -146,7 +146,7 @@ Partial Module ExcelHelper
             Next
         Catch ex As System.Exception
             ' After an error, the names gathered so far are still returned.
-            AddinGlobals.RecoverFromError()
+            AddinGlobals.ReportError()
 
         End Try
 
@@ -210,7 +210,7 @@ Partial Module ExcelHelper
             End If
 
         Catch ex As Exception
-            AddinGlobals.RecoverFromError()
+            AddinGlobals.ReportError()
         End Try
         Return SheetExists
     End Function
@@ -231,7 +231,7 @@ Partial Module ExcelHelper
             End If
 
         Catch ex As Exception
-            AddinGlobals.RecoverFromError()
+            AddinGlobals.ReportError()
         End Try
         Return FindSheetIndex
     End Function

@@ -20,7 +20,7 @@ Partial Module ExcelHelper
                 Rstr = Rstr.Replace(CStr(s), Link)
             Next
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
         ' If an error occurs, the partly cleaned text is returned.
         Return Rstr
@@ -111,7 +111,7 @@ Partial Module ExcelHelper
                 End If
             End If
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
         '返回结果
         Return uAllRow
@@ -154,7 +154,7 @@ Partial Module ExcelHelper
             Next
             result = found
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
         Return result
     End Function
@@ -244,7 +244,7 @@ Partial Module ExcelHelper
             End With
             result = True
         Catch ex As Exception
-            AddinGlobals.HandleError()
+            AddinGlobals.ReportError()
         End Try
         Return result
     End Function

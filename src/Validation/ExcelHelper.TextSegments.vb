@@ -81,7 +81,7 @@ Namespace Validation
                 Loop
                 ExtractTextChunk = filePath
             Catch ex As Exception
-                AddinGlobals.ErrorSafeMessage()
+                AddinGlobals.ReportError()
             End Try
         End Function
 
@@ -162,7 +162,7 @@ Namespace Validation
                     result(i, 0) = objArr(i)
                 Next
             Catch ex As Exception
-                AddinGlobals.ErrorSafeMessage()
+                AddinGlobals.ReportError()
             End Try
             Return result
         End Function
@@ -189,7 +189,7 @@ Namespace Validation
                     End If
                 End If
             Catch ex As Exception
-                AddinGlobals.ErrorSafeMessage()
+                AddinGlobals.ReportError()
             End Try
             Return v.ToArray()
         End Function

@@ -93,7 +93,7 @@ Partial Module ExcelHelper
                 End If
             End If
         Catch ex As Exception
-            AddinGlobals.ErrReportA()
+            AddinGlobals.ReportError()
         End Try
         ' Nothing when the path is empty, or after an error has been reported.
         Return IP_表单名
@@ -156,7 +156,7 @@ Partial Module ExcelHelper
                 目标清单.Clear() : 目标清单 = 目标清单2
             End If
         Catch ex As Exception
-            AddinGlobals.ErrReportA()
+            AddinGlobals.ReportError()
         End Try
 
         Return 目标清单

@@ -224,7 +224,7 @@ Partial Module ExcelExporter
                 If tempFile <> "" AndAlso IO.File.Exists(tempFile) Then IO.File.Delete(tempFile)
             Catch
             End Try
-            ExcelHost.ApplicationState.ReportHostError()
+            ExcelHost.AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -269,7 +269,7 @@ Partial Module ExcelExporter
     End Function
 
     Friend Sub QuitExcel()
-        ExcelHost.ApplicationState.ReportHostError()
+        ExcelHost.AddinGlobals.ReportError()
     End Sub
 
     Friend Sub ApplyRangeStyle(ByVal target As Object, ByVal style As RangeStyle)

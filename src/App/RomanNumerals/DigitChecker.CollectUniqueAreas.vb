@@ -37,7 +37,7 @@ Partial Module DigitChecker
                 result = selection
             End If
         Catch ex As Exception
-            AppContext.AppContext.HandleError()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return result
     End Function

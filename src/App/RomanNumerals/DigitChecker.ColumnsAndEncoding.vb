@@ -165,7 +165,7 @@ Partial Module DigitChecker
             End Using
             End Using
         Catch ex As Exception
-            AppContext.AppContext.FileErrorHandler()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return encoding
     End Function

@@ -18,7 +18,7 @@ Partial Module DigitChecker
                 tsstr = ts.Minutes & ResourceProvider.MessageTable.GetString(55404)
             End If
         Catch ex As Exception
-            AppContext.AppContext.记录错误日志()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return tsstr
     End Function
@@ -108,7 +108,7 @@ Partial Module DigitChecker
             retval = New System.Collections.ObjectModel.ReadOnlyCollection(Of String)(foundfiles)
 
         Catch ex As Exception
-            AppContext.AppContext.记录错误日志()
+            AppContext.AddinGlobals.ReportError()
             Return retval
         End Try
         Return retval
@@ -151,7 +151,7 @@ Partial Module DigitChecker
             End If
 
         Catch ex As Exception
-            AppContext.AppContext.记录错误日志()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return value
     End Function
@@ -187,7 +187,7 @@ Partial Module DigitChecker
                 End If
             End If
         Catch ex As Exception
-            AppContext.AppContext.记录错误日志()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return foundIndex
     End Function

@@ -21,7 +21,7 @@ Partial Module DigitChecker
                 result = result.Replace(CStr(invalidChar), replacement)
             Next
         Catch ex As Exception
-            AppContext.AppContext.ShowError()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return result
     End Function
@@ -113,7 +113,7 @@ Partial Module DigitChecker
                 End If
             End If
         Catch ex As Exception
-            AppContext.AppContext.ShowError()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return sheetName
     End Function
@@ -155,7 +155,7 @@ Partial Module DigitChecker
             Next
             result = segment
         Catch ex As Exception
-            AppContext.AppContext.ShowError()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return result
     End Function
@@ -245,7 +245,7 @@ Partial Module DigitChecker
             End With
             success = True
         Catch ex As Exception
-            AppContext.AppContext.ShowError()
+            AppContext.AddinGlobals.ReportError()
         End Try
         Return success
     End Function

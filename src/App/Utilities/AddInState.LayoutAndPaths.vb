@@ -75,7 +75,7 @@ Partial Module AddInState
                 rb.Height = th + (jw + k + k) + k
             End If
         Catch ex As Exception
-            HandleError()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 
@@ -202,7 +202,7 @@ Partial Module AddInState
                 End If
             End If
         Catch ex As Exception
-            HandleError()
+            AddinGlobals.ReportError()
         End Try
         Return l
     End Function

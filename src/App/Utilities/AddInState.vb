@@ -133,7 +133,7 @@ Partial Module AddInState
                 End If
             End If
         Catch ex As Exception
-            HandleError()
+            AddinGlobals.ReportError()
         End Try
         Return result
     End Function
@@ -154,7 +154,7 @@ Partial Module AddInState
                 result = VerifyRcaFileX64(fileName)
             End If
         Catch ex As Exception
-            HandleError()
+            AddinGlobals.ReportError()
         End Try
         Return result
     End Function
