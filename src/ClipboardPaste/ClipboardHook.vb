@@ -79,9 +79,9 @@ Namespace ClipboardPaste
                                     ' From row 3 of 1,048,576 rows this gives 1,048,574 rows,
                                     ' ending on the sheet's last row.
                                     target = target.Resize(sheet.Rows.Count - target.Row + 1, sheet.Columns.Count - target.Column + 1)
-                                    RangeHelper.PrepareRange(target)
+                                    SheetExport.ExcelSheetExporter.BackupRange(target)
                                     app.Selection.PasteSpecial(Paste:=Excel.XlPasteType.xlPasteValues)
-                                    RangeHelper.ShowStatus(StringResources.GetString(27404))
+                                    SheetExport.ExcelSheetExporter.CommitBackup(StringResources.GetString(27404))
                                 End If
                                 app = Nothing
                             End If

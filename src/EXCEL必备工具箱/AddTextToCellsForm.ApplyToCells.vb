@@ -203,7 +203,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormLoad(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.ApplyFormSettings(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
 
         Private Sub OnModeChanged(sender As Object, e As EventArgs)

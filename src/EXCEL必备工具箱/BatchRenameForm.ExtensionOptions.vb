@@ -213,7 +213,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormLoadedInit(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.ApplyFormSettings(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
     End Class
 End Namespace

@@ -52,7 +52,7 @@ Partial Public Class BlankRowForm
     End Sub
 
     Private Sub OnRefreshClick(ByVal a As Object, ByVal b As EventArgs)
-        ExcelExport.AddinGlobals.OpenHelpPage(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub ApplyLayout(ByVal a As Object, ByVal b As EventArgs)
@@ -81,7 +81,7 @@ Partial Public Class BlankRowForm
     End Sub
 
     Private Sub OnReloadClick(ByVal a As Object, ByVal b As EventArgs)
-        ExcelExport.AddinGlobals.OpenHelpPage(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub ResetLayout(ByVal a As Object, ByVal b As EventArgs)

@@ -16,7 +16,7 @@ Partial Public Class BlankRowForm
     End Sub
 
     Private Sub CloseToolbox(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        AddinGlobals.ReleaseForm(Me)
+        AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub ShowWorkbookNotice(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -36,7 +36,7 @@ Partial Public Class BlankRowForm
     End Sub
 
     Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        AddinGlobals.ReleaseForm(Me)
+        AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub ShowCompletionNotice(ByVal sender As System.Object, ByVal e As System.EventArgs)

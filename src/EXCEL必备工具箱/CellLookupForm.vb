@@ -88,7 +88,7 @@ Public Class CellLookupForm
 
     Private Sub CellLookupForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
-            Me.Icon = AddinGlobals.GetWindowIcon(Me)
+            Me.Icon = AddinGlobals.GetFormIcon(Me)
             If AddinGlobals.PaneWidth > 0 Then
                 number = AddinGlobals.PaneWidth
             End If

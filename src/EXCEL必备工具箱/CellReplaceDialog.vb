@@ -36,7 +36,7 @@ Partial Public Class CellReplaceDialog
     ''' with AddHandler, and renaming the controls will not detach them.
     ''' </summary>
     Private Sub ShowOwnerDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        FormPropertySetter.InvokeSlot(Me, ExcelExport.AddinGlobals.GetWindowIcon(Me), FormPropertySetter.Owner)
+        FormPropertySetter.InvokeSlot(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), FormPropertySetter.Owner)
     End Sub
 
     Private Sub CloseDialogOnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -367,7 +367,7 @@ Partial Public Class CellReplaceDialog
     ''' CloseDialogOnClick passes Me.
     ''' </summary>
     Friend Shared Sub CloseWindow(ByVal target As Object)
-        ExcelExport.AddinGlobals.CloseToolForm(target)
+        ExcelExport.AddinGlobals.CloseForm(target)
     End Sub
 
     ''' <summary>

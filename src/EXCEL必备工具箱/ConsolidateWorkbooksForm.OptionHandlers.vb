@@ -52,7 +52,7 @@ Partial Public Class ConsolidateWorkbooksForm
     End Sub
 
     Private Sub OpenOptionsDialog(sender As Object, e As EventArgs)
-        ExcelExport.AddinGlobals.SetupForm(Me)
+        ExcelExport.AddinGlobals.InitializeForm(Me)
     End Sub
 
     Private Sub UpdateDetailGroupState(sender As Object, e As EventArgs)

@@ -32,7 +32,7 @@ Partial Public Class CzDialog
         If _cachedSetting = False Then
             ' Saves the current tab under the same key that InitializeFormState reads, so the next
             ' session reopens on this tab.
-            AddinGlobals.WriteSetting(ResourceStrings.StringTable.GetString(142978), CStr(TabControl1.SelectedIndex))
+            AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(142978), CStr(TabControl1.SelectedIndex))
         End If
     End Sub
 

@@ -257,7 +257,7 @@ Namespace EXCEL必备工具箱
                                 End If
                             End If
 
-                            bookTitle = AddinGlobals.GetFileTitle(bookPath)
+                            bookTitle = AddinGlobals.GetBaseName(bookPath)
                             bookTitle = bookTitle.Replace(ResourceStrings.StringTable.GetString(43570), ResourceStrings.StringTable.GetString(13208))
                             bookTitle = bookTitle.Replace(ResourceStrings.StringTable.GetString(21486), ResourceStrings.StringTable.GetString(12984))
                             If Not sourceBook.ProtectStructure Then

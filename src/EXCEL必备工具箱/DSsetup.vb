@@ -126,7 +126,7 @@ Public Class DSsetup
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Tag = ""
-        AddinGlobals.ShowFormHelp(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
 
     ''' <summary>

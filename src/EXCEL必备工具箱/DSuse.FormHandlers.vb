@@ -76,7 +76,7 @@ Partial Public Class DSuse
     End Sub
 
     Private Sub RefreshView(sender As Object, e As EventArgs)
-        ExcelExport.AddinGlobals.RefreshForm(Me)
+        ExcelExport.AddinGlobals.InitializeForm(Me)
     End Sub
 
     '跳转到文档
@@ -186,7 +186,7 @@ Partial Public Class DSuse
     Private Sub OnSubmitClick(sender As Object, e As EventArgs)
         ' The provider is saved only while _isReady is False.
         If Not _isReady Then
-            WriteSetting(ResourceStrings.StringTable.GetString(5220), TextFunctions.Bind(GetCompanyComboBox(Me), TextFunctions.Text))
+            AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(5220), TextFunctions.Bind(GetCompanyComboBox(Me), TextFunctions.Text))
         End If
     End Sub
 

@@ -19,7 +19,7 @@ Namespace EXCEL必备工具箱
                 End If
             End If
 
-            WriteSetting(StringResources.StringResources.GetString(6960), CStr(IIf(chkUseVBA.Checked, "", GetObjectFromIndex(2462))))
+            AddinGlobals.SaveSetting(StringResources.StringResources.GetString(6960), CStr(IIf(chkUseVBA.Checked, "", GetObjectFromIndex(2462))))
         End Sub
 
         Private Sub RunSearch(sender As Object, e As EventArgs)

@@ -74,7 +74,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormClosedCleanup(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.ReleaseForm(Me)
+            ExcelExport.AddinGlobals.CloseForm(Me)
         End Sub
 
     End Class

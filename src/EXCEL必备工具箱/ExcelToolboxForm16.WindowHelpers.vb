@@ -2,7 +2,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ExcelToolboxForm16
 
     Private Sub RefreshWindow(ByVal f As Form)
-        ExcelExport.AddinGlobals.RefreshForm(f)
+        ExcelExport.AddinGlobals.InitializeForm(f)
     End Sub
 
     ''' <summary>

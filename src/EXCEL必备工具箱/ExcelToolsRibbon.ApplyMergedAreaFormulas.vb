@@ -22,7 +22,7 @@ Partial Public Class ExcelToolsRibbon
             delRng = xlApp.Intersect(xlApp.Selection, sheet.UsedRange) : If delRng Is Nothing Then Exit Sub
             ' ar(0) stays unused; addresses occupy 1 to UBound-1, and the last slot is always the
             ' empty next write target.
-            RangeHelper.PrepareRange(delRng, 0) : ReDim ar(1)
+            SheetExport.ExcelSheetExporter.BackupRange(delRng, 0) : ReDim ar(1)
             For Each Row In delRng
                 If Row.MergeCells Then
                     ' Every cell of an area reports the same address, so a 2x3 area is stored
@@ -49,7 +49,7 @@ Partial Public Class ExcelToolsRibbon
                 delRng.NumberFormatLocal = fmt
             Next
             xlApp = Nothing
-            RangeHelper.RecordOperation("")
+            SheetExport.ExcelSheetExporter.CommitBackup("")
         Catch ex As Exception
             MsgBox(ex.Message, 0 + 64, "提示")
         End Try

@@ -21,7 +21,7 @@ Partial Public Class ExcelToolsRibbon
                 If TypeName(app.Selection) <> ResourceStrings.StringResources.GetString(17456) Then
                     Return
                 End If
-                rng = AddInContext.WorkbookUtilities.ResolveRange(CType(app.Selection, Excel.Range), 3)
+                rng = ExcelHelper.LimitToUsedRange(CType(app.Selection, Excel.Range), 3)
                 ' Nothing means no usable cells, so the command ends quietly.
                 If rng Is Nothing Then
                     Return
@@ -36,7 +36,7 @@ Partial Public Class ExcelToolsRibbon
                 ' exits never leave it disabled. Both the normal path and the Catch block switch
                 ' it back on.
                 AddInContext.WorkbookUtilities.ExcelApp.ScreenUpdating = False
-                ExcelUtilities.RangeHelper.PrepareRange(rng, 0)
+                SheetExport.ExcelSheetExporter.BackupRange(rng, 0)
                 For Each cell As Excel.Range In rng
                     cellValue = cell.Value
                     If answer = MsgBoxResult.Yes Then

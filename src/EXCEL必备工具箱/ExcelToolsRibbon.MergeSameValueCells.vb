@@ -44,7 +44,7 @@ Namespace EXCEL必备工具箱
                 If rng Is Nothing Then
                     Exit Sub
                 End If
-                RangeHelper.PrepareRange(rng, 0)
+                SheetExport.ExcelSheetExporter.BackupRange(rng, 0)
 
                 ' Slot 0 stays unused. Marked row numbers start at index 1, so UBound equals the
                 ' number of marks.
@@ -146,7 +146,7 @@ Namespace EXCEL必备工具箱
                 Next
 
                 app = Nothing
-                RangeHelper.ShowStatus(StringResources.GetString(17798))
+                SheetExport.ExcelSheetExporter.CommitBackup(StringResources.GetString(17798))
             Catch ex As Exception
                 ' Any error only shows a message. Formulas already written stay in place.
                 MsgBox(ex.Message, MsgBoxStyle.Information, StringResources.GetString(17154))

@@ -83,7 +83,7 @@ Partial Public Class ExcelToolsRibbon
                 End If
                 ' 以上是参数检查
                 .ScreenUpdating = False
-                RangeHelper.liebiao工作表(r, 0)
+                SheetExport.ExcelSheetExporter.BackupRange(r, 0)
                 For Each b In r
                     If InStr("", TypeName(b.Value)) > 0 Then
                         ' Constants are rounded in place; for example, 3.14159 with i = 2 becomes

@@ -12,7 +12,7 @@ Partial Public Class ExtraToolsForm
     End Sub
 
     Private Sub InitializeForm(sender As Object, e As EventArgs)
-        AddinGlobals.ApplyFormSettings(Me)
+        AddinGlobals.InitializeForm(Me)
     End Sub
 
     Private Sub DisposeForm(sender As Object, e As EventArgs)

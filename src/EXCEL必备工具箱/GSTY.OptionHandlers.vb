@@ -15,7 +15,7 @@ Partial Public Class GSTY
     Private _isActive As Boolean
 
     Private Sub OnFirstButtonClick(sender As Object, e As EventArgs) Handles Button2.Click
-        ExcelExport.AddinGlobals.Formclose(Me)
+        ExcelExport.AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub OnApplyClick(sender As Object, e As EventArgs) Handles RQ.CheckedChanged

@@ -13,7 +13,7 @@ Public Class InsertColForm
 
     Private Sub InsertColForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Me.Icon = AddinGlobals.GetWindowIcon(Me)
+            Me.Icon = AddinGlobals.GetFormIcon(Me)
             ' An empty stored value means checked and any stored value means unchecked.
             ' CheckBox1_CheckedChanged saves in the same form.
             If AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(8840)) = "" Then
@@ -41,7 +41,7 @@ Public Class InsertColForm
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        AddinGlobals.CloseToolForm(Me)
+        AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub bComfirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bComfirm.Click

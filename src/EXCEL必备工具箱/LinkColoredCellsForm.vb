@@ -53,7 +53,7 @@ Partial Public Class LinkColoredCellsForm
     End Sub
 
     Private Sub HandleRunClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        AppContext.ErrorReporter.CloseToolForm(Me)
+        AppContext.AddinGlobals.CloseForm(Me)
     End Sub
 
     ''' <summary>

@@ -8,7 +8,7 @@ Public Class MergeColumnsForm
         Me.Close()
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        AddinGlobals.ShowUsage(Me)
+        AddinGlobals.ShowHelp(Me)
     End Sub
     Dim CheckBox1_control As Boolean = True
     Private Sub MergeColumnsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -16,7 +16,7 @@ Partial Public Class MoveColumnsForm
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
         NameTextSetter.Bind(Me, ResourceStrings.StringTable.GetString(472804), NameTextSetter.Text)
-        ExcelExport.AddinGlobals.UpdateForm(Me)
+        ExcelExport.AddinGlobals.InitializeForm(Me)
     End Sub
 
     Private Sub OnCancelClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -24,12 +24,12 @@ Partial Public Class MoveColumnsForm
     End Sub
 
     Private Sub OnCloseClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        ExcelExport.AddinGlobals.UpdateForm(Me)
+        ExcelExport.AddinGlobals.InitializeForm(Me)
     End Sub
 
     Private Sub OnTabSelectedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If _initialized = True Then Exit Sub
-        WriteSetting(BoxInt(540348), TextConverter.Convert(PropertyReader.Read(TabControl1, PropertyReader.SelectedIndex), TextConverter.AsText))
+        AddinGlobals.SaveSetting(BoxInt(540348), TextConverter.Convert(PropertyReader.Read(TabControl1, PropertyReader.SelectedIndex), TextConverter.AsText))
     End Sub
 
     Private Sub OnPickRangeClick(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -78,7 +78,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormLoad2(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.ApplyFormSettings(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
 
     End Class

@@ -3,7 +3,7 @@ Namespace EXCEL必备工具箱
         Inherits Form
 
         Private Sub OnCancelClick(ByVal sender As Object, ByVal e As EventArgs)
-            AppContext.ErrorReporter.CloseToolForm(Me)
+            AppContext.AddinGlobals.CloseForm(Me)
         End Sub
 
         Private Sub OnApplyClick(ByVal sender As Object, ByVal e As EventArgs)

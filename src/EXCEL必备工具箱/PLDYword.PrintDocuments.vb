@@ -160,7 +160,7 @@ Partial Public Class PLDYword
                                     If Strings.Right(savePath, 1) <> CStr(GetResourceString(400)) Then
                                         savePath = savePath & ResourceStrings.StringTable.GetString(400)
                                     End If
-                                    pdfDoc.ExportAsFixedFormat(savePath & ExcelExport.AddinGlobals.RemoveExtension(pdfDoc.Name) & ResourceStrings.StringTable.GetString(25184), Word.WdExportFormat.wdExportFormatPDF)
+                                    pdfDoc.ExportAsFixedFormat(savePath & ExcelExport.AddinGlobals.GetBaseName(pdfDoc.Name) & ResourceStrings.StringTable.GetString(25184), Word.WdExportFormat.wdExportFormatPDF)
                                 Else
                                     If PrintAllRadio.Checked Then
                                         pdfDoc.PrintOut(, , , , , , , copies)

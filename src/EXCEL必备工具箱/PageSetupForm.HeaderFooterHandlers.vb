@@ -150,7 +150,7 @@ Partial Class PageSetupForm
             BooleanSetter.Bind(BjtpCheckBox, True, BooleanSetter.Checked)
             ' Written only on the OK path, from BjtpTextBox, so a cancelled browse keeps the
             ' previous folder.
-            WriteSetting(WrapIndex(17186), TextFunctions.GetMessageText(TextFunctions.Invoke(BjtpTextBox, TextFunctions.Text), TextFunctions.GetDirectoryName))
+            AddinGlobals.SaveSetting(WrapIndex(17186), TextFunctions.GetMessageText(TextFunctions.Invoke(BjtpTextBox, TextFunctions.Text), TextFunctions.GetDirectoryName))
             MethodCaller.ApplyAction(Me, MethodCaller.Show)
         Catch ex As Exception
             ProjectErrorSetter.LogError(ex, ProjectErrorSetter.SetProjectError)

@@ -53,7 +53,7 @@ Partial Public Class PictureInfoForm
     End Sub
 
     Private Sub ApplyFormCaption(sender As Object, e As EventArgs)
-        Me.Text = AppContext.ErrorReporter.GetFormCaption(Me)
+        Me.Text = AppContext.AddinGlobals.GetFormTitle(Me)
     End Sub
 
     ''' <summary>

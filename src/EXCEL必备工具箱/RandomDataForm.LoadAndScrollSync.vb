@@ -69,7 +69,7 @@ Partial Public Class RandomDataForm
     End Sub
 
     Private Sub RefreshAll(sender As Object, e As EventArgs)
-        ExcelExport.AddinGlobals.RefreshForm(Me)
+        ExcelExport.AddinGlobals.InitializeForm(Me)
     End Sub
 End Class
 End Namespace

@@ -17,7 +17,7 @@ Public Class RangePickerForm
         Me.Close()
     End Sub
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        AppContext.ErrorReporter.RefreshForm(Me)
+        AppContext.AddinGlobals.InitializeForm(Me)
     End Sub
     Public Sub New()
         ' 此调用是设计器所必需的。

@@ -9,7 +9,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub HandleFormAction(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            ExcelExport.AddinGlobals.InitForm(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
 
         ''' <summary>

@@ -28,7 +28,7 @@ Partial Public Class ReshapeTableForm
     End Sub
 
     Private Sub ApplyFormStyle(sender As Object, e As EventArgs)
-        Call AddinGlobals.ApplyStyle(Me)
+        Call AddinGlobals.InitializeForm(Me)
     End Sub
 End Class
 End Namespace

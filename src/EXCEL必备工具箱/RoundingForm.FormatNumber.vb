@@ -157,7 +157,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnCloseClick(sender As Object, e As EventArgs)
-            AppContext.ErrorReporter.CloseToolForm(Me)
+            AppContext.AddinGlobals.CloseForm(Me)
         End Sub
     End Class
 End Namespace

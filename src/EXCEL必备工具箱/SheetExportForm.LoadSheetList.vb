@@ -20,7 +20,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormLoad(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.AdjustFormLayout(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
 
         Private Sub OnTabDrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
@@ -142,7 +142,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormShown(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.AdjustFormLayout(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
     End Class
 End Namespace

@@ -100,7 +100,7 @@ Namespace EXCEL必备工具箱
 
         Private Sub OnRefreshNavigationClick(sender As Object, e As EventArgs)
             NameTextSetter.Bind(Me, GetResourceString(472786), NameTextSetter.Text)
-            ExcelExport.AddinGlobals.ApplyFormSettings(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
 
         Private Sub ProcessSheetSelection(sender As Object, e As EventArgs)

@@ -13,7 +13,7 @@ Public Class SuperscriptForm
     End Sub
     Private Sub SuperscriptForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            Me.Location = AddinGlobals.ShowMe4(Me)
+            Me.Location = AddinGlobals.GetFormLocation(Me)
             Dim II As Integer
             For II = 0 To CheckedListBox1.Items.Count - 1
                 CheckedListBox1.SetItemChecked(II, True)

@@ -76,7 +76,7 @@ Partial Public Class TextExtractForm
     End Sub
 
     Private Sub OpenDialog(sender As Object, e As EventArgs)
-        AppContext.ErrorReporter.关闭窗体并清除内存(Me)
+        AppContext.AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub CloseForm(sender As Object, e As EventArgs)

@@ -166,7 +166,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub HandleButtonClick(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.CloseToolForm(Me)
+            ExcelExport.AddinGlobals.CloseForm(Me)
         End Sub
 
         Private Sub UpdateCheckBoxStates(sender As Object, e As EventArgs)

@@ -15,7 +15,7 @@ Namespace EXCEL必备工具箱
             ' Any exception in this block, such as CInt overflowing on a large stored colour
             ' number, skips all the remaining restores.
             Try
-                Me.Icon = AddinGlobals.GetAppIcon(Me)
+                Me.Icon = AddinGlobals.GetFormIcon(Me)
 
                 strColor = AddinGlobals.ReadSetting(StringTable.GetString(446904))
                 If strColor <> "" Then

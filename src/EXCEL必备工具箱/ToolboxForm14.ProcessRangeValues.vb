@@ -41,7 +41,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormLoad(sender As Object, e As EventArgs)
-            AppContext.ErrorReporter.CloseToolForm(Me)
+            AppContext.AddinGlobals.CloseForm(Me)
         End Sub
 
         Private Sub OnCancelClick(sender As Object, e As EventArgs)

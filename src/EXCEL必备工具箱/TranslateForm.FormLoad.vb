@@ -23,7 +23,7 @@ Partial Class TranslateForm
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
         Dim setting As String
         Try
-            Me.Font = ExcelExport.AddinGlobals.GetScaledFont(Me)
+            Me.Font = ExcelExport.AddinGlobals.GetFormFont(Me)
 
             setting = CStr(GetResourceObject(ResourceStrings.StringTable.GetString(72244)))
             ' Only exact matches count; a value matching none leaves the radio buttons as they

@@ -17,7 +17,7 @@ Namespace EXCEL必备工具箱
 
         ' A one-argument GetSetting is the add-in setting (the runtime's GetSetting takes three).
         Private Function GetSetting(key As String) As Object
-            Return ExcelExport.AddinGlobals.GetSetting(key)
+            Return ExcelExport.AddinGlobals.ReadSetting(key)
         End Function
 
         Private Function GetProtectedViewCount(windows As Object) As Integer

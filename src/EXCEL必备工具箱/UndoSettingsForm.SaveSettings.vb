@@ -175,7 +175,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub CenterForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-            AddinGlobals.CenterWindow(Me)
+            AddinGlobals.CenterForm(Me)
         End Sub
 
     End Class

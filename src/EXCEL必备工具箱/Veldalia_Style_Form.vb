@@ -7,7 +7,7 @@ Public Class Veldalia_Style_Form
 
     Private Sub Veldalia_Style_Form_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         ' Base handler runs first, so derived Load handlers can replace this icon.
-        Me.Icon = AddInContext.WorkbookUtilities.GetIcon(Me)
+        Me.Icon = AddInContext.AddinGlobals.GetFormIcon(Me)
     End Sub
 End Class
 End Namespace

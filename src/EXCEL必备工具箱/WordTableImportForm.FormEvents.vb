@@ -64,7 +64,7 @@ Partial Public Class WordTableImportForm
     End Sub
 
     Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        ExcelExport.AddinGlobals.ReleaseForm(Me)
+        ExcelExport.AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub HandleUnhandledError(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -4,7 +4,7 @@ Namespace EXCEL必备工具箱
 Public Class ZCTIP
 
     Private Sub ZCTIP_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Me.Icon = AddinGlobals.GetIcon(Me)
+        Me.Icon = AddinGlobals.GetFormIcon(Me)
         Label1.Text = AddinGlobals.GetText(AddinGlobals.StatusText)
         LinkLabel1.Text = AddinGlobals.GetText("查看我们的" & ChrW(251))
     End Sub

@@ -76,7 +76,7 @@ Namespace EXCEL必备工具箱
                 If filePath = "" Then
                     If RadioButton4.Checked Then
                         openDialog = New OpenFileDialog
-                        lastFolder = CStr(AddinGlobals.GetSetting(StringTable.GetString(17186)))
+                        lastFolder = CStr(AddinGlobals.ReadSetting(StringTable.GetString(17186)))
                         If My.Computer.FileSystem.DirectoryExists(lastFolder) Then
                             openDialog.InitialDirectory = lastFolder
                         End If

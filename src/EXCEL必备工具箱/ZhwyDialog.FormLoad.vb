@@ -98,7 +98,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles Button4.Click
-            AddinGlobals.RefreshForm(Me)
+            AddinGlobals.InitializeForm(Me)
         End Sub
 
         Private Sub OnShowWarning(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged

@@ -81,17 +81,8 @@ Partial Module AddinGlobals
         End Set
     End Property
 
-    Public Function GetConfigValue(ByVal a As String) As String
-        Return ReadSetting(a)
-    End Function
 
-    Public Function GetSetting(ByVal a As String) As String
-        Return ReadSetting(a)
-    End Function
 
-    Public Sub WriteSetting(ByVal a As String, ByVal b As String)
-        SaveSetting(a, b)
-    End Sub
 
     Public Function GetMenuButton() As CommandBarButton
         Return MenuCTCX
@@ -181,15 +172,6 @@ Partial Module AddinGlobals
     Public Function GetFormIcon(ByVal F As Form) As Icon
         Return My.Resources.AppIcon
     End Function
-    Public Function GetWindowIcon(ByVal F As Form) As Icon
-        Return GetFormIcon(F)
-    End Function
-    Public Function GetIcon(ByVal F As Form) As Icon
-        Return GetFormIcon(F)
-    End Function
-    Public Function GetAppIcon(ByVal F As Form) As Icon
-        Return GetFormIcon(F)
-    End Function
 
     ''' <summary>
     ''' Centres the form on the screen that holds the mouse pointer.
@@ -198,14 +180,8 @@ Partial Module AddinGlobals
         Dim area As Rectangle = Screen.FromPoint(Cursor.Position).WorkingArea
         Return New Point(area.Left + Math.Max(0, (area.Width - F.Width) \ 2), area.Top + Math.Max(0, (area.Height - F.Height) \ 2))
     End Function
-    Public Function ShowMe4(ByVal F As Form) As Point
-        Return GetFormLocation(F)
-    End Function
     Public Sub CenterForm(ByVal F As Form)
         F.Location = GetFormLocation(F)
-    End Sub
-    Public Sub CenterWindow(ByVal F As Form)
-        CenterForm(F)
     End Sub
 
     ''' <summary>
@@ -227,9 +203,6 @@ Partial Module AddinGlobals
     Public Function GetFormFont(ByVal F As Form) As Font
         Return F.Font
     End Function
-    Public Function GetScaledFont(ByVal F As Form) As Font
-        Return GetFormFont(F)
-    End Function
 
     ''' <summary>
     ''' Run at Load: the add-in icon, then the size grown to fit the visible controls.
@@ -237,27 +210,6 @@ Partial Module AddinGlobals
     Public Sub InitializeForm(ByVal F As Form)
         F.Icon = GetFormIcon(F)
         LayoutFormControls(F)
-    End Sub
-    Public Sub ApplyFormSettings(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub InitForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub SetupForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub RefreshForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub UpdateForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub AdjustFormLayout(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub ApplyStyle(ByVal F As Form)
-        InitializeForm(F)
     End Sub
 
     ''' <summary>
@@ -268,27 +220,9 @@ Partial Module AddinGlobals
         helpForm.Tag = F.Name
         helpForm.Show()
     End Sub
-    Public Sub ShowFormHelp(ByVal F As Form)
-        ShowHelp(F)
-    End Sub
-    Public Sub OpenHelpPage(ByVal F As Form)
-        ShowHelp(F)
-    End Sub
-    Public Sub ShowUsage(ByVal F As Form)
-        ShowHelp(F)
-    End Sub
 
     Public Sub CloseForm(ByVal F As Form)
         F.Close()
-    End Sub
-    Public Sub ReleaseForm(ByVal F As Form)
-        CloseForm(F)
-    End Sub
-    Public Sub Formclose(ByVal F As Form)
-        CloseForm(F)
-    End Sub
-    Public Sub CloseToolForm(ByVal F As Form)
-        CloseForm(F)
     End Sub
 
     Private Sub ShowFrmInVisible(ByVal F As Form)
@@ -305,12 +239,6 @@ Partial Module AddinGlobals
     ''' </summary>
     Public Function GetBaseName(ByVal path As String) As String
         Return IO.Path.GetFileNameWithoutExtension(path)
-    End Function
-    Public Function GetFileTitle(ByVal path As String) As String
-        Return GetBaseName(path)
-    End Function
-    Public Function RemoveExtension(ByVal path As String) As String
-        Return GetBaseName(path)
     End Function
 #End Region
 

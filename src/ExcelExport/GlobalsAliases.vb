@@ -70,20 +70,8 @@ Namespace ExcelExport
         Public Shared Function GetFormIcon(ByVal F As Form) As Icon
             Return AddinGlobals.GetFormIcon(F)
         End Function
-        Public Shared Function GetFormCaption(ByVal F As Form) As String
-            Return AddinGlobals.GetFormTitle(F)
-        End Function
         Public Shared Sub ShowHelp(ByVal F As Form)
             AddinGlobals.ShowHelp(F)
-        End Sub
-        Public Shared Sub RefreshForm(ByVal F As Form)
-            AddinGlobals.RefreshForm(F)
-        End Sub
-        Public Shared Sub CloseToolForm(ByVal F As Form)
-            AddinGlobals.CloseForm(F)
-        End Sub
-        Public Shared Sub 关闭窗体并清除内存(ByVal F As Form)
-            AddinGlobals.CloseForm(F)
         End Sub
         Public Shared Sub 选定区域(ByRef ThisForm As Form, ByRef MyTextBox As TextBox, ByRef Rng As Excel.Range, ByVal TS As String, Optional ByVal RangeType As Integer = 4, Optional ByVal IsXD As Boolean = True)
             AddinGlobals.选定区域(ThisForm, MyTextBox, Rng, TS, RangeType, IsXD)
@@ -92,14 +80,6 @@ Namespace ExcelExport
 
     Public NotInheritable Class AppContext
         Inherits GlobalsAlias
-        Public Shared Property ExcelHostApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
         Public Shared Property DetailedErrors As Boolean
             Get
                 Return AddinGlobals.IsDocked
@@ -108,21 +88,10 @@ Namespace ExcelExport
                 AddinGlobals.IsDocked = value
             End Set
         End Property
-        Public Shared Function GetSetting(ByVal a As String) As String
-            Return AddinGlobals.ReadSetting(a)
-        End Function
     End Class
 
     Public NotInheritable Class ApplicationState
         Inherits GlobalsAlias
-        Public Shared Property ExcelHostApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
         Public Shared Property SelectedFiles As Object
             Get
                 Return AddinGlobals.SelectionCache
@@ -163,24 +132,10 @@ Namespace ExcelExport
                 AddinGlobals.RetryCount = value
             End Set
         End Property
-        Public Shared Function GetSetting(ByVal a As String) As String
-            Return AddinGlobals.ReadSetting(a)
-        End Function
-        Public Shared Sub WriteSetting(ByVal a As String, ByVal b As String)
-            AddinGlobals.SaveSetting(a, b)
-        End Sub
     End Class
 
     Public NotInheritable Class ExcelHost
         Inherits GlobalsAlias
-        Public Shared Property ExcelHostApp As Excel.Application
-            Get
-                Return AddinGlobals.ExcelApp
-            End Get
-            Set(value As Excel.Application)
-                AddinGlobals.ExcelApp = value
-            End Set
-        End Property
         Public Shared Property SelectionCache As Object
             Get
                 Return AddinGlobals.SelectionCache
@@ -189,18 +144,6 @@ Namespace ExcelExport
                 AddinGlobals.SelectionCache = value
             End Set
         End Property
-        Public Shared Function READINI(ByVal a As String) As String
-            Return AddinGlobals.ReadSetting(a)
-        End Function
-        Public Shared Sub WRITEINI(ByVal a As String, ByVal b As String)
-            AddinGlobals.SaveSetting(a, b)
-        End Sub
-        Public Shared Sub SaveValue(ByVal a As String, ByVal b As String)
-            AddinGlobals.SaveSetting(a, b)
-        End Sub
-        Public Shared Function GetFileFolder(ByVal a As String) As String
-            Return AddinGlobals.GetParentPath(a)
-        End Function
         Public Shared Function GetExtension(ByVal a As String) As String
             Return AddinGlobals.NormalizePath(a)
         End Function
@@ -208,9 +151,6 @@ Namespace ExcelExport
 
     Public NotInheritable Class Session
         Inherits GlobalsAlias
-        Public Shared Function ReadIniValue(ByVal a As String) As String
-            Return AddinGlobals.ReadSetting(a)
-        End Function
     End Class
 
     Partial Public NotInheritable Class WorkbookUtilities
@@ -218,27 +158,6 @@ Namespace ExcelExport
         Public Shared Function GetKeyState(ByVal nVirtKey As Integer) As Short
             Return AddinGlobals.GetKeyState(nVirtKey)
         End Function
-        Public Shared Function ResolveRange(ByVal rng As Excel.Range, ByVal valueTypes As Integer) As Excel.Range
-            Return Validation.ExcelHelper.LimitToUsedRange(rng, valueTypes)
-        End Function
     End Class
 
-End Namespace
-
-' The undo API as the ribbon names it (project import ExcelUtilities = SheetExport).
-Namespace SheetExport
-    Public NotInheritable Class RangeHelper
-        Public Shared Sub PrepareRange(ByVal rng As Excel.Range, Optional ByVal kind As Integer = 0)
-            ExcelSheetExporter.BackupRange(rng, kind)
-        End Sub
-        Public Shared Sub liebiao工作表(ByVal rng As Excel.Range, ByVal kind As Integer)
-            ExcelSheetExporter.BackupRange(rng, kind)
-        End Sub
-        Public Shared Sub ShowStatus(ByVal caption As String)
-            ExcelSheetExporter.CommitBackup(caption)
-        End Sub
-        Public Shared Sub RecordOperation(ByVal caption As String)
-            ExcelSheetExporter.CommitBackup(caption)
-        End Sub
-    End Class
 End Namespace

@@ -119,7 +119,7 @@ Namespace ExcelHelpers
                     dialog.ShowNewFolderButton = False
                     If dialog.ShowDialog() = DialogResult.OK Then
                         folderPath = dialog.SelectedPath
-                        ExcelHost.ApplicationState.WriteSetting("", folderPath)
+                        ExcelHost.AddinGlobals.SaveSetting("", folderPath)
                     Else
                         Return Nothing
                     End If

@@ -22,7 +22,7 @@ Friend Module ExcelTabHost
     ''' The feature is off only when the setting equals this one decoded value; any other value,
     ''' including an unset one, turns it on.
     ''' </summary>
-    Public IsFeatureEnabled As Boolean = CBool(IIf(AddinGlobals.GetConfigValue(CStr(Bootstrapper.StringDecoder.GetString(188452))) = Bootstrapper.StringDecoder.GetString(2462), False, True))
+    Public IsFeatureEnabled As Boolean = CBool(IIf(AddinGlobals.ReadSetting(CStr(Bootstrapper.StringDecoder.GetString(188452))) = Bootstrapper.StringDecoder.GetString(2462), False, True))
     Private hookStarted As Boolean = False
     ''' <summary>
     ''' The delegate given to SetWindowsHookEx must stay referenced here while the hook is
@@ -112,7 +112,7 @@ Friend Module ExcelTabHost
 
             ' Dragging is allowed unless the setting equals the decoded value, following the same
             ' rule as IsFeatureEnabled.
-            ButtonEX.MBQ_CanDrag = CBool(IIf(AddinGlobals.GetConfigValue(Bootstrapper.StringDecoder.GetString(187786)) = Bootstrapper.StringDecoder.GetString(2462), False, True))
+            ButtonEX.MBQ_CanDrag = CBool(IIf(AddinGlobals.ReadSetting(Bootstrapper.StringDecoder.GetString(187786)) = Bootstrapper.StringDecoder.GetString(2462), False, True))
             ' Whether Excel's window is in Chinese input mode is recorded before the tabs are
             ' rebuilt, so the mode can be turned back on afterwards.
             Dim imeHwnd As Integer = 0
@@ -147,7 +147,7 @@ Friend Module ExcelTabHost
             ' From version 15 on, each window has its own tab form, keyed by its handle in
             ' TabForms.
             If AddinGlobals.ExcelVersion >= 15 Then
-                If AddinGlobals.GetConfigValue(Bootstrapper.StringDecoder.GetString(184564)) = CStr(Bootstrapper.StringDecoder.GetString(10170)) Then
+                If AddinGlobals.ReadSetting(Bootstrapper.StringDecoder.GetString(184564)) = CStr(Bootstrapper.StringDecoder.GetString(10170)) Then
                     Dim win As Excel.Window
                     For Each win In AddinGlobals.ExcelApp.Windows
                         ' The active window is skipped; every other window with a workbook that is
@@ -270,7 +270,7 @@ Friend Module ExcelTabHost
 
                 ' When this setting matches, tab forms are created again for every workbook window
                 ' that is not excluded.
-                If AddinGlobals.GetConfigValue(CStr(Bootstrapper.StringDecoder.GetString(184564))) = CStr(Bootstrapper.StringDecoder.GetString(10170)) Then
+                If AddinGlobals.ReadSetting(CStr(Bootstrapper.StringDecoder.GetString(184564))) = CStr(Bootstrapper.StringDecoder.GetString(10170)) Then
                     Dim win As Excel.Window
                     For Each win In AddinGlobals.ExcelApp.Windows
                         If GetWindowWorkbook(win) IsNot Nothing Then

@@ -51,7 +51,7 @@ Namespace ExcelToolkit
                 End If
                 ' Read on every key event, so a changed setting takes effect without setting the
                 ' hook again.
-                Dim keyName As String = ExcelHost.Session.ReadIniValue(CStr(GetResourceString(330564)))
+                Dim keyName As String = ExcelHost.AddinGlobals.ReadSetting(CStr(GetResourceString(330564)))
                 Dim keyCode As Integer = 0
                 ' For a keyboard hook, bit 31 of lParam is set on key release, which makes the
                 ' signed value negative. A positive value means a key-down event.
@@ -149,7 +149,7 @@ Namespace ExcelToolkit
             Return CType(a, EXCEL必备工具箱.MultiTabForm).ParentHandle
         End Function
         Friend Function ReadSetting(ByVal a As Object) As Object
-            Return ExcelHost.Session.ReadIniValue(CStr(a))
+            Return ExcelHost.AddinGlobals.ReadSetting(CStr(a))
         End Function
         Friend Sub LogMessage(ByVal a As Object)
             ExcelRangeHelpers.ExcelInteropWrappers.WriteLog(CStr(a))
@@ -173,7 +173,7 @@ Namespace ExcelRangeHelpers
         ''' configured folder followed by a fixed segment.
         ''' </summary>
         Public Function CheckSheetNameValid() As Boolean
-            Dim path As String = ExcelHost.Session.ReadIniValue(ResourceStrings.Decoder.GetString(332048))
+            Dim path As String = ExcelHost.AddinGlobals.ReadSetting(ResourceStrings.Decoder.GetString(332048))
             ' Adds the suffix only when it is missing, so the path is never doubled. An empty
             ' setting leaves just the suffix.
             If Right(path, 1) <> ResourceStrings.Decoder.GetString(20338) Then
@@ -188,7 +188,7 @@ Namespace ExcelRangeHelpers
             Return ResourceStrings.Decoder.GetString(a)
         End Function
         Friend Function ReadSetting(ByVal a As Object) As Object
-            Return ExcelHost.Session.ReadIniValue(CStr(a))
+            Return ExcelHost.AddinGlobals.ReadSetting(CStr(a))
         End Function
         Friend Sub BeginBatchUpdate()
             ExcelHost.Session.BeginUpdate()

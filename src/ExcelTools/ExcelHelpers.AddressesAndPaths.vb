@@ -62,7 +62,7 @@ Partial Module ExcelHelpers
             tmpString = Right(tmpString, Len(tmpString) - InStr(tmpString, CStr(GetStringResource(15874))))
 
             Do While Len(tmpString) > 0
-                result = ExcelHost.ExcelHost.ExcelHostApp.Union(result, selfSheet.Range(Left(tmpString, InStr(tmpString, StringResources.LiteralTable.GetLiteralString(15874)) - 1)))
+                result = ExcelHost.AddinGlobals.ExcelApp.Union(result, selfSheet.Range(Left(tmpString, InStr(tmpString, StringResources.LiteralTable.GetLiteralString(15874)) - 1)))
                 tmpString = Right(tmpString, Len(tmpString) - InStr(tmpString, StringResources.LiteralTable.GetLiteralString(15874)))
             Loop
             GetCellRange = result

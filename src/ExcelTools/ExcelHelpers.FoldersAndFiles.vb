@@ -26,7 +26,7 @@ Partial Module ExcelHelpers
             End If
             o = dialog.SelectedPath
             ' Saved before listing, so the next dialog opens here even if listing fails.
-            ExcelHost.ExcelHost.SaveValue("", o)
+            ExcelHost.AddinGlobals.SaveSetting("", o)
             ' IIf returns Object, so the CType is required to pass a SearchOption.
             m = GetFilesSorted(o, CType(IIf(Not a, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), FileIO.SearchOption), "").ToArray
             If m.Length = 0 Then

@@ -24,14 +24,14 @@ Partial Module ExcelHelpers
             extsrt = Left(extsrt, Len(extsrt) - 1)   '如:"*.xls;*.xlsx;" -> *.xls;*.xlsx
             If bselectfolder Then   '选择文件夹
                 Dim folderdig As FolderBrowserDialog = New FolderBrowserDialog
-                Dim tmppath As String = ExcelHost.ExcelHost.READINI("默认路径")
+                Dim tmppath As String = ExcelHost.AddinGlobals.ReadSetting("默认路径")
                 If My.Computer.FileSystem.DirectoryExists(tmppath) Then
                     folderdig.SelectedPath = tmppath
                 End If
                 folderdig.Description = foldertitle
                 If folderdig.ShowDialog() = DialogResult.OK Then
                     tmppath = folderdig.SelectedPath
-                    ExcelHost.ExcelHost.WRITEINI("默认路径", tmppath)
+                    ExcelHost.AddinGlobals.SaveSetting("默认路径", tmppath)
                 Else
                     Return resultList
                 End If
@@ -40,7 +40,7 @@ Partial Module ExcelHelpers
             Else
                 '选择文件
                 Dim filedig As OpenFileDialog = New OpenFileDialog
-                Dim tmppath As String = ExcelHost.ExcelHost.READINI("默认路径")
+                Dim tmppath As String = ExcelHost.AddinGlobals.ReadSetting("默认路径")
                 If My.Computer.FileSystem.DirectoryExists(tmppath) Then
                     filedig.InitialDirectory = tmppath
                 End If
@@ -48,9 +48,9 @@ Partial Module ExcelHelpers
                 filedig.Title = filestitle
                 filedig.Multiselect = True
                 If filedig.ShowDialog() = DialogResult.OK Then
-                    tmppath = ExcelHost.ExcelHost.GetFileFolder(filedig.FileName)
+                    tmppath = ExcelHost.AddinGlobals.GetParentPath(filedig.FileName)
                     If tmppath.EndsWith("\") Then tmppath = Left(tmppath, Len(tmppath) - 1)
-                    ExcelHost.ExcelHost.WRITEINI("默认路径", tmppath)
+                    ExcelHost.AddinGlobals.SaveSetting("默认路径", tmppath)
                     paths = filedig.FileNames
                 End If
             End If

@@ -20,7 +20,7 @@ Partial Module MultiTabWindowHelper
     ''' <summary>
     ''' True unless the stored setting equals the compared string.
     ''' </summary>
-    Public HasFloatingWindow As Boolean = CBool(IIf(ExcelHost.ApplicationState.GetSetting(StringResources.ComponentInitializer.GetComponentString(188276)) = StringResources.ComponentInitializer.GetComponentString(2444), False, True))
+    Public HasFloatingWindow As Boolean = CBool(IIf(ExcelHost.AddinGlobals.ReadSetting(StringResources.ComponentInitializer.GetComponentString(188276)) = StringResources.ComponentInitializer.GetComponentString(2444), False, True))
 
     Dim timer As Boolean = False
 
@@ -145,7 +145,7 @@ Partial Module MultiTabWindowHelper
                     If Not isActiveWindow Then
                         If lp.Flags = CType(3, IntPtr) Or lp.Flags = CType(5, IntPtr) Then
                             ' The bar handle is looked up on every call, not cached.
-                            Dim tabBarHwnd As Integer = FindWindowEx(ExcelHost.ApplicationState.ExcelHostApp.Hwnd, 0, StringResources.ComponentInitializer.GetComponentString(53742), Nothing)
+                            Dim tabBarHwnd As Integer = FindWindowEx(ExcelHost.AddinGlobals.ExcelApp.Hwnd, 0, StringResources.ComponentInitializer.GetComponentString(53742), Nothing)
                             If lp.Code = tabBarHwnd Then
                                 ProcessTabMessage(0)
                             End If
@@ -178,7 +178,7 @@ Partial Module MultiTabWindowHelper
             ' Cleared first so RefreshTabs will not run this again, even if a later step throws.
             HookInstalled = False
 
-            excelHwnd = ExcelHost.ApplicationState.ExcelHostApp.Hwnd
+            excelHwnd = ExcelHost.AddinGlobals.ExcelApp.Hwnd
 
             ' Below 15 there is only the single CurrentTabForm to release. Otherwise each Excel
             ' window may have its own form in MultiTabFormsByHandle.
@@ -213,9 +213,9 @@ Partial Module MultiTabWindowHelper
             Else
 
                 ' Excel's Windows collection is 1-based.
-                For i = 1 To ExcelHost.ApplicationState.ExcelHostApp.Windows.Count
+                For i = 1 To ExcelHost.AddinGlobals.ExcelApp.Windows.Count
 
-                    excelHwnd = ExcelHost.ApplicationState.ExcelHostApp.Windows(i).Hwnd
+                    excelHwnd = ExcelHost.AddinGlobals.ExcelApp.Windows(i).Hwnd
                     If MultiTabFormsByHandle.Keys.Contains(excelHwnd) Then
 
                         ' The form is kept in CurrentTabForm until the end of this method, where
@@ -258,8 +258,8 @@ Partial Module MultiTabWindowHelper
                 ' reachable by handle.
                 MultiTabFormsByHandle.Clear()
 
-                If ExcelHost.ApplicationState.GetSetting(StringResources.ComponentInitializer.GetComponentString(184388)) = StringResources.ComponentInitializer.GetComponentString(10152) Then
-                    For Each WINTEMP In ExcelHost.ApplicationState.ExcelHostApp.Windows
+                If ExcelHost.AddinGlobals.ReadSetting(StringResources.ComponentInitializer.GetComponentString(184388)) = StringResources.ComponentInitializer.GetComponentString(10152) Then
+                    For Each WINTEMP In ExcelHost.AddinGlobals.ExcelApp.Windows
                         ' Listeners are attached again only for windows that have a form and are
                         ' not excluded by YjKli6VYGDb.
                         If FindWindowForm(WINTEMP) Is Nothing Then Continue For

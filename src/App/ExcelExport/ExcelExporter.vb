@@ -71,7 +71,7 @@ Partial Module ExcelExporter
                 ErrorReporter.InvokeSlot(ErrorReporter.CZ5hOXLVP5)
 
                 ' Sheets() throws when no sheet has this name, and the outer handler runs.
-                sheet = CType(ExcelHost.ApplicationState.ExcelHostApp.Sheets(.SheetName), Excel.Worksheet)
+                sheet = CType(ExcelHost.AddinGlobals.ExcelApp.Sheets(.SheetName), Excel.Worksheet)
                 tempBook = Nothing
                 tempFile = ""
 
@@ -91,7 +91,7 @@ Partial Module ExcelExporter
                             tempFile = PathOps.InvokeSlot(PathOps.EWsg4FMB2l) & StringResources.ComponentInitializer.GetComponentString(433598)
                             If IO.File.Exists(tempFile) Then IO.File.Delete(tempFile)
                             IO.File.WriteAllText(tempFile, xmlText, EncodingFactory.InvokeSlot(EncodingFactory.WEHkXKjEGU))
-                            tempBook = ExcelHost.ApplicationState.ExcelHostApp.Workbooks.OpenXML(tempFile)
+                            tempBook = ExcelHost.AddinGlobals.ExcelApp.Workbooks.OpenXML(tempFile)
                             ' Only the first worksheet's used range goes to the clipboard. It is
                             ' pasted later, after rows and columns are inserted and the target
                             ' area is cleared.
@@ -170,10 +170,10 @@ Partial Module ExcelExporter
                     Try
                         ' The temp workbook is closed without saving and with alerts off, so no
                         ' save prompt appears. It must be closed before its file can be deleted.
-                        ExcelHost.ApplicationState.ExcelHostApp.DisplayAlerts = False
+                        ExcelHost.AddinGlobals.ExcelApp.DisplayAlerts = False
                         If tempBook IsNot Nothing Then tempBook.Close(False)
                         tempBook = Nothing
-                        ExcelHost.ApplicationState.ExcelHostApp.DisplayAlerts = True
+                        ExcelHost.AddinGlobals.ExcelApp.DisplayAlerts = True
                         IO.File.Delete(tempFile)
                     Catch ex As Exception
                     End Try
@@ -219,7 +219,7 @@ Partial Module ExcelExporter
             ' Any failure stops the remaining steps. Insertions, hides and clears already done are
             ' not undone.
             Try
-                ExcelHost.ApplicationState.ExcelHostApp.DisplayAlerts = False
+                ExcelHost.AddinGlobals.ExcelApp.DisplayAlerts = False
                 If tempBook IsNot Nothing Then tempBook.Close(False)
                 If tempFile <> "" AndAlso IO.File.Exists(tempFile) Then IO.File.Delete(tempFile)
             Catch
@@ -249,7 +249,7 @@ Partial Module ExcelExporter
     End Function
 
     Friend Function ReadSetting(ByVal key As Object) As Object
-        Return ExcelHost.ApplicationState.GetSetting(CStr(key))
+        Return ExcelHost.AddinGlobals.ReadSetting(CStr(key))
     End Function
 
     Friend Function LookupText(ByVal id As Integer) As Object

@@ -25,7 +25,7 @@ Namespace App.RomanNumerals
 
                 If pickFolder Then
                     Dim fn As New FolderBrowserDialog
-                    Dim x As String = AppContext.GetSetting("寻找提供的目录某特定格式的工作簿")
+                    Dim x As String = AddinGlobals.ReadSetting("寻找提供的目录某特定格式的工作簿")
                     ' The remembered folder is reused only while it still exists.
                     If My.Computer.FileSystem.DirectoryExists(x) Then
                         fn.SelectedPath = x
@@ -40,7 +40,7 @@ Namespace App.RomanNumerals
                     s = FindFiles(x, CType(IIf(Not includeSubfolders, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), FileIO.SearchOption), New String() {"*.xls"}).ToArray()
                 Else
                     Dim ff As New OpenFileDialog
-                    Dim y As String = AppContext.GetSetting("寻找提供的目录某特定格式的工作簿")
+                    Dim y As String = AddinGlobals.ReadSetting("寻找提供的目录某特定格式的工作簿")
                     If My.Computer.FileSystem.DirectoryExists(y) Then
                         ff.FileName = y
                     End If

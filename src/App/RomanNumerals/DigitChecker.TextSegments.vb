@@ -111,7 +111,7 @@ Partial Module DigitChecker
     Public Function ApplyWorksheetReplacements(ByRef sheet As Microsoft.Office.Interop.Excel.Worksheet) As Boolean
         Try
             Dim oldScreenUpdating As Boolean
-            With AppContext.AppContext.ExcelHostApp
+            With AppContext.AddinGlobals.ExcelApp
                 oldScreenUpdating = .ScreenUpdating
             End With
             Dim b As Excel.Worksheet = sheet
@@ -121,7 +121,7 @@ Partial Module DigitChecker
                 Dim f As Excel.Range = Nothing
                 Dim firstAddress As String = ""
                 If oldScreenUpdating Then
-                    AppContext.AppContext.ExcelHostApp.ScreenUpdating = False
+                    AppContext.AddinGlobals.ExcelApp.ScreenUpdating = False
                 End If
                 Dim r As New Dictionary(Of String, String)
                 r(GetString(55972)) = ResourceProvider.MessageTable.GetMessageString(55442)
@@ -146,7 +146,7 @@ Partial Module DigitChecker
                     End If
                 Next
             End With
-            With AppContext.AppContext.ExcelHostApp
+            With AppContext.AddinGlobals.ExcelApp
                 .ScreenUpdating = oldScreenUpdating
             End With
             b = Nothing

@@ -124,7 +124,7 @@ Partial Module DigitChecker
             ' returns Nothing.
             If folder = "" Then
                 FBD = New FolderBrowserDialog
-                folder = AppContext.AppContext.GetSetting("上次的")
+                folder = AppContext.AddinGlobals.ReadSetting("上次的")
                 If FBD.SelectedPath = folder Then
 
                 Else
