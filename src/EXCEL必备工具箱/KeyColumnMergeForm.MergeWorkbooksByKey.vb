@@ -74,7 +74,7 @@ Namespace EXCEL必备工具箱
                 保留主表未匹配 = Not DB_optionNotBL.Checked
                 选择数 = 0
                 AddinGlobals.SheetNames = Nothing
-                AddinGlobals.SelectedSheets = Nothing
+                AddinGlobals.SheetTitles = Nothing
 
                 Dim 选项窗体 As New OptionSelectionState()
                 选项窗体.cWJJ.Checked = ChooseCheckBox.Checked
@@ -102,7 +102,7 @@ Namespace EXCEL必备工具箱
                 SetControlsEnabled(True)
                 Me.Activate()
                 GetDataProgressBar(Me).Value = 0
-                GetDataProgressBar(Me).Maximum = UBound(AddinGlobals.SelectedSheets)
+                GetDataProgressBar(Me).Maximum = UBound(AddinGlobals.SheetTitles)
 
                 已打开全名 = Validation.ExcelHelper.GetOpenWorkbookNames(True)
                 已打开名称 = Validation.ExcelHelper.GetOpenWorkbookNames(False)
@@ -134,7 +134,7 @@ Namespace EXCEL必备工具箱
 
                 ' The selection arrays are 1-based, with index 0 unused. The bar advances even for
                 ' skipped entries, so it ends at Maximum.
-                For 序号 = 1 To UBound(AddinGlobals.SelectedSheets)
+                For 序号 = 1 To UBound(AddinGlobals.SheetTitles)
                     GetDataProgressBar(Me).Value += 1
                     Application.DoEvents()
                     ' Restores the three application flags before leaving on close.
@@ -149,7 +149,7 @@ Namespace EXCEL必备工具箱
                     End If
 
                     文件路径 = AddinGlobals.SheetNames(序号)
-                    GetDataTimestampLabel(Me).Text = CStr(GetBoxedInt(12952)) & Path.GetFileName(文件路径) & CStr(GetBoxedInt(12966)) & AddinGlobals.SelectedSheets(序号) & CStr(GetBoxedInt(12984))
+                    GetDataTimestampLabel(Me).Text = CStr(GetBoxedInt(12952)) & Path.GetFileName(文件路径) & CStr(GetBoxedInt(12966)) & AddinGlobals.SheetTitles(序号) & CStr(GetBoxedInt(12984))
 
                     If 已打开全名.Contains(文件路径) Then
                         源工作簿 = AddinGlobals.ExcelApp.Workbooks(Path.GetFileName(文件路径))
@@ -172,7 +172,7 @@ Namespace EXCEL必备工具箱
                         End Try
                     End If
 
-                    源表 = CType(源工作簿.Sheets(AddinGlobals.SelectedSheets(序号)), Excel.Worksheet)
+                    源表 = CType(源工作簿.Sheets(AddinGlobals.SheetTitles(序号)), Excel.Worksheet)
                     ' Toggling TopMost raises the form above Excel again after a workbook opens.
                     Me.TopMost = True
                     Me.Activate()
@@ -185,7 +185,7 @@ Namespace EXCEL必备工具箱
 
                     ' The source needs at least 起始行 rows, or it has no data row to merge.
                     If 源行数 - 起始行 < 0 Then
-                        MsgBox(CStr(GetBoxedInt(13208)) & Path.GetFileName(文件路径) & CStr(GetBoxedInt(12966)) & AddinGlobals.SelectedSheets(序号) & ResourceStrings.StringTable.GetString(13214), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                        MsgBox(CStr(GetBoxedInt(13208)) & Path.GetFileName(文件路径) & CStr(GetBoxedInt(12966)) & AddinGlobals.SheetTitles(序号) & ResourceStrings.StringTable.GetString(13214), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                         跳过 = True
                     End If
 
@@ -197,7 +197,7 @@ Namespace EXCEL必备工具箱
                             ' Error 6 gets a message naming the sheet. Any other error goes to the
                             ' general report.
                             If Err.Number = 6 Then
-                                MsgBox(CStr(GetBoxedInt(13208)) & Path.GetFileName(文件路径) & ResourceStrings.StringTable.GetString(12966) & AddinGlobals.SelectedSheets(序号) & CStr(GetBoxedInt(12984)) & Validation.ExcelHelper.LoadedValue, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
+                                MsgBox(CStr(GetBoxedInt(13208)) & Path.GetFileName(文件路径) & ResourceStrings.StringTable.GetString(12966) & AddinGlobals.SheetTitles(序号) & CStr(GetBoxedInt(12984)) & Validation.ExcelHelper.LoadedValue, MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                             Else
                                 AddinGlobals.ReportError()
                             End If
@@ -246,7 +246,7 @@ Namespace EXCEL必备工具箱
                             If 标题单元格.Comment IsNot Nothing Then
                                 标题单元格.ClearComments()
                             End If
-                            标题单元格.AddComment(CStr(GetBoxedInt(13256)) & CStr(序号) & ResourceStrings.StringTable.GetString(13262) & AddinGlobals.SelectedSheets(序号) & ResourceStrings.StringTable.GetString(13286) & 文件路径)
+                            标题单元格.AddComment(CStr(GetBoxedInt(13256)) & CStr(序号) & ResourceStrings.StringTable.GetString(13262) & AddinGlobals.SheetTitles(序号) & ResourceStrings.StringTable.GetString(13286) & 文件路径)
                             标题单元格.Comment.Shape.ScaleWidth(3.0F, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoScaleFrom.msoScaleFromTopLeft)
                             标题单元格.Comment.Shape.ScaleHeight(0.7F, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoScaleFrom.msoScaleFromTopLeft)
                             标题单元格 = Nothing
@@ -387,7 +387,7 @@ Namespace EXCEL必备工具箱
                     需要关闭 = False
                     ' The workbook stays open while the next entry names the same file, so
                     ' consecutive sheets of one file share a single open.
-                    If 序号 >= UBound(AddinGlobals.SelectedSheets) Then
+                    If 序号 >= UBound(AddinGlobals.SheetTitles) Then
                         需要关闭 = True
                     ElseIf 文件路径 <> AddinGlobals.SheetNames(序号 + 1) Then
                         需要关闭 = True
@@ -484,7 +484,7 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 AddinGlobals.ExcelApp.DisplayAlerts = True
                 AddinGlobals.SheetNames = Nothing
-                AddinGlobals.SelectedSheets = Nothing
+                AddinGlobals.SheetTitles = Nothing
                 SetControlsEnabled(False)
 
                 提示 = ResourceStrings.StringTable.GetString(13364)

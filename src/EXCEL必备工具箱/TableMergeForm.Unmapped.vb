@@ -43,7 +43,7 @@ Partial Public Class TableMergeForm
             ' an earlier run is never reused.
             SelectedCount = 0
             AddinGlobals.SheetNames = Nothing
-            AddinGlobals.SheetObjects = Nothing
+            AddinGlobals.SheetTitles = Nothing
             selectionForm = New OptionSelectionState()
             selectionForm.cWJJ.Checked = CG_Cwjj.Checked
             selectionForm.chkCzml.Checked = CgCzmlCheck.Checked
@@ -79,7 +79,7 @@ Partial Public Class TableMergeForm
                 _openedWorkbook = Nothing
             End If
             AddinGlobals.SheetNames = Nothing
-            AddinGlobals.SheetObjects = Nothing
+            AddinGlobals.SheetTitles = Nothing
         Catch ex As Exception
             AddinGlobals.ReportError()
         End Try

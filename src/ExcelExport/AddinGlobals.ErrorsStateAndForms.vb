@@ -45,14 +45,6 @@ Partial Module AddinGlobals
         End Set
     End Property
 
-    Public Property SelectedSheets As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
 
     Public Property TargetSheets As String()
         Get
@@ -72,14 +64,6 @@ Partial Module AddinGlobals
         End Set
     End Property
 
-    Public Property SheetObjects As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
 
 
 
