@@ -203,7 +203,7 @@ Namespace ExcelExport
                 ' Alerts are off so SaveAs overwrites an existing file without asking.
                 ExcelApp.DisplayAlerts = False
 
-                If ErrorCode >= 12 And (GetFileFormat(NSD) = XlFileFormat.xlOpenXMLWorkbook Or NSD.FileFormat = XlFileFormat.xlOpenXMLWorkbookMacroEnabled) And 文件类型 = 2 Then
+                If ExcelVersion >= 12 And (GetFileFormat(NSD) = XlFileFormat.xlOpenXMLWorkbook Or NSD.FileFormat = XlFileFormat.xlOpenXMLWorkbookMacroEnabled) And 文件类型 = 2 Then
                     ' xlExcel8 saves as an Excel 97-2003 .xls file.
                     NSD.SaveAs(dlbz, XlFileFormat.xlExcel8)
                 Else
@@ -220,7 +220,7 @@ Namespace ExcelExport
                 ' Errors are not reported to the user. Only the calculation mode and the
                 ' application settings are restored.
                 ExcelApp.Calculation = 原计算方式
-                RestoreAppSettings()
+                RestoreExcelState()
             End Try
         End Sub
     End Module

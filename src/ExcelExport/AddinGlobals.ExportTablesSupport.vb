@@ -4,14 +4,8 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Namespace ExcelExport
 Partial Module AddinGlobals
     ''' <summary>
-    ''' The spellings 导出表格 (AddinGlobals.ExportTables.vb) uses for what the globals hold.
+    ''' The sheet and workbook reads 导出表格 (AddinGlobals.ExportTables.vb) makes.
     ''' </summary>
-    Public ReadOnly Property ErrorCode As Integer
-        Get
-            Return RetryCount
-        End Get
-    End Property
-
     Private Function IsContentProtected(ByVal sheet As Excel.Worksheet) As Boolean
         Return sheet.ProtectContents
     End Function
@@ -27,10 +21,6 @@ Partial Module AddinGlobals
     Private Function GetFileFormat(ByVal wb As Excel.Workbook) As Excel.XlFileFormat
         Return wb.FileFormat
     End Function
-
-    Private Sub RestoreAppSettings()
-        RestoreExcelState()
-    End Sub
 
     ''' <summary>
     ''' The menu's undo button (ThisAddIn sets MenuCTCX): undoes the last tool run.
