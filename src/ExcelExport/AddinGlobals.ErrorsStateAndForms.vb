@@ -45,7 +45,6 @@ Partial Module AddinGlobals
         End Set
     End Property
 
-
     Public Property TargetSheets As String()
         Get
             Return SheetTitles
@@ -63,10 +62,6 @@ Partial Module AddinGlobals
             SheetTitles = value
         End Set
     End Property
-
-
-
-
 
     Public Function GetMenuButton() As CommandBarButton
         Return MenuCTCX
@@ -129,7 +124,6 @@ Partial Module AddinGlobals
             End If
         End If
     End Sub
-
 #End Region
 
 #Region "恢复Excel状态"
@@ -146,7 +140,6 @@ Partial Module AddinGlobals
         Catch ex As Exception
         End Try
     End Sub
-
 #End Region
 
 #Region "窗体"
@@ -234,6 +227,5 @@ Partial Module AddinGlobals
             Return command.ExecuteScalar()
         End Using
     End Function
-
 End Module
 End Namespace
