@@ -111,7 +111,7 @@ Partial Public Class BatchCellToolsForm
 
             AddinGlobals.ExcelApp.ScreenUpdating = True
             AddinGlobals.ExcelApp.Calculation = XlCalculation.xlCalculationAutomatic
-            LogMessage("删除公式")
+            SheetExport.ExcelSheetExporter.CommitBackup("删除公式")
             If GetNotClosingCheckBox(Me).Checked Then
                 Me.Activate()
             Else
@@ -119,7 +119,7 @@ Partial Public Class BatchCellToolsForm
             End If
             MsgBox("此文件已删除公式" & myCount, MsgBoxStyle.Information, Title:=DTStitle)
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
             MsgBox(ex.Message, MsgBoxStyle.Critical, Title:=DTStitle)
         End Try
     End Sub

@@ -89,7 +89,7 @@ Partial Public Class BatchCellToolsForm
             End If
 
             app = Nothing
-            LogMessage(ResourceStrings.StringTable.GetString(473412))
+            SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(473412))
 
             If changed Then
                 MsgBox(ResourceStrings.StringTable.GetString(670710), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
@@ -102,7 +102,7 @@ Partial Public Class BatchCellToolsForm
             End If
 
         Catch ex As Exception
-            ReleaseResources()
+            AddinGlobals.RestoreExcelState()
         End Try
 
     End Sub
@@ -144,7 +144,7 @@ Partial Public Class BatchCellToolsForm
             changed = True
 
         Catch ex As Exception
-            ExcelExport.AddinGlobals.HandleError()
+            ExcelExport.AddinGlobals.ReportError()
         End Try
     End Sub
 

@@ -47,12 +47,12 @@ Partial Public Class BlankRowForm
             ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
         Catch ex As Exception
             ' Any failure while building the sheet ends here, with the Excel session released.
-            ReleaseExcelSession()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 
     Private Sub OnRefreshClick(ByVal a As Object, ByVal b As EventArgs)
-        ExcelExport.AddinGlobals.OpenHelpPage(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub ApplyLayout(ByVal a As Object, ByVal b As EventArgs)
@@ -81,7 +81,7 @@ Partial Public Class BlankRowForm
     End Sub
 
     Private Sub OnReloadClick(ByVal a As Object, ByVal b As EventArgs)
-        ExcelExport.AddinGlobals.OpenHelpPage(Me)
+        ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
     Private Sub ResetLayout(ByVal a As Object, ByVal b As EventArgs)

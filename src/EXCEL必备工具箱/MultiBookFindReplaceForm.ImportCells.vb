@@ -69,7 +69,7 @@ Namespace EXCEL必备工具箱
                 End If
 
             Catch ex As Exception
-                ExcelExport.AddinGlobals.HandleError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -78,7 +78,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub OnFormLoad2(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.ApplyFormSettings(Me)
+            ExcelExport.AddinGlobals.InitializeForm(Me)
         End Sub
 
     End Class

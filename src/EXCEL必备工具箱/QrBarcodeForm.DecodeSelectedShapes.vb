@@ -124,7 +124,7 @@ Namespace EXCEL必备工具箱
                     result = Nothing
                     AddinGlobals.ExcelApp.ScreenUpdating = True
                     SetControlsEnabled(False)
-                    LogMessage(ResourceStrings.StringTable.GetString(229346))
+                    SheetExport.ExcelSheetExporter.CommitBackup(ResourceStrings.StringTable.GetString(229346))
                     MsgBox(String.Format(ResourceStrings.StringTable.GetString(229370), decodedCount), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 End If
                 If PLR2.Checked Then
@@ -180,7 +180,7 @@ Namespace EXCEL必备工具箱
                                     img.Dispose()
                                     img = Nothing
                                 End If
-                                AddinGlobals.ResetExcelState()
+                                AddinGlobals.RestoreExcelState()
                             End Try
                         End If
                     Next
@@ -201,7 +201,7 @@ Namespace EXCEL必备工具箱
                 End If
             Catch ex As Exception
                 ' Any unexpected error ends the scan and reports the error.
-                AddinGlobals.ResetExcelState()
+                AddinGlobals.RestoreExcelState()
                 SetControlsEnabled(False)
                 MsgBox(ex.Message, MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
             End Try

@@ -13,14 +13,14 @@ Public Class SuperscriptForm
     End Sub
     Private Sub SuperscriptForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            Me.Location = AddinGlobals.ShowMe4(Me)
+            Me.Location = AddinGlobals.GetFormLocation(Me)
             Dim II As Integer
             For II = 0 To CheckedListBox1.Items.Count - 1
                 CheckedListBox1.SetItemChecked(II, True)
             Next II
             C = False
         Catch myError As Exception
-            AddinGlobals.不能没有Excel环境()
+            AddinGlobals.ReportError()
         End Try
     End Sub
     Private Sub SuperscriptForm_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
@@ -110,7 +110,7 @@ Public Class SuperscriptForm
                 Me.Close()
             End If
         Catch myError As Exception
-            AddinGlobals.不能没有Excel环境()
+            AddinGlobals.ReportError()
         End Try
     End Sub
     ''' <summary>
@@ -225,7 +225,7 @@ Public Class SuperscriptForm
                     R.Font.Subscript = False
             End Select
         Catch myError As Exception
-            AddinGlobals.不能没有Excel环境()
+            AddinGlobals.ReportError()
         End Try
     End Sub
 End Class

@@ -76,7 +76,7 @@ Partial Public Class TextExtractForm
     End Sub
 
     Private Sub OpenDialog(sender As Object, e As EventArgs)
-        AppContext.ErrorReporter.关闭窗体并清除内存(Me)
+        AppContext.AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub CloseForm(sender As Object, e As EventArgs)
@@ -94,7 +94,7 @@ Partial Public Class TextExtractForm
         Catch ex As Exception
             ' Any failure while building the preview is passed to the reporter instead of escaping
             ' the event handler.
-            AppContext.ErrorReporter.当过程被中断()
+            AppContext.AddinGlobals.ReportError()
         End Try
     End Sub
 

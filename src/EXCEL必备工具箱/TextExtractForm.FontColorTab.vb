@@ -161,12 +161,12 @@ Namespace EXCEL必备工具箱
                 OpenFile(ResourceStrings.StringTable.GetString(448204))
             Catch ex As Exception
                 If backedUp Then OpenFile(ResourceStrings.StringTable.GetString(448204))
-                ExcelExport.AddinGlobals.ReportCaughtError()
+                ExcelExport.AddinGlobals.ReportError()
             End Try
         End Sub
 
         Private Sub HandleButtonClick(sender As Object, e As EventArgs)
-            ExcelExport.AddinGlobals.CloseToolForm(Me)
+            ExcelExport.AddinGlobals.CloseForm(Me)
         End Sub
 
         Private Sub UpdateCheckBoxStates(sender As Object, e As EventArgs)

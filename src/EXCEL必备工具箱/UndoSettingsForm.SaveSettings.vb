@@ -129,7 +129,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(GetResourceString(629066), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(248062))
             Catch ex As Exception
                 ' Any failure goes to HandleError, and steps already done are not rolled back.
-                AddinGlobals.HandleError()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
@@ -175,7 +175,7 @@ Namespace EXCEL必备工具箱
         End Sub
 
         Private Sub CenterForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-            AddinGlobals.CenterWindow(Me)
+            AddinGlobals.CenterForm(Me)
         End Sub
 
     End Class

@@ -8,7 +8,7 @@ Partial Public Class WordTableImportForm
     Private _isInitialized As Boolean
 
     Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.PrepareForm(Me), FormPropertySetter.Icon)
+        FormPropertySetter.Bind(Me, ExcelExport.AddinGlobals.GetFormIcon(Me), FormPropertySetter.Icon)
         Dim value As String = DirectCast(LookupText(GetStringResource(67064)), String)
         ' An empty stored path leaves the text box's current text unchanged.
         If value <> "" Then
@@ -64,7 +64,7 @@ Partial Public Class WordTableImportForm
     End Sub
 
     Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        ExcelExport.AddinGlobals.ReleaseForm(Me)
+        ExcelExport.AddinGlobals.CloseForm(Me)
     End Sub
 
     Private Sub HandleUnhandledError(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -75,7 +75,7 @@ Partial Public Class WordTableImportForm
                 GroupBox3.Enabled = TQ2.Checked
             End If
         Catch ex As Exception
-            ResetState()
+            AddinGlobals.RestoreExcelState()
         End Try
     End Sub
 End Class

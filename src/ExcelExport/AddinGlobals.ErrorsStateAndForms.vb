@@ -45,15 +45,6 @@ Partial Module AddinGlobals
         End Set
     End Property
 
-    Public Property SelectedSheets As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
-
     Public Property TargetSheets As String()
         Get
             Return SheetTitles
@@ -71,27 +62,6 @@ Partial Module AddinGlobals
             SheetTitles = value
         End Set
     End Property
-
-    Public Property SheetObjects As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
-
-    Public Function GetConfigValue(ByVal a As String) As String
-        Return ReadSetting(a)
-    End Function
-
-    Public Function GetSetting(ByVal a As String) As String
-        Return ReadSetting(a)
-    End Function
-
-    Public Sub WriteSetting(ByVal a As String, ByVal b As String)
-        SaveSetting(a, b)
-    End Sub
 
     Public Function GetMenuButton() As CommandBarButton
         Return MenuCTCX
@@ -154,88 +124,6 @@ Partial Module AddinGlobals
             End If
         End If
     End Sub
-
-    Public Sub HandleError()
-        ReportError()
-    End Sub
-    Public Sub ShowError()
-        ReportError()
-    End Sub
-    Public Sub ReportCaughtError()
-        ReportError()
-    End Sub
-    Public Sub ShowErr()
-        ReportError()
-    End Sub
-    Public Sub HandleCheckError()
-        ReportError()
-    End Sub
-    Public Sub WriteLogFile()
-        ReportError()
-    End Sub
-    Public Sub WriteExceptLog()
-        ReportError()
-    End Sub
-    Public Sub SkipOneError()
-        ReportError()
-    End Sub
-    Public Sub MyErr()
-        ReportError()
-    End Sub
-    Public Sub ShowErrorMessage()
-        ReportError()
-    End Sub
-    Public Sub ErrResult()
-        ReportError()
-    End Sub
-    Public Sub RecoverFromError()
-        ReportError()
-    End Sub
-    Public Sub ErrorSafeMessage()
-        ReportError()
-    End Sub
-    Public Sub 错误处理方法()
-        ReportError()
-    End Sub
-    Public Sub 是否发生错误处理()
-        ReportError()
-    End Sub
-    Public Sub 显示错误信息()
-        ReportError()
-    End Sub
-    Public Sub 不能没有Excel环境()
-        ReportError()
-    End Sub
-    Public Sub ErrOut()
-        ReportError()
-    End Sub
-    Public Sub ErrorsGo()
-        ReportError()
-    End Sub
-    Public Sub ErrReportA()
-        ReportError()
-    End Sub
-    Public Sub ShowLastError()
-        ReportError()
-    End Sub
-    Public Sub SHOWERRORBOX()
-        ReportError()
-    End Sub
-    Public Sub ReportLastError()
-        ReportError()
-    End Sub
-    Public Sub SendError()
-        ReportError()
-    End Sub
-    Public Sub AllErrorOpr()
-        ReportError()
-    End Sub
-    Public Sub HandleException()
-        ReportError()
-    End Sub
-    Public Sub ReportHookError()
-        ReportError()
-    End Sub
 #End Region
 
 #Region "恢复Excel状态"
@@ -252,76 +140,6 @@ Partial Module AddinGlobals
         Catch ex As Exception
         End Try
     End Sub
-
-    Public Sub ResetExcelState()
-        RestoreExcelState()
-    End Sub
-    Public Sub RestoreApplicationState()
-        RestoreExcelState()
-    End Sub
-    Public Sub ResetAfterError()
-        RestoreExcelState()
-    End Sub
-    Public Sub ResetState()
-        RestoreExcelState()
-    End Sub
-    Public Sub ResetApplicationState()
-        RestoreExcelState()
-    End Sub
-    Public Sub ResetApplication()
-        RestoreExcelState()
-    End Sub
-    Public Sub RestoreApplication()
-        RestoreExcelState()
-    End Sub
-    Public Sub RestoreExcel()
-        RestoreExcelState()
-    End Sub
-    Public Sub RestoreExcelSettings()
-        RestoreExcelState()
-    End Sub
-    Public Sub RestoreSettings()
-        RestoreExcelState()
-    End Sub
-    Public Sub RestoreScreenUpdating()
-        RestoreExcelState()
-    End Sub
-    Public Sub EnableScreenUpdating()
-        RestoreExcelState()
-    End Sub
-    Public Sub 还原屏幕与通知()
-        RestoreExcelState()
-    End Sub
-    Public Sub ErrReset()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReCopy()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReleaseResources()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReleaseExcelObjects()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReleaseExcelApplication()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReleaseExcelSession()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReleaseExcel()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReleaseComObjects()
-        RestoreExcelState()
-    End Sub
-    Public Sub ClearExcelGlobalRefs()
-        RestoreExcelState()
-    End Sub
-    Public Sub ReleaseWordApplication()
-        RestoreExcelState()
-    End Sub
 #End Region
 
 #Region "窗体"
@@ -331,15 +149,6 @@ Partial Module AddinGlobals
     Public Function GetFormIcon(ByVal F As Form) As Icon
         Return My.Resources.AppIcon
     End Function
-    Public Function GetWindowIcon(ByVal F As Form) As Icon
-        Return GetFormIcon(F)
-    End Function
-    Public Function GetIcon(ByVal F As Form) As Icon
-        Return GetFormIcon(F)
-    End Function
-    Public Function GetAppIcon(ByVal F As Form) As Icon
-        Return GetFormIcon(F)
-    End Function
 
     ''' <summary>
     ''' Centres the form on the screen that holds the mouse pointer.
@@ -348,14 +157,8 @@ Partial Module AddinGlobals
         Dim area As Rectangle = Screen.FromPoint(Cursor.Position).WorkingArea
         Return New Point(area.Left + Math.Max(0, (area.Width - F.Width) \ 2), area.Top + Math.Max(0, (area.Height - F.Height) \ 2))
     End Function
-    Public Function ShowMe4(ByVal F As Form) As Point
-        Return GetFormLocation(F)
-    End Function
     Public Sub CenterForm(ByVal F As Form)
         F.Location = GetFormLocation(F)
-    End Sub
-    Public Sub CenterWindow(ByVal F As Form)
-        CenterForm(F)
     End Sub
 
     ''' <summary>
@@ -377,9 +180,6 @@ Partial Module AddinGlobals
     Public Function GetFormFont(ByVal F As Form) As Font
         Return F.Font
     End Function
-    Public Function GetScaledFont(ByVal F As Form) As Font
-        Return GetFormFont(F)
-    End Function
 
     ''' <summary>
     ''' Run at Load: the add-in icon, then the size grown to fit the visible controls.
@@ -387,27 +187,6 @@ Partial Module AddinGlobals
     Public Sub InitializeForm(ByVal F As Form)
         F.Icon = GetFormIcon(F)
         LayoutFormControls(F)
-    End Sub
-    Public Sub ApplyFormSettings(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub InitForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub SetupForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub RefreshForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub UpdateForm(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub AdjustFormLayout(ByVal F As Form)
-        InitializeForm(F)
-    End Sub
-    Public Sub ApplyStyle(ByVal F As Form)
-        InitializeForm(F)
     End Sub
 
     ''' <summary>
@@ -418,27 +197,9 @@ Partial Module AddinGlobals
         helpForm.Tag = F.Name
         helpForm.Show()
     End Sub
-    Public Sub ShowFormHelp(ByVal F As Form)
-        ShowHelp(F)
-    End Sub
-    Public Sub OpenHelpPage(ByVal F As Form)
-        ShowHelp(F)
-    End Sub
-    Public Sub ShowUsage(ByVal F As Form)
-        ShowHelp(F)
-    End Sub
 
     Public Sub CloseForm(ByVal F As Form)
         F.Close()
-    End Sub
-    Public Sub ReleaseForm(ByVal F As Form)
-        CloseForm(F)
-    End Sub
-    Public Sub Formclose(ByVal F As Form)
-        CloseForm(F)
-    End Sub
-    Public Sub CloseToolForm(ByVal F As Form)
-        CloseForm(F)
     End Sub
 
     Private Sub ShowFrmInVisible(ByVal F As Form)
@@ -456,12 +217,6 @@ Partial Module AddinGlobals
     Public Function GetBaseName(ByVal path As String) As String
         Return IO.Path.GetFileNameWithoutExtension(path)
     End Function
-    Public Function GetFileTitle(ByVal path As String) As String
-        Return GetBaseName(path)
-    End Function
-    Public Function RemoveExtension(ByVal path As String) As String
-        Return GetBaseName(path)
-    End Function
 #End Region
 
     ''' <summary>
@@ -472,6 +227,5 @@ Partial Module AddinGlobals
             Return command.ExecuteScalar()
         End Using
     End Function
-
 End Module
 End Namespace
