@@ -5,7 +5,7 @@ Partial Public Class AboutForm
     ''' <summary>
     ''' Nothing is kept from this window, so closing needs no work.
     ''' </summary>
-    Private Sub ToolboxForm36_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub AboutForm_FormClosing(sender As Object, e As FormClosingEventArgs)
     End Sub
 
     ''' <summary>

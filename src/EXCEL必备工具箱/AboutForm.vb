@@ -2,10 +2,10 @@ Namespace EXCEL必备工具箱
 Public Class AboutForm
     Public Sub New()
         InitializeComponent()
-        AddHandler Me.FormClosing, AddressOf ToolboxForm36_FormClosing
+        AddHandler Me.FormClosing, AddressOf AboutForm_FormClosing
         AddHandler Command1.Click, AddressOf Command1_Click
     End Sub
-    Private Sub ToolboxForm36_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub AboutForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Load runs before the form is first displayed, so the form opens at this location.
         Me.Location = ExcelExport.AddinGlobals.GetFormLocation(Me)
     End Sub

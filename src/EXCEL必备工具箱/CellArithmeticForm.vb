@@ -13,7 +13,7 @@ Public Class CellArithmeticForm
         InitializeComponent()
     End Sub
 
-    Private Sub ExcelToolForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CellArithmeticForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = ExcelExport.AddinGlobals.GetFormIcon(Me)
         Me.ComboBox1.SelectedIndex = 0
         Me.TextBox1.Focus()

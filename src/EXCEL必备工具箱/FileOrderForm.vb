@@ -81,7 +81,7 @@ Public Class FileOrderForm
     End Try
   End Sub
 
-  Private Sub ToolboxForm37_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+  Private Sub FileOrderForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
     Try
       Me.Icon = ExcelExport.AddinGlobals.GetFormIcon(Me)
       Dim i As Integer

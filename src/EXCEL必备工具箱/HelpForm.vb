@@ -18,7 +18,7 @@ Namespace EXCEL必备工具箱
 
         Private dpiScale As Double
 
-        Private Sub ToolboxForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Private Sub HelpForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
             Try
                 ' Panel1 keeps its size when the window resizes. PerformLayout forces the split
                 ' layout now, so the Panel2 sizes read below are current.

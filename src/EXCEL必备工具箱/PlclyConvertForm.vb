@@ -9,7 +9,7 @@ Public Class PlclyConvertForm
         AddHandler Button1.Click, AddressOf Button1_Click
     End Sub
 
-    Private Sub MainForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub PlclyConvertForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         集中注册窗体(Me)
     End Sub
 
@@ -24,7 +24,7 @@ Public Class PlclyConvertForm
     ''' <summary>
     ''' Runs on every close path, including Esc, because CancelButton is Button3.
     ''' </summary>
-    Private Sub MainForm2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub PlclyConvertForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         窗体正在关闭 = True
     End Sub
     ''' <summary>

@@ -4,7 +4,7 @@ Namespace EXCEL必备工具箱
 Partial Public Class ReshapeTableForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolboxForm41_Load(sender As Object, e As EventArgs)
+    Private Sub ReshapeTableForm_Load(sender As Object, e As EventArgs)
         Me.Text = AddinGlobals.GetFormTitle(Me)
         ' Val gives 0 for an empty or non-numeric saved value, so the first tab opens then. The
         ' same key is used when the tab is saved in OnConfirmClick.

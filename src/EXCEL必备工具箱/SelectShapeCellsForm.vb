@@ -9,7 +9,7 @@ Namespace EXCEL必备工具箱
 ''' compared against the current selection.
 ''' </summary>
 Public Class SelectShapeCellsForm
-    Private Sub ToolboxForm31_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub SelectShapeCellsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.TopMost = AddinGlobals.ToverAllTop(Me)
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
