@@ -64,7 +64,7 @@ Namespace EXCEL必备工具箱
                     Exit Sub
                 End If
                 For k = list.Count - 1 To 0 Step -1
-                    fileKey = LCase(ExcelExport.AddinGlobals.NormalizePath(list(k), False))
+                    fileKey = LCase(ExcelExport.AddinGlobals.GetExtension(list(k), False))
                     ' Both sides are lowercased, so this is a case-insensitive exact match on a
                     ' whole entry, not a substring test.
                     If Not includeArr.Contains(fileKey) Then
@@ -84,7 +84,7 @@ Namespace EXCEL必备工具箱
                     Exit Sub
                 End If
                 For m = list.Count - 1 To 0 Step -1
-                    fileKey = LCase(ExcelExport.AddinGlobals.NormalizePath(list(m), False))
+                    fileKey = LCase(ExcelExport.AddinGlobals.GetExtension(list(m), False))
                     ' Uses the same matching as the keep list, but drops the matches instead of
                     ' keeping them.
                     If excludeArr.Contains(fileKey) Then

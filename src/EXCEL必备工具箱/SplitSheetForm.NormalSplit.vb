@@ -47,7 +47,7 @@ Namespace EXCEL必备工具箱
                 calcMode = CInt(AddinGlobals.ExcelApp.Calculation)
                 targetPath = ""
                 If AddinGlobals.IsDocked Then
-                    If LCase(AddinGlobals.NormalizePath(AddinGlobals.ExcelApp.ActiveWorkbook.Name, False)) = StringTable.GetString(24560) Then
+                    If LCase(AddinGlobals.GetExtension(AddinGlobals.ExcelApp.ActiveWorkbook.Name, False)) = StringTable.GetString(24560) Then
                         If MsgBox(GetLocalizedText(617274), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "") = MsgBoxResult.Yes Then Return
                     End If
                 End If

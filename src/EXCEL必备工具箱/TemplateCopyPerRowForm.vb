@@ -323,7 +323,7 @@ Namespace EXCEL必备工具箱
                         fileName = newName
                         ' The extension is chosen from the template's FileFormat. Formats other
                         ' than these two get no suffix.
-                        If AddinGlobals.NormalizePath(LCase(fileName), True) <> CStr(GetResourceString(41816)) AndAlso AddinGlobals.NormalizePath(LCase(fileName), True) <> CStr(GetResourceString(54920)) Then
+                        If AddinGlobals.GetExtension(LCase(fileName), True) <> CStr(GetResourceString(41816)) AndAlso AddinGlobals.GetExtension(LCase(fileName), True) <> CStr(GetResourceString(54920)) Then
                             If sourceBook.FileFormat = Excel.XlFileFormat.xlExcel8 Then
                                 fileName = fileName & StringTable.GetString(24896)
                             End If

@@ -144,26 +144,26 @@ Partial Module AddinGlobals
 
 #Region "改名、取文件名、取列数等数值"
 
-    Public Function NormalizePath(ByVal a As String, Optional ByVal bo As Boolean = True) As String
+    Public Function GetExtension(ByVal a As String, Optional ByVal bo As Boolean = True) As String
         Dim b As Integer
         Dim c As Integer
 
-        NormalizePath = a
+        GetExtension = a
 
-        c = InStrRev(NormalizePath, "/")
+        c = InStrRev(GetExtension, "/")
 
         If c > 0 Then
-            NormalizePath = Right(NormalizePath, Len(NormalizePath) - c)
+            GetExtension = Right(GetExtension, Len(GetExtension) - c)
         End If
 
-        c = InStrRev(NormalizePath, ".")
+        c = InStrRev(GetExtension, ".")
         b = CInt(IIf(bo, 1, 0))
 
         If c > 0 Then
             ' bo True keeps the dot: "a/b.tar.gz" gives ".gz", False gives "gz"; no dot gives "".
-            NormalizePath = Right(NormalizePath, Len(NormalizePath) - c + b)
+            GetExtension = Right(GetExtension, Len(GetExtension) - c + b)
         Else
-            NormalizePath = ""
+            GetExtension = ""
         End If
 
     End Function

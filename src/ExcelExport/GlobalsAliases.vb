@@ -144,9 +144,6 @@ Namespace ExcelExport
                 AddinGlobals.SelectionCache = value
             End Set
         End Property
-        Public Shared Function GetExtension(ByVal a As String) As String
-            Return AddinGlobals.NormalizePath(a)
-        End Function
     End Class
 
     Public NotInheritable Class Session

@@ -36,7 +36,7 @@ Namespace ExcelTools
                     Try
                         Dim tableNames As New List(Of String)
                         Dim tableName As String = ""
-                        Dim extension As String = ExcelHost.ExcelHost.GetExtension(LCase(FilePathName), False)
+                        Dim extension As String = AddinGlobals.GetExtension(LCase(FilePathName), False)
                         Dim connString As String = String.Empty
                         If extension = StringResources.LiteralTable.GetString(26552) Then
                             connString = StringResources.LiteralTable.GetString(26562) & FilePathName & StringResources.LiteralTable.GetString(26658)

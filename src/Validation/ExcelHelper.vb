@@ -33,7 +33,7 @@ Partial Module ExcelHelper
                     Try
                         Dim IP_表单名列表 As New List(Of String)
                         Dim IP_单表名 As String = ""
-                        Dim IP_扩展名 As String = AddinGlobals.NormalizePath(获取文件扩展名(参数_文件路径), False)
+                        Dim IP_扩展名 As String = AddinGlobals.GetExtension(获取文件扩展名(参数_文件路径), False)
                         Dim IP_连接字符串 As String = String.Empty
                         If IP_扩展名 = "" Then
                             IP_连接字符串 = "" & 参数_文件路径 & ""

@@ -168,7 +168,7 @@ Partial Module AddInState
 
 #Region "获取文件名"
 
-    Public Function NormalizePath(ByVal a As String, Optional ByVal b As Boolean = True) As String
+    Public Function GetExtension(ByVal a As String, Optional ByVal b As Boolean = True) As String
 
         Dim kz As String, I As Integer, k As Integer
 
