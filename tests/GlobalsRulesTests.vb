@@ -82,6 +82,6 @@ Public Class UndoOrderTests
 
     ' A method of its own, so that Mono runs the globals' initializer after the add-in started (see UndoTests).
     Private Shared Sub Dock()
-        ExcelExport.AddinGlobals.IsDocked = True
+        ExcelExport.AddinGlobals.IsWpsHost = True
     End Sub
 End Class

@@ -33,6 +33,6 @@ Public Class UndoTests
     ' Docked (WPS) the snapshot goes back through a temporary XML Spreadsheet file opened as a workbook. A method of
     ' its own, so that Mono runs the globals' initializer when it is called, after the add-in started.
     Private Shared Sub Dock()
-        ExcelExport.AddinGlobals.IsDocked = True
+        ExcelExport.AddinGlobals.IsWpsHost = True
     End Sub
 End Class

@@ -250,7 +250,7 @@ Partial Public Class BatchCellToolsForm
 			Exit Sub
 		End If
 		Try
-			If AddinGlobals.IsDocked Then
+			If AddinGlobals.IsWpsHost Then
 				MsgBox("", MsgBoxStyle.Information, "")
 				Exit Sub
 			End If

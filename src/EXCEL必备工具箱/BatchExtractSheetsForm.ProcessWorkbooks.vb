@@ -150,7 +150,7 @@ Namespace EXCEL必备工具箱
                         ' Excel cannot open two workbooks with the same file name, so a same-named
                         ' book open from another folder makes this file be skipped with a message.
                         If openNames.Contains(Path.GetFileName(sourcePath)) Then
-                            MsgBox(GetResourceText(28108) & IIf(ExcelExport.AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), GetResourceText(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(110708) & Path.GetFileName(sourcePath) & ResourceStrings.StringTable.GetString(110730) & sourcePath & ResourceStrings.StringTable.GetString(110740), MsgBoxStyle.Critical, GetResourceText(380))
+                            MsgBox(GetResourceText(28108) & IIf(ExcelExport.AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), GetResourceText(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(110708) & Path.GetFileName(sourcePath) & ResourceStrings.StringTable.GetString(110730) & sourcePath & ResourceStrings.StringTable.GetString(110740), MsgBoxStyle.Critical, GetResourceText(380))
                             Continue For
                         End If
                         Try

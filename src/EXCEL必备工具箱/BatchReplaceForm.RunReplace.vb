@@ -321,7 +321,7 @@ Namespace EXCEL必备工具箱
                             If openFullNames.Contains(fileName) Then
                                 wb = batchApp.Workbooks(Path.GetFileName(fileName))
                             ElseIf openNames.Contains(Path.GetFileName(fileName)) Then
-                                MsgBox(GetResourceString(28108) & IIf(AddinGlobals.IsDocked, GetResourceString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceString(110708) & Path.GetFileName(fileName) & ResourceStrings.StringTable.GetString(110730) & fileName & GetResourceString(110740), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                                MsgBox(GetResourceString(28108) & IIf(AddinGlobals.IsWpsHost, GetResourceString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceString(110708) & Path.GetFileName(fileName) & ResourceStrings.StringTable.GetString(110730) & fileName & GetResourceString(110740), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                                 Continue For
                             Else
                                 ' The active sheet is recorded before Open, because opening a

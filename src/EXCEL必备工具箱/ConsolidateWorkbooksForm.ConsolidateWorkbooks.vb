@@ -230,7 +230,7 @@ Namespace EXCEL必备工具箱
                         If openFullNames.Contains(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex))) Then
                             srcBook = app.Workbooks(bookName)
                         ElseIf openNames.Contains(Path.GetFileName(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex)))) Then
-                            MsgBox(GetResourceText(28108) & IIf(ExcelExport.AddinGlobals.IsDocked, StringResources.StringResources.GetString(28132), StringResources.StringResources.GetString(28142)) & StringResources.StringResources.GetString(28156) & GetResourceText(28186) & StringResources.StringResources.GetString(28186) & StringResources.StringResources.GetString(28194) & Path.GetFileName(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex))) & StringResources.StringResources.GetString(28218) & ExcelExport.AddinGlobals.SelectionCache(fileIndex) & StringResources.StringResources.GetString(28232), MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
+                            MsgBox(GetResourceText(28108) & IIf(ExcelExport.AddinGlobals.IsWpsHost, StringResources.StringResources.GetString(28132), StringResources.StringResources.GetString(28142)) & StringResources.StringResources.GetString(28156) & GetResourceText(28186) & StringResources.StringResources.GetString(28186) & StringResources.StringResources.GetString(28194) & Path.GetFileName(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex))) & StringResources.StringResources.GetString(28218) & ExcelExport.AddinGlobals.SelectionCache(fileIndex) & StringResources.StringResources.GetString(28232), MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
                             Continue For
                         Else
                             activeSheet = ExcelExport.AddinGlobals.ExcelApp.ActiveSheet
@@ -372,7 +372,7 @@ Namespace EXCEL必备工具箱
                             If openFullNames.Contains(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex))) Then
                                 srcBook = app.Workbooks(bookName)
                             ElseIf openNames.Contains(Path.GetFileName(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex)))) Then
-                                MsgBox(GetResourceText(28108) & IIf(ExcelExport.AddinGlobals.IsDocked, GetResourceText(28132), GetResourceText(28142)) & GetResourceText(28156) & StringResources.StringResources.GetString(28186) & GetResourceText(28186) & GetResourceText(28194) & Path.GetFileName(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex))) & StringResources.StringResources.GetString(28218) & ExcelExport.AddinGlobals.SelectionCache(fileIndex) & StringResources.StringResources.GetString(28232), MsgBoxStyle.Critical, GetResourceText(380))
+                                MsgBox(GetResourceText(28108) & IIf(ExcelExport.AddinGlobals.IsWpsHost, GetResourceText(28132), GetResourceText(28142)) & GetResourceText(28156) & StringResources.StringResources.GetString(28186) & GetResourceText(28186) & GetResourceText(28194) & Path.GetFileName(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex))) & StringResources.StringResources.GetString(28218) & ExcelExport.AddinGlobals.SelectionCache(fileIndex) & StringResources.StringResources.GetString(28232), MsgBoxStyle.Critical, GetResourceText(380))
                                 Continue For
                             Else
                                 srcBook = app.Workbooks.Open(CStr(ExcelExport.AddinGlobals.SelectionCache(fileIndex)), False)

@@ -228,7 +228,7 @@ Namespace EXCEL必备工具箱
                             sourceBook = app.Workbooks(Path.GetFileName(bookPath))
                         Else
                             If openBookNames.Contains(Path.GetFileName(bookPath)) Then
-                                MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(bookPath) & ResourceStrings.StringTable.GetString(28218) & bookPath & ResourceStrings.StringTable.GetString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                                MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(bookPath) & ResourceStrings.StringTable.GetString(28218) & bookPath & ResourceStrings.StringTable.GetString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                                 Continue For
                             End If
                             activeSheet = CType(AddinGlobals.ExcelApp.ActiveSheet, Excel.Worksheet)

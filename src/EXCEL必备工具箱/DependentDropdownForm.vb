@@ -61,7 +61,7 @@ Partial Public Class DependentDropdownForm
             End If
             If WS1 IsNot _firstRange.Parent Then
                 M4 = CStr(_firstRange.Parent.Name)
-                If Not ExcelExport.AddinGlobals.IsDocked Then
+                If Not ExcelExport.AddinGlobals.IsWpsHost Then
                     If ExcelExport.AddinGlobals.RetryCount = 12 Then v2 = True
                 End If
                 ' Select below only works on the active sheet of the active workbook.

@@ -87,7 +87,7 @@ Partial Public Class DocumentSlimmerForm
                     xWorkbook = xApp.Workbooks(xFileName)
                 ElseIf xOpenNames.Contains(Path.GetFileName(xFile)) Then
                     '已打开同名文件
-                    MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(ExcelExport.AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(xFile) & ResourceStrings.StringTable.GetString(28218) & xFile & ResourceStrings.StringTable.GetString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                    MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(ExcelExport.AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(xFile) & ResourceStrings.StringTable.GetString(28218) & xFile & ResourceStrings.StringTable.GetString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                     Continue For
                 Else
                     Try

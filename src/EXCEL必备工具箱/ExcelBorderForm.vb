@@ -219,7 +219,7 @@ Partial Public Class ExcelBorderForm
             ' only.
             sht.PageSetup.PrintTitleRows = StringResources.StringResources.GetString(50872) & 前 & StringResources.StringResources.GetString(132592) & 后
 
-            If ExcelExport.AddinGlobals.IsDocked AndAlso cHZ.Checked Then
+            If ExcelExport.AddinGlobals.IsWpsHost AndAlso cHZ.Checked Then
                 zhh = 0
                 ' Each manual break moves down by zs rows so that it stays below the footer copy
                 ' inserted at it. For example, zs = 2 moves a break at row 50 to row 52.
@@ -264,7 +264,7 @@ Partial Public Class ExcelBorderForm
                 sh = Excel.ActiveSheet
                 If CallByName(sender, StringResources.StringResources.GetString(43576), CallType.Get) = StringResources.StringResources.GetString(526124) Then
                     sh.PrintPreview()
-                ElseIf ExcelExport.AddinGlobals.IsDocked OrElse ExcelExport.AddinGlobals.RetryCount <> 12 Then
+                ElseIf ExcelExport.AddinGlobals.IsWpsHost OrElse ExcelExport.AddinGlobals.RetryCount <> 12 Then
                     s = New System.Windows.Forms.SaveFileDialog()
                     zhll = ""
                     ' The last export folder is offered only when a saved setting exists. The

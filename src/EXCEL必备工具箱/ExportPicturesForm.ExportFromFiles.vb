@@ -120,7 +120,7 @@ Partial Public Class ExportPicturesForm
                     ' Excel cannot open two workbooks with the same name at once, so a same-name
                     ' file from another path is skipped.
                     If 已打开名称.Contains(Path.GetFileName(文件)) Then
-                        MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(文件) & ResourceStrings.StringTable.GetString(28218) & 文件 & ResourceStrings.StringTable.GetString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                        MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(文件) & ResourceStrings.StringTable.GetString(28218) & 文件 & ResourceStrings.StringTable.GetString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                         Continue For
                     End If
                     当前表 = AddinGlobals.ExcelApp.ActiveSheet

@@ -158,7 +158,7 @@ Namespace EXCEL必备工具箱
 
                     ' Only in the docked state are all sheets searched for the marker text. The
                     ' form is hidden while the question is shown.
-                    If ExcelExport.AddinGlobals.IsDocked Then
+                    If ExcelExport.AddinGlobals.IsWpsHost Then
                         hasMarker = False
                         For Each sheet As Excel.Worksheet In wb.Worksheets
                             If sheet.UsedRange.Find(What:=ResourceStrings.StringTable.GetString(138372), LookIn:=Excel.XlFindLookIn.xlValues, LookAt:=Excel.XlLookAt.xlPart, SearchDirection:=Excel.XlSearchDirection.xlNext, MatchCase:=False) IsNot Nothing Then

@@ -235,7 +235,7 @@ Public Class HighlightForm
                 fc.ModifyEx(Type:=XlFormatConditionType.xlExpression, Formula1:=sb)
             End If
 
-            If AddinGlobals.IsDocked AndAlso Not fc.Formula1.Contains("*(A1=") Then
+            If AddinGlobals.IsWpsHost AndAlso Not fc.Formula1.Contains("*(A1=") Then
                 fc.ModifyEx(Type:=XlFormatConditionType.xlExpression, Formula1:=sb)
             End If
 

@@ -187,7 +187,7 @@ Partial Public Class ImageDownloadForm
                     picShape.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoFalse
                 End If
                 picShape.Line.Visible = Microsoft.Office.Core.MsoTriState.msoFalse
-                If ExcelExport.AddinGlobals.IsDocked Then
+                If ExcelExport.AddinGlobals.IsWpsHost Then
                     picShape.Fill.TextureTile = Microsoft.Office.Core.MsoTriState.msoTrue
                 End If
                 picShape.Placement = XlPlacement.xlMoveAndSize

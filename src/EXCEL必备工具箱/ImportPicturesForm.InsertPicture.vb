@@ -242,7 +242,7 @@ Namespace EXCEL必备工具箱
 
                 ' When docked, left and top are set again if the inserted shape did not land at
                 ' the margin offsets.
-                If ExcelExport.AddinGlobals.IsDocked Then
+                If ExcelExport.AddinGlobals.IsWpsHost Then
                     If 图框.Left <> 单元格左 + _cachedScale Then
                         SetShapeLeft(图框, CSng(单元格左 + _cachedScale))
                     End If

@@ -54,7 +54,7 @@ Namespace EXCEL必备工具箱
                     SecondColumnBox.Items.Clear()
                     picker = AddinGlobals.ExcelApp.FileDialog(Office.MsoFileDialogType.msoFileDialogFilePicker)
                     picker.AllowMultiSelect = False
-                    If AddinGlobals.IsDocked Then
+                    If AddinGlobals.IsWpsHost Then
                         picker.Filters.Add(StringTable.GetString(12508), StringTable.GetString(12534))
                     Else
                         picker.Filters.Add(StringTable.GetString(12560), CStr(GetBoxedInt(12578)))

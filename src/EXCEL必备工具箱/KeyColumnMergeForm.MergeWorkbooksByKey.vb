@@ -107,7 +107,7 @@ Namespace EXCEL必备工具箱
                 已打开全名 = Validation.ExcelHelper.GetOpenWorkbookNames(True)
                 已打开名称 = Validation.ExcelHelper.GetOpenWorkbookNames(False)
 
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
                 End If
 
@@ -462,7 +462,7 @@ Namespace EXCEL必备工具箱
                     ActivateWorksheet(目标表)
                     AddinGlobals.ExcelApp.ActiveWindow.DisplayGridlines = False
                     ' The split moves down one row when docked.
-                    SetSplitRow(AddinGlobals.ExcelApp.ActiveWindow, CInt(起始行 - 1 + IIf(AddinGlobals.IsDocked, 1, 0)))
+                    SetSplitRow(AddinGlobals.ExcelApp.ActiveWindow, CInt(起始行 - 1 + IIf(AddinGlobals.IsWpsHost, 1, 0)))
                     SetFreezePanes(AddinGlobals.ExcelApp.ActiveWindow, True)
 
                     Try
@@ -477,7 +477,7 @@ Namespace EXCEL必备工具箱
                     End Try
                 End If
 
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                 End If
                 AddinGlobals.ExcelApp.ScreenUpdating = True
@@ -502,7 +502,7 @@ Namespace EXCEL必备工具箱
                 If 源工作簿 IsNot Nothing AndAlso Not 已打开全名.Contains(源工作簿.FullName) Then
                     源工作簿.Close(False)
                 End If
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                 End If
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True

@@ -46,7 +46,7 @@ Partial Public Class MergeCellsForm
             oo = 0
             k1 = 0
             k2 = 0
-            If ExcelExport.AddinGlobals.IsDocked AndAlso wbk.ProtectStructure Then
+            If ExcelExport.AddinGlobals.IsWpsHost AndAlso wbk.ProtectStructure Then
                 MsgBox(ResourceStrings.StringTable.GetString(640824), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 Exit Sub
             End If

@@ -85,7 +85,7 @@ Namespace EXCEL必备工具箱
                 Dim cellValue As Object = Nothing
                 Dim rowCount As Integer = 0
                 Dim columnCount As Integer = 0
-                If ExcelExport.AddinGlobals.IsDocked Then
+                If ExcelExport.AddinGlobals.IsWpsHost Then
                     ' Copying a filtered range takes only the visible cells, so the filter is
                     ' cleared before the formats are copied.
                     If sheet.FilterMode Then

@@ -223,7 +223,7 @@ Namespace EXCEL必备工具箱
                         If openFullNames.Contains(CStr(AddinGlobals.SelectionCache(fileIndex))) Then
                             srcBook = AddinGlobals.ExcelApp.Workbooks(Path.GetFileName(CStr(AddinGlobals.SelectionCache(fileIndex))))
                         ElseIf openNames.Contains(Path.GetFileName(CStr(AddinGlobals.SelectionCache(fileIndex)))) Then
-                            MsgBox(StringResources.StringResources.GetString(28108) & IIf(AddinGlobals.IsDocked, GetResourceText(28132), StringResources.StringResources.GetString(28142)) & StringResources.StringResources.GetString(28156) & StringResources.StringResources.GetString(28186) & GetResourceText(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(fileIndex))) & GetResourceText(28218) & AddinGlobals.SelectionCache(fileIndex) & StringResources.StringResources.GetString(28232), MsgBoxStyle.Critical, GetResourceText(380))
+                            MsgBox(StringResources.StringResources.GetString(28108) & IIf(AddinGlobals.IsWpsHost, GetResourceText(28132), StringResources.StringResources.GetString(28142)) & StringResources.StringResources.GetString(28156) & StringResources.StringResources.GetString(28186) & GetResourceText(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(fileIndex))) & GetResourceText(28218) & AddinGlobals.SelectionCache(fileIndex) & StringResources.StringResources.GetString(28232), MsgBoxStyle.Critical, GetResourceText(380))
                             Continue For
                         Else
                             activeSheet = CType(AddinGlobals.ExcelApp.ActiveSheet, Excel.Worksheet)

@@ -173,7 +173,7 @@ Namespace EXCEL必备工具箱
                 ' The window state is saved before minimizing and is restored under the same hook
                 ' or docked condition at the end.
                 WinState = CInt(AddinGlobals.ExcelApp.ActiveWindow.WindowState)
-                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked Then
+                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.ActiveWindow.WindowState = Excel.XlWindowState.xlMinimized
                 End If
 
@@ -208,7 +208,7 @@ Namespace EXCEL必备工具箱
                                     Continue For
                                 End Try
                             Else
-                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), GetResourceText(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
+                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), GetResourceText(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
                                 Continue For
                             End If
 
@@ -278,7 +278,7 @@ Namespace EXCEL必备工具箱
                             If OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then
                                 Wk = AddinGlobals.ExcelApp.Workbooks(Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))))
                             ElseIf OpenNames.Contains(Path.GetFileName(CStr(AddinGlobals.SelectionCache(i)))) Then
-                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & GetResourceText(28186) & GetResourceText(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
+                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & GetResourceText(28186) & GetResourceText(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
                                 Continue For
                             Else
                                 Sh = AddinGlobals.ExcelApp.ActiveSheet
@@ -374,7 +374,7 @@ Namespace EXCEL必备工具箱
                                     Continue For
                                 End Try
                             Else
-                                MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsDocked, GetResourceText(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                                MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsWpsHost, GetResourceText(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                                 Continue For
                             End If
 
@@ -477,7 +477,7 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
 
-                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked Then
+                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.ActiveWindow.WindowState = CType(WinState, Excel.XlWindowState)
                 End If
 
@@ -491,7 +491,7 @@ Namespace EXCEL必备工具箱
                     proF.TopMost = False
                     proF.Close()
                 End If
-                If WinState <> 0 AndAlso (WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked) Then
+                If WinState <> 0 AndAlso (WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsWpsHost) Then
                     AddinGlobals.ExcelApp.ActiveWindow.WindowState = CType(WinState, Excel.XlWindowState)
                 End If
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True

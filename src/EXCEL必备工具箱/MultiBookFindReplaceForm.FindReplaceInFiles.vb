@@ -262,7 +262,7 @@ Namespace EXCEL必备工具箱
                     If openFullNames.Contains(CStr(AddinGlobals.SelectionCache)) Then
                         currentBook = AddinGlobals.ExcelApp.Workbooks(IO.Path.GetFileName(CStr(AddinGlobals.SelectionCache)))
                     ElseIf openNames.Contains(IO.Path.GetFileName(CStr(AddinGlobals.SelectionCache))) Then
-                        MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsDocked, StringTable.GetString(28132), GetResourceText(28142)) & StringTable.GetString(28156) & StringTable.GetString(28186) & StringTable.GetString(28186) & StringTable.GetString(28194) & IO.Path.GetFileName(CStr(AddinGlobals.SelectionCache)) & StringTable.GetString(28218) & AddinGlobals.SelectionCache & StringTable.GetString(28232), MsgBoxStyle.Critical, StringTable.GetString(380))
+                        MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsWpsHost, StringTable.GetString(28132), GetResourceText(28142)) & StringTable.GetString(28156) & StringTable.GetString(28186) & StringTable.GetString(28186) & StringTable.GetString(28194) & IO.Path.GetFileName(CStr(AddinGlobals.SelectionCache)) & StringTable.GetString(28218) & AddinGlobals.SelectionCache & StringTable.GetString(28232), MsgBoxStyle.Critical, StringTable.GetString(380))
                         Continue For
                     Else
                         Validation.ExcelHelper.PrepareSheet(AddinGlobals.ExcelApp.ActiveSheet, True)
@@ -526,7 +526,7 @@ Namespace EXCEL必备工具箱
                                                     CallByName(.Cells(rowIndex, 7), StringTable.GetString(44630), CallType.Let, cellValue)
                                                 End If
                                             End With
-                                            If AddinGlobals.IsDocked Then
+                                            If AddinGlobals.IsWpsHost Then
                                                 ' FindNext reuses the LookIn, LookAt and MatchCase
                                                 ' settings from the Find call above. Changing the
                                                 ' arguments of that Find changes what FindNext

@@ -263,7 +263,7 @@ Namespace EXCEL必备工具箱
                         ' cannot be opened alongside it. It is reported and skipped, and the
                         ' progress bar does not advance for it.
                         If openFileNames.Contains(TextFunctions.GetMessageText(filePath, TextFunctions.GetFileName)) Then
-                            MsgBox(DecodeText(28108) & IIf(AddinGlobals.IsDocked, StringResources.StringResources.GetString(28132), StringResources.StringResources.GetString(28142)) & DecodeText(28156) & DecodeText(28186) & DecodeText(28186) & DecodeText(28194) & TextFunctions.GetMessageText(filePath, TextFunctions.GetFileName) & DecodeText(28218) & filePath & DecodeText(28232), MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
+                            MsgBox(DecodeText(28108) & IIf(AddinGlobals.IsWpsHost, StringResources.StringResources.GetString(28132), StringResources.StringResources.GetString(28142)) & DecodeText(28156) & DecodeText(28186) & DecodeText(28186) & DecodeText(28194) & TextFunctions.GetMessageText(filePath, TextFunctions.GetFileName) & DecodeText(28218) & filePath & DecodeText(28232), MsgBoxStyle.Critical, StringResources.StringResources.GetString(380))
                             Continue For
                         End If
                         ' The active sheet is saved before Open makes another workbook active.
@@ -501,7 +501,7 @@ Namespace EXCEL必备工具箱
                                             ' true Evaluate on the search text restarts Find after
                                             ' the current cell with the same settings, and a false
                                             ' one uses FindNext.
-                                            If AddinGlobals.IsDocked Then
+                                            If AddinGlobals.IsWpsHost Then
                                                 cell = .FindNext(cell)
                                             ElseIf EmptyTextTest.Evaluate(_sheetNameText, EmptyTextTest.IsNullOrEmpty) Then
                                                 cell = .Find(_sheetNameText, cell, lookIn, lookAt, , Excel.XlSearchDirection.xlNext, matchCase)

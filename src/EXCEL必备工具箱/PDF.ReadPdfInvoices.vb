@@ -246,7 +246,7 @@ Namespace EXCEL必备工具箱
                 shtu.Rows(1).HorizontalAlignment = XlConstants.xlCenter
                 shtu.Columns(1).HorizontalAlignment = XlConstants.xlCenter '设置列居中
                 shtu.Columns(8).NumberFormatLocal = "0.00"
-                shtu.Range("").Interior.ThemeColor = IIf(AddinGlobals.IsDocked, 8, 10)
+                shtu.Range("").Interior.ThemeColor = IIf(AddinGlobals.IsWpsHost, 8, 10)
                 shtu.Range("").Interior.TintAndShade = 0.6
                 ' The header is in row 1, so the data ends at rowCount + 1 and the total row is
                 ' rowCount + 2. For example, 5 invoices fill rows 2–6 and put the total in row 7.

@@ -184,7 +184,7 @@ Namespace EXCEL必备工具箱
                 ' reuses an open book and whether that book is closed afterwards. Books open
                 ' before the run are never closed here.
                 openBookNames = Validation.ExcelHelper.GetOpenWorkbookNames(True)
-                If ExcelExport.AddinGlobals.IsDocked Then
+                If ExcelExport.AddinGlobals.IsWpsHost Then
                     ExcelExport.AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMinimized
                 End If
 
@@ -209,7 +209,7 @@ Namespace EXCEL必备工具箱
                         lowerName = LCase(fileName)
                         If Strings.Left(lowerName, 2) = GetLocalizedString(16850) Then Continue For
 
-                        If ExcelExport.AddinGlobals.IsDocked Then
+                        If ExcelExport.AddinGlobals.IsWpsHost Then
                             ' An ending matches if it is the last four characters, or the four
                             ' characters before the final one. For "a.xlsx", Right(5) is ".xlsx"
                             ' and Left of that gives ".xls". Docked mode also accepts a
@@ -238,7 +238,7 @@ Namespace EXCEL必备工具箱
                             book = ExcelExport.AddinGlobals.ExcelApp.Workbooks.Open(folderPath & fileName, False, True)
                             ' Flipping TopMost brings the form back in front after Excel takes
                             ' focus on open.
-                            If Not ExcelExport.AddinGlobals.IsDocked Then
+                            If Not ExcelExport.AddinGlobals.IsWpsHost Then
                                 Me.TopMost = True
                                 Me.Activate()
                                 Me.TopMost = False
@@ -291,7 +291,7 @@ Namespace EXCEL必备工具箱
                                 ' Docked mode prints sheet by sheet through the helper. Otherwise
                                 ' the whole book is printed in one PrintOutEx call (From, To,
                                 ' Copies, Preview, ActivePrinter).
-                                If ExcelExport.AddinGlobals.IsDocked Then
+                                If ExcelExport.AddinGlobals.IsWpsHost Then
                                     For sheetNo = 1 To book.Worksheets.Count
                                         PrintOrExportSheet(book.Worksheets(sheetNo), hasPrinted, isPreview, copies, "")
                                     Next
@@ -425,7 +425,7 @@ Namespace EXCEL必备工具箱
                                     If Not openBookNames.Contains(folderPath & fileName) Then
                                         book.Close(False)
                                     End If
-                                    If ExcelExport.AddinGlobals.IsDocked Then
+                                    If ExcelExport.AddinGlobals.IsWpsHost Then
                                         ExcelExport.AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
                                     End If
                                     ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
@@ -510,7 +510,7 @@ Namespace EXCEL必备工具箱
                     Next
                 Next
 
-                If ExcelExport.AddinGlobals.IsDocked Then
+                If ExcelExport.AddinGlobals.IsWpsHost Then
                     ExcelExport.AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
                 End If
                 ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True

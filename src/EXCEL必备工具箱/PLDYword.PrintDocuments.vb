@@ -123,7 +123,7 @@ Partial Public Class PLDYword
                         ' Files whose lowercase name starts with this two-character prefix are
                         ' skipped.
                         If Strings.Left(lowerName, 2) <> ResourceStrings.StringTable.GetString(16850) Then
-                            If ExcelExport.AddinGlobals.IsDocked Then
+                            If ExcelExport.AddinGlobals.IsWpsHost Then
                                 ' The last test matches a five-character ending that begins with
                                 ' the four-character extension, so its longer variant is also
                                 ' accepted.

@@ -92,7 +92,7 @@ Partial Public Class PLDYword
             _retryCount = 0
             GetTimer().Start()
 
-            If Not ExcelExport.AddinGlobals.IsDocked Then
+            If Not ExcelExport.AddinGlobals.IsWpsHost Then
                 Parameters = New Object(0) {}
                 Parameters(0) = vbNullString
 
@@ -102,7 +102,7 @@ Partial Public Class PLDYword
 
             PrintDialogWord.Show()
 
-            If Not ExcelExport.AddinGlobals.IsDocked Then
+            If Not ExcelExport.AddinGlobals.IsWpsHost Then
                 _wordApp.Visible = False
             End If
 
@@ -125,7 +125,7 @@ Partial Public Class PLDYword
                 GetTimer().Stop()
             End If
 
-            Dim captionmark As String = CStr(IIf(ExcelExport.AddinGlobals.IsDocked, "", ""))
+            Dim captionmark As String = CStr(IIf(ExcelExport.AddinGlobals.IsWpsHost, "", ""))
             Dim apphWnd As Integer = FindWindowA(captionmark, Nothing)
 
             If apphWnd <> 0 Then

@@ -85,7 +85,7 @@ Partial Public Class PLTYYM
 
                 If Strings.Left(lowerName, 2) = StringResources.StringResources.GetString(16850) Then Continue For
 
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     ' Comparing the first four of the last five characters also matches the
                     ' extension followed by one more character.
                     If Strings.Right(lowerName, 3) = StringResources.StringResources.GetString(41806) Or Strings.Right(lowerName, 4) = StringResources.StringResources.GetString(41816) Or Strings.Left(Strings.Right(lowerName, 5), 4) = StringResources.StringResources.GetString(41816) Then

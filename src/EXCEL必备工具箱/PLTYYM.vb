@@ -122,10 +122,10 @@ Partial Public Class PLTYYM
             Dim fn() As String
             dia = AddinGlobals.ExcelApp.FileDialog(Microsoft.Office.Core.MsoFileDialogType.msoFileDialogFilePicker)
             ' When docked, the form is hidden while the picker is open and shown again afterwards.
-            If AddinGlobals.IsDocked = True Then
+            If AddinGlobals.IsWpsHost = True Then
                 Me.Hide()
             End If
-            If AddinGlobals.IsDocked = True Then
+            If AddinGlobals.IsWpsHost = True Then
                 dia.Filters.Add("所有文件", "*.*")
             Else
                 dia.Filters.Add("Excel文件", "*.xlsx;*.xls;*.et;*.xlsm", 1)
@@ -137,7 +137,7 @@ Partial Public Class PLTYYM
                 Me.Show()
                 Exit Sub
             End If
-            If AddinGlobals.IsDocked = True Then
+            If AddinGlobals.IsWpsHost = True Then
                 Me.Show()
             End If
             ' Relative paths then resolve against the folder of the first picked file.

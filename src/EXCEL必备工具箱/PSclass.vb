@@ -44,7 +44,7 @@ Public Class PSclass
 
             ' Start before Show, which blocks until the dialog closes. Elapsed runs on a pool
             ' thread, so polling continues meanwhile.
-            If Not AddinGlobals.IsDocked Then
+            If Not AddinGlobals.IsWpsHost Then
                 Timer1.Interval = 100 ' 设置为 100 毫秒（间隔足够短）
                 Timer1.Start()
             End If

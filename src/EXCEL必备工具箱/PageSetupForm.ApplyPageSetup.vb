@@ -64,7 +64,7 @@ Partial Public Class PageSetupForm
         If cSFBL.Checked = True Then
             myRangeZoom = CInt(cZHBL.Value)
             ps.Zoom = myRangeZoom
-            If ExcelExport.AddinGlobals.IsDocked Then
+            If ExcelExport.AddinGlobals.IsWpsHost Then
                 myRangeZoom = CInt(ps.Zoom)
             End If
         End If

@@ -68,14 +68,14 @@ Namespace EXCEL必备工具箱
                     shp = sheet.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, CSng(rng.Left), CSng(rng.Top), CSng(rng.Width), CSng(rng.Height))
                     shp.Fill.UserPicture(TextFunctions.GetMessageText(ResourceStrings.StringTable.GetString(388), TextFunctions.EnvironmentVariable) & CStr(GetResourceString(49522)) & i & ResourceStrings.StringTable.GetString(27402))
                     shp.Line.Visible = Office.MsoTriState.msoFalse
-                    If ExcelExport.AddinGlobals.IsDocked Then
+                    If ExcelExport.AddinGlobals.IsWpsHost Then
                         shp.Fill.TextureTile = Office.MsoTriState.msoTrue
                     End If
                 Next
                 ' Screen updating is turned on around this block and off again after it. The
                 ' shapes are looked up by index, so the indices only match the rectangles above
                 ' when the sheet has no other shapes.
-                If ExcelExport.AddinGlobals.IsDocked Then
+                If ExcelExport.AddinGlobals.IsWpsHost Then
                     ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                     CallByName(sheet.Shapes(1), CStr(GetResourceString(49534)), CallType.Let, sheet.Range(GetResourceString(17872)).Top)
                     CallByName(sheet.Shapes(2), CStr(GetResourceString(49544)), CallType.Let, sheet.Range(ResourceStrings.StringTable.GetString(17968)).Height)

@@ -87,7 +87,7 @@ Partial Class PictureMatchForm
                 shp.Fill.UserPicture(Environ(ResourceStrings.StringTable.GetString(388)) & ResourceStrings.StringTable.GetString(49522) & i & ResourceStrings.StringTable.GetString(27402))
                 shp.Line.Visible = MsoTriState.msoFalse
                 ' When docked, the picture is tiled instead of stretched to the shape.
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     shp.Fill.TextureTile = MsoTriState.msoTrue
                 End If
             Next
@@ -110,7 +110,7 @@ Partial Class PictureMatchForm
                 shp2 = sheet.Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, CSng(cell2.Left), CSng(cell2.Top), CSng(cell2.Width), CSng(cell2.Height))
                 shp2.Fill.UserPicture(Environ(ResourceStrings.StringTable.GetString(388)) & ResourceStrings.StringTable.GetString(49522) & j & ResourceStrings.StringTable.GetString(27402))
                 shp2.Line.Visible = MsoTriState.msoFalse
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     shp2.Fill.TextureTile = MsoTriState.msoTrue
                 End If
             Next

@@ -36,7 +36,7 @@ Namespace EXCEL必备工具箱
                     book = ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add
                     BooleanSetter.ApplyFormState(Me, False, BooleanSetter.TopMost)
                     ' Calculation is switched to manual only when docked.
-                    If ExcelExport.AddinGlobals.IsDocked Then
+                    If ExcelExport.AddinGlobals.IsWpsHost Then
                         ExcelExport.AddinGlobals.ExcelApp.Calculation = XlCalculation.xlCalculationManual
                     End If
                 End If

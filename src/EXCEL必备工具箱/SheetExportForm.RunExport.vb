@@ -129,7 +129,7 @@ Namespace EXCEL必备工具箱
                     Next
                 End If
 
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMinimized
                 End If
 
@@ -143,7 +143,7 @@ Namespace EXCEL必备工具箱
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                         AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                        If AddinGlobals.IsDocked Then
+                        If AddinGlobals.IsWpsHost Then
                             AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
                         End If
                         AddinGlobals.ExcelApp.Calculation = CType(oldCalculation, XlCalculation)
@@ -273,7 +273,7 @@ Namespace EXCEL必备工具箱
                 Next
 
                 ' Undoes the minimize done before the loop when the window is docked.
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
                     Me.Activate()
                 End If
@@ -291,7 +291,7 @@ Namespace EXCEL必备工具箱
 
             Catch ex As Exception
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = XlWindowState.xlMaximized
                 End If
                 RunCleanup()

@@ -120,7 +120,7 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.ScreenUpdating = False
 
                 For keyIndex As Integer = 0 To KeyList.Count - 1
-                    If AddinGlobals.IsDocked Then
+                    If AddinGlobals.IsWpsHost Then
                         ' Toggling TopMost brings the form forward so its progress repaints while
                         ' docked.
                         Me.TopMost = True
@@ -350,7 +350,7 @@ Namespace EXCEL必备工具箱
 
                     FinalizeWorkbook(targetBook)
                     ' When docked, the saved calculation mode is restored before each save.
-                    If AddinGlobals.IsDocked Then
+                    If AddinGlobals.IsWpsHost Then
                         AddinGlobals.ExcelApp.Calculation = calculationMode
                     End If
 

@@ -151,7 +151,7 @@ Namespace EXCEL必备工具箱
                 SetOptionGroupsEnabled(True)
                 DB_ProgressBar3.Value = 0
                 DB_ProgressBar3.Maximum = spliterValueExistlist.Count
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
                 End If
                 ' Remember the selection so it can be restored once all groups are done.
@@ -175,7 +175,7 @@ Namespace EXCEL必备工具箱
                         AddinGlobals.ExcelApp.ScreenUpdating = True
                         AddinGlobals.ExcelApp.DisplayAlerts = True
                         AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                        If AddinGlobals.IsDocked Then
+                        If AddinGlobals.IsWpsHost Then
                             AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                         End If
                         AddinGlobals.ExcelApp.Calculation = OriCalculation
@@ -348,7 +348,7 @@ Namespace EXCEL必备工具箱
                     Me.TopMost = False
                 Next
 
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                     Me.Activate()
                 End If
@@ -366,7 +366,7 @@ Namespace EXCEL必备工具箱
                 MsgBox(ResourceStrings.StringTable.GetString(427570) & CStr(spliterValueExistlist.Count) & ResourceStrings.StringTable.GetString(427582) & hiddenNote & protectedNote, MsgBoxStyle.Information, GetOwnerAt(380))
             Catch ex As Exception
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                If OriCalculation <> 0 AndAlso AddinGlobals.IsDocked Then
+                If OriCalculation <> 0 AndAlso AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                 End If
                 AddinGlobals.ReportError()

@@ -92,7 +92,7 @@ Namespace EXCEL必备工具箱
                 ' step down. With items 2 and 3 selected, the target is 4.
                 lastIndex = List1.SelectedIndices(List1.SelectedIndices.Count - 1)
                 MoveSelectedItems(lastIndex + 1)
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     Me.TopMost = True
                 End If
             Catch ex As Exception
@@ -103,7 +103,7 @@ Namespace EXCEL必备工具箱
         Private Sub OnMoveBottomClick(sender As Object, e As System.EventArgs)
             Me.TopMost = False
             MoveSelectedItems(List1.Items.Count - 1)
-            If AddinGlobals.IsDocked Then
+            If AddinGlobals.IsWpsHost Then
                 Me.TopMost = True
             End If
         End Sub
@@ -111,7 +111,7 @@ Namespace EXCEL必备工具箱
         Private Sub OnUnprotectClick(sender As Object, e As System.EventArgs)
             Me.TopMost = False
             SheetPX(True)
-            If AddinGlobals.IsDocked Then
+            If AddinGlobals.IsWpsHost Then
                 Me.TopMost = True
             End If
         End Sub
@@ -119,7 +119,7 @@ Namespace EXCEL必备工具箱
         Private Sub OnProtectClick(sender As Object, e As System.EventArgs)
             Me.TopMost = False
             SheetPX(False)
-            If AddinGlobals.IsDocked Then
+            If AddinGlobals.IsWpsHost Then
                 Me.TopMost = True
             End If
         End Sub

@@ -70,7 +70,7 @@ Partial Public Class SheetManagerForm
                 End If
 
                 _lastSelectedIndex = -1
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     shuaxin(True)
                 End If
             End If
@@ -176,7 +176,7 @@ Partial Public Class SheetManagerForm
     Private Sub MoveSheetUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         shuaxin(False)
         RefreshSheetList(Me.List1.SelectedIndex - 1)
-        If AddinGlobals.IsDocked Then
+        If AddinGlobals.IsWpsHost Then
             shuaxin(True)
         End If
     End Sub
@@ -185,7 +185,7 @@ Partial Public Class SheetManagerForm
     Private Sub ResetSheetList(ByVal sender As System.Object, ByVal e As System.EventArgs)
         shuaxin(False)
         RefreshSheetList(0)
-        If AddinGlobals.IsDocked Then
+        If AddinGlobals.IsWpsHost Then
             shuaxin(True)
         End If
     End Sub

@@ -275,7 +275,7 @@ Namespace EXCEL必备工具箱
                             wb = ApplicationCurrent.Workbooks(ShortName)
                             wb.Activate()
                         ElseIf AllfFileAddAll.Contains(Path.GetFileName(FileName)) Then
-                            MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), GetResourceString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & GetResourceString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(FileName) & ResourceStrings.StringTable.GetString(28218) & FileName & GetResourceString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                            MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), GetResourceString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & GetResourceString(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(FileName) & ResourceStrings.StringTable.GetString(28218) & FileName & GetResourceString(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                             Continue For
                         Else
                             Try

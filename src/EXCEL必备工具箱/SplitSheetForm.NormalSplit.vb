@@ -46,7 +46,7 @@ Namespace EXCEL必备工具箱
                 ' can restore it.
                 calcMode = CInt(AddinGlobals.ExcelApp.Calculation)
                 targetPath = ""
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     If LCase(AddinGlobals.GetExtension(AddinGlobals.ExcelApp.ActiveWorkbook.Name, False)) = StringTable.GetString(24560) Then
                         If MsgBox(GetLocalizedText(617274), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "") = MsgBoxResult.Yes Then Return
                     End If
@@ -276,7 +276,7 @@ Namespace EXCEL必备工具箱
                     ApplyFrameVisibility(True)
                     ProgressBar1.Value = 0
                     ProgressBar1.Maximum = totalCount
-                    If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
+                    If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
                     ' This is skipped when the sheet is protected.
                     If Not IsSheetProtected(sourceSheet) Then
                         If ChkYXX.Checked Then
@@ -534,7 +534,7 @@ Namespace EXCEL必备工具箱
                                     If customNaming Then targetPath = SetFileName(targetPath, sheetName, bookName, i, "", "")
                                     ' In docked mode the saved calculation mode is restored before
                                     ' each export.
-                                    If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
+                                    If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
                                     newBook = app.ActiveWorkbook
                                     ExportWorkbook(newBook, fileFormat, targetPath, appendMode)
                                     ' TopMost is raised and then dropped to bring the form back in
@@ -602,7 +602,7 @@ Namespace EXCEL必备工具箱
                                         targetPath = folderPath & itemName & StringTable.GetString(424494)
                                     End If
                                     If customNaming Then targetPath = SetFileName(targetPath, sheetName, bookName, i, rawName, "")
-                                    If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
+                                    If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
                                     newBook = app.ActiveWorkbook
                                     ExportWorkbook(newBook, fileFormat, targetPath, appendMode)
                                     Me.TopMost = True
@@ -622,7 +622,7 @@ Namespace EXCEL必备工具箱
                             ' always finishes.
                             Application.DoEvents()
                             If StateFlag Then
-                                If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                                If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                                 AddinGlobals.ExcelApp.ScreenUpdating = True
                                 AddinGlobals.ExcelApp.DisplayAlerts = True
                                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
@@ -663,7 +663,7 @@ Namespace EXCEL必备工具箱
                     ApplyFrameVisibility(True)
                     GetProgressBar(Me).Value = 0
                     ProgressBar1.Maximum = totalCount
-                    If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
+                    If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
                     For i = 1 To totalCount
                         sourceSheet.Cells.Copy()
                         If GetCheck3(Me).Checked Then
@@ -721,7 +721,7 @@ Namespace EXCEL必备工具箱
                                     targetPath = folderPath & sheetName & StringTable.GetString(26536) & i & StringTable.GetString(424494)
                                 End If
                                 If customNaming Then targetPath = SetFileName(targetPath, sheetName, bookName, i, "", "")
-                                If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
+                                If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.Calculation = CType(calcMode, Excel.XlCalculation)
                                 newBook = app.ActiveWorkbook
                                 ExportWorkbook(newBook, fileFormat, targetPath, appendMode)
                                 Me.TopMost = True
@@ -735,7 +735,7 @@ Namespace EXCEL必备工具箱
                         Me.TopMost = False
                         Application.DoEvents()
                         If StateFlag Then
-                            If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                            If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                             AddinGlobals.ExcelApp.ScreenUpdating = True
                             AddinGlobals.ExcelApp.DisplayAlerts = True
                             AddinGlobals.ExcelApp.AskToUpdateLinks = True
@@ -745,7 +745,7 @@ Namespace EXCEL必备工具箱
                     Next
                 End If
 
-                If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                 app.Calculation = CType(calcMode, Excel.XlCalculation)
                 app.ScreenUpdating = True
                 app.DisplayAlerts = True

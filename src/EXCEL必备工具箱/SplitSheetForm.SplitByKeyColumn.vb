@@ -360,7 +360,7 @@ Namespace EXCEL必备工具箱
                 KS_JD.Text = ResourceStrings.StringTable.GetString(619484)
                 startTime = Date.Now
                 overwriteAsked = False
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMinimized
                 End If
                 doneCount = 0
@@ -388,7 +388,7 @@ Namespace EXCEL必备工具箱
                         If newBook IsNot Nothing Then newBook.Close(False)
                     End If
                     If StateFlag Then
-                        If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                        If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                         ActivateWorkbook(wb)
                         KS_JD.Text = ""
                         AddinGlobals.ExcelApp.ScreenUpdating = True
@@ -556,7 +556,7 @@ Namespace EXCEL必备工具箱
                                     overwriteAsked = True
                                     If MsgBox(CStr(GetLocalizedText(619564)) & fileName & CStr(GetLocalizedText(619574)), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ResourceStrings.StringTable.GetString(380)) <> MsgBoxResult.Yes Then
                                         AddinGlobals.ExcelApp.CutCopyMode = False
-                                        If AddinGlobals.IsDocked Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
+                                        If AddinGlobals.IsWpsHost Then AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                                         AddinGlobals.ExcelApp.ScreenUpdating = True
                                         AddinGlobals.ExcelApp.DisplayAlerts = True
                                         KS_JD.Text = ""
@@ -572,7 +572,7 @@ Namespace EXCEL必备工具箱
 
                 ' Clears the copy marquee left by the format pastes.
                 AddinGlobals.ExcelApp.CutCopyMode = False
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.WindowState = Excel.XlWindowState.xlMaximized
                     MethodCaller.Apply(Me, MethodCaller.Refresh)
                 End If

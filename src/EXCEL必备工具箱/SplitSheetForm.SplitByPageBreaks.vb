@@ -202,7 +202,7 @@ Namespace EXCEL必备工具箱
                             If separateFiles Then Me.TopMost = False
                             Return
                         End If
-                        If Not AddinGlobals.IsDocked Then
+                        If Not AddinGlobals.IsWpsHost Then
                             If hIndex > 0 Then
                                 If hIndex = hBreakCount Then Exit For
                             End If
@@ -285,7 +285,7 @@ Namespace EXCEL必备工具箱
                         End If
                         newSheet.Application.ActiveWindow.ScrollRow = CInt(CallByName(newSheet.UsedRange.Cells(1, 1), GetLocalizedText(43732), CallType.Get))
                         CallByName(newSheet.UsedRange.Cells(1, 1), StringResources.StringResources.GetString(13336), CallType.Method)
-                        If Not AddinGlobals.IsDocked Then
+                        If Not AddinGlobals.IsWpsHost Then
                             Try
                                 For breakIndex = newSheet.HPageBreaks.Count To 1 Step -1
                                     newSheet.HPageBreaks(breakIndex).Delete()

@@ -207,7 +207,7 @@ Namespace EXCEL必备工具箱
                 ' This lets the hidden form repaint away before screen updating is switched off.
                 Application.DoEvents()
                 Application.DoEvents()
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     app.ScreenUpdating = True
                 Else
                     app.ScreenUpdating = False
@@ -251,7 +251,7 @@ Namespace EXCEL必备工具箱
                         ' Errors in the paste step are swallowed, so a failure here leaves the
                         ' plain copy in place.
                         Try
-                            If Not AddinGlobals.IsDocked Then
+                            If Not AddinGlobals.IsWpsHost Then
                                 sourceSheet.Cells.Copy()
                                 targetSheet.Cells.PasteSpecial(Excel.XlPasteType.xlPasteAllUsingSourceTheme, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone)
                                 CallByName(targetSheet.Cells(1), StringTable.GetString(13336), CallType.Method)
@@ -262,7 +262,7 @@ Namespace EXCEL必备工具箱
                         ' source, up to the source's last used column and row. Errors stop the
                         ' copying part-way without being reported.
                         Try
-                            If Not AddinGlobals.IsDocked Then
+                            If Not AddinGlobals.IsWpsHost Then
                                 For col = 1 To ExcelHelper.GetLastColumn(sourceSheet)
                                     CallByName(targetSheet.Columns(col), StringTable.GetString(12460), CallType.Let, CallByName(sourceSheet.Columns(col), CStr(GetResourceString(12460)), CallType.Get))
                                 Next

@@ -46,7 +46,7 @@ Namespace EXCEL必备工具箱
 
                 If GetOption4(Me).Checked And Option2.Checked Then
                     AddinGlobals.SelectionCache = Nothing
-                    If AddinGlobals.IsDocked Then
+                    If AddinGlobals.IsWpsHost Then
                         AddinGlobals.SelectionCache = AddinGlobals.ExcelApp.GetOpenFilename(GetResourceString(56358), , GetResourceString(628988), , True)
                     Else
                         AddinGlobals.SelectionCache = AddinGlobals.ExcelApp.GetOpenFilename(ResourceStrings.StringTable.GetString(56422), , ResourceStrings.StringTable.GetString(628988), , True)

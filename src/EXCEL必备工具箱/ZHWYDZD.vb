@@ -103,7 +103,7 @@ Namespace EXCEL必备工具箱
                     If openFullNames.Contains(workbookPath) Then
                         sourceBook = AddinGlobals.ExcelApp.Workbooks(Path.GetFileName(workbookPath))
                     ElseIf openNames.Contains(Path.GetFileName(workbookPath)) Then
-                        MsgBox(StringTable.GetString(28108) & IIf(AddinGlobals.IsDocked, StringTable.GetString(28132), StringTable.GetString(28142)) & StringTable.GetString(28156) & StringTable.GetString(28186) & StringTable.GetString(28186) & StringTable.GetString(28194) & Path.GetFileName(workbookPath) & StringTable.GetString(28218) & workbookPath & StringTable.GetString(28232), MsgBoxStyle.Critical, StringTable.GetString(380))
+                        MsgBox(StringTable.GetString(28108) & IIf(AddinGlobals.IsWpsHost, StringTable.GetString(28132), StringTable.GetString(28142)) & StringTable.GetString(28156) & StringTable.GetString(28186) & StringTable.GetString(28186) & StringTable.GetString(28194) & Path.GetFileName(workbookPath) & StringTable.GetString(28218) & workbookPath & StringTable.GetString(28232), MsgBoxStyle.Critical, StringTable.GetString(380))
                         Exit Sub
                     Else
                         ' With no workbook open, an empty one is added before opening the file.

@@ -200,7 +200,7 @@ Namespace ExcelExport
                                     ' other open failure goes to ReportError. Either way the
                                     ' command stops, leaving earlier rows as they are.
                                     If Err.Number = 5 AndAlso Err.Description.Contains(StringTable.GetString(703278)) Then
-                                        bitSuffix = CStr(IIf(IsDocked, StringTable.GetString(703330), ""))
+                                        bitSuffix = CStr(IIf(IsWpsHost, StringTable.GetString(703330), ""))
                                         If MsgBox(StringTable.GetString(703350) & Err.Description & CStr(GetResourceString(105818)) & bitSuffix & StringTable.GetString(703364), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                             Process.Start(CStr(GetResourceString(703614)))
                                         End If

@@ -115,7 +115,7 @@ Partial Module AddinGlobals
     Public Sub ReportError()
         Dim hint As String = ""
         RestoreExcelState()
-        If IsDocked AndAlso Err.Number = 99 Then
+        If IsWpsHost AndAlso Err.Number = 99 Then
             hint = ResourceStrings.StringTable.GetString(56536)
         End If
         If Err.Number <> 0 Then

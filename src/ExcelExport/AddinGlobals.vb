@@ -13,7 +13,7 @@ Partial Module AddinGlobals
     Public PaneWidth As Integer
     Public IsInitialized As Boolean
     Public IsRunning As Boolean
-    Public IsDocked As Boolean
+    Public IsWpsHost As Boolean
     Public IsVisible As Boolean
     Public IsEnabled As Boolean
     Public CurrentSettings As EXCEL必备工具箱.SettingsData

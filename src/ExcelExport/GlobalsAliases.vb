@@ -80,14 +80,6 @@ Namespace ExcelExport
 
     Public NotInheritable Class AppContext
         Inherits GlobalsAlias
-        Public Shared Property DetailedErrors As Boolean
-            Get
-                Return AddinGlobals.IsDocked
-            End Get
-            Set(value As Boolean)
-                AddinGlobals.IsDocked = value
-            End Set
-        End Property
     End Class
 
     Public NotInheritable Class ApplicationState
@@ -98,14 +90,6 @@ Namespace ExcelExport
             End Get
             Set(value As Object)
                 AddinGlobals.SelectionCache = value
-            End Set
-        End Property
-        Public Shared Property ErrorDetailsEnabled As Boolean
-            Get
-                Return AddinGlobals.IsDocked
-            End Get
-            Set(value As Boolean)
-                AddinGlobals.IsDocked = value
             End Set
         End Property
         Public Shared Property IsEnabled As Boolean

@@ -144,7 +144,7 @@ Partial Module RangeHelpers
             ExcelHost.ApplicationState.ExcelApp.ScreenUpdating = True
             ExcelHost.ApplicationState.ExcelApp.DisplayAlerts = True
             strError = ""
-            If ExcelHost.ApplicationState.ErrorDetailsEnabled Then
+            If AddinGlobals.IsWpsHost Then
                 If Err.Number = 99 Then
                     strError = CStr(LookupString(56394))
                 End If

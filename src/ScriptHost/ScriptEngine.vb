@@ -27,7 +27,7 @@ Public Module ScriptEngine
     ''' </summary>
     Public ReadOnly Property RestrictedMode As Boolean
         Get
-            Return AddinGlobals.IsDocked
+            Return AddinGlobals.IsWpsHost
         End Get
     End Property
 

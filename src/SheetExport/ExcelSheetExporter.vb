@@ -70,7 +70,7 @@ Partial Module ExcelSheetExporter
                 Worksheet = ExcelExport.AddinGlobals.ExcelApp.Sheets(.SheetName)            '相关工作表
                 w_Workbook = Nothing
                 xiaobiaoTeam = ""
-                If ExcelExport.AddinGlobals.IsDocked Then
+                If ExcelExport.AddinGlobals.IsWpsHost Then
                     msg = ""
                     ' Disposing the reader also closes TemplateStream, so the stream cannot be
                     ' read a second time for this job.
@@ -144,7 +144,7 @@ Partial Module ExcelSheetExporter
                     Worksheet.Paste(Worksheet.Range(.PasteTarget))
                 Catch ex As Exception
                 End Try
-                If ExcelExport.AddinGlobals.IsDocked Then                                    '关闭外部模板表格
+                If ExcelExport.AddinGlobals.IsWpsHost Then                                    '关闭外部模板表格
                     Try
                         ' Alerts are off so that closing without saving raises no prompt. They are
                         ' turned back on before the temp file is deleted.

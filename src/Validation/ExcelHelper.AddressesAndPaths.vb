@@ -24,7 +24,7 @@ Partial Module ExcelHelper
                 Return False
             End If
 
-            If ExcelExport.AddinGlobals.IsDocked Then
+            If ExcelExport.AddinGlobals.IsWpsHost Then
                 ' Docked mode accepts one extra three-character suffix. The Left(Right(...,5),4)
                 ' test matches that four-character suffix followed by one more character.
                 If Right(strNew, 3) = ResourceStrings.StringTable.GetString(41806) Or Right(strNew, 4) = ResourceStrings.StringTable.GetString(41816) Or Right(strNew, 4) = ResourceStrings.StringTable.GetString(56346) Or Left(Right(strNew, 5), 4) = ResourceStrings.StringTable.GetString(41816) Then

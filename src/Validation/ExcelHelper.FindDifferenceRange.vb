@@ -151,7 +151,7 @@ Namespace Validation
                 AddinGlobals.ExcelApp.ScreenUpdating = True
                 AddinGlobals.ExcelApp.DisplayAlerts = True
                 errorHint = ""
-                If AddinGlobals.IsDocked AndAlso Err.Number = 99 Then
+                If AddinGlobals.IsWpsHost AndAlso Err.Number = 99 Then
                     errorHint = ResourceStrings.StringTable.GetString(56536)
                 End If
                 If Err.Number <> 0 Then

@@ -12,7 +12,7 @@ Partial Module ExcelHelper
         x = Nothing
         Try
             If Not a Is Nothing Then
-                If Not AddinGlobals.IsDocked Then
+                If Not AddinGlobals.IsWpsHost Then
                     Return a
                 End If
                 ' Only selections with more than 20 areas are rebuilt. Each A1 address is kept

@@ -29,7 +29,7 @@ Partial Module ExcelHelper
             End Try
 
             If IP_表单名 Is Nothing Then
-                If Not AddinGlobals.IsDocked Then
+                If Not AddinGlobals.IsWpsHost Then
                     Try
                         Dim IP_表单名列表 As New List(Of String)
                         Dim IP_单表名 As String = ""

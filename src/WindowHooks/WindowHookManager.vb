@@ -101,7 +101,7 @@ Module WindowHookManager
 
     Public Sub SyncInputMethodState()
         Try
-            If AddinGlobals.IsDocked Then
+            If AddinGlobals.IsWpsHost Then
                 Exit Sub
             End If
             If _hookInstalled Then

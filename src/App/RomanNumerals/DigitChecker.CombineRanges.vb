@@ -98,7 +98,7 @@ Partial Module DigitChecker
             AppContext.AppContext.ExcelApp.ScreenUpdating = True
             AppContext.AppContext.ExcelApp.DisplayAlerts = True
             提示 = ""
-            If AppContext.AppContext.DetailedErrors AndAlso Err.Number = 99 Then
+            If AddinGlobals.IsWpsHost AndAlso Err.Number = 99 Then
                 提示 = vbCrLf & "点击到帮助获取更多帮助信息。"
             End If
             If Err.Number <> 0 Then
