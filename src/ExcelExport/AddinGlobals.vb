@@ -8,7 +8,7 @@ Partial Module AddinGlobals
     '全局变量
     Public ExcelApp As Microsoft.Office.Interop.Excel.Application = ExcelAddInHost.AddInHost.ThisAddIn.Application
     Public RetryCount As Integer = CInt(Val(ExcelApp.Version))
-    Public CommandIds As New Dictionary(Of String, Integer)
+    Public FormHandles As New Dictionary(Of String, Integer)
     Public WithEvents MenuCTCX As CommandBarButton
     Public PaneWidth As Integer
     Public IsInitialized As Boolean

@@ -4,7 +4,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ' ExcelHost = ExcelExport and AppContext = ExcelExport, ExcelHost.ApplicationState, AppContext.ErrorReporter and the
 ' rest name these classes; each member forwards to ExcelExport.AddinGlobals.
 Namespace ExcelExport
-    ' What every alias class below gives: Excel, the form-handle map, the error handler and the settings.
+    ' What every alias class below gives: Excel, the error handler and the settings.
     Public Class GlobalsAlias
         Public Shared Property ExcelApp As Excel.Application
             Get
@@ -36,14 +36,6 @@ Namespace ExcelExport
             End Get
             Set(value As Excel.Application)
                 AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property FormHandles As Dictionary(Of String, Integer)
-            Get
-                Return AddinGlobals.CommandIds
-            End Get
-            Set(value As Dictionary(Of String, Integer))
-                AddinGlobals.CommandIds = value
             End Set
         End Property
         Public Shared Sub ReportError()

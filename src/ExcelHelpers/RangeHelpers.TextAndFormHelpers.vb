@@ -130,9 +130,9 @@ Partial Module RangeHelpers
         Try
             ' Open forms are tracked by type name. An existing instance is shown and the new one
             ' is disposed.
-            If ExcelHost.ApplicationState.FormHandles.Keys.Contains(a.GetType().Name) Then
+            If AddinGlobals.FormHandles.Keys.Contains(a.GetType().Name) Then
                 Try
-                    过程 = DirectCast(System.Windows.Forms.Control.FromHandle(New IntPtr(ExcelHost.ApplicationState.FormHandles(a.GetType().Name))), Form)
+                    过程 = DirectCast(System.Windows.Forms.Control.FromHandle(New IntPtr(AddinGlobals.FormHandles(a.GetType().Name))), Form)
                     If 过程 IsNot Nothing Then
                         a.Dispose()
                     End If
@@ -141,7 +141,7 @@ Partial Module RangeHelpers
             End If
             If 过程 Is Nothing Then
                 过程 = a
-                ExcelHost.ApplicationState.FormHandles(a.GetType().Name) = a.Handle.ToInt32()
+                AddinGlobals.FormHandles(a.GetType().Name) = a.Handle.ToInt32()
             End If
             过程.Show()
             过程.WindowState = FormWindowState.Normal

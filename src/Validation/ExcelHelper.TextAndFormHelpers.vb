@@ -167,10 +167,10 @@ Partial Module ExcelHelper
     Public Function RestoreFormState(ByRef StrForms As Form) As Form
         Dim SetStrForms As Form = Nothing
         Try
-            If AddinGlobals.CommandIds.Keys.Contains(StrForms.Text.Trim) Then
+            If AddinGlobals.FormHandles.Keys.Contains(StrForms.Text.Trim) Then
                 Try
                     '存在即跳转
-                    SetStrForms = CType(Control.FromHandle(New IntPtr(CInt(AddinGlobals.CommandIds(StrForms.Text.Trim)))), Form)
+                    SetStrForms = CType(Control.FromHandle(New IntPtr(CInt(AddinGlobals.FormHandles(StrForms.Text.Trim)))), Form)
                     If SetStrForms IsNot Nothing Then
                         ' The duplicate is disposed, so callers must use the returned form, not
                         ' the one they passed.
@@ -183,7 +183,7 @@ Partial Module ExcelHelper
                 '不存在时使用传入的窗体
                 SetStrForms = StrForms
                 ' Reading Handle creates the window handle if it does not exist yet.
-                AddinGlobals.CommandIds(StrForms.Text.Trim) = StrForms.Handle.ToInt32()
+                AddinGlobals.FormHandles(StrForms.Text.Trim) = StrForms.Handle.ToInt32()
             End If
             SetStrForms.Show()
             SetStrForms.WindowState = FormWindowState.Normal

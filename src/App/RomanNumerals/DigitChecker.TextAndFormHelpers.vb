@@ -170,9 +170,9 @@ Partial Module DigitChecker
         Try
             ' Windows are keyed by full type name, so each form class keeps at most one open
             ' instance.
-            If AppContext.AppContext.FormHandles.Keys.Contains(targetForm.GetType().FullName) Then
+            If AddinGlobals.FormHandles.Keys.Contains(targetForm.GetType().FullName) Then
                 Try
-                    result = CType(Control.FromHandle(New IntPtr(AppContext.AppContext.FormHandles(targetForm.GetType().FullName))), Form)
+                    result = CType(Control.FromHandle(New IntPtr(AddinGlobals.FormHandles(targetForm.GetType().FullName))), Form)
                     If result IsNot Nothing Then
                         ' The new instance is disposed once the existing window is found, so
                         ' callers must use the returned form.
@@ -186,7 +186,7 @@ Partial Module DigitChecker
                 result = targetForm
                 ' Reading Handle creates the window handle if needed. It is stored as Int32 for
                 ' the lookup above.
-                AppContext.AppContext.FormHandles(targetForm.GetType().FullName) = targetForm.Handle.ToInt32()
+                AddinGlobals.FormHandles(targetForm.GetType().FullName) = targetForm.Handle.ToInt32()
             End If
             result.Show()
             ' This brings a minimised window back before activating it.
