@@ -150,9 +150,9 @@ Module HookManager
         If nCode < 0 Then
             Return CallNextHookEx(cbtHook, nCode, wParam, lParam)
         End If
-        ' Only CBT codes 0 (move/size), 5 (activate) and, while RetryCount is at most 14, 1
+        ' Only CBT codes 0 (move/size), 5 (activate) and, while ExcelVersion is at most 14, 1
         ' (min/max) are handled.
-        If nCode = 0 OrElse nCode = 5 OrElse (AddinGlobals.RetryCount <= 14 AndAlso nCode = 1) Then
+        If nCode = 0 OrElse nCode = 5 OrElse (AddinGlobals.ExcelVersion <= 14 AndAlso nCode = 1) Then
             Try
                 ' For these CBT codes wParam is the window handle, so only Excel's main window
                 ' counts.

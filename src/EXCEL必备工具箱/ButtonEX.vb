@@ -269,11 +269,11 @@ Public Class ButtonEX
                 Else
                     Dim filename As String = ""
                     ' Finds the Excel window whose workbook matches this tab and activates it by
-                    ' one of two paths, chosen by AddinGlobals.RetryCount.
+                    ' one of two paths, chosen by AddinGlobals.ExcelVersion.
                     For Each window As Microsoft.Office.Interop.Excel.Window In AddinGlobals.ExcelApp.Windows
                         Dim wb As Microsoft.Office.Interop.Excel.Workbook = WindowHookManager.GetWorkbook(window)
                         If wb IsNot Nothing AndAlso wb.FullName = FullName Then
-                            If AddinGlobals.RetryCount >= 15 Then
+                            If AddinGlobals.ExcelVersion >= 15 Then
                                 hwnd = window.Hwnd
                                 ' Nothing to do when the target window is already active.
                                 If hwnd = AddinGlobals.ExcelApp.ActiveWindow.Hwnd Then

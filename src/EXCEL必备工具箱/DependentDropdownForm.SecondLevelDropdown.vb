@@ -97,9 +97,9 @@ Partial Public Class DependentDropdownForm
             If Not 工作表.Equals(_sourceRange.Parent) Then
                 行公式菜单1 = CStr(CallByName(_sourceRange.Parent, ResourceStrings.StringTable.GetString(43576), CallType.Get))
                 ' Besides a source in another workbook, the wrap flag is also set here, but only
-                ' when IsWpsHost is false and RetryCount is exactly 12.
+                ' when IsWpsHost is false and ExcelVersion is exactly 12.
                 If Not ExcelExport.AddinGlobals.IsWpsHost Then
-                    If ExcelExport.AddinGlobals.RetryCount = 12 Then
+                    If ExcelExport.AddinGlobals.ExcelVersion = 12 Then
                         无效单元格 = True
                     End If
                 End If

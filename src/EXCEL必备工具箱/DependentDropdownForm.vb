@@ -62,7 +62,7 @@ Partial Public Class DependentDropdownForm
             If WS1 IsNot _firstRange.Parent Then
                 M4 = CStr(_firstRange.Parent.Name)
                 If Not ExcelExport.AddinGlobals.IsWpsHost Then
-                    If ExcelExport.AddinGlobals.RetryCount = 12 Then v2 = True
+                    If ExcelExport.AddinGlobals.ExcelVersion = 12 Then v2 = True
                 End If
                 ' Select below only works on the active sheet of the active workbook.
                 WS1.Activate()

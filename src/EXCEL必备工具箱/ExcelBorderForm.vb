@@ -264,7 +264,7 @@ Partial Public Class ExcelBorderForm
                 sh = Excel.ActiveSheet
                 If CallByName(sender, StringResources.StringResources.GetString(43576), CallType.Get) = StringResources.StringResources.GetString(526124) Then
                     sh.PrintPreview()
-                ElseIf ExcelExport.AddinGlobals.IsWpsHost OrElse ExcelExport.AddinGlobals.RetryCount <> 12 Then
+                ElseIf ExcelExport.AddinGlobals.IsWpsHost OrElse ExcelExport.AddinGlobals.ExcelVersion <> 12 Then
                     s = New System.Windows.Forms.SaveFileDialog()
                     zhll = ""
                     ' The last export folder is offered only when a saved setting exists. The

@@ -116,7 +116,7 @@ Namespace EXCEL必备工具箱
                             If ControlStateReader.GetValue(GetOptionFive(Me), ControlStateReader.Checked) Then
                                 ' Excel activates the new copy, so ActiveSheet below refers to it.
                                 sht.Copy(After:=wb.Sheets(wb.Sheets.Count))
-                                If ExcelExport.AddinGlobals.RetryCount < 12 Then
+                                If ExcelExport.AddinGlobals.ExcelVersion < 12 Then
                                     gy = CType(wb.ActiveSheet, Worksheet)
                                     CopyFormulas(sht, gy)
                                 End If
@@ -124,7 +124,7 @@ Namespace EXCEL必备工具箱
 
                             If ControlStateReader.GetValue(Option6, ControlStateReader.Checked) Then
                                 sht.Copy(Before:=wb.Sheets(1))
-                                If ExcelExport.AddinGlobals.RetryCount < 12 Then
+                                If ExcelExport.AddinGlobals.ExcelVersion < 12 Then
                                     gy = CType(wb.ActiveSheet, Worksheet)
                                     CopyFormulas(sht, gy)
                                 End If

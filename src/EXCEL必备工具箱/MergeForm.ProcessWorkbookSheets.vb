@@ -240,9 +240,9 @@ Namespace EXCEL必备工具箱
                                             ' ActiveSheet is read as the copy right after each
                                             ' Copy call.
                                             SourceSheet.Copy(, WkMain.Sheets(WkMain.Sheets.Count))
-                                            ' CopyFormulas runs only while RetryCount stays below
+                                            ' CopyFormulas runs only while ExcelVersion stays below
                                             ' 12.
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -250,7 +250,7 @@ Namespace EXCEL必备工具箱
 
                                         If Option6.Checked Then
                                             SourceSheet.Copy(WkMain.Sheets(1))
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -323,7 +323,7 @@ Namespace EXCEL必备工具箱
                                                 ' the first sheet, so the first sheet is renamed.
                                                 CallByName(WkMain.Sheets(WkMain.Sheets.Count), CStr(GetResourceText(8238)), CallType.Let, BookTitle)
                                             End If
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -334,7 +334,7 @@ Namespace EXCEL必备工具箱
                                             If Check1.CheckState = CheckState.Checked Then
                                                 CallByName(WkMain.Sheets(1), ResourceStrings.StringTable.GetString(8238), CallType.Let, BookTitle)
                                             End If
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -420,7 +420,7 @@ Namespace EXCEL必备工具箱
 
                                             If Option5.Checked Then
                                                 SourceSheet.Copy(, WkMain.Sheets(WkMain.Sheets.Count))
-                                                If AddinGlobals.RetryCount < 12 Then
+                                                If AddinGlobals.ExcelVersion < 12 Then
                                                     Sh = WkMain.ActiveSheet
                                                     CopyFormulas(SourceSheet, Sh)
                                                 End If
@@ -428,7 +428,7 @@ Namespace EXCEL必备工具箱
 
                                             If Option6.Checked Then
                                                 SourceSheet.Copy(WkMain.Sheets(1))
-                                                If AddinGlobals.RetryCount < 12 Then
+                                                If AddinGlobals.ExcelVersion < 12 Then
                                                     Sh = WkMain.ActiveSheet
                                                     CopyFormulas(SourceSheet, Sh)
                                                 End If

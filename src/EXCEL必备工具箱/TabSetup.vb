@@ -70,9 +70,9 @@ Partial Class TabSetup
                 WindowHookManager._activeTabForm.FillTab()
             End If
 
-            ' Exactly one of the two RetryCount branches runs, split at 15. Only the lower branch
+            ' Exactly one of the two ExcelVersion branches runs, split at 15. Only the lower branch
             ' sets taskbar windows.
-            If AddinGlobals.RetryCount < 15 Then
+            If AddinGlobals.ExcelVersion < 15 Then
                 If MBQ_OneExcel.Checked Then
                     AddinGlobals.ExcelApp.ShowWindowsInTaskbar = False
                 Else
@@ -80,7 +80,7 @@ Partial Class TabSetup
                 End If
             End If
 
-            If AddinGlobals.RetryCount >= 15 Then
+            If AddinGlobals.ExcelVersion >= 15 Then
                 AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(184824), "")
                 If AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(184824)) = ResourceStrings.StringTable.GetString(10170) Then
                     For Each wnd As Excel.Window In AddinGlobals.ExcelApp.Windows

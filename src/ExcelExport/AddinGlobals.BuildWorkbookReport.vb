@@ -180,12 +180,12 @@ Namespace ExcelExport
                         If CallByName(docProperty, StringTable.GetString(44630), CallType.Get) <> workbook.FullName Then
                             If Dir(CStr(CallByName(docProperty, StringTable.GetString(21678), CallType.Get)), FileAttribute.Normal) <> "" Then
                                 linkedPath = Trim(CStr(CallByName(docProperty, StringTable.GetString(21678), CallType.Get)))
-                                ' RetryCount chooses between two connection string forms. Below 12
+                                ' ExcelVersion chooses between two connection string forms. Below 12
                                 ' the first is used, and from 12 up the second.
-                                If RetryCount < 12 Then
+                                If ExcelVersion < 12 Then
                                     connection.ConnectionString = CStr(GetResourceString(702956) & CallByName(docProperty, StringTable.GetString(21678), CallType.Get) & GetResourceString(703110))
                                 End If
-                                If RetryCount >= 12 Then
+                                If ExcelVersion >= 12 Then
                                     connection.ConnectionString = CStr(GetResourceString(55128) & CallByName(docProperty, CStr(GetResourceString(21678)), CallType.Get) & StringTable.GetString(703192))
                                 End If
 

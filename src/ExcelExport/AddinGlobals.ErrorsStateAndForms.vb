@@ -6,18 +6,6 @@ Namespace ExcelExport
 Partial Module AddinGlobals
 
 #Region "别名 (其他副本中的名称)"
-    ''' <summary>
-    ''' The Excel major version, held in RetryCount (e.g. 12 for Excel 2007).
-    ''' </summary>
-    Public Property ExcelVersion As Integer
-        Get
-            Return RetryCount
-        End Get
-        Set(value As Integer)
-            RetryCount = value
-        End Set
-    End Property
-
     Public ReadOnly Property ExcelApplication As Excel.Application
         Get
             Return ExcelApp

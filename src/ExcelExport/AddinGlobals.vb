@@ -7,7 +7,7 @@ Namespace ExcelExport
 Partial Module AddinGlobals
     '全局变量
     Public ExcelApp As Microsoft.Office.Interop.Excel.Application = ExcelAddInHost.AddInHost.ThisAddIn.Application
-    Public RetryCount As Integer = CInt(Val(ExcelApp.Version))
+    Public ExcelVersion As Integer = CInt(Val(ExcelApp.Version))
     Public FormHandles As New Dictionary(Of String, Integer)
     Public WithEvents MenuCTCX As CommandBarButton
     Public PaneWidth As Integer

@@ -100,14 +100,6 @@ Namespace ExcelExport
                 AddinGlobals.IsBusy = value
             End Set
         End Property
-        Public Shared Property RetryCount As Integer
-            Get
-                Return AddinGlobals.RetryCount
-            End Get
-            Set(value As Integer)
-                AddinGlobals.RetryCount = value
-            End Set
-        End Property
     End Class
 
     Public NotInheritable Class ExcelHost

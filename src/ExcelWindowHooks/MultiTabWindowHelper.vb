@@ -6,7 +6,7 @@ Partial Module MultiTabWindowHelper
     ''' <summary>
     ''' Read once when the module starts and not refreshed afterwards.
     ''' </summary>
-    Private WinCHK As Integer = ExcelHost.ApplicationState.RetryCount
+    Private WinCHK As Integer = AddinGlobals.ExcelVersion
     Public MultiTabFormsByHandle As New Dictionary(Of Integer, EXCEL必备工具箱.MultiTabForm)
     '用于储存主窗体
     Public CurrentTabForm As EXCEL必备工具箱.MultiTabForm
@@ -182,7 +182,7 @@ Partial Module MultiTabWindowHelper
 
             ' Below 15 there is only the single CurrentTabForm to release. Otherwise each Excel
             ' window may have its own form in MultiTabFormsByHandle.
-            If ExcelHost.ApplicationState.RetryCount < 15 Then
+            If AddinGlobals.ExcelVersion < 15 Then
 
                 If Not CurrentTabForm Is Nothing Then
                     ' The form is detached while its Handle can still be read; reading Handle

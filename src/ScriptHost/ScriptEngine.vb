@@ -18,7 +18,7 @@ Public Module ScriptEngine
     ''' </summary>
     Public ReadOnly Property ExcelVersion As Integer
         Get
-            Return AddinGlobals.RetryCount
+            Return AddinGlobals.ExcelVersion
         End Get
     End Property
 

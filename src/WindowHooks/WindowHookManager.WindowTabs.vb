@@ -70,7 +70,7 @@ Partial Module WindowHookManager
     ''' has its own strip; before it one strip serves Excel's single window.
     ''' </summary>
     Public Sub LayoutTabForms(ByVal hwnd As Integer)
-        If AddinGlobals.RetryCount >= 15 Then
+        If AddinGlobals.ExcelVersion >= 15 Then
             If hwnd = 0 Then
                 hwnd = AddinGlobals.ExcelApp.ActiveWindow.Hwnd
             End If

@@ -141,7 +141,7 @@ Module WindowHookManager
 
             ' This uses the same 15 threshold as ArrangeTabWindows: at 15 or more, every visible
             ' workbook window gets its own tab, and below it only the active form is used.
-            If AddinGlobals.RetryCount >= 15 Then
+            If AddinGlobals.ExcelVersion >= 15 Then
                 If AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(184824)) = ResourceStrings.StringTable.GetString(10170) Then
                     Dim wnd As Excel.Window
                     For Each wnd In AddinGlobals.ExcelApp.Windows
@@ -235,7 +235,7 @@ Module WindowHookManager
             Dim WinClass As String
             Dim WinCaption As String
             Dim hwndRef As Int32 = 0
-            If AddinGlobals.RetryCount < 15 Then
+            If AddinGlobals.ExcelVersion < 15 Then
                 If _activeTabForm IsNot Nothing Then
                     ' The form is detached from the Excel window before it is closed.
                     SetParent(_activeTabForm.Handle.ToInt32(), 0)
