@@ -10,7 +10,7 @@ Namespace EXCEL必备工具箱
 ''' </summary>
 Public Class SelectShapeCellsForm
     Private Sub ToolboxForm31_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.TopMost = AddinGlobals.ToverAllTop(Me)
+        Me.TopMost = AddinGlobals.GetTopMost(Me)
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         AddinGlobals.ShowHelp(Me)

@@ -152,14 +152,11 @@ Partial Module AddinGlobals
     ''' <summary>
     ''' Tool windows stay above Excel.
     ''' </summary>
-    Public Function ToverAllTop(ByVal F As Form) As Boolean
+    Public Function GetTopMost(ByVal F As Form) As Boolean
         Return True
     End Function
-    Public Function GetTopMost(ByVal F As Form) As Boolean
-        Return ToverAllTop(F)
-    End Function
     Public Sub SetTopMost(ByVal F As Form)
-        F.TopMost = ToverAllTop(F)
+        F.TopMost = GetTopMost(F)
     End Sub
 
     Public Function GetFormTitle(ByVal F As Form) As String
