@@ -12,18 +12,6 @@ Partial Module AddinGlobals
         End Get
     End Property
 
-    ''' <summary>
-    ''' The sheet names picked for a batch tool; SheetNames holds the workbook path of each.
-    ''' </summary>
-    Public Property SheetTitles As String()
-        Get
-            Return ExcelAppUpArrayValue
-        End Get
-        Set(value As String())
-            ExcelAppUpArrayValue = value
-        End Set
-    End Property
-
     Public Property TargetSheetNames As String()
         Get
             Return SheetTitles

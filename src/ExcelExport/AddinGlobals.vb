@@ -31,7 +31,7 @@ Partial Module AddinGlobals
     Public StatusText As String = CStr(GetResourceString(584464))
     Public SelectionCache As Object
     Public SheetNames As String()
-    Public ExcelAppUpArrayValue As String()
+    Public SheetTitles As String()
     Public SavedState As Object
 
     ''' <summary>
