@@ -49,7 +49,7 @@ Namespace EXCEL必备工具箱
                     If CType(app.ActiveSheet, Excel.Worksheet).Rows.Count <= 65536 Then
                         hasNewFormat = False
                         ' Both name lists are read from index 1. SheetNames(i) is the file that
-                        ' holds TargetSheetNames(i).
+                        ' holds SheetTitles(i).
                         For i = 1 To UBound(AddinGlobals.SheetNames, 1)
                             If LCase(Strings.Right(AddinGlobals.SheetNames(i), 5)) = StringResources.StringResources.GetString(54920) Or LCase(Strings.Right(AddinGlobals.SheetNames(i), 5)) = StringResources.StringResources.GetString(54934) Then
                                 hasNewFormat = True
@@ -78,33 +78,33 @@ Namespace EXCEL必备工具箱
                 progress.Show()
                 Application.DoEvents()
 
-                For i = 1 To UBound(AddinGlobals.TargetSheetNames, 1)
+                For i = 1 To UBound(AddinGlobals.SheetTitles, 1)
                     If useActiveWorkbook Then
-                        progress.TitleLabel.Text = AddinGlobals.TargetSheetNames(i)
+                        progress.TitleLabel.Text = AddinGlobals.SheetTitles(i)
                         Application.DoEvents()
                         progress.Show()
-                        sourceSheet = app.Sheets(AddinGlobals.TargetSheetNames(i))
+                        sourceSheet = app.Sheets(AddinGlobals.SheetTitles(i))
                     Else
-                        progress.TitleLabel.Text = AddinGlobals.TargetSheetNames(i)
+                        progress.TitleLabel.Text = AddinGlobals.SheetTitles(i)
                         Application.DoEvents()
                         progress.Show()
                         ' At most one extra workbook is kept open. Consecutive entries from the
                         ' same file reuse it, and switching to another file closes the previous
                         ' one without saving.
                         If AddinGlobals.SheetNames(i) = currentWorkbook.FullName Then
-                            sourceSheet = currentWorkbook.Sheets(AddinGlobals.TargetSheetNames(i))
+                            sourceSheet = currentWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                         ElseIf openedWorkbook IsNot Nothing Then
                             If AddinGlobals.SheetNames(i) = openedWorkbook.FullName Then
-                                sourceSheet = openedWorkbook.Sheets(AddinGlobals.TargetSheetNames(i))
+                                sourceSheet = openedWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                             Else
                                 Application.DoEvents()
                                 openedWorkbook.Close(False)
                                 openedWorkbook = app.Workbooks.Open(AddinGlobals.SheetNames(i))
-                                sourceSheet = openedWorkbook.Sheets(AddinGlobals.TargetSheetNames(i))
+                                sourceSheet = openedWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                             End If
                         Else
                             openedWorkbook = app.Workbooks.Open(AddinGlobals.SheetNames(i))
-                            sourceSheet = openedWorkbook.Sheets(AddinGlobals.TargetSheetNames(i))
+                            sourceSheet = openedWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                         End If
                     End If
 
@@ -294,7 +294,7 @@ Namespace EXCEL必备工具箱
                 app.DisplayAlerts = True
                 ' Clearing the selections means the next run needs a fresh choice of sheets.
                 AddinGlobals.SheetNames = Nothing
-                AddinGlobals.TargetSheetNames = Nothing
+                AddinGlobals.SheetTitles = Nothing
                 DirectCast(resultSheet, Excel._Worksheet).Activate()
                 MsgBox(StringResources.StringResources.GetString(357052), MsgBoxStyle.Information, StringResources.StringResources.GetString(380))
                 app = Nothing

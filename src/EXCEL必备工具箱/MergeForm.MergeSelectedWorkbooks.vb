@@ -29,7 +29,7 @@ Namespace EXCEL必备工具箱
                 ' Both arrays are cleared so that only the dialog's selection is used. Later loops
                 ' read them from index 1 to UBound.
                 ExcelExport.AddinGlobals.SheetNames = Nothing
-                ExcelExport.AddinGlobals.TargetSheets = Nothing
+                ExcelExport.AddinGlobals.SheetTitles = Nothing
                 ' With no workbook open there is no active sheet to check or merge into.
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
                     ExcelExport.AddinGlobals.ExcelApp.Workbooks.Add()
@@ -86,12 +86,12 @@ Namespace EXCEL必备工具箱
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = False
                 Global.MethodCaller.Bind(tt12, Global.MethodCaller.Show)
 
-                n = UBound(ExcelExport.AddinGlobals.TargetSheets, 1)
+                n = UBound(ExcelExport.AddinGlobals.SheetTitles, 1)
                 For I = 1 To n
-                    NameTextSetter.Bind(tt12.TitleLabel, ExcelExport.AddinGlobals.TargetSheets(I), NameTextSetter.Text)
+                    NameTextSetter.Bind(tt12.TitleLabel, ExcelExport.AddinGlobals.SheetTitles(I), NameTextSetter.Text)
                     RuntimeCaller.Handle(RuntimeCaller.DoEvents)
 
-                    ' SheetNames holds full paths and TargetSheets holds sheet names in step with
+                    ' SheetNames holds full paths and SheetTitles holds sheet names in step with
                     ' it. Entries that point at the active workbook itself are skipped.
                     If ExcelExport.AddinGlobals.SheetNames(I) <> wb.FullName Then
                         ' Only one source workbook is open at a time. Consecutive entries from the
@@ -99,13 +99,13 @@ Namespace EXCEL必备工具箱
                         ' entries by file avoids reopening.
                         If ec Is Nothing Then
                             ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(I))
-                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.TargetSheets(I)), Worksheet)
+                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.SheetTitles(I)), Worksheet)
                         ElseIf ExcelExport.AddinGlobals.SheetNames(I) = ec.FullName Then
-                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.TargetSheets(I)), Worksheet)
+                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.SheetTitles(I)), Worksheet)
                         Else
                             ec.Close(False)
                             ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(I))
-                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.TargetSheets(I)), Worksheet)
+                            sht = CType(ec.Sheets(ExcelExport.AddinGlobals.SheetTitles(I)), Worksheet)
                         End If
 
                         theBookName = CleanFormulaText(ec.Name)

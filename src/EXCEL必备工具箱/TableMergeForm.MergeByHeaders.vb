@@ -77,7 +77,7 @@ Partial Public Class TableMergeForm
 
             ' These are cleared so the selection dialog fills them again.
             ExcelExport.AddinGlobals.SheetNames = Nothing
-            ExcelExport.AddinGlobals.WorksheetNames = Nothing
+            ExcelExport.AddinGlobals.SheetTitles = Nothing
             ExcelExport.AddinGlobals.SelectionCache = Nothing
 
             optionForm = New OptionSelectionState
@@ -109,7 +109,7 @@ Partial Public Class TableMergeForm
             openedCounts = New Dictionary(Of String, Integer)
             openWorkbookNames = Validation.ExcelHelper.GetOpenWorkbookNames(True)
 
-            ' SheetNames and WorksheetNames are read as parallel arrays from index 1, one entry
+            ' SheetNames and SheetTitles are read as parallel arrays from index 1, one entry
             ' per chosen sheet. The same file can appear several times.
             lastFileIndex = UBound(ExcelExport.AddinGlobals.SheetNames)
             For index = 1 To lastFileIndex
@@ -127,9 +127,9 @@ Partial Public Class TableMergeForm
             app.AskToUpdateLinks = False
             SetKzControlsEnabled(True)
             KZ_ProgressBar1.Value = 0
-            KZ_ProgressBar1.Maximum = UBound(ExcelExport.AddinGlobals.WorksheetNames)
+            KZ_ProgressBar1.Maximum = UBound(ExcelExport.AddinGlobals.SheetTitles)
 
-            sheetCount = UBound(ExcelExport.AddinGlobals.WorksheetNames)
+            sheetCount = UBound(ExcelExport.AddinGlobals.SheetTitles)
             For sheetIndex = 1 To sheetCount
                 KZ_ProgressBar1.Value += 1
                 ' DoEvents lets a close request set _isClosing. Application settings are then
@@ -161,9 +161,9 @@ Partial Public Class TableMergeForm
                     Me.TopMost = False
                 End If
 
-                sourceSheet = _openedWorkbook.Sheets(ExcelExport.AddinGlobals.WorksheetNames(sheetIndex))
+                sourceSheet = _openedWorkbook.Sheets(ExcelExport.AddinGlobals.SheetTitles(sheetIndex))
                 sourceName = CStr(IIf(useFullPath, fileName, Path.GetFileName(fileName)))
-                sheetName = ExcelExport.AddinGlobals.WorksheetNames(sheetIndex)
+                sheetName = ExcelExport.AddinGlobals.SheetTitles(sheetIndex)
                 headerRange = Nothing
                 lastRow = Validation.ExcelHelper.GetLastRow(sourceSheet, 0)
                 lastColumn = 0

@@ -12,33 +12,6 @@ Partial Module AddinGlobals
         End Get
     End Property
 
-    Public Property TargetSheetNames As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
-
-    Public Property TargetSheets As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
-
-    Public Property WorksheetNames As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
-
     Public Function GetMenuButton() As CommandBarButton
         Return MenuCTCX
     End Function
