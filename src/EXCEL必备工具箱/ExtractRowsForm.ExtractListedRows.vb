@@ -29,10 +29,10 @@ Namespace EXCEL必备工具箱
                     ' refused before the result sheet is created.
                     If CType(obj.ActiveSheet, Excel.Worksheet).Rows.Count <= 65536 Then
                         有新格式 = False
-                        ' SheetNames and SheetTitles are read from index 1 and share the same
+                        ' WorkbookPaths and SheetTitles are read from index 1 and share the same
                         ' index k, so entry k of each describes one source sheet.
-                        For i As Integer = 1 To UBound(ExcelExport.AddinGlobals.SheetNames)
-                            If LCase(Strings.Right(ExcelExport.AddinGlobals.SheetNames(i), 5)) = ResourceStrings.StringTable.GetString(54920) Or LCase(Strings.Right(ExcelExport.AddinGlobals.SheetNames(i), 5)) = ResourceStrings.StringTable.GetString(54934) Then
+                        For i As Integer = 1 To UBound(ExcelExport.AddinGlobals.WorkbookPaths)
+                            If LCase(Strings.Right(ExcelExport.AddinGlobals.WorkbookPaths(i), 5)) = ResourceStrings.StringTable.GetString(54920) Or LCase(Strings.Right(ExcelExport.AddinGlobals.WorkbookPaths(i), 5)) = ResourceStrings.StringTable.GetString(54934) Then
                                 有新格式 = True
                                 Exit For
                             End If
@@ -75,17 +75,17 @@ Namespace EXCEL必备工具箱
                         ' Only one outside workbook is held open at a time. A new file closes the
                         ' previous one without saving, so entries from one file reopen it unless
                         ' they are adjacent.
-                        If ExcelExport.AddinGlobals.SheetNames(k) = thisWB.FullName Then
+                        If ExcelExport.AddinGlobals.WorkbookPaths(k) = thisWB.FullName Then
                             ws = CType(thisWB.Sheets(ExcelExport.AddinGlobals.SheetTitles(k)), Excel.Worksheet)
                         ElseIf newWB Is Nothing Then
-                            newWB = obj.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(k))
+                            newWB = obj.Workbooks.Open(ExcelExport.AddinGlobals.WorkbookPaths(k))
                             ws = CType(newWB.Sheets(ExcelExport.AddinGlobals.SheetTitles(k)), Excel.Worksheet)
-                        ElseIf ExcelExport.AddinGlobals.SheetNames(k) = newWB.FullName Then
+                        ElseIf ExcelExport.AddinGlobals.WorkbookPaths(k) = newWB.FullName Then
                             ws = CType(newWB.Sheets(ExcelExport.AddinGlobals.SheetTitles(k)), Excel.Worksheet)
                         Else
                             Clipboard.Clear()
                             newWB.Close(False)
-                            newWB = obj.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(k))
+                            newWB = obj.Workbooks.Open(ExcelExport.AddinGlobals.WorkbookPaths(k))
                             ws = CType(newWB.Sheets(ExcelExport.AddinGlobals.SheetTitles(k)), Excel.Worksheet)
                         End If
                     End If
@@ -217,7 +217,7 @@ Namespace EXCEL必备工具箱
                 obj.ScreenUpdating = True
                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
                 ' The selections are cleared, so the next run must choose sheets again.
-                ExcelExport.AddinGlobals.SheetNames = Nothing
+                ExcelExport.AddinGlobals.WorkbookPaths = Nothing
                 ExcelExport.AddinGlobals.SheetTitles = Nothing
                 CType(resultSheet, Excel._Worksheet).Activate()
                 MsgBox(ResourceStrings.StringTable.GetString(357104), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))

@@ -48,10 +48,10 @@ Namespace EXCEL必备工具箱
                     ' stops before the summary sheet is created.
                     If CType(app.ActiveSheet, Excel.Worksheet).Rows.Count <= 65536 Then
                         hasNewFormat = False
-                        ' Both name lists are read from index 1. SheetNames(i) is the file that
+                        ' Both name lists are read from index 1. WorkbookPaths(i) is the file that
                         ' holds SheetTitles(i).
-                        For i = 1 To UBound(AddinGlobals.SheetNames, 1)
-                            If LCase(Strings.Right(AddinGlobals.SheetNames(i), 5)) = StringResources.StringResources.GetString(54920) Or LCase(Strings.Right(AddinGlobals.SheetNames(i), 5)) = StringResources.StringResources.GetString(54934) Then
+                        For i = 1 To UBound(AddinGlobals.WorkbookPaths, 1)
+                            If LCase(Strings.Right(AddinGlobals.WorkbookPaths(i), 5)) = StringResources.StringResources.GetString(54920) Or LCase(Strings.Right(AddinGlobals.WorkbookPaths(i), 5)) = StringResources.StringResources.GetString(54934) Then
                                 hasNewFormat = True
                                 Exit For
                             End If
@@ -91,19 +91,19 @@ Namespace EXCEL必备工具箱
                         ' At most one extra workbook is kept open. Consecutive entries from the
                         ' same file reuse it, and switching to another file closes the previous
                         ' one without saving.
-                        If AddinGlobals.SheetNames(i) = currentWorkbook.FullName Then
+                        If AddinGlobals.WorkbookPaths(i) = currentWorkbook.FullName Then
                             sourceSheet = currentWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                         ElseIf openedWorkbook IsNot Nothing Then
-                            If AddinGlobals.SheetNames(i) = openedWorkbook.FullName Then
+                            If AddinGlobals.WorkbookPaths(i) = openedWorkbook.FullName Then
                                 sourceSheet = openedWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                             Else
                                 Application.DoEvents()
                                 openedWorkbook.Close(False)
-                                openedWorkbook = app.Workbooks.Open(AddinGlobals.SheetNames(i))
+                                openedWorkbook = app.Workbooks.Open(AddinGlobals.WorkbookPaths(i))
                                 sourceSheet = openedWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                             End If
                         Else
-                            openedWorkbook = app.Workbooks.Open(AddinGlobals.SheetNames(i))
+                            openedWorkbook = app.Workbooks.Open(AddinGlobals.WorkbookPaths(i))
                             sourceSheet = openedWorkbook.Sheets(AddinGlobals.SheetTitles(i))
                         End If
                     End If
@@ -293,7 +293,7 @@ Namespace EXCEL必备工具箱
                 app.ScreenUpdating = True
                 app.DisplayAlerts = True
                 ' Clearing the selections means the next run needs a fresh choice of sheets.
-                AddinGlobals.SheetNames = Nothing
+                AddinGlobals.WorkbookPaths = Nothing
                 AddinGlobals.SheetTitles = Nothing
                 DirectCast(resultSheet, Excel._Worksheet).Activate()
                 MsgBox(StringResources.StringResources.GetString(357052), MsgBoxStyle.Information, StringResources.StringResources.GetString(380))

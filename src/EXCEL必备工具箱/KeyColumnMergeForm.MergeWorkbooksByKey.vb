@@ -73,7 +73,7 @@ Namespace EXCEL必备工具箱
                 起始行 = CInt(GetDataCountLabel(Me).Text)
                 保留主表未匹配 = Not DB_optionNotBL.Checked
                 选择数 = 0
-                AddinGlobals.SheetNames = Nothing
+                AddinGlobals.WorkbookPaths = Nothing
                 AddinGlobals.SheetTitles = Nothing
 
                 Dim 选项窗体 As New OptionSelectionState()
@@ -148,7 +148,7 @@ Namespace EXCEL必备工具箱
                         Exit Sub
                     End If
 
-                    文件路径 = AddinGlobals.SheetNames(序号)
+                    文件路径 = AddinGlobals.WorkbookPaths(序号)
                     GetDataTimestampLabel(Me).Text = CStr(GetBoxedInt(12952)) & Path.GetFileName(文件路径) & CStr(GetBoxedInt(12966)) & AddinGlobals.SheetTitles(序号) & CStr(GetBoxedInt(12984))
 
                     If 已打开全名.Contains(文件路径) Then
@@ -389,7 +389,7 @@ Namespace EXCEL必备工具箱
                     ' consecutive sheets of one file share a single open.
                     If 序号 >= UBound(AddinGlobals.SheetTitles) Then
                         需要关闭 = True
-                    ElseIf 文件路径 <> AddinGlobals.SheetNames(序号 + 1) Then
+                    ElseIf 文件路径 <> AddinGlobals.WorkbookPaths(序号 + 1) Then
                         需要关闭 = True
                     End If
                     If 需要关闭 Then
@@ -483,7 +483,7 @@ Namespace EXCEL必备工具箱
                 AddinGlobals.ExcelApp.ScreenUpdating = True
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
                 AddinGlobals.ExcelApp.DisplayAlerts = True
-                AddinGlobals.SheetNames = Nothing
+                AddinGlobals.WorkbookPaths = Nothing
                 AddinGlobals.SheetTitles = Nothing
                 SetControlsEnabled(False)
 

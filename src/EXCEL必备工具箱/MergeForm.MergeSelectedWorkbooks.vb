@@ -28,7 +28,7 @@ Namespace EXCEL必备工具箱
                 MethodCaller.ApplyAction(Me, MethodCaller.Hide)
                 ' Both arrays are cleared so that only the dialog's selection is used. Later loops
                 ' read them from index 1 to UBound.
-                ExcelExport.AddinGlobals.SheetNames = Nothing
+                ExcelExport.AddinGlobals.WorkbookPaths = Nothing
                 ExcelExport.AddinGlobals.SheetTitles = Nothing
                 ' With no workbook open there is no active sheet to check or merge into.
                 If ExcelExport.AddinGlobals.ExcelApp.Workbooks.Count = 0 Then
@@ -54,12 +54,12 @@ Namespace EXCEL必备工具箱
                 ' case.
                 If GetRangeCount(CType(ExcelExport.AddinGlobals.ExcelApp.ActiveSheet, Worksheet).Rows) <= 65536 Then
                     te = False
-                    DyN = UBound(ExcelExport.AddinGlobals.SheetNames, 1)
+                    DyN = UBound(ExcelExport.AddinGlobals.WorkbookPaths, 1)
                     For j = 1 To DyN
                         ' When a five-character slice of any selected path matches either resource
                         ' string, the merge stops before any workbook is opened or any sheet is
                         ' copied.
-                        If TextFunctions.Invoke(TextOperations.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, TextOperations.LeftPart), TextFunctions.LowerCase) = ResourceStrings.StringTable.GetString(54920) Or TextFunctions.Invoke(TextOperations.Invoke(ExcelExport.AddinGlobals.SheetNames(j), 5, TextOperations.LeftPart), TextFunctions.LowerCase) = ResourceStrings.StringTable.GetString(54934) Then
+                        If TextFunctions.Invoke(TextOperations.Invoke(ExcelExport.AddinGlobals.WorkbookPaths(j), 5, TextOperations.LeftPart), TextFunctions.LowerCase) = ResourceStrings.StringTable.GetString(54920) Or TextFunctions.Invoke(TextOperations.Invoke(ExcelExport.AddinGlobals.WorkbookPaths(j), 5, TextOperations.LeftPart), TextFunctions.LowerCase) = ResourceStrings.StringTable.GetString(54934) Then
                             te = True
                             Exit For
                         End If
@@ -91,20 +91,20 @@ Namespace EXCEL必备工具箱
                     NameTextSetter.Bind(tt12.TitleLabel, ExcelExport.AddinGlobals.SheetTitles(I), NameTextSetter.Text)
                     RuntimeCaller.Handle(RuntimeCaller.DoEvents)
 
-                    ' SheetNames holds full paths and SheetTitles holds sheet names in step with
+                    ' WorkbookPaths holds full paths and SheetTitles holds sheet names in step with
                     ' it. Entries that point at the active workbook itself are skipped.
-                    If ExcelExport.AddinGlobals.SheetNames(I) <> wb.FullName Then
+                    If ExcelExport.AddinGlobals.WorkbookPaths(I) <> wb.FullName Then
                         ' Only one source workbook is open at a time. Consecutive entries from the
                         ' same path reuse it, and a new path closes it unsaved first, so grouping
                         ' entries by file avoids reopening.
                         If ec Is Nothing Then
-                            ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(I))
+                            ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.WorkbookPaths(I))
                             sht = CType(ec.Sheets(ExcelExport.AddinGlobals.SheetTitles(I)), Worksheet)
-                        ElseIf ExcelExport.AddinGlobals.SheetNames(I) = ec.FullName Then
+                        ElseIf ExcelExport.AddinGlobals.WorkbookPaths(I) = ec.FullName Then
                             sht = CType(ec.Sheets(ExcelExport.AddinGlobals.SheetTitles(I)), Worksheet)
                         Else
                             ec.Close(False)
-                            ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.SheetNames(I))
+                            ec = xlApp.Workbooks.Open(ExcelExport.AddinGlobals.WorkbookPaths(I))
                             sht = CType(ec.Sheets(ExcelExport.AddinGlobals.SheetTitles(I)), Worksheet)
                         End If
 

@@ -76,7 +76,7 @@ Partial Public Class TableMergeForm
             End If
 
             ' These are cleared so the selection dialog fills them again.
-            ExcelExport.AddinGlobals.SheetNames = Nothing
+            ExcelExport.AddinGlobals.WorkbookPaths = Nothing
             ExcelExport.AddinGlobals.SheetTitles = Nothing
             ExcelExport.AddinGlobals.SelectionCache = Nothing
 
@@ -109,11 +109,11 @@ Partial Public Class TableMergeForm
             openedCounts = New Dictionary(Of String, Integer)
             openWorkbookNames = Validation.ExcelHelper.GetOpenWorkbookNames(True)
 
-            ' SheetNames and SheetTitles are read as parallel arrays from index 1, one entry
+            ' WorkbookPaths and SheetTitles are read as parallel arrays from index 1, one entry
             ' per chosen sheet. The same file can appear several times.
-            lastFileIndex = UBound(ExcelExport.AddinGlobals.SheetNames)
+            lastFileIndex = UBound(ExcelExport.AddinGlobals.WorkbookPaths)
             For index = 1 To lastFileIndex
-                fileName = ExcelExport.AddinGlobals.SheetNames(index)
+                fileName = ExcelExport.AddinGlobals.WorkbookPaths(index)
                 If fileCounts.Keys.Contains(fileName) Then
                     fileCounts(fileName) += 1
                 Else
@@ -145,7 +145,7 @@ Partial Public Class TableMergeForm
                     Exit Sub
                 End If
 
-                fileName = ExcelExport.AddinGlobals.SheetNames(sheetIndex)
+                fileName = ExcelExport.AddinGlobals.WorkbookPaths(sheetIndex)
                 If useActiveWorkbook Then
                     _openedWorkbook = _activeWorkbook
                 ElseIf openWorkbookNames.Contains(fileName) Then
@@ -268,7 +268,7 @@ Partial Public Class TableMergeForm
 
                 ' Workbooks that were already open are left open. One opened here is closed only
                 ' after all of its selected sheets have been read, which is when its open count
-                ' reaches its count in SheetNames.
+                ' reaches its count in WorkbookPaths.
                 If Not openWorkbookNames.Contains(fileName) Then
                     If openedCounts(fileName) = fileCounts(fileName) Then
                         _openedWorkbook.Close(False)

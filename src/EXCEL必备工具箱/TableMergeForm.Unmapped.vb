@@ -42,7 +42,7 @@ Partial Public Class TableMergeForm
             ' The count and shared sheet lists are reset before the picker opens, so a choice from
             ' an earlier run is never reused.
             SelectedCount = 0
-            AddinGlobals.SheetNames = Nothing
+            AddinGlobals.WorkbookPaths = Nothing
             AddinGlobals.SheetTitles = Nothing
             selectionForm = New OptionSelectionState()
             selectionForm.cWJJ.Checked = CG_Cwjj.Checked
@@ -78,7 +78,7 @@ Partial Public Class TableMergeForm
                 End Try
                 _openedWorkbook = Nothing
             End If
-            AddinGlobals.SheetNames = Nothing
+            AddinGlobals.WorkbookPaths = Nothing
             AddinGlobals.SheetTitles = Nothing
         Catch ex As Exception
             AddinGlobals.ReportError()

@@ -16,7 +16,7 @@ Partial Public Class TableMergeForm
 
     Private Sub HandleFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
         ' The shared sheet lists are cleared so the next form starts empty.
-        AddinGlobals.SheetNames = Nothing
+        AddinGlobals.WorkbookPaths = Nothing
         AddinGlobals.SheetTitles = Nothing
         AddinGlobals.SelectionCache = Nothing
     End Sub

@@ -30,7 +30,7 @@ Partial Module AddinGlobals
     Public LastSheetName As String
     Public StatusText As String = CStr(GetResourceString(584464))
     Public SelectionCache As Object
-    Public SheetNames As String()
+    Public WorkbookPaths As String()
     Public SheetTitles As String()
     Public SavedState As Object
 

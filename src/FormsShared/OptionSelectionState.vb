@@ -3,7 +3,7 @@ Namespace EXCEL必备工具箱
     ' set its folder / sub-folder boxes and two option flags, ShowDialog, read SelectedCount).
     ' OK lets the user pick a folder (with
     ' or without sub-folders) or files; the chosen paths go to AddinGlobals.SelectionCache and
-    ' SheetNames from index 1, as the callers read them.
+    ' WorkbookPaths from index 1, as the callers read them.
     Public Class OptionSelectionState
         Inherits Form
 
@@ -39,8 +39,8 @@ Namespace EXCEL必备工具箱
             Validation.ExcelHelper.ShowPickDialog(cWJJ.Checked, Czml.Checked, True)
             SelectedCount = 0
             If TypeOf ExcelExport.AddinGlobals.SelectionCache Is String() Then
-                ExcelExport.AddinGlobals.SheetNames = ExcelExport.AddinGlobals.SelectionCache
-                SelectedCount = UBound(ExcelExport.AddinGlobals.SheetNames)
+                ExcelExport.AddinGlobals.WorkbookPaths = ExcelExport.AddinGlobals.SelectionCache
+                SelectedCount = UBound(ExcelExport.AddinGlobals.WorkbookPaths)
             End If
             Me.Close()
         End Sub
