@@ -22,9 +22,9 @@ Public Class HighlightForm
             ' value was saved.
             savedColor = CInt(Val(AddinGlobals.ReadSetting("背景色")))
             If savedColor > 0 Then
-                AddinGlobals.DockWidth = savedColor
+                AddinGlobals.HighlightColor = savedColor
             End If
-            NoticeLabel.BackColor = ColorTranslator.FromOle(AddinGlobals.DockWidth)
+            NoticeLabel.BackColor = ColorTranslator.FromOle(AddinGlobals.HighlightColor)
             If AddinGlobals.IsSaved Then
                 textStatus.Text = "正在刷新条件规则"
             End If
@@ -110,8 +110,8 @@ Public Class HighlightForm
             myicolor = CInt(crg.Interior.ColorIndex)
             ' The fill was cleared first, so either one means no colour was picked.
             If Not (myicolor = XlColorIndex.xlColorIndexNone Or myicolor = XlColorIndex.xlColorIndexAutomatic) Then
-                AddinGlobals.DockWidth = CInt(crg.Interior.Color)
-                AddinGlobals.SaveSetting("背景色", CStr(AddinGlobals.DockWidth))
+                AddinGlobals.HighlightColor = CInt(crg.Interior.Color)
+                AddinGlobals.SaveSetting("背景色", CStr(AddinGlobals.HighlightColor))
                 NoticeLabel.BackColor = ColorTranslator.FromOle(CInt(crg.Interior.Color))
             End If
             If noFill Then
@@ -240,7 +240,7 @@ Public Class HighlightForm
             End If
 
             With fc
-                .Interior.Color = AddinGlobals.DockWidth
+                .Interior.Color = AddinGlobals.HighlightColor
                 ' First priority puts this rule above existing rules, and StopIfTrue False still
                 ' lets lower rules apply.
                 .SetFirstPriority()

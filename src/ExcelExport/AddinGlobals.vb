@@ -23,7 +23,7 @@ Partial Module AddinGlobals
     Public Rules As NamePair()
     Public IsBusy As Boolean
     Public IsSaved As Boolean
-    Public DockWidth As Integer
+    Public HighlightColor As Integer
     Public TaskPaneControl As EXCEL必备工具箱.MyTaskPane
     Public IsClosing As Boolean
     Public LastFilePath As String
