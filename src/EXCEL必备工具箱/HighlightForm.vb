@@ -25,7 +25,7 @@ Public Class HighlightForm
                 AddinGlobals.HighlightColor = savedColor
             End If
             NoticeLabel.BackColor = ColorTranslator.FromOle(AddinGlobals.HighlightColor)
-            If AddinGlobals.IsSaved Then
+            If AddinGlobals.HighlightEnabled Then
                 textStatus.Text = "正在刷新条件规则"
             End If
             _firstLoad = False
@@ -42,8 +42,8 @@ Public Class HighlightForm
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim SHX As Worksheet
         Try
-            ' IsSaved is the on switch; UnderLineEvent removes the rule whenever it is False.
-            AddinGlobals.IsSaved = True
+            ' HighlightEnabled is the on switch; UnderLineEvent removes the rule whenever it is False.
+            AddinGlobals.HighlightEnabled = True
             textStatus.Text = "正在刷新条件规则"
             Me.Close()
             If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
@@ -60,7 +60,7 @@ Public Class HighlightForm
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim myStr As String
         Try
-            AddinGlobals.IsSaved = False
+            AddinGlobals.HighlightEnabled = False
             textStatus.Text = "待机状态"
             Me.Close()
             ' This prefix marks the highlight rule and must match FormulaStr in UnderLineEvent;
@@ -164,7 +164,7 @@ Public Class HighlightForm
                 Exit Sub
             End If
 
-            If Not AddinGlobals.IsSaved Then
+            If Not AddinGlobals.HighlightEnabled Then
                 RemoveGL(SH)
                 Exit Sub
             End If

@@ -22,7 +22,7 @@ Partial Module AddinGlobals
     Public ReportState As ProgressTracker
     Public Rules As NamePair()
     Public IsBusy As Boolean
-    Public IsSaved As Boolean
+    Public HighlightEnabled As Boolean
     Public HighlightColor As Integer
     Public TaskPaneControl As EXCEL必备工具箱.MyTaskPane
     Public IsClosing As Boolean
