@@ -39,10 +39,10 @@ Public Class ButtonEX
     Dim _Showclose As Boolean = True
 
     ''' <summary>
-    ''' Scale factor for all tab sizes. PaneWidth 0 or 101 gives 1, otherwise PaneWidth / 100; for
+    ''' Scale factor for all tab sizes. ScalePercent 0 or 101 gives 1, otherwise ScalePercent / 100; for
     ''' example 200 gives 2.0, so the close box is 28, the corner diameter 44 and the tab height 46.
     ''' </summary>
-    Dim BaseScale As Single = CSng(IIf(AddinGlobals.PaneWidth = 0 Or AddinGlobals.PaneWidth = 101, 1, AddinGlobals.PaneWidth / 100))
+    Dim BaseScale As Single = CSng(IIf(AddinGlobals.ScalePercent = 0 Or AddinGlobals.ScalePercent = 101, 1, AddinGlobals.ScalePercent / 100))
 
     Dim _CloseSize As Integer = CInt(14 * BaseScale)
     Dim _showclosesize As Integer = CInt(22 * BaseScale)

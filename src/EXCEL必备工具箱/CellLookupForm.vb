@@ -89,8 +89,8 @@ Public Class CellLookupForm
     Private Sub CellLookupForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
             Me.Icon = AddinGlobals.GetFormIcon(Me)
-            If AddinGlobals.PaneWidth > 0 Then
-                number = AddinGlobals.PaneWidth
+            If AddinGlobals.ScalePercent > 0 Then
+                number = AddinGlobals.ScalePercent
             End If
             ' This is the border width on each side. For example, Width 303 with ClientSize.Width
             ' 297 gives 3.

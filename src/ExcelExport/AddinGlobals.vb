@@ -10,7 +10,7 @@ Partial Module AddinGlobals
     Public ExcelVersion As Integer = CInt(Val(ExcelApp.Version))
     Public FormHandles As New Dictionary(Of String, Integer)
     Public WithEvents MenuCTCX As CommandBarButton
-    Public PaneWidth As Integer
+    Public ScalePercent As Integer
     Public IsInitialized As Boolean
     Public IsRunning As Boolean
     Public IsWpsHost As Boolean

@@ -250,10 +250,10 @@ Module WindowHookManager
                     DeskPt.X = DeskRect.Left
                     DeskPt.Y = DeskRect.Top
                     ScreenToClient(MultiTabFormFhwnd, DeskPt)
-                    ' The step is 26 pixels, scaled by PaneWidth as a percentage. PaneWidth 0 or
+                    ' The step is 26 pixels, scaled by ScalePercent as a percentage. ScalePercent 0 or
                     ' 101 keeps it at 26, and 150 gives 39. CInt rounds halves to even, so 125
                     ' gives 32.5, which becomes 32.
-                    Dim VStep As Integer = CInt(26 * IIf(AddinGlobals.PaneWidth = 0 Or AddinGlobals.PaneWidth = 101, 1, AddinGlobals.PaneWidth / 100))
+                    Dim VStep As Integer = CInt(26 * IIf(AddinGlobals.ScalePercent = 0 Or AddinGlobals.ScalePercent = 101, 1, AddinGlobals.ScalePercent / 100))
                     ' The window moves up by VStep and grows by VStep, so its bottom edge stays
                     ' put while it takes back the band above it.
                     MoveWindow(DeskHwnd, DeskPt.X, DeskPt.Y - VStep, DeskRect.Right - DeskRect.Left, DeskRect.Bottom - DeskRect.Top + VStep, -1)
