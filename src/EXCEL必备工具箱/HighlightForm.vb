@@ -22,10 +22,10 @@ Public Class HighlightForm
             ' value was saved.
             savedColor = CInt(Val(AddinGlobals.ReadSetting("背景色")))
             If savedColor > 0 Then
-                AddinGlobals.DockWidth = savedColor
+                AddinGlobals.HighlightColor = savedColor
             End If
-            NoticeLabel.BackColor = ColorTranslator.FromOle(AddinGlobals.DockWidth)
-            If AddinGlobals.IsSaved Then
+            NoticeLabel.BackColor = ColorTranslator.FromOle(AddinGlobals.HighlightColor)
+            If AddinGlobals.HighlightEnabled Then
                 textStatus.Text = "正在刷新条件规则"
             End If
             _firstLoad = False
@@ -42,8 +42,8 @@ Public Class HighlightForm
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim SHX As Worksheet
         Try
-            ' IsSaved is the on switch; UnderLineEvent removes the rule whenever it is False.
-            AddinGlobals.IsSaved = True
+            ' HighlightEnabled is the on switch; UnderLineEvent removes the rule whenever it is False.
+            AddinGlobals.HighlightEnabled = True
             textStatus.Text = "正在刷新条件规则"
             Me.Close()
             If AddinGlobals.ExcelApp.Workbooks.Count = 0 Then Exit Sub
@@ -60,7 +60,7 @@ Public Class HighlightForm
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim myStr As String
         Try
-            AddinGlobals.IsSaved = False
+            AddinGlobals.HighlightEnabled = False
             textStatus.Text = "待机状态"
             Me.Close()
             ' This prefix marks the highlight rule and must match FormulaStr in UnderLineEvent;
@@ -110,8 +110,8 @@ Public Class HighlightForm
             myicolor = CInt(crg.Interior.ColorIndex)
             ' The fill was cleared first, so either one means no colour was picked.
             If Not (myicolor = XlColorIndex.xlColorIndexNone Or myicolor = XlColorIndex.xlColorIndexAutomatic) Then
-                AddinGlobals.DockWidth = CInt(crg.Interior.Color)
-                AddinGlobals.SaveSetting("背景色", CStr(AddinGlobals.DockWidth))
+                AddinGlobals.HighlightColor = CInt(crg.Interior.Color)
+                AddinGlobals.SaveSetting("背景色", CStr(AddinGlobals.HighlightColor))
                 NoticeLabel.BackColor = ColorTranslator.FromOle(CInt(crg.Interior.Color))
             End If
             If noFill Then
@@ -164,7 +164,7 @@ Public Class HighlightForm
                 Exit Sub
             End If
 
-            If Not AddinGlobals.IsSaved Then
+            If Not AddinGlobals.HighlightEnabled Then
                 RemoveGL(SH)
                 Exit Sub
             End If
@@ -235,12 +235,12 @@ Public Class HighlightForm
                 fc.ModifyEx(Type:=XlFormatConditionType.xlExpression, Formula1:=sb)
             End If
 
-            If AddinGlobals.IsDocked AndAlso Not fc.Formula1.Contains("*(A1=") Then
+            If AddinGlobals.IsWpsHost AndAlso Not fc.Formula1.Contains("*(A1=") Then
                 fc.ModifyEx(Type:=XlFormatConditionType.xlExpression, Formula1:=sb)
             End If
 
             With fc
-                .Interior.Color = AddinGlobals.DockWidth
+                .Interior.Color = AddinGlobals.HighlightColor
                 ' First priority puts this rule above existing rules, and StopIfTrue False still
                 ' lets lower rules apply.
                 .SetFirstPriority()

@@ -173,7 +173,7 @@ Namespace EXCEL必备工具箱
                 ' The window state is saved before minimizing and is restored under the same hook
                 ' or docked condition at the end.
                 WinState = CInt(AddinGlobals.ExcelApp.ActiveWindow.WindowState)
-                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked Then
+                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.ActiveWindow.WindowState = Excel.XlWindowState.xlMinimized
                 End If
 
@@ -208,7 +208,7 @@ Namespace EXCEL必备工具箱
                                     Continue For
                                 End Try
                             Else
-                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), GetResourceText(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
+                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), GetResourceText(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
                                 Continue For
                             End If
 
@@ -240,9 +240,9 @@ Namespace EXCEL必备工具箱
                                             ' ActiveSheet is read as the copy right after each
                                             ' Copy call.
                                             SourceSheet.Copy(, WkMain.Sheets(WkMain.Sheets.Count))
-                                            ' CopyFormulas runs only while RetryCount stays below
+                                            ' CopyFormulas runs only while ExcelVersion stays below
                                             ' 12.
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -250,7 +250,7 @@ Namespace EXCEL必备工具箱
 
                                         If Option6.Checked Then
                                             SourceSheet.Copy(WkMain.Sheets(1))
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -278,7 +278,7 @@ Namespace EXCEL必备工具箱
                             If OpenFullNames.Contains(CStr(AddinGlobals.SelectionCache(i))) Then
                                 Wk = AddinGlobals.ExcelApp.Workbooks(Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))))
                             ElseIf OpenNames.Contains(Path.GetFileName(CStr(AddinGlobals.SelectionCache(i)))) Then
-                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsDocked, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & GetResourceText(28186) & GetResourceText(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
+                                MsgBox(GetResourceText(28108) & IIf(AddinGlobals.IsWpsHost, ResourceStrings.StringTable.GetString(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & GetResourceText(28186) & GetResourceText(28186) & ResourceStrings.StringTable.GetString(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, GetResourceText(380))
                                 Continue For
                             Else
                                 Sh = AddinGlobals.ExcelApp.ActiveSheet
@@ -323,7 +323,7 @@ Namespace EXCEL必备工具箱
                                                 ' the first sheet, so the first sheet is renamed.
                                                 CallByName(WkMain.Sheets(WkMain.Sheets.Count), CStr(GetResourceText(8238)), CallType.Let, BookTitle)
                                             End If
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -334,7 +334,7 @@ Namespace EXCEL必备工具箱
                                             If Check1.CheckState = CheckState.Checked Then
                                                 CallByName(WkMain.Sheets(1), ResourceStrings.StringTable.GetString(8238), CallType.Let, BookTitle)
                                             End If
-                                            If AddinGlobals.RetryCount < 12 Then
+                                            If AddinGlobals.ExcelVersion < 12 Then
                                                 Sh = WkMain.ActiveSheet
                                                 CopyFormulas(SourceSheet, Sh)
                                             End If
@@ -374,7 +374,7 @@ Namespace EXCEL必备工具箱
                                     Continue For
                                 End Try
                             Else
-                                MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsDocked, GetResourceText(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
+                                MsgBox(ResourceStrings.StringTable.GetString(28108) & IIf(AddinGlobals.IsWpsHost, GetResourceText(28132), ResourceStrings.StringTable.GetString(28142)) & ResourceStrings.StringTable.GetString(28156) & ResourceStrings.StringTable.GetString(28186) & ResourceStrings.StringTable.GetString(28186) & GetResourceText(28194) & Path.GetFileName(CStr(AddinGlobals.SelectionCache(i))) & ResourceStrings.StringTable.GetString(28218) & AddinGlobals.SelectionCache(i) & GetResourceText(28232), MsgBoxStyle.Critical, ResourceStrings.StringTable.GetString(380))
                                 Continue For
                             End If
 
@@ -420,7 +420,7 @@ Namespace EXCEL必备工具箱
 
                                             If Option5.Checked Then
                                                 SourceSheet.Copy(, WkMain.Sheets(WkMain.Sheets.Count))
-                                                If AddinGlobals.RetryCount < 12 Then
+                                                If AddinGlobals.ExcelVersion < 12 Then
                                                     Sh = WkMain.ActiveSheet
                                                     CopyFormulas(SourceSheet, Sh)
                                                 End If
@@ -428,7 +428,7 @@ Namespace EXCEL必备工具箱
 
                                             If Option6.Checked Then
                                                 SourceSheet.Copy(WkMain.Sheets(1))
-                                                If AddinGlobals.RetryCount < 12 Then
+                                                If AddinGlobals.ExcelVersion < 12 Then
                                                     Sh = WkMain.ActiveSheet
                                                     CopyFormulas(SourceSheet, Sh)
                                                 End If
@@ -477,7 +477,7 @@ Namespace EXCEL必备工具箱
                     End If
                 End If
 
-                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked Then
+                If WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsWpsHost Then
                     AddinGlobals.ExcelApp.ActiveWindow.WindowState = CType(WinState, Excel.XlWindowState)
                 End If
 
@@ -491,7 +491,7 @@ Namespace EXCEL必备工具箱
                     proF.TopMost = False
                     proF.Close()
                 End If
-                If WinState <> 0 AndAlso (WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsDocked) Then
+                If WinState <> 0 AndAlso (WindowHooks.WindowHookManager._hookInstalled OrElse AddinGlobals.IsWpsHost) Then
                     AddinGlobals.ExcelApp.ActiveWindow.WindowState = CType(WinState, Excel.XlWindowState)
                 End If
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True

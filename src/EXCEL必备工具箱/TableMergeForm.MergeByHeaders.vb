@@ -76,8 +76,8 @@ Partial Public Class TableMergeForm
             End If
 
             ' These are cleared so the selection dialog fills them again.
-            ExcelExport.AddinGlobals.SheetNames = Nothing
-            ExcelExport.AddinGlobals.WorksheetNames = Nothing
+            ExcelExport.AddinGlobals.WorkbookPaths = Nothing
+            ExcelExport.AddinGlobals.SheetTitles = Nothing
             ExcelExport.AddinGlobals.SelectionCache = Nothing
 
             optionForm = New OptionSelectionState
@@ -109,11 +109,11 @@ Partial Public Class TableMergeForm
             openedCounts = New Dictionary(Of String, Integer)
             openWorkbookNames = Validation.ExcelHelper.GetOpenWorkbookNames(True)
 
-            ' SheetNames and WorksheetNames are read as parallel arrays from index 1, one entry
+            ' WorkbookPaths and SheetTitles are read as parallel arrays from index 1, one entry
             ' per chosen sheet. The same file can appear several times.
-            lastFileIndex = UBound(ExcelExport.AddinGlobals.SheetNames)
+            lastFileIndex = UBound(ExcelExport.AddinGlobals.WorkbookPaths)
             For index = 1 To lastFileIndex
-                fileName = ExcelExport.AddinGlobals.SheetNames(index)
+                fileName = ExcelExport.AddinGlobals.WorkbookPaths(index)
                 If fileCounts.Keys.Contains(fileName) Then
                     fileCounts(fileName) += 1
                 Else
@@ -127,9 +127,9 @@ Partial Public Class TableMergeForm
             app.AskToUpdateLinks = False
             SetKzControlsEnabled(True)
             KZ_ProgressBar1.Value = 0
-            KZ_ProgressBar1.Maximum = UBound(ExcelExport.AddinGlobals.WorksheetNames)
+            KZ_ProgressBar1.Maximum = UBound(ExcelExport.AddinGlobals.SheetTitles)
 
-            sheetCount = UBound(ExcelExport.AddinGlobals.WorksheetNames)
+            sheetCount = UBound(ExcelExport.AddinGlobals.SheetTitles)
             For sheetIndex = 1 To sheetCount
                 KZ_ProgressBar1.Value += 1
                 ' DoEvents lets a close request set _isClosing. Application settings are then
@@ -145,7 +145,7 @@ Partial Public Class TableMergeForm
                     Exit Sub
                 End If
 
-                fileName = ExcelExport.AddinGlobals.SheetNames(sheetIndex)
+                fileName = ExcelExport.AddinGlobals.WorkbookPaths(sheetIndex)
                 If useActiveWorkbook Then
                     _openedWorkbook = _activeWorkbook
                 ElseIf openWorkbookNames.Contains(fileName) Then
@@ -161,9 +161,9 @@ Partial Public Class TableMergeForm
                     Me.TopMost = False
                 End If
 
-                sourceSheet = _openedWorkbook.Sheets(ExcelExport.AddinGlobals.WorksheetNames(sheetIndex))
+                sourceSheet = _openedWorkbook.Sheets(ExcelExport.AddinGlobals.SheetTitles(sheetIndex))
                 sourceName = CStr(IIf(useFullPath, fileName, Path.GetFileName(fileName)))
-                sheetName = ExcelExport.AddinGlobals.WorksheetNames(sheetIndex)
+                sheetName = ExcelExport.AddinGlobals.SheetTitles(sheetIndex)
                 headerRange = Nothing
                 lastRow = Validation.ExcelHelper.GetLastRow(sourceSheet, 0)
                 lastColumn = 0
@@ -268,7 +268,7 @@ Partial Public Class TableMergeForm
 
                 ' Workbooks that were already open are left open. One opened here is closed only
                 ' after all of its selected sheets have been read, which is when its open count
-                ' reaches its count in SheetNames.
+                ' reaches its count in WorkbookPaths.
                 If Not openWorkbookNames.Contains(fileName) Then
                     If openedCounts(fileName) = fileCounts(fileName) Then
                         _openedWorkbook.Close(False)

@@ -207,7 +207,7 @@ Namespace EXCEL必备工具箱
                 ' This lets the hidden form repaint away before screen updating is switched off.
                 Application.DoEvents()
                 Application.DoEvents()
-                If AddinGlobals.IsDocked Then
+                If AddinGlobals.IsWpsHost Then
                     app.ScreenUpdating = True
                 Else
                     app.ScreenUpdating = False
@@ -251,7 +251,7 @@ Namespace EXCEL必备工具箱
                         ' Errors in the paste step are swallowed, so a failure here leaves the
                         ' plain copy in place.
                         Try
-                            If Not AddinGlobals.IsDocked Then
+                            If Not AddinGlobals.IsWpsHost Then
                                 sourceSheet.Cells.Copy()
                                 targetSheet.Cells.PasteSpecial(Excel.XlPasteType.xlPasteAllUsingSourceTheme, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone)
                                 CallByName(targetSheet.Cells(1), StringTable.GetString(13336), CallType.Method)
@@ -262,7 +262,7 @@ Namespace EXCEL必备工具箱
                         ' source, up to the source's last used column and row. Errors stop the
                         ' copying part-way without being reported.
                         Try
-                            If Not AddinGlobals.IsDocked Then
+                            If Not AddinGlobals.IsWpsHost Then
                                 For col = 1 To ExcelHelper.GetLastColumn(sourceSheet)
                                     CallByName(targetSheet.Columns(col), StringTable.GetString(12460), CallType.Let, CallByName(sourceSheet.Columns(col), CStr(GetResourceString(12460)), CallType.Get))
                                 Next
@@ -323,7 +323,7 @@ Namespace EXCEL必备工具箱
                         fileName = newName
                         ' The extension is chosen from the template's FileFormat. Formats other
                         ' than these two get no suffix.
-                        If AddinGlobals.NormalizePath(LCase(fileName), True) <> CStr(GetResourceString(41816)) AndAlso AddinGlobals.NormalizePath(LCase(fileName), True) <> CStr(GetResourceString(54920)) Then
+                        If AddinGlobals.GetExtension(LCase(fileName), True) <> CStr(GetResourceString(41816)) AndAlso AddinGlobals.GetExtension(LCase(fileName), True) <> CStr(GetResourceString(54920)) Then
                             If sourceBook.FileFormat = Excel.XlFileFormat.xlExcel8 Then
                                 fileName = fileName & StringTable.GetString(24896)
                             End If

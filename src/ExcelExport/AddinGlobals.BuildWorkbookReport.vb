@@ -180,12 +180,12 @@ Namespace ExcelExport
                         If CallByName(docProperty, StringTable.GetString(44630), CallType.Get) <> workbook.FullName Then
                             If Dir(CStr(CallByName(docProperty, StringTable.GetString(21678), CallType.Get)), FileAttribute.Normal) <> "" Then
                                 linkedPath = Trim(CStr(CallByName(docProperty, StringTable.GetString(21678), CallType.Get)))
-                                ' RetryCount chooses between two connection string forms. Below 12
+                                ' ExcelVersion chooses between two connection string forms. Below 12
                                 ' the first is used, and from 12 up the second.
-                                If RetryCount < 12 Then
+                                If ExcelVersion < 12 Then
                                     connection.ConnectionString = CStr(GetResourceString(702956) & CallByName(docProperty, StringTable.GetString(21678), CallType.Get) & GetResourceString(703110))
                                 End If
-                                If RetryCount >= 12 Then
+                                If ExcelVersion >= 12 Then
                                     connection.ConnectionString = CStr(GetResourceString(55128) & CallByName(docProperty, CStr(GetResourceString(21678)), CallType.Get) & StringTable.GetString(703192))
                                 End If
 
@@ -200,7 +200,7 @@ Namespace ExcelExport
                                     ' other open failure goes to ReportError. Either way the
                                     ' command stops, leaving earlier rows as they are.
                                     If Err.Number = 5 AndAlso Err.Description.Contains(StringTable.GetString(703278)) Then
-                                        bitSuffix = CStr(IIf(IsDocked, StringTable.GetString(703330), ""))
+                                        bitSuffix = CStr(IIf(IsWpsHost, StringTable.GetString(703330), ""))
                                         If MsgBox(StringTable.GetString(703350) & Err.Description & CStr(GetResourceString(105818)) & bitSuffix & StringTable.GetString(703364), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                             Process.Start(CStr(GetResourceString(703614)))
                                         End If

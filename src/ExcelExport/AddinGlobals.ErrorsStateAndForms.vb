@@ -6,61 +6,10 @@ Namespace ExcelExport
 Partial Module AddinGlobals
 
 #Region "别名 (其他副本中的名称)"
-    ''' <summary>
-    ''' The Excel major version, held in RetryCount (e.g. 12 for Excel 2007).
-    ''' </summary>
-    Public Property ExcelVersion As Integer
-        Get
-            Return RetryCount
-        End Get
-        Set(value As Integer)
-            RetryCount = value
-        End Set
-    End Property
-
     Public ReadOnly Property ExcelApplication As Excel.Application
         Get
             Return ExcelApp
         End Get
-    End Property
-
-    ''' <summary>
-    ''' The sheet names picked for a batch tool; SheetNames holds the workbook path of each.
-    ''' </summary>
-    Public Property SheetTitles As String()
-        Get
-            Return ExcelAppUpArrayValue
-        End Get
-        Set(value As String())
-            ExcelAppUpArrayValue = value
-        End Set
-    End Property
-
-    Public Property TargetSheetNames As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
-
-    Public Property TargetSheets As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
-    End Property
-
-    Public Property WorksheetNames As String()
-        Get
-            Return SheetTitles
-        End Get
-        Set(value As String())
-            SheetTitles = value
-        End Set
     End Property
 
     Public Function GetMenuButton() As CommandBarButton
@@ -115,7 +64,7 @@ Partial Module AddinGlobals
     Public Sub ReportError()
         Dim hint As String = ""
         RestoreExcelState()
-        If IsDocked AndAlso Err.Number = 99 Then
+        If IsWpsHost AndAlso Err.Number = 99 Then
             hint = ResourceStrings.StringTable.GetString(56536)
         End If
         If Err.Number <> 0 Then
@@ -164,14 +113,11 @@ Partial Module AddinGlobals
     ''' <summary>
     ''' Tool windows stay above Excel.
     ''' </summary>
-    Public Function ToverAllTop(ByVal F As Form) As Boolean
+    Public Function GetTopMost(ByVal F As Form) As Boolean
         Return True
     End Function
-    Public Function GetTopMost(ByVal F As Form) As Boolean
-        Return ToverAllTop(F)
-    End Function
     Public Sub SetTopMost(ByVal F As Form)
-        F.TopMost = ToverAllTop(F)
+        F.TopMost = GetTopMost(F)
     End Sub
 
     Public Function GetFormTitle(ByVal F As Form) As String

@@ -7,13 +7,13 @@ Namespace ExcelExport
 Partial Module AddinGlobals
     '全局变量
     Public ExcelApp As Microsoft.Office.Interop.Excel.Application = ExcelAddInHost.AddInHost.ThisAddIn.Application
-    Public RetryCount As Integer = CInt(Val(ExcelApp.Version))
-    Public CommandIds As New Dictionary(Of String, Integer)
+    Public ExcelVersion As Integer = CInt(Val(ExcelApp.Version))
+    Public FormHandles As New Dictionary(Of String, Integer)
     Public WithEvents MenuCTCX As CommandBarButton
-    Public PaneWidth As Integer
+    Public ScalePercent As Integer
     Public IsInitialized As Boolean
     Public IsRunning As Boolean
-    Public IsDocked As Boolean
+    Public IsWpsHost As Boolean
     Public IsVisible As Boolean
     Public IsEnabled As Boolean
     Public CurrentSettings As EXCEL必备工具箱.SettingsData
@@ -22,16 +22,16 @@ Partial Module AddinGlobals
     Public ReportState As ProgressTracker
     Public Rules As NamePair()
     Public IsBusy As Boolean
-    Public IsSaved As Boolean
-    Public DockWidth As Integer
+    Public HighlightEnabled As Boolean
+    Public HighlightColor As Integer
     Public TaskPaneControl As EXCEL必备工具箱.MyTaskPane
     Public IsClosing As Boolean
     Public LastFilePath As String
     Public LastSheetName As String
     Public StatusText As String = CStr(GetResourceString(584464))
     Public SelectionCache As Object
-    Public SheetNames As String()
-    Public ExcelAppUpArrayValue As String()
+    Public WorkbookPaths As String()
+    Public SheetTitles As String()
     Public SavedState As Object
 
     ''' <summary>

@@ -4,7 +4,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ' ExcelHost = ExcelExport and AppContext = ExcelExport, ExcelHost.ApplicationState, AppContext.ErrorReporter and the
 ' rest name these classes; each member forwards to ExcelExport.AddinGlobals.
 Namespace ExcelExport
-    ' What every alias class below gives: Excel, the form-handle map, the error handler and the settings.
+    ' What every alias class below gives: Excel, the error handler and the settings.
     Public Class GlobalsAlias
         Public Shared Property ExcelApp As Excel.Application
             Get
@@ -36,14 +36,6 @@ Namespace ExcelExport
             End Get
             Set(value As Excel.Application)
                 AddinGlobals.ExcelApp = value
-            End Set
-        End Property
-        Public Shared Property FormHandles As Dictionary(Of String, Integer)
-            Get
-                Return AddinGlobals.CommandIds
-            End Get
-            Set(value As Dictionary(Of String, Integer))
-                AddinGlobals.CommandIds = value
             End Set
         End Property
         Public Shared Sub ReportError()
@@ -80,14 +72,6 @@ Namespace ExcelExport
 
     Public NotInheritable Class AppContext
         Inherits GlobalsAlias
-        Public Shared Property DetailedErrors As Boolean
-            Get
-                Return AddinGlobals.IsDocked
-            End Get
-            Set(value As Boolean)
-                AddinGlobals.IsDocked = value
-            End Set
-        End Property
     End Class
 
     Public NotInheritable Class ApplicationState
@@ -98,14 +82,6 @@ Namespace ExcelExport
             End Get
             Set(value As Object)
                 AddinGlobals.SelectionCache = value
-            End Set
-        End Property
-        Public Shared Property ErrorDetailsEnabled As Boolean
-            Get
-                Return AddinGlobals.IsDocked
-            End Get
-            Set(value As Boolean)
-                AddinGlobals.IsDocked = value
             End Set
         End Property
         Public Shared Property IsEnabled As Boolean
@@ -124,14 +100,6 @@ Namespace ExcelExport
                 AddinGlobals.IsBusy = value
             End Set
         End Property
-        Public Shared Property RetryCount As Integer
-            Get
-                Return AddinGlobals.RetryCount
-            End Get
-            Set(value As Integer)
-                AddinGlobals.RetryCount = value
-            End Set
-        End Property
     End Class
 
     Public NotInheritable Class ExcelHost
@@ -144,9 +112,6 @@ Namespace ExcelExport
                 AddinGlobals.SelectionCache = value
             End Set
         End Property
-        Public Shared Function GetExtension(ByVal a As String) As String
-            Return AddinGlobals.NormalizePath(a)
-        End Function
     End Class
 
     Public NotInheritable Class Session

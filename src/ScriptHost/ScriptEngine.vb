@@ -18,7 +18,7 @@ Public Module ScriptEngine
     ''' </summary>
     Public ReadOnly Property ExcelVersion As Integer
         Get
-            Return AddinGlobals.RetryCount
+            Return AddinGlobals.ExcelVersion
         End Get
     End Property
 
@@ -27,7 +27,7 @@ Public Module ScriptEngine
     ''' </summary>
     Public ReadOnly Property RestrictedMode As Boolean
         Get
-            Return AddinGlobals.IsDocked
+            Return AddinGlobals.IsWpsHost
         End Get
     End Property
 

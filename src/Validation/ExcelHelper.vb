@@ -29,11 +29,11 @@ Partial Module ExcelHelper
             End Try
 
             If IP_表单名 Is Nothing Then
-                If Not AddinGlobals.IsDocked Then
+                If Not AddinGlobals.IsWpsHost Then
                     Try
                         Dim IP_表单名列表 As New List(Of String)
                         Dim IP_单表名 As String = ""
-                        Dim IP_扩展名 As String = AddinGlobals.NormalizePath(获取文件扩展名(参数_文件路径), False)
+                        Dim IP_扩展名 As String = AddinGlobals.GetExtension(获取文件扩展名(参数_文件路径), False)
                         Dim IP_连接字符串 As String = String.Empty
                         If IP_扩展名 = "" Then
                             IP_连接字符串 = "" & 参数_文件路径 & ""

@@ -101,7 +101,7 @@ Module WindowHookManager
 
     Public Sub SyncInputMethodState()
         Try
-            If AddinGlobals.IsDocked Then
+            If AddinGlobals.IsWpsHost Then
                 Exit Sub
             End If
             If _hookInstalled Then
@@ -141,7 +141,7 @@ Module WindowHookManager
 
             ' This uses the same 15 threshold as ArrangeTabWindows: at 15 or more, every visible
             ' workbook window gets its own tab, and below it only the active form is used.
-            If AddinGlobals.RetryCount >= 15 Then
+            If AddinGlobals.ExcelVersion >= 15 Then
                 If AddinGlobals.ReadSetting(ResourceStrings.StringTable.GetString(184824)) = ResourceStrings.StringTable.GetString(10170) Then
                     Dim wnd As Excel.Window
                     For Each wnd In AddinGlobals.ExcelApp.Windows
@@ -235,7 +235,7 @@ Module WindowHookManager
             Dim WinClass As String
             Dim WinCaption As String
             Dim hwndRef As Int32 = 0
-            If AddinGlobals.RetryCount < 15 Then
+            If AddinGlobals.ExcelVersion < 15 Then
                 If _activeTabForm IsNot Nothing Then
                     ' The form is detached from the Excel window before it is closed.
                     SetParent(_activeTabForm.Handle.ToInt32(), 0)
@@ -250,10 +250,10 @@ Module WindowHookManager
                     DeskPt.X = DeskRect.Left
                     DeskPt.Y = DeskRect.Top
                     ScreenToClient(MultiTabFormFhwnd, DeskPt)
-                    ' The step is 26 pixels, scaled by PaneWidth as a percentage. PaneWidth 0 or
+                    ' The step is 26 pixels, scaled by ScalePercent as a percentage. ScalePercent 0 or
                     ' 101 keeps it at 26, and 150 gives 39. CInt rounds halves to even, so 125
                     ' gives 32.5, which becomes 32.
-                    Dim VStep As Integer = CInt(26 * IIf(AddinGlobals.PaneWidth = 0 Or AddinGlobals.PaneWidth = 101, 1, AddinGlobals.PaneWidth / 100))
+                    Dim VStep As Integer = CInt(26 * IIf(AddinGlobals.ScalePercent = 0 Or AddinGlobals.ScalePercent = 101, 1, AddinGlobals.ScalePercent / 100))
                     ' The window moves up by VStep and grows by VStep, so its bottom edge stays
                     ' put while it takes back the band above it.
                     MoveWindow(DeskHwnd, DeskPt.X, DeskPt.Y - VStep, DeskRect.Right - DeskRect.Left, DeskRect.Bottom - DeskRect.Top + VStep, -1)
