@@ -1,0 +1,6 @@
+Namespace EXCEL必备工具箱
+Partial Class FormulaLibraryForm
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace
