@@ -50,4 +50,18 @@ Public Class RibbonFormsTests
         FormDialogs.ClosingModals(Sub() help.Button2.PerformClick())
         Assert.True(Application.OpenForms.OfType(Of About)().Single().Visible)
     End Sub
+
+    <Fact>
+    Public Sub ShapeCountOkCountsTheObjectsAndOpensNoHelp()
+        AddInTests.InNewExcel(AddressOf ShapeCount)
+    End Sub
+    Private Shared Sub ShapeCount()
+        AddInTests.StartExcel()
+        ' No button opens this form; it is opened as a caller would, and its OK (确定) pressed.
+        Dim f As New ShapeCounterForm
+        Dim ok = f.Controls.OfType(Of Button)().Single(Function(b) b.Text = "确定")
+        ' The count is reported in a message box under the form's title.
+        Assert.Equal({"图片排版"}, FormDialogs.Press(f, ok))
+        Assert.Empty(Application.OpenForms.OfType(Of HelpForm)())
+    End Sub
 End Class

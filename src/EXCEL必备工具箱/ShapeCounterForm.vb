@@ -7,11 +7,11 @@ Public Class ShapeCounterForm
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ExcelExport.AddinGlobals.ShowHelp(Me)
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim shapeCount, autoShapeCount, pictureCount, chartCount, textBoxCount, controlCount As Integer
         Dim Sheet As Excel.Worksheet
         Dim Msha As Excel.Application
