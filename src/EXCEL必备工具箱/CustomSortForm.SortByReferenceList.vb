@@ -121,10 +121,14 @@ Namespace EXCEL必备工具箱
                     ' position. For example, reference cells A, blank, B give A=1 and B=2.
                     If Not IsBlankValue(cellValue) And TypeName(cellValue) <> GetMessageText(92380) Then
                         ' A repeated reference value cancels the whole run, because one value
-                        ' cannot have two positions. The cell is selected so the user can see it,
-                        ' and selection failures are ignored because they only affect that
+                        ' cannot have two positions. Text is compared after the trim and remove
+                        ' steps below, as it is stored. The cell is selected so the user can see
+                        ' it, and selection failures are ignored because they only affect that
                         ' display.
-                        If sourceOrder.Keys.Contains(cellValue) Then
+                        keyText = CStr(cellValue)
+                        If applyTextOption Then keyText = Trim(keyText)
+                        If removeText Then keyText = Replace(keyText, ResourceStrings.StringTable.GetString(7406), "")
+                        If sourceOrder.Keys.Contains(If(TypeName(cellValue) = ResourceStrings.StringTable.GetString(10292), keyText, cellValue)) Then
                             Me.Close()
                             Try
                                 CType(sourceSheet, Excel._Worksheet).Activate()
@@ -189,7 +193,10 @@ Namespace EXCEL必备工具箱
                     For columnIndex As Integer = 1 To columnKeys.Rows.Count
                         cellValue = CallByName(columnKeys.Cells(columnIndex, 1), GetMessageText(21678), CallType.Get)
                         If Not Validation.ExcelHelper.IsEmptyValue(cellValue) And TypeName(cellValue) <> ResourceStrings.StringTable.GetString(92380) Then
-                            If secondaryOrder.Keys.Contains(cellValue) Then
+                            keyText = CStr(cellValue)
+                            If applyTextOption Then keyText = Trim(keyText)
+                            If removeText Then keyText = Replace(keyText, ResourceStrings.StringTable.GetString(7406), "")
+                            If secondaryOrder.Keys.Contains(If(TypeName(cellValue) = GetMessageText(10292), keyText, cellValue)) Then
                                 Me.Close()
                                 Try
                                     ActivateWorksheet(columnSheet)
