@@ -125,10 +125,10 @@ Partial Public Class BlankRowForm
             ExcelSheetExporter.Jobs(1).Layout = ExcelSheetExporter.LayoutMode.BlockRows
             ExcelSheetExporter.Jobs(1).SheetName = sh.Name
 
-            ' Dividing two Integers gives a Double, and CInt rounds half to even. Example: (100 -
-            ' 10) / 20 = 4.5 becomes 4, so k runs 0..4 and makes five copies. An interval of 0
-            ' makes CInt overflow, which goes to the Catch.
-            Dim loop_Sum_Counter As Integer = CInt((Row_End_index - Row_Start_index) / NumOfRowAttack)
+            ' Integer division drops the remainder, so no block starts below the end row.
+            ' Example: (100 - 10) \ 20 = 4, so k runs 0..4 and makes five copies. An interval of
+            ' 0 raises a division by zero, which goes to the Catch.
+            Dim loop_Sum_Counter As Integer = (Row_End_index - Row_Start_index) \ NumOfRowAttack
             For k As Integer = 0 To loop_Sum_Counter
                 ' Each earlier insertion pushes later rows down by the title height, so the step
                 ' is interval plus title rows. Example: start 10, interval 20, two title rows
