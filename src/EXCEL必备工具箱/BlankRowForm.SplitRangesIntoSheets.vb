@@ -113,6 +113,7 @@ Partial Public Class BlankRowForm
             r2.PasteSpecial(Excel.XlPasteType.xlPasteValues)
 
             If Not ExcelSheetExporter.ValidateInput() Then
+                AddinGlobals.ExcelApp.CutCopyMode = False
                 AddinGlobals.ExcelApp.ScreenUpdating = True
                 MsgBox(ResourceStrings.StringTable.GetString(8976), MsgBoxStyle.Information, ResourceStrings.StringTable.GetString(380))
                 Exit Sub
