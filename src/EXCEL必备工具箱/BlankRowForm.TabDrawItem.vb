@@ -6,9 +6,9 @@ Partial Public Class BlankRowForm
     Friend WithEvents BC_BZL2_check As System.Windows.Forms.CheckBox
 
     Private Sub BC_BZL2_check_CheckedChanged(sender As Object, e As EventArgs)
-        ' Late-bound comparison treats an unset (Nothing) state as False, so nothing is reported
-        ' until the flag is True.
-        If _cachedState = False Then Exit Sub
+        ' The flag stays True while the form loads, so nothing is reported until loading has set
+        ' it to False.
+        If _cachedState Then Exit Sub
         sandeg("当编辑时变成红色", TabControl1.SelectedTab.Text)
     End Sub
 
