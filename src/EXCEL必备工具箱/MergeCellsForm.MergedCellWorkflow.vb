@@ -127,8 +127,9 @@ Namespace EXCEL必备工具箱
                             If Not onlyMatching OrElse TypeName(cellValue) = ResourceStrings.StringTable.GetString(10292) Then
                                 rowCount = area.Rows.Count
                                 columnCount = area.Columns.Count
-                                ' This path fills by pasting the first cell rather than unmerging.
+                                ' This path unmerges the area and fills it by pasting the first cell.
                                 ' For a 3x2 area it pastes into A2:A3, then B1:B3.
+                                area.UnMerge()
                                 firstCell.Copy()
                                 ' A single-row area has no second row, so that paste is skipped.
                                 If rowCount > 1 Then
