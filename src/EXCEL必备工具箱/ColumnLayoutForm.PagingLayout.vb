@@ -184,8 +184,9 @@ Namespace EXCEL必备工具箱
                 表 = Nothing
             Catch ex As Exception
                 ' Non-numeric text in the input boxes makes CInt throw, and that error also ends
-                ' up here.
+                ' up here. The form may have been hidden above, so it is shown again.
                 ReportError()
+                Me.Show()
             End Try
         End Sub
     End Class
