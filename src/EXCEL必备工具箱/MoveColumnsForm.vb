@@ -88,9 +88,10 @@ Namespace EXCEL必备工具箱
                     .Columns(WZ).Delete() '将要覆盖的一列删除
                     Try
                         .Columns(WZ + FX).Copy()
+                        .Columns(WZ).Insert() '将复制的列插入到删除列的位置
                     Catch ex As Exception
-                        ' A failed copy on a filtered sheet shows the message; other failures go
-                        ' to RunSetup, and both leave without merging again.
+                        ' A failed copy or insert on a filtered sheet shows the message; other
+                        ' failures go to RunSetup, and both leave without merging again.
                         If SH.FilterMode Then
                             MsgBox(Replace(Err.Description, ".", ""), MsgBoxStyle.Information, "运行错误")
                         Else
