@@ -90,9 +90,11 @@ Namespace EXCEL必备工具箱
                         .Columns(WZ + FX).Copy()
                         .Columns(WZ).Insert() '将复制的列插入到删除列的位置
                     Catch ex As Exception
-                        ' A failed copy or insert on a filtered sheet shows the message; other
-                        ' failures go to RunSetup, and both leave without merging again.
+                        ' A failed copy or insert on a filtered sheet turns alerts back on and
+                        ' shows the message; other failures go to RunSetup, whose ReportError
+                        ' turns them on too, and both leave without merging again.
                         If SH.FilterMode Then
+                            AddinGlobals.ExcelApp.DisplayAlerts = True '打开弹窗
                             MsgBox(Replace(Err.Description, ".", ""), MsgBoxStyle.Information, "运行错误")
                         Else
                             RunSetup()
