@@ -618,10 +618,10 @@ Namespace EXCEL必备工具箱
                 MsgBox(DecodeText(586738) & IIf(findOnly, StringResources.StringResources.GetString(366048), DecodeText(586786)) & DecodeText(31044), MsgBoxStyle.Information, DecodeText(380))
                 MethodCaller.ApplyAction(Me, MethodCaller.Show)
             Catch ex As Exception
-                ' Any error ends the run silently after the application state is restored.
-                ' Workbooks opened so far are not closed here.
+                ' Any error ends the run: the application state is restored and the error is
+                ' shown. Workbooks opened so far are not closed here.
                 AddinGlobals.ExcelApp.AskToUpdateLinks = True
-                AddinGlobals.RestoreExcelState()
+                AddinGlobals.ReportError()
             End Try
         End Sub
 
