@@ -38,11 +38,11 @@ Namespace EXCEL必备工具箱
                     checkSetting = ""
                 End If
                 AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(628832), checkSetting)
-                AddinGlobals.SaveSetting(CStr(GetResourceString(628856)), CStr(Replace(GetHeaderLabel(Me).Checked, ResourceStrings.StringTable.GetString(10170), "")))
+                AddinGlobals.SaveSetting(CStr(GetResourceString(628856)), CStr(IIf(GetHeaderLabel(Me).Checked, ResourceStrings.StringTable.GetString(10170), "")))
                 AddinGlobals.SaveSetting(ResourceStrings.StringTable.GetString(628920), CStr(GetStatusCombo(Me).Text))
                 SaveSetting(GetResourceString(628938), CStr(GetRowValue(Me).Value))
-                SaveSetting(ResourceStrings.StringTable.GetString(628878), CStr(Replace(GetOptionCheck(Me).Checked, ResourceStrings.StringTable.GetString(10170), "")))
-                AddinGlobals.SaveSetting(CStr(GetResourceString(628900)), CStr(Replace(CheckZX.Checked, GetResourceString(10170), "")))
+                SaveSetting(ResourceStrings.StringTable.GetString(628878), CStr(IIf(GetOptionCheck(Me).Checked, ResourceStrings.StringTable.GetString(10170), "")))
+                AddinGlobals.SaveSetting(CStr(GetResourceString(628900)), CStr(IIf(CheckZX.Checked, GetResourceString(10170), "")))
 
                 If GetOption4(Me).Checked And Option2.Checked Then
                     AddinGlobals.SelectionCache = Nothing
