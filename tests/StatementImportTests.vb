@@ -60,4 +60,19 @@ Public Class StatementImportTests
         Assert.Equal(1, ws.Application.Workbooks.Count)
         form.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ClosingThePresetEditorBringsTheImportWindowBack()
+        AddInTests.InNewExcel(AddressOf CloseEditor)
+    End Sub
+    Private Shared Sub CloseEditor()
+        AddInTests.StartExcel()
+        Dim form As New EXCEL必备工具箱.ZhwyDialog
+        FormDialogs.ClosingModals(AddressOf form.Show)
+        ' A click on the link opens the preset editor and hides the import window.
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.LinkLabel1, {New LinkLabelLinkClickedEventArgs(Nothing)})
+        form.OwnedForms.Single().Close()
+        Assert.True(form.Visible)
+        form.Dispose()
+    End Sub
 End Class

@@ -44,8 +44,10 @@ Namespace EXCEL必备工具箱
 
         Private Sub SaveSettingsOnClose(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
             Try
-                ' Any exception here is ignored, so the form still closes.
-                _dataStore.Dispose()
+                ' Each edit is stored as it is made, so closing brings back the import window,
+                ' which hid itself when it opened this editor. Any exception here (the import
+                ' window already closed by an import or clear) is ignored, so the form still closes.
+                _dataStore.Show()
             Catch ex As Exception
             End Try
         End Sub
