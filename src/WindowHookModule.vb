@@ -34,19 +34,20 @@ Partial Public Module WindowHookModule
     ''' Every path, including a thrown exception, ends in CallNextHookEx so later hooks in the chain
     ''' still get the message.
     ''' </summary>
-    Private Function WindowHookCallback(ByVal nCode As Integer, ByVal wParam As Integer, ByVal data As HookData) As Integer
+    Private Function WindowHookCallback(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
         Dim result As Integer
         Dim hTabWindow As Integer
         Try
             ' A negative code must be handed on untouched, without any processing here.
             If nCode < 0 Then
-                result = CallNextHookEx(hookHandle, nCode, New IntPtr(wParam), data.LParam)
+                result = CallNextHookEx(hookHandle, nCode, New IntPtr(wParam), lParam)
                 Return result
             End If
 
             If nCode = 0 Then
                 ' While paused, messages still go down the chain; only the tab switch is skipped.
                 If Not isHookPaused Then
+                    Dim data As HookData = CType(Marshal.PtrToStructure(lParam, GetType(HookData)), HookData)
                     If data.Flags = New IntPtr(3) Or data.Flags = New IntPtr(5) Then
                         ' If there is no active window this throws, and the catch below still
                         ' forwards the message.
@@ -59,9 +60,9 @@ Partial Public Module WindowHookModule
                 End If
             End If
 
-            result = CallNextHookEx(hookHandle, nCode, New IntPtr(wParam), data.LParam)
+            result = CallNextHookEx(hookHandle, nCode, New IntPtr(wParam), lParam)
         Catch ex As Exception
-            result = CallNextHookEx(hookHandle, nCode, New IntPtr(wParam), data.LParam)
+            result = CallNextHookEx(hookHandle, nCode, New IntPtr(wParam), lParam)
         End Try
         Return result
     End Function

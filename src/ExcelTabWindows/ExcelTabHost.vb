@@ -31,7 +31,7 @@ Friend Module ExcelTabHost
     Public HookCallback As HookProcedure = Nothing
     Private MsgPakHook As Integer = 0
 
-    Public Delegate Function HookProcedure(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As HookData) As Integer
+    Public Delegate Function HookProcedure(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
 
     Public Structure HookData
         Public WParam As IntPtr
@@ -189,19 +189,20 @@ Friend Module ExcelTabHost
         End Try
     End Sub
 
-    Private Function CallWndProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As HookData) As Integer
+    Private Function CallWndProc(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
         Try
             ' A negative code must be passed straight on without being processed.
             If nCode < 0 Then
-                Return CallNextHookEx(MsgPakHook, nCode, New IntPtr(wParam), lParam.WParam)
+                Return CallNextHookEx(MsgPakHook, nCode, New IntPtr(wParam), lParam)
             End If
 
             If nCode = 0 Then
                 If Not SendMessageIsSkip Then
+                    Dim data As HookData = CType(Marshal.PtrToStructure(lParam, GetType(HookData)), HookData)
                     ' Only event kinds 3 and 5 on Excel's desk child window cause a tab update.
-                    If lParam.EventKind = New IntPtr(3) Or lParam.EventKind = New IntPtr(5) Then
+                    If data.EventKind = New IntPtr(3) Or data.EventKind = New IntPtr(5) Then
                         Dim deskHwnd As Integer = FindWindowEx(AddinGlobals.ExcelApp.Hwnd, 0, CStr(Bootstrapper.StringDecoder.GetString(53790)), Nothing)
-                        If lParam.WindowHandle = deskHwnd Then
+                        If data.WindowHandle = deskHwnd Then
                             UpdateTabs(0)
                         End If
                     End If
@@ -209,9 +210,9 @@ Friend Module ExcelTabHost
             End If
 
             ' Every path, including errors, passes the message on so later hooks still receive it.
-            Return CallNextHookEx(MsgPakHook, nCode, New IntPtr(wParam), lParam.WParam)
+            Return CallNextHookEx(MsgPakHook, nCode, New IntPtr(wParam), lParam)
         Catch ex As Exception
-            Return CallNextHookEx(MsgPakHook, nCode, New IntPtr(wParam), lParam.WParam)
+            Return CallNextHookEx(MsgPakHook, nCode, New IntPtr(wParam), lParam)
         End Try
     End Function
 

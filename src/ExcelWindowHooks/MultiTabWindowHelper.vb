@@ -138,11 +138,12 @@ Partial Module MultiTabWindowHelper
     ''' handle, reaches ProcessTabMessage. Every path still calls CallNextHookEx so the rest of the
     ''' hook chain gets the message.
     ''' </summary>
-    Private Function KeyboardProc(ByVal nCode As Integer, ByVal wp As Integer, ByVal lp As HookEventData) As Integer
+    Private Function KeyboardProc(ByVal nCode As Integer, ByVal wp As Integer, ByVal lParam As IntPtr) As Integer
         Try
             If nCode >= 0 Then
                 If nCode = 0 Then
                     If Not isActiveWindow Then
+                        Dim lp As HookEventData = CType(Marshal.PtrToStructure(lParam, GetType(HookEventData)), HookEventData)
                         If lp.Flags = CType(3, IntPtr) Or lp.Flags = CType(5, IntPtr) Then
                             ' The bar handle is looked up on every call, not cached.
                             Dim tabBarHwnd As Integer = FindWindowEx(ExcelHost.AddinGlobals.ExcelApp.Hwnd, 0, StringResources.ComponentInitializer.GetComponentString(53742), Nothing)
@@ -152,12 +153,12 @@ Partial Module MultiTabWindowHelper
                         End If
                     End If
                 End If
-                KeyboardProc = CallNextHookEx(activeWindowMovingHooks, nCode, CType(wp, IntPtr), lp.LParam)
+                KeyboardProc = CallNextHookEx(activeWindowMovingHooks, nCode, CType(wp, IntPtr), lParam)
             Else
-                KeyboardProc = CallNextHookEx(activeWindowMovingHooks, nCode, CType(wp, IntPtr), lp.LParam)
+                KeyboardProc = CallNextHookEx(activeWindowMovingHooks, nCode, CType(wp, IntPtr), lParam)
             End If
         Catch ex As Exception
-            KeyboardProc = CallNextHookEx(activeWindowMovingHooks, nCode, CType(wp, IntPtr), lp.LParam)
+            KeyboardProc = CallNextHookEx(activeWindowMovingHooks, nCode, CType(wp, IntPtr), lParam)
         End Try
 
     End Function

@@ -28,7 +28,7 @@ Module WindowHookManager
     Public _hookProc As HookProcedure
     Private _hookHandle As Integer
 
-    Public Delegate Function HookProcedure(ByVal code As Integer, ByVal wParam As Integer, ByVal lParam As HookContext) As Integer
+    Public Delegate Function HookProcedure(ByVal code As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
 
 #Region "mltctlEx"
     ''' <summary>
@@ -198,7 +198,7 @@ Module WindowHookManager
     ''' The hook chain is always continued, from the normal path and from the Catch alike. An
     ''' exception here therefore never stops the call from reaching later hooks.
     ''' </summary>
-    Private Function HookCallback(code As Integer, wParam As Integer, lParam As HookContext) As Integer
+    Private Function HookCallback(code As Integer, wParam As Integer, lParam As IntPtr) As Integer
         Try
             If code >= 0 Then
                 If code = 0 Then
@@ -206,22 +206,23 @@ Module WindowHookManager
                         ' Re-layout happens only when this field is 3 or 5 and the target is the
                         ' first child of Excel's main window with the class below. Every other
                         ' call just passes through.
-                        If lParam.Modifiers = New IntPtr(3) Or lParam.Modifiers = New IntPtr(5) Then
+                        Dim context As HookContext = CType(Marshal.PtrToStructure(lParam, GetType(HookContext)), HookContext)
+                        If context.Modifiers = New IntPtr(3) Or context.Modifiers = New IntPtr(5) Then
                             Dim ActiveWind As Int32 = AddinGlobals.ExcelApp.Hwnd
                             Dim hwndRef As Int32 = 0
                             Dim WinClass As String = ResourceStrings.StringTable.GetString(53884)
                             Dim WinCaption As String = Nothing
                             Dim Q2 As Int32 = FindWindow_Object_Hwnd(ActiveWind, hwndRef, WinClass, WinCaption)
-                            If lParam.TargetHandle = Q2 Then
+                            If context.TargetHandle = Q2 Then
                                 LayoutTabForms(0)
                             End If
                         End If
                     End If
                 End If
             End If
-            Return CallNextHookEx(_hookHandle, code, New IntPtr(wParam), lParam.WParam)
+            Return CallNextHookEx(_hookHandle, code, New IntPtr(wParam), lParam)
         Catch ex As Exception
-            Return CallNextHookEx(_hookHandle, code, New IntPtr(wParam), lParam.WParam)
+            Return CallNextHookEx(_hookHandle, code, New IntPtr(wParam), lParam)
         End Try
     End Function
 

@@ -170,7 +170,7 @@ Partial Module TabWindowManager
         End Try
     End Sub
 
-    Private Function HookCallback(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As HookData) As Integer
+    Private Function HookCallback(ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
         Try
             ' Negative codes skip all processing and go straight to CallNextHookEx, as the hook
             ' rules require.
@@ -178,12 +178,13 @@ Partial Module TabWindowManager
                 Select Case nCode
                     Case 0
                         If Not _stopMonitoring Then
-                            If lParam.Flags = CType(3, IntPtr) Or lParam.Flags = CType(5, IntPtr) Then
+                            Dim data As HookData = CType(Marshal.PtrToStructure(lParam, GetType(HookData)), HookData)
+                            If data.Flags = CType(3, IntPtr) Or data.Flags = CType(5, IntPtr) Then
                                 Dim appHwnd As Integer = AppState.ExcelApp.Hwnd
                                 ' The child is looked up again on every message rather than
                                 ' cached, so a recreated toolbar window is still matched.
                                 Dim toolHwnd As Integer = FindWindowExA(appHwnd, 0, TextTable.GetText(13164), vbNullString)
-                                If lParam.WindowHandle = toolHwnd Then
+                                If data.WindowHandle = toolHwnd Then
                                     OnTabWindowActivated(0)
                                 End If
                             End If
@@ -192,9 +193,9 @@ Partial Module TabWindowManager
             End If
             ' Every path, including a caught exception, hands the message on, so the rest of the
             ' hook chain always receives it.
-            Return CallNextHookEx(_hookHandle, nCode, wParam, lParam.LParam)
+            Return CallNextHookEx(_hookHandle, nCode, wParam, lParam)
         Catch ex As Exception
-            Return CallNextHookEx(_hookHandle, nCode, wParam, lParam.LParam)
+            Return CallNextHookEx(_hookHandle, nCode, wParam, lParam)
         End Try
     End Function
 
