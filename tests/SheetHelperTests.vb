@@ -43,6 +43,15 @@ Public Class SheetHelperTests
     End Sub
 
     <Fact>
+    Public Sub ColumnListsSpellOutEachColumnOfARange()
+        AddInTests.InNewExcel(AddressOf ColumnLists)
+    End Sub
+    Private Shared Sub ColumnLists()
+        AddInTests.StartExcel()
+        Assert.Equal({"A,B,C,E", "2,3,5"}, {ExcelHelper.ReadSheetColumn("A:C,E"), ExcelHelper.ReadSheetColumnAt("A:C,E", 1)})
+    End Sub
+
+    <Fact>
     Public Sub ReTextTrimsAndReplacesWhatAFileNameCannotHold()
         Assert.Equal("a_b", ExcelHelper.ReText("  a/b ", "_"))
         Assert.Equal("ab", ExcelHelper.ReText("a/b"))

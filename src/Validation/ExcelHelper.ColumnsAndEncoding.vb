@@ -55,7 +55,7 @@ Partial Module ExcelHelper
             单元格 = 拆分数组(i)
             If 单元格 = "" Then Continue For
             ' Plain entries are copied without checking them against the sheet.
-            If InStr(单元格, " & ") = 0 Then
+            If InStr(单元格, ":") = 0 Then
                 If 结果 <> "" Then
                     结果 &= "," & 单元格
                 Else
@@ -64,7 +64,7 @@ Partial Module ExcelHelper
             Else
                 For Each 范围 As Excel.Range In Sheet.Columns(单元格)
                     单元格 = 范围.Address(False, False, Excel.XlReferenceStyle.xlA1)
-                    单元格 = Left(单元格, InStr(单元格, " & ") - 1)
+                    单元格 = Left(单元格, InStr(单元格, ":") - 1)
                     If 结果 <> "" Then
                         结果 &= "," & 单元格
                     Else
@@ -92,7 +92,7 @@ Partial Module ExcelHelper
         For i As Integer = 0 To r
             单元格 = 拆分数组(i)
             If 单元格 = "" Then Continue For
-            If InStr(单元格, " & ") = 0 Then
+            If InStr(单元格, ":") = 0 Then
                 列号 = CInt(Sheet.Columns(单元格).Column)
                 If 列号 = 排除列 Then Continue For
                 If 结果 <> "" Then
