@@ -49,6 +49,7 @@ Public Class SheetHelperTests
     Private Shared Sub ColumnLists()
         AddInTests.StartExcel()
         Assert.Equal({"A,B,C,E", "2,3,5"}, {ExcelHelper.ReadSheetColumn("A:C,E"), ExcelHelper.ReadSheetColumnAt("A:C,E", 1)})
+        Assert.Equal("1:3,5", ExcelHelper.ExtractColumnName("1,2,3,5"))
     End Sub
 
     <Fact>

@@ -18,17 +18,16 @@ Partial Module ExcelHelper
             End If
             末项 = 结果
             位置 = InStrRev(末项, ",")
-            ' Only the last comma-separated entry is compared; for example, "1,3,4" gives "1,3 &
-            ' 4".
+            ' Only the last comma-separated entry is compared; for example, "1,3,4" gives "1,3:4".
             If 位置 > 0 Then
                 末项 = Right(末项, Len(末项) - 位置)
             End If
-            If InStr(末项, " & ") <> 0 Then
-                末项 = Right(末项, Len(末项) - InStr(末项, " & "))
+            If InStr(末项, ":") <> 0 Then
+                末项 = Right(末项, Len(末项) - InStr(末项, ":"))
                 If CDbl(拆分数组(i)) <> CDbl(末项) + 1 Then
                     结果 &= "," & 拆分数组(i)
                 Else
-                    位置 = InStrRev(结果, " & ")
+                    位置 = InStrRev(结果, ":")
                     结果 = Left(结果, 位置) & 拆分数组(i)
                 End If
             ElseIf 末项 = "" Then
@@ -36,7 +35,7 @@ Partial Module ExcelHelper
             ElseIf CDbl(拆分数组(i)) <> CDbl(末项) + 1 Then
                 结果 &= "," & 拆分数组(i)
             Else
-                结果 &= " & " & 拆分数组(i)
+                结果 &= ":" & 拆分数组(i)
             End If
         Next
         Return 结果
