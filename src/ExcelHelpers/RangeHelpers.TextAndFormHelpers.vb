@@ -71,7 +71,8 @@ Partial Module RangeHelpers
                     End If
                 Next
                 If 数字开始 = 0 Then
-                    m = m & StringResources.ComponentInitializer.GetText(64716)
+                    ' The name with the suffix is checked against the workbook in turn.
+                    m = ExtractWorkbookText(m & StringResources.ComponentInitializer.GetText(64716), b, e)
                 Else
                     工作表名 = Mid(n, 数字开始, Len(n) - 数字开始 + 1)
                     Do

@@ -92,9 +92,10 @@ Partial Module ExcelHelper
                         uKs = li
                     Next
 
-                    ' Without a trailing run a fixed suffix is appended instead of incrementing.
+                    ' Without a trailing run a fixed suffix is appended instead of incrementing,
+                    ' and the longer name is checked against the workbook in turn.
                     If uKs = 0 Then
-                        uAllRow = uAllRow & ResourceStrings.StringTable.GetString(64858)
+                        uAllRow = ReadSheetValues(uAllRow & ResourceStrings.StringTable.GetString(64858), ExWorkbook, uTabNmae)
                     Else
                         sWKName = Mid(uCmp, uKs, Len(uCmp) - uKs + 1)
                         Do

@@ -108,8 +108,9 @@ Partial Module DigitChecker
                     Loop While existingNames.Contains(Left(compareName, digitStart - 1) & numberPart)
                     sheetName = Left(sheetName, digitStart - 1) & numberPart
                 Else
-                    ' With no trailing counter to increment, a fixed suffix is appended instead.
-                    sheetName = sheetName & ResourceProvider.MessageTable.GetText(64858)
+                    ' With no trailing counter to increment, a fixed suffix is appended instead,
+                    ' and the longer name is checked against the workbook in turn.
+                    sheetName = ReadSheetValues(sheetName & ResourceProvider.MessageTable.GetText(64858), book, replacement)
                 End If
             End If
         Catch ex As Exception
