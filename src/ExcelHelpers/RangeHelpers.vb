@@ -124,7 +124,7 @@ Namespace ExcelHelpers
                         Return Nothing
                     End If
                 End If
-                files = FindFiles(folderPath, CType(IIf(Not includeSubfolders, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), FileIO.SearchOption), New String() {""}).ToList
+                files = FindFiles(folderPath, CType(IIf(Not includeSubfolders, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), FileIO.SearchOption), New String() {If(fileType = "", "", fileType)}).ToList
                 If files.Count = 0 Then
                     ' Finding no files returns Nothing, but filtering can still leave an empty
                     ' list.

@@ -28,7 +28,7 @@ Partial Module ExcelHelpers
             ' Saved before listing, so the next dialog opens here even if listing fails.
             ExcelHost.AddinGlobals.SaveSetting("", o)
             ' IIf returns Object, so the CType is required to pass a SearchOption.
-            m = GetFilesSorted(o, CType(IIf(Not a, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), FileIO.SearchOption), "").ToArray
+            m = GetFilesSorted(o, CType(IIf(Not a, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), FileIO.SearchOption), If(b = "", "", b)).ToArray
             If m.Length = 0 Then
                 Return Nothing
             End If

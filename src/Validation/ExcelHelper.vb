@@ -127,7 +127,7 @@ Partial Module ExcelHelper
                 End If
             End If
 
-            目标清单 = GetFilesMatching(参数_目录, IIf(Not 参数_是否选中, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), {"xlsx"}).ToList
+            目标清单 = GetFilesMatching(参数_目录, IIf(Not 参数_是否选中, FileIO.SearchOption.SearchTopLevelOnly, FileIO.SearchOption.SearchAllSubDirectories), {If(参数_文件扩展名 = "", "*", 参数_文件扩展名)}).ToList
 
             ' Cancel and no matches both return Nothing, not an empty list.
             If 目标清单.Count = 0 Then

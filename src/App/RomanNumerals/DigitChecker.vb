@@ -146,8 +146,9 @@ Partial Module DigitChecker
             Else
                 schOption = FileIO.SearchOption.SearchAllSubDirectories
             End If
-            ' Every file is collected first. Filtering happens afterwards.
-            mList = CType(FindFiles(folder, schOption, New String() {"*"}), IEnumerable(Of String)).ToList
+            ' Every file, or those matching the mask, is collected first. Without a mask the Excel
+            ' files are picked out afterwards.
+            mList = CType(FindFiles(folder, schOption, New String() {If(Mask = "", "*", Mask)}), IEnumerable(Of String)).ToList
             ' No files gives Nothing, not an empty list.
             If mList.Count = 0 Then Return Nothing
             If Mask = "" Then
