@@ -18,17 +18,16 @@ Partial Module ExcelHelper
             End If
             末项 = 结果
             位置 = InStrRev(末项, ",")
-            ' Only the last comma-separated entry is compared; for example, "1,3,4" gives "1,3 &
-            ' 4".
+            ' Only the last comma-separated entry is compared; for example, "1,3,4" gives "1,3:4".
             If 位置 > 0 Then
                 末项 = Right(末项, Len(末项) - 位置)
             End If
-            If InStr(末项, " & ") <> 0 Then
-                末项 = Right(末项, Len(末项) - InStr(末项, " & "))
+            If InStr(末项, ":") <> 0 Then
+                末项 = Right(末项, Len(末项) - InStr(末项, ":"))
                 If CDbl(拆分数组(i)) <> CDbl(末项) + 1 Then
                     结果 &= "," & 拆分数组(i)
                 Else
-                    位置 = InStrRev(结果, " & ")
+                    位置 = InStrRev(结果, ":")
                     结果 = Left(结果, 位置) & 拆分数组(i)
                 End If
             ElseIf 末项 = "" Then
@@ -36,7 +35,7 @@ Partial Module ExcelHelper
             ElseIf CDbl(拆分数组(i)) <> CDbl(末项) + 1 Then
                 结果 &= "," & 拆分数组(i)
             Else
-                结果 &= " & " & 拆分数组(i)
+                结果 &= ":" & 拆分数组(i)
             End If
         Next
         Return 结果
@@ -55,7 +54,7 @@ Partial Module ExcelHelper
             单元格 = 拆分数组(i)
             If 单元格 = "" Then Continue For
             ' Plain entries are copied without checking them against the sheet.
-            If InStr(单元格, " & ") = 0 Then
+            If InStr(单元格, ":") = 0 Then
                 If 结果 <> "" Then
                     结果 &= "," & 单元格
                 Else
@@ -64,7 +63,7 @@ Partial Module ExcelHelper
             Else
                 For Each 范围 As Excel.Range In Sheet.Columns(单元格)
                     单元格 = 范围.Address(False, False, Excel.XlReferenceStyle.xlA1)
-                    单元格 = Left(单元格, InStr(单元格, " & ") - 1)
+                    单元格 = Left(单元格, InStr(单元格, ":") - 1)
                     If 结果 <> "" Then
                         结果 &= "," & 单元格
                     Else
@@ -92,7 +91,7 @@ Partial Module ExcelHelper
         For i As Integer = 0 To r
             单元格 = 拆分数组(i)
             If 单元格 = "" Then Continue For
-            If InStr(单元格, " & ") = 0 Then
+            If InStr(单元格, ":") = 0 Then
                 列号 = CInt(Sheet.Columns(单元格).Column)
                 If 列号 = 排除列 Then Continue For
                 If 结果 <> "" Then
