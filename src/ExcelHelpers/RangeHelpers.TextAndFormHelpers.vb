@@ -71,8 +71,10 @@ Partial Module RangeHelpers
                     End If
                 Next
                 If 数字开始 = 0 Then
-                    ' The name with the suffix is checked against the workbook in turn.
-                    m = ExtractWorkbookText(m & StringResources.ComponentInitializer.GetText(64716), b, e)
+                    ' A name that was not cut above is checked against the workbook in turn with the
+                    ' suffix (cutting again would drop the suffix and come back to the same name).
+                    m = m & StringResources.ComponentInitializer.GetText(64716)
+                    If Len(n) < 28 Then m = ExtractWorkbookText(m, b, e)
                 Else
                     工作表名 = Mid(n, 数字开始, Len(n) - 数字开始 + 1)
                     Do

@@ -93,9 +93,11 @@ Partial Module ExcelHelper
                     Next
 
                     ' Without a trailing run a fixed suffix is appended instead of incrementing,
-                    ' and the longer name is checked against the workbook in turn.
+                    ' and a name that was not cut above is checked against the workbook in turn
+                    ' (cutting again would drop the suffix and come back to the same name).
                     If uKs = 0 Then
-                        uAllRow = ReadSheetValues(uAllRow & ResourceStrings.StringTable.GetString(64858), ExWorkbook, uTabNmae)
+                        uAllRow = uAllRow & ResourceStrings.StringTable.GetString(64858)
+                        If Len(uCmp) < 28 Then uAllRow = ReadSheetValues(uAllRow, ExWorkbook, uTabNmae)
                     Else
                         sWKName = Mid(uCmp, uKs, Len(uCmp) - uKs + 1)
                         Do

@@ -109,8 +109,10 @@ Partial Module DigitChecker
                     sheetName = Left(sheetName, digitStart - 1) & numberPart
                 Else
                     ' With no trailing counter to increment, a fixed suffix is appended instead,
-                    ' and the longer name is checked against the workbook in turn.
-                    sheetName = ReadSheetValues(sheetName & ResourceProvider.MessageTable.GetText(64858), book, replacement)
+                    ' and a name that was not cut above is checked against the workbook in turn
+                    ' (cutting again would drop the suffix and come back to the same name).
+                    sheetName = sheetName & ResourceProvider.MessageTable.GetText(64858)
+                    If Len(compareName) < 28 Then sheetName = ReadSheetValues(sheetName, book, replacement)
                 End If
             End If
         Catch ex As Exception
