@@ -191,6 +191,7 @@ Namespace EXCEL必备工具箱
                 For roundNo = 1 To roundCount
                     For rowIndex = 0 To DG.Rows.Count - 1
                         isExcelFile = False
+                        book = Nothing
                         ' Select the current row and pump messages so the grid shows progress
                         ' while Excel is busy.
                         GetDataGrid(Me).Rows(rowIndex).Selected = True
@@ -528,11 +529,16 @@ Namespace EXCEL必备工具箱
                 Me.Activate()
             Catch ex As Exception
                 ' On any error, Excel state and the grid are restored so the form and Excel stay
-                ' usable.
-                ExcelExport.AddinGlobals.RestoreExcelState()
+                ' usable, the error is shown, and a book that this run opened for the current row
+                ' is closed without saving.
+                ExcelExport.AddinGlobals.ReportError()
                 ExcelExport.AddinGlobals.ExcelApp.ScreenUpdating = True
                 DG.Enabled = True
                 ExcelExport.AddinGlobals.ExcelApp.DisplayAlerts = True
+                ExcelExport.AddinGlobals.ExcelApp.AskToUpdateLinks = True
+                If book IsNot Nothing AndAlso Not openBookNames.Contains(folderPath & fileName) Then
+                    book.Close(False)
+                End If
             End Try
         End Sub
 
